@@ -1,0 +1,3 @@
+Partial Public Class FrmAlimFaturasi
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,31 @@
+Partial Class FrmCariKart
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Private bin As BindingSource = New BindingSource
+    Private ds As DataSet = New DataSet
+    Private binil As BindingSource = New BindingSource
+    Private binpr As BindingSource = New BindingSource
+
+    Private dspr As DataSet = New DataSet
+    Private biniban As BindingSource = New BindingSource
+
+End Class

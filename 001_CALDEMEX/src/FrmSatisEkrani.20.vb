@@ -1,0 +1,34 @@
+Imports System.Threading
+Imports Inpos
+
+Partial Public Class FrmSatisEkrani
+    Inherits Form
+
+    Public Delegate Sub PortDataEventHandler(Message As String)
+
+    Private Async Sub DataGridOdemeler_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridOdemeler.CellClick
+        If e.ColumnIndex = DataGridOdemeler.Columns("BtnOde").Index Then
+            ' Each click replaces the field, so cancelling through odemeiptalet stops only the
+            ' most recent payment.
+            odemeiptalet = New CancellationTokenSource()
+            Dim icerikTaskToken = odemeiptalet.Token
+            Dim hata As InposExtError
+            Try
+
+                ' If the token is cancelled before the task starts, Run throws
+                ' OperationCanceledException without calling OdemeEkle.
+                hata = Await Task(Of InposExtError).Run(Function() Okc_Inpos.OdemeEkle(CStr(gelenfisno),
+                                        gelenzno, True, CStr(DataGridOdemeler.Item("Fis_turu", DataGridOdemeler.CurrentRow.Index).Value),
+                                        CDbl(DataGridOdemeler.Item("Alacak", DataGridOdemeler.CurrentRow.Index).Value), icerikTaskToken), icerikTaskToken)
+
+            Catch ex As OperationCanceledException
+
+            End Try
+            ' Runs after both completion and cancellation, because the catch above swallows the
+            ' cancellation.
+            Dim btn As DataGridViewImageCell = DataGridOdemeler.Rows(e.RowIndex).Cells("BtnColumn")
+            btn.Value = My.Resources.tick
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class MDIAna
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip As MenuStrip
+    Friend WithEvents FileMenu As ToolStripMenuItem
+    Friend WithEvents KapatToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents StokToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CariToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FaturaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents KasaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents HizliSatisToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolsMenu As ToolStripMenuItem
+    Friend WithEvents WindowsMenu As ToolStripMenuItem
+    Friend WithEvents CloseAllToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents BirimKartıToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GrupKartıToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents StokHareketGirisCıkısToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents StokToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents StokMiktarRaporuToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents KritikSeviyeStokRaporuToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents TETTSKTGeçenÜrünlerRaporuToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As ToolStripSeparator
+    Friend WithEvents TeraziRaporuToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CariKartToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CariHesaplarToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents CariHesapKayıtlarıToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem3 As ToolStripMenuItem
+    Friend WithEvents FaturalarToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As ToolStripSeparator
+    Friend WithEvents FaturaDizaynToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FaturaAlanBilgileriToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FaturaAlanSabitDegerleriToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents KasalarToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents KasaIslemleriToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents KasaToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents KasaEkstresiToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents HızlToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents HızlıSatısFisleriToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents VardiyaIslemleriToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ParametrelerToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As ToolStripSeparator
+    Friend WithEvents HizliSatisRaporToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ZRaporuToolStripMenuItem As ToolStripMenuItem
+End Class
