@@ -1,0 +1,33 @@
+#!/usr/bin/env bash
+# Builds everything and runs all tests: bash tests/run.sh  (from the repository root)
+set -euo pipefail
+cd "$(dirname "$0")/.."
+ROOT=$PWD
+dotnet build CALDEMEX.slnx -c Debug -nologo -v q
+export LANG=tr_TR.UTF-8 MONO_IOMAP=all
+WORK=$(mktemp -d)
+PIDS=()
+cleanup() { for p in "${PIDS[@]:-}"; do [ -n "$p" ] && kill "$p" 2>/dev/null || true; done; rm -rf "$WORK"; }
+trap cleanup EXIT
+# stand-in servers the tests need (started here, stopped on exit)
+if [ -f stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll ]; then
+  dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll "$WORK/sql" > "$WORK/sql.log" 2>&1 & PIDS+=($!)
+  for i in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.2; done
+fi
+if [ -f stubs/WebServices/bin/Debug/net10.0/WebServices.dll ]; then
+  dotnet stubs/WebServices/bin/Debug/net10.0/WebServices.dll "$WORK/web" > "$WORK/web.log" 2>&1 & PIDS+=($!)
+fi
+RUNNER=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)/xunit.console.exe
+PASS=0; FAIL=0; RC=0
+for t in CALDEMEX ElroVan; do
+  DLL=tests/$t.Tests/bin/Debug/net48/$t.Tests.dll
+  OUT="$WORK/$t.out"
+  xvfb-run -a mono "$RUNNER" "$DLL" -noappdomain -parallel none -noshadow 2>&1 | tee "$OUT" || RC=1
+  L=$(grep -E "^ *$t.Tests +Total:" "$OUT" | tail -1 || true)
+  T=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$L"); F=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$L")
+  E=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$L"); S=$(sed -E 's/.*Skipped: ([0-9]+).*/\1/' <<<"$L")
+  [[ "$T" =~ ^[0-9]+$ ]] || { RC=1; continue; }
+  PASS=$((PASS + T - F - E - S)); FAIL=$((FAIL + F + E))
+done
+echo "$PASS passed, $FAIL failed"
+[ "$FAIL" -eq 0 ] && [ "$RC" -eq 0 ]
