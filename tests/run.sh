@@ -15,7 +15,9 @@ if [ -f stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll ]; then
   for i in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.2; done
 fi
 if [ -f stubs/WebServices/bin/Debug/net10.0/WebServices.dll ]; then
-  dotnet stubs/WebServices/bin/Debug/net10.0/WebServices.dll "$WORK/web" > "$WORK/web.log" 2>&1 & PIDS+=($!)
+  export WEBSERVICES_DATA="$WORK/web" WEBSERVICES_PORT=8099
+  dotnet stubs/WebServices/bin/Debug/net10.0/WebServices.dll "$WEBSERVICES_DATA" "$WEBSERVICES_PORT" > "$WORK/web.log" 2>&1 & PIDS+=($!)
+  for i in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/$WEBSERVICES_PORT) 2>/dev/null && break; sleep 0.2; done
 fi
 RUNNER=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)/xunit.console.exe
 PASS=0; FAIL=0; RC=0

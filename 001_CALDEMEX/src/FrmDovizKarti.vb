@@ -142,7 +142,7 @@ Public Class FrmDovizKarti
     ''' </summary>
     Private Function Kurlar() As DataTable
 
-        Dim Path As String = "https://www.tcmb.gov.tr/kurlar/today.xml"
+        Dim Path As String = My.Settings.DovizKurlariAdresi
         Dim XmlDoc As New XmlDocument()
         XmlDoc.Load(Path)
 

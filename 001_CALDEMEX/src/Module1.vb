@@ -820,7 +820,7 @@ Module Module1
             ' Reads the central bank's daily rate file for banknote buying and selling rates.
             ' Single throws if a currency is missing or appears twice, and that sends all three
             ' rates to the catch.
-            Dim xml As XDocument = XDocument.Load("http://www.tcmb.gov.tr/kurlar/today.xml")
+            Dim xml As XDocument = XDocument.Load(My.Settings.DovizKurlariAdresi)
             Dim Kurlar As IEnumerable(Of XElement) = xml.Descendants("Currency")
 
             ' The file uses "." as the decimal mark, so parsing is culture-invariant rather than
@@ -1333,7 +1333,7 @@ Module Module1
         kullaniciadi = sifre.DecryptString128Bit(kullaniciadi, "-")
         parola = sifre.DecryptString128Bit(parola, "-")
 
-        Client = New RestClient("https://api.mimsoft.com.tr/v1.0")
+        Client = New RestClient(My.Settings.EFaturaServisAdresi)
         Dim tokenResult = Mim_GetToken(New RequestModel.Mim_TokenRequest With {.username = kullaniciadi, .password = parola})
         ' accessToken is only replaced when ErrorStatus is Nothing. On failure it keeps its
         ' previous value, which is String.Empty on first use.
@@ -1503,7 +1503,7 @@ Module Module1
         Return Request
     End Function
     Public Function Mim_CheckRequest(vknTckn As String) As ResponseModel.Mim_CustomerCheckResponse()
-        Dim request As RestRequest = SetHeaders("/kep/" + vknTckn, accessToken)
+        Dim request As RestRequest = SetHeaders("/kep/" + vknTckn)
         request.Method = Method.GET
         request.AddHeader("dev-code", developerCode)
 

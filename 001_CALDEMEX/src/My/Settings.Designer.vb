@@ -53,6 +53,24 @@ Namespace My
                 Return CType(Me("CALDEMEX_OztekWebServis_OztekSmsWebService"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://api.mimsoft.com.tr/v1.0")>  _
+        Public ReadOnly Property EFaturaServisAdresi() As String
+            Get
+                Return CType(Me("EFaturaServisAdresi"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://www.tcmb.gov.tr/kurlar/today.xml")>  _
+        Public ReadOnly Property DovizKurlariAdresi() As String
+            Get
+                Return CType(Me("DovizKurlariAdresi"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
