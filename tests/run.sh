@@ -17,12 +17,14 @@ fi
 if [ -f stubs/WebServices/bin/Debug/net10.0/WebServices.dll ]; then
   dotnet stubs/WebServices/bin/Debug/net10.0/WebServices.dll "$WORK/web" > "$WORK/web.log" 2>&1 & PIDS+=($!)
 fi
-RUNNER=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)/xunit.console.exe
+RUNNER_DIR=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)
 PASS=0; FAIL=0; RC=0
 for t in CALDEMEX ElroVan; do
-  DLL=tests/$t.Tests/bin/Debug/net48/$t.Tests.dll
+  BIN=tests/$t.Tests/bin/Debug/net48
   OUT="$WORK/$t.out"
-  xvfb-run -a mono "$RUNNER" "$DLL" -noappdomain -parallel none -noshadow 2>&1 | tee "$OUT" || RC=1
+  # the runner sits beside the tests, so that Application.StartupPath is the tests' folder
+  cp "$RUNNER_DIR"/xunit.console.exe* "$RUNNER_DIR"/xunit.runner.*.dll "$BIN"/
+  (cd "$BIN" && xvfb-run -a mono xunit.console.exe $t.Tests.dll -noappdomain -parallel none -noshadow) 2>&1 | tee "$OUT" || RC=1
   L=$(grep -E "^ *$t.Tests +Total:" "$OUT" | tail -1 || true)
   T=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$L"); F=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$L")
   E=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$L"); S=$(sed -E 's/.*Skipped: ([0-9]+).*/\1/' <<<"$L")
