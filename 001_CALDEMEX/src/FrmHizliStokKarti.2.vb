@@ -161,27 +161,27 @@ Partial Public Class FrmHizliStokKarti
             Else
                 ' The text is converted to a number implicitly. Empty or non-numeric text throws
                 ' before anything is written to TBLSTOK.
-                sqlcmd.Parameters.Add("@Alis_Fiyati1", SqlDbType.Money).Value = Math.Round(TxtAlisFiyati.Text, 4)
+                sqlcmd.Parameters.Add("@Alis_Fiyati1", SqlDbType.Money).Value = Math.Round(CDbl(TxtAlisFiyati.Text), 4)
             End If
             If ComboBox4.Text = "Kdv Dahil" Then
                 sqlcmd.Parameters.Add("@Satis_Fiyati1", SqlDbType.Money).Value = Math.Round(CDbl(TxtSatisFiyati1.Text) / ((100 + CDbl(CBoxKdv.Text)) / 100), 4)
             Else
-                sqlcmd.Parameters.Add("@Satis_Fiyati1", SqlDbType.Money).Value = Math.Round(TxtSatisFiyati1.Text, 4)
+                sqlcmd.Parameters.Add("@Satis_Fiyati1", SqlDbType.Money).Value = Math.Round(CDbl(TxtSatisFiyati1.Text), 4)
             End If
             If ComboBox5.Text = "Kdv Dahil" Then
                 sqlcmd.Parameters.Add("@Satis_Fiyati2", SqlDbType.Money).Value = Math.Round(CDbl(TxtSatisFiyati2.Text) / ((100 + CDbl(CBoxKdv.Text)) / 100), 4)
             Else
-                sqlcmd.Parameters.Add("@Satis_Fiyati2", SqlDbType.Money).Value = Math.Round(TxtSatisFiyati2.Text, 4)
+                sqlcmd.Parameters.Add("@Satis_Fiyati2", SqlDbType.Money).Value = Math.Round(CDbl(TxtSatisFiyati2.Text), 4)
             End If
             If ComboBox6.Text = "Kdv Dahil" Then
                 sqlcmd.Parameters.Add("@Satis_Fiyati3", SqlDbType.Money).Value = Math.Round(CDbl(TxtSatisFiyati3.Text) / ((100 + CDbl(CBoxKdv.Text)) / 100), 4)
             Else
-                sqlcmd.Parameters.Add("@Satis_Fiyati3", SqlDbType.Money).Value = Math.Round(TxtSatisFiyati3.Text, 4)
+                sqlcmd.Parameters.Add("@Satis_Fiyati3", SqlDbType.Money).Value = Math.Round(CDbl(TxtSatisFiyati3.Text), 4)
             End If
             If ComboBox7.Text = "Kdv Dahil" Then
                 sqlcmd.Parameters.Add("@Satis_Fiyati4", SqlDbType.Money).Value = Math.Round(CDbl(TxtSatisFiyati4.Text) / ((100 + CDbl(CBoxKdv.Text)) / 100), 4)
             Else
-                sqlcmd.Parameters.Add("@Satis_Fiyati4", SqlDbType.Money).Value = Math.Round(TxtSatisFiyati4.Text, 4)
+                sqlcmd.Parameters.Add("@Satis_Fiyati4", SqlDbType.Money).Value = Math.Round(CDbl(TxtSatisFiyati4.Text), 4)
             End If
             sqlcmd.Parameters.Add("@Barkod", SqlDbType.VarChar, 50).Value = TxtBarkod.Text
             sqlcmd.Parameters.Add("@Terazi", SqlDbType.Bit).Value = CheckTerazi.Checked

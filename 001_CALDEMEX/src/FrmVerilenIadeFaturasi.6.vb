@@ -254,7 +254,7 @@ ek:             Dim sorgu As String
                     ' (Substring 0,2). Text shorter than 10 characters throws. The rebuilt Date is
                     ' joined into the SQL in the current culture's format, and CONVERT style 103
                     ' reads it as dd/mm/yyyy.
-                    Sorgu_Calistir(" INSERT INTO [TBL_IADEFAT] ([IadeFaturaNo],[IadeFaturaTarihi],[FaturaNo],[IslemNo],[SirketKodu],[F])  VALUES('" & Replace(DataGridIadeFaturalar.Item("IadeFaturaNo", n).Value & "", "'", "''") & "',CONVERT (DATETIME ,'" & New Date(DataGridIadeFaturalar.Item("IadeFaturaTarihi", n).Value.ToString.Substring(6, 4), DataGridIadeFaturalar.Item("IadeFaturaTarihi", n).Value.ToString.Substring(3, 2), DataGridIadeFaturalar.Item("IadeFaturaTarihi", n).Value.ToString.Substring(0, 2), 0, 0, 0, DateTimeKind.Utc) & "',103),'" & txtfaturano.Text.Replace("'", "''") & "','" & TxtIslemNo.Text.Replace("'", "''") & "','" & FrmGiris.txtsubekodu.Text.Replace("'", "''") & "','0') ")
+                    Sorgu_Calistir(" INSERT INTO [TBL_IADEFAT] ([IadeFaturaNo],[IadeFaturaTarihi],[FaturaNo],[IslemNo],[SirketKodu],[F])  VALUES('" & Replace(DataGridIadeFaturalar.Item("IadeFaturaNo", n).Value & "", "'", "''") & "',CONVERT (DATETIME ,'" & New Date(CInt(DataGridIadeFaturalar.Item("IadeFaturaTarihi", n).Value.ToString.Substring(6, 4)), CInt(DataGridIadeFaturalar.Item("IadeFaturaTarihi", n).Value.ToString.Substring(3, 2)), CInt(DataGridIadeFaturalar.Item("IadeFaturaTarihi", n).Value.ToString.Substring(0, 2)), 0, 0, 0, DateTimeKind.Utc) & "',103),'" & txtfaturano.Text.Replace("'", "''") & "','" & TxtIslemNo.Text.Replace("'", "''") & "','" & FrmGiris.txtsubekodu.Text.Replace("'", "''") & "','0') ")
                 Next
 
                 Dim sg_fat_kalem As String

@@ -11,6 +11,9 @@ Imports System.Globalization
 Imports System.Xml.Linq
 Module Module1
 
+    ' The VB6 names some forms still use.
+    Public Const vbMsgBoxHelpButton As MsgBoxStyle = MsgBoxStyle.MsgBoxHelp, vbHelp As MsgBoxStyle = MsgBoxStyle.MsgBoxHelp
+    Public Const vbKeyF10 As Keys = Keys.F10
 
     Public efseriid As Integer = -2
     Public easeriid As Integer = -3
