@@ -29,6 +29,7 @@ Partial Class FrmHizliIslemFisi
         Me.TxtIslemNo = New System.Windows.Forms.TextBox()
         Me.Label12 = New System.Windows.Forms.Label()
         Me.CBoxKasa = New System.Windows.Forms.ComboBox()
+        Me.Button8 = New System.Windows.Forms.Button()
         Me.CboxhesapKodu = New System.Windows.Forms.ComboBox()
         Me.Label11 = New System.Windows.Forms.Label()
         Me.TextBox13 = New System.Windows.Forms.TextBox()
@@ -79,6 +80,7 @@ Partial Class FrmHizliIslemFisi
         Me.SplitContainer1.Panel1.Controls.Add(Me.TxtIslemNo)
         Me.SplitContainer1.Panel1.Controls.Add(Me.Label12)
         Me.SplitContainer1.Panel1.Controls.Add(Me.CBoxKasa)
+        Me.SplitContainer1.Panel1.Controls.Add(Me.Button8)
         Me.SplitContainer1.Panel1.Controls.Add(Me.CboxhesapKodu)
         Me.SplitContainer1.Panel1.Controls.Add(Me.Label11)
         Me.SplitContainer1.Panel1.Controls.Add(Me.TextBox13)
@@ -121,6 +123,14 @@ Partial Class FrmHizliIslemFisi
         Me.CBoxKasa.Name = "CBoxKasa"
         Me.CBoxKasa.Size = New System.Drawing.Size(162, 21)
         Me.CBoxKasa.TabIndex = 81
+        '
+        'Button8
+        '
+        Me.Button8.Location = New System.Drawing.Point(681, 15)
+        Me.Button8.Name = "Button8"
+        Me.Button8.Size = New System.Drawing.Size(26, 23)
+        Me.Button8.Text = "..."
+        Me.Button8.UseVisualStyleBackColor = True
         '
         'CboxhesapKodu
         '
@@ -384,6 +394,7 @@ Partial Class FrmHizliIslemFisi
     Friend WithEvents CboxhesapKodu As System.Windows.Forms.ComboBox
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents CBoxKasa As System.Windows.Forms.ComboBox
+    Friend WithEvents Button8 As System.Windows.Forms.Button
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents TxtIslemNo As System.Windows.Forms.TextBox
     Friend WithEvents Label12 As System.Windows.Forms.Label

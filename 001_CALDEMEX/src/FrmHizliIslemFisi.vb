@@ -259,7 +259,7 @@ Public Class FrmHizliIslemFisi
         End If
     End Sub
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         FrmKasalar.TextBox1.Text = "Hızlı Islem Fisi"
         FrmKasalar.MdiParent = Me.MdiParent
         FrmKasalar.Show()

@@ -81,6 +81,8 @@ Partial Class FrmKasaIslemleri
         Me.KurFarkıBorcToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator13 = New System.Windows.Forms.ToolStripSeparator()
         Me.KurFarkıAlacakToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BankayaYatirilanToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BankadanCekilenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator19 = New System.Windows.Forms.ToolStripSeparator()
         Me.MuhasebeIslemleriToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TahsilatMakbuzuMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -221,7 +223,7 @@ Partial Class FrmKasaIslemleri
         '
         'KasaIslemleriToolStripMenuItem
         '
-        Me.KasaIslemleriToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GelirEkleToolStripMenuItem, Me.ToolStripSeparator21, Me.GiderEkleToolStripMenuItem, Me.ToolStripSeparator22, Me.AcılısBorcToolStripMenuItem, Me.ToolStripSeparator8, Me.AcılısAlacakToolStripMenuItem, Me.ToolStripSeparator9, Me.VirmanBorcToolStripMenuItem, Me.ToolStripSeparator10, Me.VirmanAlacakToolStripMenuItem, Me.ToolStripSeparator11, Me.GiderPusulasıToolStripMenuItem, Me.ToolStripSeparator12, Me.KurFarkıBorcToolStripMenuItem, Me.ToolStripSeparator13, Me.KurFarkıAlacakToolStripMenuItem})
+        Me.KasaIslemleriToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GelirEkleToolStripMenuItem, Me.ToolStripSeparator21, Me.GiderEkleToolStripMenuItem, Me.ToolStripSeparator22, Me.AcılısBorcToolStripMenuItem, Me.ToolStripSeparator8, Me.AcılısAlacakToolStripMenuItem, Me.ToolStripSeparator9, Me.VirmanBorcToolStripMenuItem, Me.ToolStripSeparator10, Me.VirmanAlacakToolStripMenuItem, Me.ToolStripSeparator11, Me.GiderPusulasıToolStripMenuItem, Me.ToolStripSeparator12, Me.KurFarkıBorcToolStripMenuItem, Me.ToolStripSeparator13, Me.KurFarkıAlacakToolStripMenuItem, Me.BankayaYatirilanToolStripMenuItem, Me.BankadanCekilenToolStripMenuItem})
         Me.KasaIslemleriToolStripMenuItem.Name = "KasaIslemleriToolStripMenuItem"
         Me.KasaIslemleriToolStripMenuItem.Size = New System.Drawing.Size(178, 22)
         Me.KasaIslemleriToolStripMenuItem.Text = "Kasa Islemleri"
@@ -319,6 +321,8 @@ Partial Class FrmKasaIslemleri
         Me.KurFarkıAlacakToolStripMenuItem.Name = "KurFarkıAlacakToolStripMenuItem"
         Me.KurFarkıAlacakToolStripMenuItem.Size = New System.Drawing.Size(166, 22)
         Me.KurFarkıAlacakToolStripMenuItem.Text = "Kur Farkı (Alacak)"
+        Me.BankayaYatirilanToolStripMenuItem.Text = "Bankaya Yatırılan"
+        Me.BankadanCekilenToolStripMenuItem.Text = "Bankadan Çekilen"
         '
         'ToolStripSeparator19
         '
@@ -571,6 +575,8 @@ Partial Class FrmKasaIslemleri
     Friend WithEvents KurFarkıBorcToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolStripSeparator13 As ToolStripSeparator
     Friend WithEvents KurFarkıAlacakToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BankayaYatirilanToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BankadanCekilenToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ToolStripSeparator19 As ToolStripSeparator
     Friend WithEvents MuhasebeIslemleriToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents TediyeMakbuzuToolStripMenuItem As ToolStripMenuItem

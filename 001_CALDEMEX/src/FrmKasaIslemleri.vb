@@ -585,7 +585,7 @@ Public Class FrmKasaIslemleri
         End If
     End Sub
 
-    Private Sub BankayaYatirilanToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub BankayaYatirilanToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BankayaYatirilanToolStripMenuItem.Click
         FrmHizliIslemFisi.MdiParent = Me.MdiParent
         FrmHizliIslemFisi.Show()
         FrmHizliIslemFisi.TxtIslemNo.Text = IslemNoGetir()
@@ -594,7 +594,7 @@ Public Class FrmKasaIslemleri
         FrmHizliIslemFisi.FisTuruKontrol()
     End Sub
 
-    Private Sub BankadanCekilenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub BankadanCekilenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BankadanCekilenToolStripMenuItem.Click
         FrmHizliIslemFisi.MdiParent = Me.MdiParent
         FrmHizliIslemFisi.Show()
         FrmHizliIslemFisi.TxtIslemNo.Text = IslemNoGetir()
