@@ -1,5 +1,5 @@
 Imports RestSharp
-Imports ResponseModel
+Imports CALDEMEX.ResponseModel
 Imports System.ComponentModel
 
 Partial Public Class FrmFaturalar
@@ -178,7 +178,7 @@ Partial Public Class FrmFaturalar
 
     End Sub
 
-    Private Sub DurumGüncelleToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub DurumGüncelleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DurumGüncelleToolStripMenuItem.Click
 
         Dim yetki As Boolean
         ' Permission 327 guards this manual status update.
@@ -324,7 +324,7 @@ Partial Public Class FrmFaturalar
         End If
     End Sub
 
-    Private Sub FaturaIndirToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub FaturaIndirToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FaturaIndirToolStripMenuItem.Click
 
         Dim yetki As Boolean
         ' Permission 329 guards the PDF download.
@@ -366,7 +366,7 @@ Partial Public Class FrmFaturalar
         End If
     End Sub
 
-    Private Sub FaturaNoAlToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub FaturaNoAlToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FaturaNoAlToolStripMenuItem.Click
 
         Dim yetki As Boolean
         ' Permission 328 guards fetching the invoice number.

@@ -14,7 +14,7 @@ Partial Public Class FrmFaturalar
             ' Columns are concatenated, so a match can span column boundaries. Quotes are doubled
             ' so an apostrophe cannot end the filter's string literal. Tab 1 filters binsafat, tab
             ' 0 filters binalfat.
-            binsafat.Filter = " (Fatura_No+Irsaliye_No+Cari_Kodu+Cari_Adi+IslemNo) LIKE '%" & txtfiltre.Text.Replace("'", "''") & "%'"
+            binsafat.Filter = " (Fatura_No+Cari_Kodu+Cari_Adi+IslemNo) LIKE '%" & txtfiltre.Text.Replace("'", "''") & "%'"
         End If
         If TabControl1.SelectedIndex = 0 Then
             binalfat.RemoveFilter()

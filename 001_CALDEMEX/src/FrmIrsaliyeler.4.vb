@@ -313,7 +313,7 @@ Partial Public Class FrmIrsaliyeler
                vbCr & "Dizin : " &
                vbCr & Application.ExecutablePath &
                vbCr & "Gecerli Modul : Yönetim\Yetkilendirme",
-               vbCritical + vbOKOnly + vbMsgBoxHelpButton, "© Cyletix Yazılım")
+               vbCritical + vbOKOnly + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
         End If
     End Sub
 End Class

@@ -27,7 +27,7 @@ Partial Public Class FrmIrsaliyeler
                         ' A note counts as invoiced when its IslemNo appears in an invoice's
                         ' ';'-separated Irsaliye_IslemNo list. That is the same format built
                         ' below. An empty Star means no live (F='0') invoice holds it.
-                        strdeger_al("SELECT Fatura_No FROM TBL_SGFATURA WHERE F='0' AND '" & SqlMetni(DataGridSatisIrsaliyeler("IslemNo", SatırSayısı).Value) & "' IN (SELECT * FROM dbo.SimpleSplitFunction(Irsaliye_IslemNo,';')) AND Sirket_Kodu='" & SqlMetni(FrmGiris.txtsubekodu.Text) & "'", "Fatura_No", "", Star)
+                        strdeger_al("SELECT Fatura_No FROM TBL_SGFATURA WHERE F='0' AND " & SqlMetni(DataGridSatisIrsaliyeler("IslemNo", SatırSayısı).Value) & " IN (SELECT * FROM dbo.SimpleSplitFunction(Irsaliye_IslemNo,';')) AND Sirket_Kodu=" & SqlMetni(FrmGiris.txtsubekodu.Text), "Fatura_No", "", Star)
                         If Star <> "" Then
                             Dim Bilgial As Integer
                             ' Style 4 gives Yes/No buttons. Only Yes lets the loop go on to the
@@ -48,7 +48,7 @@ Partial Public Class FrmIrsaliyeler
                         Faturalanan_Irsaliye_numarası = Faturalanan_Irsaliye_numarası & ";" & DataGridSatisIrsaliyeler("Irsaliye_No", SatırSayısı).Value
                         Irsaliye_IslemNo = Irsaliye_IslemNo & ";" & DataGridSatisIrsaliyeler("IslemNo", SatırSayısı).Value
 
-                        Irsaliye_IslemNo2 = Irsaliye_IslemNo2 & ",'" & SqlMetni(DataGridSatisIrsaliyeler("IslemNo", SatırSayısı).Value) & "'"
+                        Irsaliye_IslemNo2 = Irsaliye_IslemNo2 & "," & SqlMetni(DataGridSatisIrsaliyeler("IslemNo", SatırSayısı).Value)
                     End If
                 Next
                 ' These strings start as Nothing here, so IsNot Nothing means at least one note
@@ -62,14 +62,14 @@ Partial Public Class FrmIrsaliyeler
                     ' SayacIrsaliye stays 0 in that case.
                     Faturalanan_Irsaliye_numarası = DataGridSatisIrsaliyeler("Irsaliye_No", DataGridSatisIrsaliyeler.CurrentCell.RowIndex).Value
                     Irsaliye_IslemNo = DataGridSatisIrsaliyeler("IslemNo", DataGridSatisIrsaliyeler.CurrentCell.RowIndex).Value
-                    Irsaliye_IslemNo2 = "'" & SqlMetni(DataGridSatisIrsaliyeler("IslemNo", DataGridSatisIrsaliyeler.CurrentCell.RowIndex).Value) & "'"
+                    Irsaliye_IslemNo2 = SqlMetni(DataGridSatisIrsaliyeler("IslemNo", DataGridSatisIrsaliyeler.CurrentCell.RowIndex).Value)
                 End If
                 ' The sales return invoice form is opened and given a new transaction number
                 ' before its lines are filled.
                 FrmVerilenIadeFaturasi.MdiParent = Me.MdiParent : FrmVerilenIadeFaturasi.Show() : FrmVerilenIadeFaturasi.TxtIslemNo.Text = IslemNoGetir()
                 '---------------------------------------------Kalemde İndirim türünde kayıtın olup olmadığı anlaşılıyor------------------------------------------
                 Dim RhcKayıtSayısı As Integer
-                anadeger_al("Select count(Tur) as k from TBL_SDIRSALIYE where F='0' AND Tur='Indirim'and IslemNo IN (" & Irsaliye_IslemNo2 & ") AND Sirket_Kodu='" & SqlMetni(FrmGiris.txtsubekodu.Text) & "'", "k", 0, RhcKayıtSayısı)
+                anadeger_al("Select count(Tur) as k from TBL_SDIRSALIYE where F='0' AND Tur='Indirim'and IslemNo IN (" & Irsaliye_IslemNo2 & ") AND Sirket_Kodu=" & SqlMetni(FrmGiris.txtsubekodu.Text), "k", 0, RhcKayıtSayısı)
 
                 '---------------------------------------------Kalemde İndirim türünde kayıt varmış------------------------------------------
                 Dim Sorgu20 As String
@@ -120,7 +120,7 @@ Partial Public Class FrmIrsaliyeler
                     Dim TarihPuanDeger As Double
                     ' Loyalty points per unit and their value come from the stock card of the
                     ' line's item within the current company.
-                    puandeger_al("SELECT * FROM TBLSTOK WHERE STOK_KODU='" & SqlMetni(DataGridView1("Stok_Kodu", SatırıNumarası).Value) & "' AND Sirket_Kodu='" & SqlMetni(FrmGiris.txtsubekodu.Text) & "'", "Birim_Puan", "Puan_Degeri", 0, TarihPuan, TarihPuanDeger)
+                    puandeger_al("SELECT * FROM TBLSTOK WHERE STOK_KODU=" & SqlMetni(DataGridView1("Stok_Kodu", SatırıNumarası).Value) & " AND Sirket_Kodu=" & SqlMetni(FrmGiris.txtsubekodu.Text), "Birim_Puan", "Puan_Degeri", 0, TarihPuan, TarihPuanDeger)
                     FrmVerilenIadeFaturasi.DataGridKalemler("Tur", SatırıNumarası).Value = DataGridView1("Tur", SatırıNumarası).Value
                     FrmVerilenIadeFaturasi.DataGridKalemler("Birim_Puan", SatırıNumarası).Value = TarihPuan
                     FrmVerilenIadeFaturasi.DataGridKalemler("Birim_Deger", SatırıNumarası).Value = TarihPuanDeger
@@ -178,7 +178,7 @@ Partial Public Class FrmIrsaliyeler
                     If DataGridAlimIrsaliyeler("AlIrsSec", SatırSayısı).Value = Boolean.TrueString Then
                         ' Here the invoiced check runs against purchase invoices. It uses the same
                         ' ';'-list match as the sales branch.
-                        strdeger_al("SELECT Fatura_No FROM TBL_AGFATURA WHERE F='0' AND '" & SqlMetni(DataGridAlimIrsaliyeler("IslemNo", SatırSayısı).Value) & "' IN (SELECT * FROM dbo.SimpleSplitFunction(Irsaliye_IslemNo,';'))  AND Sirket_Kodu='" & SqlMetni(FrmGiris.txtsubekodu.Text) & "'", "Fatura_No", "", Star)
+                        strdeger_al("SELECT Fatura_No FROM TBL_AGFATURA WHERE F='0' AND " & SqlMetni(DataGridAlimIrsaliyeler("IslemNo", SatırSayısı).Value) & " IN (SELECT * FROM dbo.SimpleSplitFunction(Irsaliye_IslemNo,';'))  AND Sirket_Kodu=" & SqlMetni(FrmGiris.txtsubekodu.Text), "Fatura_No", "", Star)
                         If Star <> "" Then
                             Dim Bilgial As Integer
                             Bilgial = MsgBox("Uyarı : " & vbCr & "Secmis oldugunuz alım irsaliyesi, onceden " & Star & " no olarak faturalandırılmıstır." & "Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Irsaliyeler", 4 + 64 + 16384, "© Cyletix Yazılım")
@@ -193,7 +193,7 @@ Partial Public Class FrmIrsaliyeler
                         Faturalanan_Irsaliye_numarası = Faturalanan_Irsaliye_numarası & ";" & DataGridAlimIrsaliyeler("Irsaliye_No", SatırSayısı).Value
                         Irsaliye_IslemNo = Irsaliye_IslemNo & ";" & DataGridAlimIrsaliyeler("IslemNo", SatırSayısı).Value
 
-                        Irsaliye_IslemNo2 = Irsaliye_IslemNo2 & ",'" & SqlMetni(DataGridAlimIrsaliyeler("IslemNo", SatırSayısı).Value) & "'"
+                        Irsaliye_IslemNo2 = Irsaliye_IslemNo2 & "," & SqlMetni(DataGridAlimIrsaliyeler("IslemNo", SatırSayısı).Value)
                     End If
                 Next
                 ' These strings start as "" in this branch, so a non-empty value means at least
@@ -205,7 +205,7 @@ Partial Public Class FrmIrsaliyeler
                 Else
                     Faturalanan_Irsaliye_numarası = DataGridAlimIrsaliyeler("Irsaliye_No", DataGridAlimIrsaliyeler.CurrentCell.RowIndex).Value
                     Irsaliye_IslemNo = DataGridAlimIrsaliyeler("IslemNo", DataGridAlimIrsaliyeler.CurrentCell.RowIndex).Value
-                    Irsaliye_IslemNo2 = "'" & SqlMetni(DataGridAlimIrsaliyeler("IslemNo", DataGridAlimIrsaliyeler.CurrentCell.RowIndex).Value) & "'"
+                    Irsaliye_IslemNo2 = SqlMetni(DataGridAlimIrsaliyeler("IslemNo", DataGridAlimIrsaliyeler.CurrentCell.RowIndex).Value)
                 End If
                 ' The purchase return invoice form is opened and given a new transaction number
                 ' before its lines are filled.
@@ -214,7 +214,7 @@ Partial Public Class FrmIrsaliyeler
                 Dim SayacIndirim As Integer
                 ' This counts discount rows in the chosen purchase notes. Any such row turns
                 ' merging off, as in the sales branch.
-                anadeger_al("Select count(Tur) as k from TBL_ADIRSALIYE where F='0' AND Tur='Indirim'and IslemNo IN (" & Irsaliye_IslemNo2 & ") AND Sirket_Kodu='" & SqlMetni(FrmGiris.txtsubekodu.Text) & "'", "k", 0, SayacIndirim)
+                anadeger_al("Select count(Tur) as k from TBL_ADIRSALIYE where F='0' AND Tur='Indirim'and IslemNo IN (" & Irsaliye_IslemNo2 & ") AND Sirket_Kodu=" & SqlMetni(FrmGiris.txtsubekodu.Text), "k", 0, SayacIndirim)
                 Dim Sorgu20 As String
                 '----------------------------------------------------Kalemde İndirim türü Varmış-----------------------------------------------
                 If SayacIndirim >= 1 Then
@@ -247,7 +247,7 @@ Partial Public Class FrmIrsaliyeler
                     FrmAlinanIadeFaturasi.DataGridKalemler.Rows.Insert(SatırıNumarası, 1)
                     Dim TarihPuan As Integer
                     Dim TarihPuanDeger As Double
-                    puandeger_al("SELECT * FROM TBLSTOK WHERE STOK_KODU='" & SqlMetni(DataGridView1("Stok_Kodu", SatırıNumarası).Value) & "' AND Sirket_Kodu='" & SqlMetni(FrmGiris.txtsubekodu.Text) & "'", "Birim_Puan", "Puan_Degeri", 0, TarihPuan, TarihPuanDeger)
+                    puandeger_al("SELECT * FROM TBLSTOK WHERE STOK_KODU=" & SqlMetni(DataGridView1("Stok_Kodu", SatırıNumarası).Value) & " AND Sirket_Kodu=" & SqlMetni(FrmGiris.txtsubekodu.Text), "Birim_Puan", "Puan_Degeri", 0, TarihPuan, TarihPuanDeger)
                     FrmAlinanIadeFaturasi.DataGridKalemler("Tur", SatırıNumarası).Value = DataGridView1("Tur", SatırıNumarası).Value
                     FrmAlinanIadeFaturasi.DataGridKalemler("Birim_Puan", SatırıNumarası).Value = TarihPuan
                     FrmAlinanIadeFaturasi.DataGridKalemler("Birim_Deger", SatırıNumarası).Value = TarihPuanDeger
@@ -301,8 +301,4 @@ Partial Public Class FrmIrsaliyeler
     ''' This doubles single quotes so a value can sit inside a quoted SQL literal, turning O'Neil
     ''' into O''Neil. Nothing and DBNull both become "".
     ''' </summary>
-    Private Shared Function SqlMetni(ByVal deger As Object) As String
-        If deger Is Nothing OrElse IsDBNull(deger) Then Return ""
-        Return deger.ToString().Replace("'", "''")
-    End Function
 End Class

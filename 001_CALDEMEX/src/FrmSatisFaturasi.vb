@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 Imports System.Numerics
-Imports ResponseModel
+Imports CALDEMEX.ResponseModel
 Imports System.Web.Script.Serialization
 Imports System.Drawing.Printing
 Imports FastReport
