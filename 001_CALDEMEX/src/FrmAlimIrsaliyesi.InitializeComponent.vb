@@ -432,13 +432,13 @@ Partial Class FrmAlimIrsaliyesi
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CariKartaAitHareketlerToolStripMenuItem, Me.SatırEkleToolStripMenuItem, Me.StokKartınaAitHareketlerToolStripMenuItem, Me.ToolStripSeparator1, Me.ToolStripSeparator2, Me.ToolStripSeparator5, Me.ToolStripMenuItem1})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SatırEkleToolStripMenuItem, Me.ToolStripSeparator1, Me.CariKartaAitHareketlerToolStripMenuItem, Me.ToolStripSeparator2, Me.StokKartınaAitHareketlerToolStripMenuItem, Me.ToolStripSeparator5, Me.ToolStripMenuItem1})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(240, 110)
         '
         'DataGridKalemler
         '
-        Me.DataGridKalemler.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Barkod_Kodu, Me.Birim, Me.Birim_Deger, Me.Birim_Fiyat, Me.Birim_Fiyat2, Me.Birim_Puan, Me.Cikis_Izleme_No, Me.Depo_Adi, Me.Depo_Kodu, Me.Doviz_Turu, Me.Doviz_Tutari, Me.Dovizli_Birim_Fiyat, Me.Indirim, Me.Kdv, Me.Kdv_D_H, Me.Kdv_Tutari, Me.Miktar, Me.NetTutar, Me.Odeme_Sekli, Me.Ozel_Hareket_No, Me.Primary, Me.Puan, Me.Puan_Degeri, Me.ReasonCode, Me.Siparis_Fis_No, Me.Siparis_Tarihi, Me.Stok_Adi, Me.Stok_Kodu, Me.Teslimat_No, Me.Tur, Me.Tutar, Me.Vergi_Kodu, Me.Vergi_Orani, Me.Vergi_Tutari})
+        Me.DataGridKalemler.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Tur, Me.NetTutar, Me.Birim_Puan, Me.Birim_Deger, Me.Barkod_Kodu, Me.Stok_Kodu, Me.Stok_Adi, Me.Miktar, Me.Birim, Me.Birim_Fiyat, Me.Birim_Fiyat2, Me.Kdv_D_H, Me.Dovizli_Birim_Fiyat, Me.Doviz_Turu, Me.Indirim, Me.Kdv, Me.Vergi_Kodu, Me.Vergi_Orani, Me.ReasonCode, Me.Tutar, Me.Doviz_Tutari, Me.Kdv_Tutari, Me.Vergi_Tutari, Me.Ozel_Hareket_No, Me.Teslimat_No, Me.Cikis_Izleme_No, Me.Siparis_Fis_No, Me.Siparis_Tarihi, Me.Odeme_Sekli, Me.Depo_Kodu, Me.Depo_Adi, Me.Puan, Me.Puan_Degeri, Me.Primary})
         Me.DataGridKalemler.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridKalemler.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridKalemler.Location = New System.Drawing.Point(0, 0)
@@ -1249,11 +1249,11 @@ Partial Class FrmAlimIrsaliyesi
         Me.SplitContainer2.Panel1.Controls.Add(Me.DataGridView9)
         Me.SplitContainer2.Panel1.Controls.Add(Me.TextBox32)
         Me.SplitContainer2.Panel1.Controls.Add(Me.Label11)
+        Me.SplitContainer2.Panel1.Controls.Add(Me.txtirsaliyeno)
         Me.SplitContainer2.Panel1.Controls.Add(Me.DtDTarih)
         Me.SplitContainer2.Panel1.Controls.Add(Me.DtFSTarih)
         Me.SplitContainer2.Panel1.Controls.Add(Me.TextBox33)
         Me.SplitContainer2.Panel1.Controls.Add(Me.TextBox34)
-        Me.SplitContainer2.Panel1.Controls.Add(Me.txtirsaliyeno)
         Me.SplitContainer2.Panel2.Controls.Add(Me.SplitContainer3)
         Me.SplitContainer2.Dock = System.Windows.Forms.DockStyle.Fill
         Me.SplitContainer2.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
@@ -1892,11 +1892,11 @@ Partial Class FrmAlimIrsaliyesi
         Me.TabPage4.Controls.Add(Me.Label12)
         Me.TabPage4.Controls.Add(Me.TextBox5)
         Me.TabPage4.Controls.Add(Me.ComboBox3)
-        Me.TabPage4.Controls.Add(Me.DateTimePicker5)
         Me.TabPage4.Controls.Add(Me.Label83)
-        Me.TabPage4.Controls.Add(Me.Label84)
         Me.TabPage4.Controls.Add(Me.TextBox77)
         Me.TabPage4.Controls.Add(Me.TextBox78)
+        Me.TabPage4.Controls.Add(Me.Label84)
+        Me.TabPage4.Controls.Add(Me.DateTimePicker5)
         Me.TabPage4.Location = New System.Drawing.Point(4, 49)
         Me.TabPage4.Name = "TabPage4"
         Me.TabPage4.Padding = New System.Windows.Forms.Padding(3)
@@ -1964,10 +1964,6 @@ Partial Class FrmAlimIrsaliyesi
         '
         'GroupBox11
         '
-        Me.GroupBox11.Controls.Add(Me.CheckBox1)
-        Me.GroupBox11.Controls.Add(Me.Label41)
-        Me.GroupBox11.Controls.Add(Me.Label58)
-        Me.GroupBox11.Controls.Add(Me.Label61)
         Me.GroupBox11.Controls.Add(Me.TextBox35)
         Me.GroupBox11.Controls.Add(Me.TextBox36)
         Me.GroupBox11.Controls.Add(Me.TextBox37)
@@ -1986,6 +1982,10 @@ Partial Class FrmAlimIrsaliyesi
         Me.GroupBox11.Controls.Add(Me.TextBox57)
         Me.GroupBox11.Controls.Add(Me.TextBox58)
         Me.GroupBox11.Controls.Add(Me.TextBox59)
+        Me.GroupBox11.Controls.Add(Me.Label41)
+        Me.GroupBox11.Controls.Add(Me.Label58)
+        Me.GroupBox11.Controls.Add(Me.Label61)
+        Me.GroupBox11.Controls.Add(Me.CheckBox1)
         Me.GroupBox11.Location = New System.Drawing.Point(500, 6)
         Me.GroupBox11.Name = "GroupBox11"
         Me.GroupBox11.Size = New System.Drawing.Size(560, 80)
