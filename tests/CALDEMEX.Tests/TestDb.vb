@@ -1,0 +1,66 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' Shared database fixture of the CALDEMEX tests, on the SQL Server stand-in (127.0.0.1, user sa).
+''' TestDb.Ac()      makes a fresh database with a unique name the way FrmVtKur does (CREATE DATABASE,
+'''                  then "USE [name] " + My.Resources.createtables and FrmVtKur.createfunctions through
+'''                  Module1.Sorgu_Calistir), opens Module1's shared connection (Module1.baglanti) on it,
+'''                  saves one company (TBLSRKT) and its first user (TBLKLLNC), and sets what the forms read
+'''                  for the session: FrmGiris.datasource/initialcatalog/userid/password/KullaniciKodu,
+'''                  FrmGiris.txtsubekodu/txtsirket/TxtKullaniciAdi, Module1.sirketkodu and the
+'''                  Module1.datasource/initialcatalog/userid/password fields. Returns the database name.
+''' TestDb.Ad        the name of the database made by the last Ac().
+''' TestDb.SirketKodu, SirketAdi, KullaniciKodu, KullaniciAdi, Sifre   the company and user saved by Ac().
+''' TestDb.Sunucu, Kullanici, Parola   the connection values (Sunucu = 127.0.0.1, Kullanici = sa).
+''' TestDb.Deger(sql, ParamArray values)  first value of the first row (Nothing when none) of sql run on
+'''                  Module1.baglanti; values are bound to @p0, @p1, ... in order.
+''' </summary>
+Public Module TestDb
+    Public Const Sunucu As String = "127.0.0.1"
+    Public Const Kullanici As String = "sa"
+    Public Const Parola As String = "sa"
+    Public Const SirketKodu As String = "01"
+    Public Const SirketAdi As String = "TEST SIRKETI"
+    Public Const KullaniciKodu As String = "1"
+    Public Const KullaniciAdi As String = "ADMIN"
+    Public Const Sifre As String = "1234"
+    Public Ad As String
+
+    Public Function Ac() As String
+        Ad = "T" & Guid.NewGuid().ToString("N").Substring(0, 12)
+        If Module1.baglanti.State <> ConnectionState.Closed Then Module1.Baglanti_Kapat()
+        Module1.Baglanti_Ac(Sunucu, "master", Kullanici, Parola)
+        Module1.Sorgu_Calistir("CREATE DATABASE [" & Ad & "]")
+        Module1.Sorgu_Calistir("USE [" & Ad & "] " & Chr(13) & Global.CALDEMEX.My.Resources.createtables)
+        Using vt As New FrmVtKur
+            vt.createfunctions()
+        End Using
+        Module1.Baglanti_Kapat()
+        Module1.Baglanti_Ac(Sunucu, Ad, Kullanici, Parola)
+
+        Deger("INSERT INTO TBLSRKT (Sirket_Kodu, Sirket_Adi, Data_Adres, Calisma_Yili, Ebelge_Limit) VALUES (@p0, @p1, @p2, @p3, 5000)",
+              SirketKodu, SirketAdi, Ad, Now.Year)
+        Deger("INSERT INTO TBLKLLNC (Kullanici_kodu, Kullanici_Adi, Parola, Adi_Soyadi, Sirket_Kodu) VALUES (@p0, @p1, @p2, @p1, @p3)",
+              KullaniciKodu, KullaniciAdi, Sifre, SirketKodu)
+
+        Module1.sirketkodu = SirketKodu
+        Module1.datasource = Sunucu : Module1.initialcatalog = Ad : Module1.userid = Kullanici : Module1.password = Parola
+        Dim giris = CALDEMEX.My.MyProject.Forms.FrmGiris
+        giris.datasource = Sunucu : giris.initialcatalog = Ad : giris.userid = Kullanici : giris.password = Parola
+        giris.KullaniciKodu = KullaniciKodu
+        giris.txtsirket.Text = Ad
+        giris.txtsubekodu.Text = SirketKodu
+        giris.TxtKullaniciAdi.Text = KullaniciAdi
+        Return Ad
+    End Function
+
+    Public Function Deger(sql As String, ParamArray degerler() As Object) As Object
+        Using komut As New SqlCommand(sql, Module1.baglanti)
+            For i = 0 To degerler.Length - 1
+                komut.Parameters.AddWithValue("@p" & i, If(degerler(i), DBNull.Value))
+            Next
+            Dim sonuc = komut.ExecuteScalar()
+            Return If(sonuc Is DBNull.Value, Nothing, sonuc)
+        End Using
+    End Function
+End Module
