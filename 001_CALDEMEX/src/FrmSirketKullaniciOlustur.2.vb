@@ -144,4 +144,35 @@ Partial Public Class FrmSirketKullaniciOlustur
 
     End Sub
 
+    ''' <summary>
+    ''' Asks for confirmation, then inserts the first user of the company saved above into
+    ''' TBLKLLNC. The user code is the row count of TBLKLLNC plus one, as ElroVan numbers users.
+    ''' Answering No changes nothing.
+    ''' </summary>
+    Private Sub BtnKullaniciKaydet_Click(sender As Object, e As EventArgs) Handles BtnKullaniciKaydet.Click
+
+        Dim Secim As Integer = MsgBox("Kayıt Edilsin Mi?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Cyletix Yazılım")
+
+        If Secim = vbYes Then
+
+            ' Kullanim_Disi 0 lets FrmGiris accept the user; the theme columns start empty.
+            Dim Sql As String = "INSERT INTO [TBLKLLNC] ([Kullanici_Adi],[Adi_Soyadi],[E_Posta],[Parola],[Aciklama],[Kullanim_Disi],[K],[Sirket_Kodu],[Sol_Tema],[Ust_Tema],[Kullanici_kodu]) " &
+                "VALUES (@Kullanici_Adi,@Adi_Soyadi,@E_Posta,@Parola,@Aciklama,0,'0',@Sirket_Kodu,'','',CAST((SELECT COUNT(*) FROM TBLKLLNC) as int)+1)"
+
+            Dim komut As New SqlCommand(Sql, baglanti)
+            komut.Parameters.Add("@Kullanici_Adi", SqlDbType.VarChar).Value = txtkullaniciadi.Text
+            komut.Parameters.Add("@Adi_Soyadi", SqlDbType.VarChar).Value = txtadsoyad.Text
+            komut.Parameters.Add("@E_Posta", SqlDbType.VarChar).Value = txtkullanicieposta.Text
+            komut.Parameters.Add("@Parola", SqlDbType.VarChar).Value = txtsifre.Text
+            komut.Parameters.Add("@Aciklama", SqlDbType.VarChar).Value = txtkullaniciaciklama.Text
+            komut.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = TxtSirketKodu.Text
+            komut.ExecuteNonQuery()
+
+            ' As with the company, the same user cannot be inserted a second time from this form.
+            BtnKullaniciKaydet.Enabled = False
+
+        End If
+
+    End Sub
+
 End Class

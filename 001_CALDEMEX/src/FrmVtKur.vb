@@ -399,5 +399,15 @@ Public Class FrmVtKur
 "return @birimfiyat " + Chr(13) +
 "end")
 
+        ' The next transaction number of a module and company: one above the TBLNO counter, which
+        ' the count posting then raises to it. With no counter row the result is NULL.
+        Sorgu_Calistir("CREATE FUNCTION [dbo].[fn_islemnogetir] " + Chr(13) +
+"( @Modul varchar(50), @Sirket_Kodu varchar(50)) " + Chr(13) +
+"RETURNS varchar(50) " + Chr(13) +
+"AS " + Chr(13) +
+"BEGIN " + Chr(13) +
+"RETURN (SELECT TOP 1 CONVERT(varchar(50), Kod2 + 1) FROM dbo.TBLNO WHERE Modul = @Modul AND Sirket_Kodu = @Sirket_Kodu) " + Chr(13) +
+"END")
+
     End Sub
 End Class
