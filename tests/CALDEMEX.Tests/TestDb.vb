@@ -5,7 +5,8 @@ Imports System.Data.SqlClient
 ''' TestDb.Ac()      makes a fresh database with a unique name the way FrmVtKur does (CREATE DATABASE,
 '''                  then "USE [name] " + My.Resources.createtables and FrmVtKur.createfunctions through
 '''                  Module1.Sorgu_Calistir), opens Module1's shared connection (Module1.baglanti) on it,
-'''                  saves one company (TBLSRKT) and its first user (TBLKLLNC), and sets what the forms read
+'''                  saves one company (TBLSRKT) and its first user (TBLKLLNC) through FrmSirketKullaniciOlustur's
+'''                  own buttons (it calls TestOrtam.Basla(): queue a test's answers after Ac), and sets what the forms read
 '''                  for the session: FrmGiris.datasource/initialcatalog/userid/password/KullaniciKodu,
 '''                  FrmGiris.txtsubekodu/txtsirket/TxtKullaniciAdi, Module1.sirketkodu and the
 '''                  Module1.datasource/initialcatalog/userid/password fields. Returns the database name.
@@ -38,10 +39,14 @@ Public Module TestDb
         Module1.Baglanti_Kapat()
         Module1.Baglanti_Ac(Sunucu, Ad, Kullanici, Parola)
 
-        Deger("INSERT INTO TBLSRKT (Sirket_Kodu, Sirket_Adi, Data_Adres, Calisma_Yili, Ebelge_Limit) VALUES (@p0, @p1, @p2, @p3, 5000)",
-              SirketKodu, SirketAdi, Ad, Now.Year)
-        Deger("INSERT INTO TBLKLLNC (Kullanici_kodu, Kullanici_Adi, Parola, Adi_Soyadi, Sirket_Kodu) VALUES (@p0, @p1, @p2, @p1, @p3)",
-              KullaniciKodu, KullaniciAdi, Sifre, SirketKodu)
+        TestOrtam.Basla()
+        Using sk As New FrmSirketKullaniciOlustur
+            sk.Show()
+            sk.TxtSirketKodu.Text = SirketKodu : sk.TxtSirketAdi.Text = SirketAdi : sk.cboxdataadres.Text = Ad
+            sk.BtnSirketKaydet.PerformClick()
+            sk.txtkullaniciadi.Text = KullaniciAdi : sk.txtsifre.Text = Sifre : sk.txtadsoyad.Text = KullaniciAdi
+            sk.BtnKullaniciKaydet.PerformClick()
+        End Using
 
         Module1.sirketkodu = SirketKodu
         Module1.datasource = Sunucu : Module1.initialcatalog = Ad : Module1.userid = Kullanici : Module1.password = Parola
