@@ -6,7 +6,9 @@ Imports System.Data.SqlClient
 Public Class FrmVtKur
     Private Sub BtnTamam_Click(sender As Object, e As EventArgs) Handles BtnTamam.Click
         ' The catalog box is disabled and holds "master", so CREATE DATABASE and RESTORE run from
-        ' master rather than from the target database.
+        ' master rather than from the target database. Opened from MDIAna the shared connection is
+        ' still open, so it is closed first.
+        Baglanti_Kapat()
         Baglanti_Ac(TxtDatasource.Text, txtinitialcatalog.Text, txtuserid.Text, txtpass.Text)
 
         Dim compatibility As Integer
@@ -398,6 +400,16 @@ Public Class FrmVtKur
 "	END " + Chr(13) +
 "return @birimfiyat " + Chr(13) +
 "end")
+
+        ' The next transaction number of a module and company: one above the TBLNO counter, which
+        ' the count posting then raises to it. With no counter row the result is NULL.
+        Sorgu_Calistir("CREATE FUNCTION [dbo].[fn_islemnogetir] " + Chr(13) +
+"( @Modul varchar(50), @Sirket_Kodu varchar(50)) " + Chr(13) +
+"RETURNS varchar(50) " + Chr(13) +
+"AS " + Chr(13) +
+"BEGIN " + Chr(13) +
+"RETURN (SELECT TOP 1 CONVERT(varchar(50), Kod2 + 1) FROM dbo.TBLNO WHERE Modul = @Modul AND Sirket_Kodu = @Sirket_Kodu) " + Chr(13) +
+"END")
 
     End Sub
 End Class
