@@ -25,7 +25,7 @@ Partial Public Class MDIAna
     ''' <summary>
     ''' The cancel form is limited to invoices and dispatch notes, with invoice selected first.
     ''' </summary>
-    Private Sub FaturaIrsaliyeIptalToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub FaturaIrsaliyeIptalToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FaturaIrsaliyeIptalToolStripMenuItem.Click
         Dim yetki As Boolean
         Yetki_Sorgula("318", yetki)
         If yetki = True Then
@@ -398,7 +398,7 @@ PASGEC:
     ''' <summary>
     ''' Cancels the close unless the user answered Yes in Kapanmakta.
     ''' </summary>
-    Private Sub MDIAna_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub MDIAna_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Kapanmakta()
         If kapat <> vbYes Then
             e.Cancel = True

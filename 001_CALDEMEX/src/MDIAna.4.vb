@@ -124,7 +124,7 @@ Partial Public Class MDIAna
     Private Sub VeritabanıIslemleriToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VeritabanıIslemleriToolStripMenuItem.Click
         FrmVtKur.Show()
     End Sub
-    Private Sub MDIAna_Load(sender As Object, e As EventArgs)
+    Private Sub MDIAna_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
 
         Dim yetki As Boolean
@@ -490,7 +490,7 @@ Partial Public Class MDIAna
 
     End Sub
 
-    Private Sub MenuItemSatisFisiIptal_Click_1(sender As Object, e As EventArgs)
+    Private Sub MenuItemSatisFisiIptal_Click_1(sender As Object, e As EventArgs) Handles MenuItemSatisFisiIptal.Click
         Dim yetki As Boolean
         Yetki_Sorgula("840", yetki)
         If yetki = True Then

@@ -47,7 +47,7 @@ Partial Public Class MDIAna
     ''' A class-level Dim declares a Private field, so everything from here down is reachable only
     ''' inside MDIAna, except the members marked Public.
     ''' </summary>
-    Dim sifre As Class1
+    Dim sifre As New Class1
     ''' <summary>
     ''' Public fields can be read and written by any code holding this form instance, so their
     ''' values are not controlled by this class alone.
