@@ -38,6 +38,24 @@ Partial Public Class Form2
         End If
     End Sub
     ''' <summary>
+    ''' Ticks the rights grid (built by Button9 or Button1) from the selected user's TBLYETKI rows.
+    ''' </summary>
+    Public Sub Yetkileri_Getir(ByVal KullaniciKodu As String)
+        If Not DataGridYetkiler.Columns.Contains("Onay") Then Exit Sub
+        Dim komut As New SqlClient.SqlCommand("SELECT Kod, KodV FROM TBLYETKI WHERE Kullanici_Kodu=@Kullanici_Kodu", baglanti)
+        komut.Parameters.AddWithValue("@Kullanici_Kodu", If(KullaniciKodu, ""))
+        Dim dt As New DataTable
+        Dim da As New SqlClient.SqlDataAdapter(komut)
+        da.Fill(dt)
+        For Each satir As DataGridViewRow In DataGridYetkiler.Rows
+            Dim onay As Boolean = False
+            For Each yetki As DataRow In dt.Rows
+                If Trim(yetki("Kod").ToString) = Trim(Convert.ToString(satir.Cells("Kod").Value)) Then onay = (Trim(yetki("KodV").ToString) = "1")
+            Next
+            satir.Cells("Onay").Value = onay
+        Next
+    End Sub
+    ''' <summary>
     ''' Adds the stock permission rows to DataGridYetkiler in brown, 100 to 153 with some numbers
     ''' skipped. Nothing here removes rows, so each call adds another full set. If Cari also runs,
     ''' whichever method runs later puts its block above the other.
