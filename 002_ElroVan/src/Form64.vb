@@ -175,14 +175,14 @@ Public Class Form64
             DataGridView1.Refresh()
             Dim ss As Integer
             Try
-                ss = System.Text.Encoding.UTF8.GetString(DataGridView1.Item("Kod_C", 1).Value)
+                ss = DataGridView1.Item("KodV", 1).Value
                 Label1.Text = "Sirket Sayısı : " & ss
             Catch ex As Exception
                 Label1.Text = "Sirket Sayısı Bilgisine Ulaşılamadı."
             End Try
             Dim ss1 As Integer
             Try
-                ss1 = System.Text.Encoding.UTF8.GetString(DataGridView1.Item("Kod_C", 0).Value)
+                ss1 = DataGridView1.Item("KodV", 0).Value
                 Label1.Text += " / Terminal Lisans Sayısı : " & ss1
             Catch ex As Exception
                 Label1.Text += " / Terminal Lisans Sayısı Bilgisine Ulaşılamadı."

@@ -46,7 +46,7 @@ Public Class FrmIlilce
             updateprimary_Key = DataGridView1.Item(0, 0).Value
             cboxil.Text = DataGridView1.Item(1, 0).Value
             TxtILKodu.Text = DataGridView1.Item(3, 0).Value
-            TxtIlce.Text = DataGridView1.Item(1, 0).Value
+            TxtIlce.Text = DataGridView1.Item("Ilce", 0).Value
         End If
     End Sub
 
