@@ -1,7 +1,7 @@
 Partial Public Class Form2
     Inherits System.Windows.Forms.Form
 
-    Dim sifre As Class1
+    Dim sifre As New Class1
 
     ''' <summary>
     ''' Adds the fast-sales rights block, codes 800 to 841. It expects the "Kod" and "Aciklama"
