@@ -34,7 +34,7 @@ Module Entegrator
 
     Private Sub Kaydet()
         Dim dizi As New JsonArray(Belgeler.Select(Function(b) b.DeepClone()).ToArray())
-        File.WriteAllText(Dosya, dizi.ToJsonString())
+        File.WriteAllText(Dosya, dizi.ToJsonString(Yazim))
     End Sub
 
     Private Function Mukellefler() As List(Of Mukellef)
@@ -44,8 +44,11 @@ Module Entegrator
             Select(Function(p) New Mukellef With {.Vkn = p(0).Trim(), .Etiket = p(1).Trim(), .Unvan = p(2).Trim(), .Kullanici = p(3).Trim(), .Sifre = p(4).Trim()}).ToList()
     End Function
 
+    ''' <summary>Turkish letters are written as they are: the program looks for the integrator's messages in the raw text.</summary>
+    Private ReadOnly Yazim As New JsonSerializerOptions With {.Encoder = Text.Encodings.Web.JavaScriptEncoder.Create(Text.Unicode.UnicodeRanges.All)}
+
     Private Function Json(kod As Integer, n As JsonNode) As Cevap
-        Return New Cevap(kod, "application/json", n.ToJsonString())
+        Return New Cevap(kod, "application/json", n.ToJsonString(Yazim))
     End Function
 
     Private Function Hata(kod As Integer, mesaj As String) As Cevap
@@ -83,7 +86,7 @@ Module Entegrator
                     Return Json(200, Durum(b))
                 Case "mark POST"
                     ' The program reads this answer as a JSON string: empty when marked, a message when not.
-                    If Not alici Then Return New Cevap(404, "application/json", JsonValue.Create("Belge bulunamadı.").ToJsonString())
+                    If Not alici Then Return New Cevap(404, "application/json", JsonValue.Create("Belge bulunamadı.").ToJsonString(Yazim))
                     b("isaret") = istek.QueryString("mark")
                 Case "reply PUT", "reply DELETE"
                     If Not alici Then Return Hata(404, "Belge bulunamadı.")
