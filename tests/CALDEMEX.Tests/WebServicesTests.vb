@@ -1,0 +1,188 @@
+Imports System.IO
+Imports System.Net
+Imports System.Text
+Imports System.Text.RegularExpressions
+
+''' <summary>
+''' The jobs that go through the outside web services, against stubs/WebServices (started by
+''' tests/run.sh, which gives its data folder and port in WEBSERVICES_DATA / WEBSERVICES_PORT):
+''' the e-invoice login, the customer e-invoice check, today's exchange rates, SMS sending and its
+''' report, and the incoming e-invoice inbox with its import into a purchase invoice.
+''' </summary>
+Public Class WebServicesTests
+
+    Private Shared ReadOnly Adres As String = "http://127.0.0.1:" & If(Environment.GetEnvironmentVariable("WEBSERVICES_PORT"), "8099")
+    Private Shared ReadOnly Veri As String = If(Environment.GetEnvironmentVariable("WEBSERVICES_DATA"), Path.Combine(Path.GetTempPath(), "webservices"))
+
+    Shared Sub New()
+        ' My.Settings is Friend: its addresses are pointed at this machine in memory, as a run does in CALDEMEX.exe.config.
+        Dim ayarlar As Object = GetType(Module1).Assembly.GetType("CALDEMEX.My.MySettings").GetProperty("Default").GetValue(Nothing)
+        ayarlar("CALDEMEX_OztekWebServis_OztekSmsWebService") = Adres & "/webservis/service.php"
+        ayarlar("EFaturaServisAdresi") = Adres & "/v1.0"
+        ayarlar("DovizKurlariAdresi") = Adres & "/kurlar/today.xml"
+    End Sub
+
+    ''' <summary>A new e-invoice user of the stand-in: VKN, alias, title, user name, password.</summary>
+    Private Shared Function Mukellef(unvan As String) As String()
+        Dim vkn = "9" & (Math.Abs(Guid.NewGuid().GetHashCode()) Mod 1000000000).ToString("D9")
+        Dim m = {vkn, "urn:mail:" & vkn & "@test", unvan, "u" & vkn, "p" & vkn}
+        File.AppendAllText(Path.Combine(Veri, "mukellefler.txt"), String.Join(";", m) & vbLf)
+        Return m
+    End Function
+
+    ''' <summary>The company's e-invoice account in TBLEFAT, encrypted as ElroVan's Form8 keeps it.</summary>
+    Private Shared Sub EFaturaHesabi(m As String(), Optional sifre As String = Nothing)
+        Dim c As New Class1
+        TestDb.Deger("DELETE FROM TBLEFAT")
+        TestDb.Deger("INSERT INTO TBLEFAT (Kullanici_Adi, Sifre, Gonderici_Etiket, Dev) VALUES (@p0, @p1, @p2, @p3)",
+                     c.EncryptString128Bit(m(3), "-"), c.EncryptString128Bit(If(sifre, m(4)), "-"), c.EncryptString128Bit(m(1), "-"), c.EncryptString128Bit("dev", "-"))
+    End Sub
+
+    Private Shared Sub Yetkiler(ParamArray kodlar As String())
+        For Each k In kodlar
+            TestDb.Deger("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi, k)
+        Next
+        CALDEMEX.My.MyProject.Forms.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
+    End Sub
+
+    Private Shared Sub Cari(kod As String, vkn As String)
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Vergi_Kimlik_No, Cari_Tipi, TIG_Kodu, Senaryo, Sirket_Kodu) VALUES (@p0, @p1, @p2, 'ALICI', '', 'TICARI FATURA', @p3)",
+                     kod, kod & " AŞ", vkn, TestDb.SirketKodu)
+    End Sub
+
+    ''' <summary>Sends an e-invoice to the stand-in as another company would (the test is that company).</summary>
+    Private Shared Sub BaskaFirmaGonderir(gonderen As String(), alici As String(), faturaNo As String, uuid As String)
+        Dim cevap = Istek("POST", "/account/auth", "", "{""username"":""" & gonderen(3) & """,""password"":""" & gonderen(4) & """}")
+        Dim jeton = Regex.Match(cevap, """access_token"":""(\w+)""").Groups(1).Value
+        Dim satir = Function(no As Integer, ad As String, miktar As Integer, fiyat As Integer) "<cac:InvoiceLine><cbc:ID>" & no & "</cbc:ID><cbc:InvoicedQuantity unitCode=""C62"">" & miktar &
+            "</cbc:InvoicedQuantity><cbc:LineExtensionAmount currencyID=""TRY"">" & miktar * fiyat & "</cbc:LineExtensionAmount><cac:Item><cbc:Name>" & ad &
+            "</cbc:Name><cac:SellersItemIdentification><cbc:ID>S" & no & "</cbc:ID></cac:SellersItemIdentification></cac:Item><cac:Price><cbc:PriceAmount currencyID=""TRY"">" & fiyat &
+            "</cbc:PriceAmount></cac:Price></cac:InvoiceLine>"
+        Dim taraf = Function(m As String()) "<cac:Party><cac:PartyIdentification><cbc:ID schemeID=""VKN"">" & m(0) & "</cbc:ID></cac:PartyIdentification><cac:PartyName><cbc:Name>" & m(2) & "</cbc:Name></cac:PartyName></cac:Party>"
+        Dim ubl = "<Invoice xmlns=""urn:oasis:names:specification:ubl:schema:xsd:Invoice-2"" xmlns:cac=""urn:oasis:names:specification:ubl:schema:xsd:CommonAggregateComponents-2"" xmlns:cbc=""urn:oasis:names:specification:ubl:schema:xsd:CommonBasicComponents-2"">" &
+            "<cbc:ProfileID>TICARIFATURA</cbc:ProfileID><cbc:ID>" & faturaNo & "</cbc:ID><cbc:UUID>" & uuid & "</cbc:UUID><cbc:IssueDate>" & Now.ToString("yyyy-MM-dd") & "</cbc:IssueDate><cbc:IssueTime>10:30:00</cbc:IssueTime>" &
+            "<cbc:InvoiceTypeCode>SATIS</cbc:InvoiceTypeCode><cbc:DocumentCurrencyCode>TRY</cbc:DocumentCurrencyCode>" &
+            "<cac:AccountingSupplierParty>" & taraf(gonderen) & "</cac:AccountingSupplierParty><cac:AccountingCustomerParty>" & taraf(alici) & "</cac:AccountingCustomerParty>" &
+            "<cac:LegalMonetaryTotal><cbc:PayableAmount currencyID=""TRY"">360</cbc:PayableAmount></cac:LegalMonetaryTotal>" & satir(1, "Vida", 2, 100) & satir(2, "Somun", 3, 40) & "</Invoice>"
+        Istek("POST", "/einvoice", jeton, "{""content"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes(ubl)) & """,""sender_alias"":""" & gonderen(1) & """,""receiver_alias"":""" & alici(1) & """}")
+    End Sub
+
+    Private Shared Function Istek(yontem As String, yol As String, jeton As String, govde As String) As String
+        Using w As New WebClient With {.Encoding = Encoding.UTF8}
+            w.Headers("Content-Type") = "application/json"
+            If jeton <> "" Then w.Headers("Authorization") = "bearer " & jeton
+            Return w.UploadString(Adres & "/v1.0" & yol, yontem, govde)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub EFatura_girisi_TBLEFAT_bilgileriyle_jeton_alir_yanlis_sifreyle_alamaz()
+        TestDb.Ac()
+        Dim m = Mukellef("BIZIM FIRMA")
+        EFaturaHesabi(m, "yanlis")
+        Module1.accessToken = ""
+        Module1.Token_Al()
+        Assert.True(String.IsNullOrEmpty(Module1.accessToken))
+
+        EFaturaHesabi(m)
+        Module1.Token_Al()
+        Assert.Matches("^[0-9a-f]{32}$", Module1.accessToken)
+    End Sub
+
+    <Fact>
+    Public Sub Satis_faturasinda_cari_efatura_kullanicisiysa_etiketleri_degilse_earsiv_gelir()
+        TestDb.Ac()
+        Yetkiler("1100", "1200")
+        EFaturaHesabi(Mukellef("BIZIM FIRMA"))
+        Module1.Token_Al()
+        Dim musteri = Mukellef("MUSTERI")
+        Cari("C1", musteri(0))
+        Cari("C2", "1111111111")
+
+        Dim f As New FrmSatisFaturasi
+        f.Show()
+        f.Label30.Text = "1" : f.txtcarikod.Text = "C1"
+        f.Cari_Efatura_Kontrol()
+        Assert.Contains("TICARI FATURA", f.CBoxSenaryo.Items.Cast(Of Object).Select(Function(o) o.ToString()))
+        Assert.Equal({musteri(1)}, f.ComboEtiket.Items.Cast(Of Object).Select(Function(o) o.ToString()).ToArray())
+
+        f.Label30.Text = "1" : f.txtcarikod.Text = "C2"
+        f.Cari_Efatura_Kontrol()
+        Assert.Equal("EARSIV FATURA", f.CBoxSenaryo.Text)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Doviz_kartinda_gunun_kurlari_alinir_ve_TBLDOVKURa_kaydedilir()
+        TestDb.Ac()
+        Yetkiler("820", "823")
+        File.WriteAllText(Path.Combine(Veri, "today.xml"),
+            "<?xml version=""1.0"" encoding=""UTF-8""?><Tarih_Date Tarih=""15.03.2024"" Date=""03/15/2024"">" &
+            "<Currency CrossOrder=""0"" Kod=""USD"" CurrencyCode=""USD""><Unit>1</Unit><Isim>ABD DOLARI</Isim><ForexBuying>32.1234</ForexBuying><ForexSelling>32.2</ForexSelling><BanknoteBuying>32.0</BanknoteBuying><BanknoteSelling>32.3</BanknoteSelling></Currency>" &
+            "<Currency CrossOrder=""9"" Kod=""EUR"" CurrencyCode=""EUR""><Unit>1</Unit><Isim>EURO</Isim><ForexBuying>35.5</ForexBuying><ForexSelling>35.6</ForexSelling><BanknoteBuying>35.4</BanknoteBuying><BanknoteSelling>35.7</BanknoteSelling></Currency></Tarih_Date>")
+        Dim f As FrmDovizKarti = CALDEMEX.My.MyProject.Forms.FrmDovizKarti
+        f.Show()
+        f.Button3.PerformClick()
+        f.Button1.PerformClick()
+        Assert.Equal(3, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLDOVKUR WHERE Sirket_Kodu=@p0", TestDb.SirketKodu)))
+        Assert.Equal(32.1234D, CDec(TestDb.Deger("SELECT Tur_1 FROM TBLDOVKUR WHERE Sembol='USD'")))
+        Assert.Equal("EURO", TestDb.Deger("SELECT Para_Adi FROM TBLDOVKUR WHERE Sembol='EUR'"))
+    End Sub
+
+    <Fact>
+    Public Sub SMS_gonderilir_ve_gunluk_raporda_listelenir()
+        TestDb.Ac()
+        Dim kno = Guid.NewGuid().ToString("N").Substring(0, 8)
+        TestDb.Deger("INSERT INTO TBLSMSAYR (K_No, K_Adi, Sifre, Orjinator, Sirket_Kodu) VALUES (@p0, 'kadi', 'sifre', 'FIRMA', @p1)", kno, TestDb.SirketKodu)
+        Dim f As New SMSGondermeFormu
+        f.Show()
+        Assert.Contains("Gönderilen SMS: 0", f.txtBakiye.Text)
+        f.txtnumaralar.Text = "5321234567,5331112233"
+        f.mesaj.Text = "Kampanya başladı"
+        f.gonder.PerformClick()
+        Assert.StartsWith("ID:", f.cevap.Text)
+        f.Close()
+
+        Dim r As New SmsRaporu
+        r.Show()
+        r.ttarih.Value = Now
+        r.btarih.PerformClick()
+        Dim satirlar = r.cevap.Text.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal(2, satirlar.Length)
+        Assert.Contains("5331112233;FIRMA;İletildi;Kampanya başladı", satirlar(1))
+        r.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Gelen_efatura_kutusunda_listelenir_ve_alim_faturasina_aktarilir()
+        TestDb.Ac()
+        TestDb.Deger("UPDATE TBLSRKT SET Calisma_Yili=@p0", Now.Year)
+        Dim biz = Mukellef("BIZIM FIRMA"), tedarikci = Mukellef("TEDARIKCI AŞ")
+        EFaturaHesabi(biz)
+        Module1.Token_Al()
+        Cari("T1", tedarikci(0))
+        Dim uuid = Guid.NewGuid().ToString()
+        BaskaFirmaGonderir(tedarikci, biz, "TED2024000000007", uuid)
+        File.WriteAllText(Path.Combine(Application.StartupPath, "urunler.txt"), "|")
+
+        Dim liste As FrmFaturalar = CALDEMEX.My.MyProject.Forms.FrmFaturalar
+        liste.Show()
+        liste.Kaydedilecekler()
+        Dim g = liste.DataGridGelenFaturalar
+        Dim satir = g.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("uuid").Value) = uuid)
+        Assert.Equal("TED2024000000007", satir.Cells("Fat_No").Value)
+        Assert.Equal(tedarikci(0), satir.Cells("GonVKN").Value)
+        g.CurrentCell = satir.Cells("uuid")
+        liste.MenuItemIceAktar.PerformClick()
+
+        Dim gelen As FrmGelenFatura = CALDEMEX.My.MyProject.Forms.FrmGelenFatura
+        Assert.Equal({"Vida", "Somun"}, Enumerable.Range(0, 2).Select(Function(i) CStr(gelen.DataGridKalemler("GelenUrunAdi", i).Value)).ToArray())
+        gelen.CBoxFaturaTipi.Text = "ALIM"
+        gelen.IceAktar(uuid)
+        Dim alim As FrmAlimFaturasi = CALDEMEX.My.MyProject.Forms.FrmAlimFaturasi
+        Assert.Equal("TED2024000000007", alim.txtfaturano.Text)
+        Assert.Equal(uuid, alim.txtETTN.Text)
+        Assert.Equal("T1", alim.txtcarikod.Text)
+    End Sub
+
+End Class
