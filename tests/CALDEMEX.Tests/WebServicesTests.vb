@@ -67,6 +67,11 @@ Public Class WebServicesTests
         Istek("POST", "/einvoice", jeton, "{""content"":""" & Convert.ToBase64String(Encoding.UTF8.GetBytes(ubl)) & """,""sender_alias"":""" & gonderen(1) & """,""receiver_alias"":""" & alici(1) & """}")
     End Sub
 
+    ''' <summary>A control of the form by name (the SMS forms keep theirs Private).</summary>
+    Private Shared Function Kontrol(f As Form, ad As String) As Control
+        Return f.Controls.Find(ad, True).Single()
+    End Function
+
     Private Shared Function Istek(yontem As String, yol As String, jeton As String, govde As String) As String
         Using w As New WebClient With {.Encoding = Encoding.UTF8}
             w.Headers("Content-Type") = "application/json"
@@ -136,18 +141,18 @@ Public Class WebServicesTests
         TestDb.Deger("INSERT INTO TBLSMSAYR (K_No, K_Adi, Sifre, Orjinator, Sirket_Kodu) VALUES (@p0, 'kadi', 'sifre', 'FIRMA', @p1)", kno, TestDb.SirketKodu)
         Dim f As New SMSGondermeFormu
         f.Show()
-        Assert.Contains("Gönderilen SMS: 0", f.txtBakiye.Text)
-        f.txtnumaralar.Text = "5321234567,5331112233"
-        f.mesaj.Text = "Kampanya başladı"
-        f.gonder.PerformClick()
-        Assert.StartsWith("ID:", f.cevap.Text)
+        Assert.Contains("Gönderilen SMS: 0", Kontrol(f, "txtBakiye").Text)
+        Kontrol(f, "txtnumaralar").Text = "5321234567,5331112233"
+        Kontrol(f, "mesaj").Text = "Kampanya başladı"
+        CType(Kontrol(f, "gonder"), Button).PerformClick()
+        Assert.StartsWith("ID:", Kontrol(f, "cevap").Text)
         f.Close()
 
         Dim r As New SmsRaporu
         r.Show()
-        r.ttarih.Value = Now
-        r.btarih.PerformClick()
-        Dim satirlar = r.cevap.Text.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+        CType(Kontrol(r, "ttarih"), DateTimePicker).Value = Now
+        CType(Kontrol(r, "btarih"), Button).PerformClick()
+        Dim satirlar = Kontrol(r, "cevap").Text.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
         Assert.Equal(2, satirlar.Length)
         Assert.Contains("5331112233;FIRMA;İletildi;Kampanya başladı", satirlar(1))
         r.Close()
@@ -164,6 +169,7 @@ Public Class WebServicesTests
         Dim uuid = Guid.NewGuid().ToString()
         BaskaFirmaGonderir(tedarikci, biz, "TED2024000000007", uuid)
         File.WriteAllText(Path.Combine(Application.StartupPath, "urunler.txt"), "|")
+        TestDb.Deger("INSERT INTO TBLPRMTR (Parametre_Adi, Parametre_Degeri, Sirket_Kodu) VALUES ('Ice Aktarilan Fatura Kontrol Alani', 'GelenUrunAdi', @p0)", TestDb.SirketKodu)
 
         Dim liste As FrmFaturalar = CALDEMEX.My.MyProject.Forms.FrmFaturalar
         liste.Show()
@@ -178,7 +184,7 @@ Public Class WebServicesTests
         Dim gelen As FrmGelenFatura = CALDEMEX.My.MyProject.Forms.FrmGelenFatura
         Assert.Equal({"Vida", "Somun"}, Enumerable.Range(0, 2).Select(Function(i) CStr(gelen.DataGridKalemler("GelenUrunAdi", i).Value)).ToArray())
         gelen.CBoxFaturaTipi.Text = "ALIM"
-        gelen.IceAktar(uuid)
+        gelen.BtnAktar.PerformClick()
         Dim alim As FrmAlimFaturasi = CALDEMEX.My.MyProject.Forms.FrmAlimFaturasi
         Assert.Equal("TED2024000000007", alim.txtfaturano.Text)
         Assert.Equal(uuid, alim.txtETTN.Text)
