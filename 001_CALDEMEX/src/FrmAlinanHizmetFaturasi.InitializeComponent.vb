@@ -591,17 +591,17 @@ Partial Class FrmAlinanHizmetFaturasi
         'Doviz_turu
         '
         Me.Doviz_turu.HeaderText = "Doviz Turu"
-        Me.Doviz_turu.Name = "Doviz_turu"
+        Me.Doviz_turu.Name = "Doviz_Turu"
         '
         'Doviz_tutari
         '
         Me.Doviz_tutari.HeaderText = "Doviz Tutarı"
-        Me.Doviz_tutari.Name = "Doviz_tutari"
+        Me.Doviz_tutari.Name = "Doviz_Tutari"
         '
         'Dovizli_Birim_fiyat
         '
         Me.Dovizli_Birim_fiyat.HeaderText = "Dovizli Birim Fiyat"
-        Me.Dovizli_Birim_fiyat.Name = "Dovizli_Birim_fiyat"
+        Me.Dovizli_Birim_fiyat.Name = "Dovizli_Birim_Fiyat"
         '
         'DtFaturatarihi
         '
@@ -1405,7 +1405,7 @@ Partial Class FrmAlinanHizmetFaturasi
         'Teslimat_no
         '
         Me.Teslimat_no.HeaderText = "Teslimat No"
-        Me.Teslimat_no.Name = "Teslimat_no"
+        Me.Teslimat_no.Name = "Teslimat_No"
         '
         'TextBox17
         '
