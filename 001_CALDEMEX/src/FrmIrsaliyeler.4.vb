@@ -224,6 +224,15 @@ Partial Public Class FrmIrsaliyeler
                 FrmAlimFaturasi.MdiParent = Me.MdiParent
                 FrmAlimFaturasi.Show()
                 FrmAlimFaturasi.TxtIslemNo.Text = IslemNoGetir()
+                FrmAlimFaturasi.txtcarikod.Text = DataGridAlimIrsaliyeler.Item("Cari_Kodu", DataGridAlimIrsaliyeler.CurrentCell.RowIndex).Value
+                FrmAlimFaturasi.txtcariadi.Text = DataGridAlimIrsaliyeler.Item("Cari_Adi", DataGridAlimIrsaliyeler.CurrentCell.RowIndex).Value
+                Dim cariKomut As New SqlCommand("SELECT TIG_Kodu, Cari_Tipi, Vergi_Kimlik_No FROM TBLCARI WHERE Cari_Kod=@Cari_Kod AND Sirket_Kodu=@Sirket_Kodu", baglanti)
+                cariKomut.Parameters.AddWithValue("@Cari_Kod", FrmAlimFaturasi.txtcarikod.Text)
+                cariKomut.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
+                Using oku As SqlDataReader = cariKomut.ExecuteReader()
+                    If oku.Read() Then FrmAlimFaturasi.TextBox4.Text = oku("TIG_Kodu").ToString : FrmAlimFaturasi.TextBox32.Text = oku("Cari_Tipi").ToString : FrmAlimFaturasi.TxtVdNo.Text = oku("Vergi_Kimlik_No").ToString
+                End Using
+                FrmAlimFaturasi.Cari_Kontrol_Yap()
                 Dim indirim_adeti As Integer = 0
                 ' This count uses the quoted literal list, while the line query below uses the
                 ' @IslemNo parameters. Both cover the same chosen notes.
@@ -289,14 +298,8 @@ Partial Public Class FrmIrsaliyeler
                     FrmAlimFaturasi.DataGridKalemler.Item("Doviz_Tutari", i).Value = 0
                     FrmAlimFaturasi.DataGridKalemler.Item("Kdv_Tutari", i).Value = 0
                     FrmAlimFaturasi.DataGridKalemler.Item("Vergi_Tutari", i).Value = 0
-                    FrmAlimFaturasi.DataGridKalemler.Item("Ozel_Hareket_No", i).Value = ""
-                    FrmAlimFaturasi.DataGridKalemler.Item("Teslimat_No", i).Value = ""
-                    FrmAlimFaturasi.DataGridKalemler.Item("Cikis_Izleme_No", i).Value = ""
                     FrmAlimFaturasi.DataGridKalemler.Item("Siparis_Fis_No", i).Value = ""
                     FrmAlimFaturasi.DataGridKalemler.Item("Siparis_Tarihi", i).Value = Now.Date
-                    FrmAlimFaturasi.DataGridKalemler.Item("Odeme_Sekli", i).Value = ""
-                    FrmAlimFaturasi.DataGridKalemler.Item("Depo_Kodu", i).Value = DataGridView1.Item("Depo_Kodu", i).Value
-                    FrmAlimFaturasi.DataGridKalemler.Item("Depo_Adi", i).Value = DataGridView1.Item("Depo_Adi", i).Value
                     ' Points scale with quantity. For example, a Birim_Puan of 3 on a Miktar of 4
                     ' gives a Puan of 12, and Puan_Degeri is worked out the same way.
                     FrmAlimFaturasi.DataGridKalemler.Item("Puan", i).Value = Puan * DataGridView1.Item("Miktar", i).Value
