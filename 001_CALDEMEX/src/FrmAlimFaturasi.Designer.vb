@@ -921,6 +921,7 @@ Partial Class FrmAlimFaturasi
         DataGridViewCellStyle10.BackColor = System.Drawing.SystemColors.Info
         Me.DataGridKalemler.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle10
         Me.DataGridKalemler.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridKalemler.AllowUserToAddRows = False
         Me.DataGridKalemler.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Tur, Me.Takip, Me.NetTutar, Me.Birim_Puan, Me.Birim_Deger, Me.Barkod_Kodu, Me.Stok_Kodu, Me.Stok_Adi, Me.Miktar, Me.Birim, Me.Birim_Fiyat, Me.Birim_Fiyat2, Me.Kdv_D_H, Me.Sf1, Me.Sf2, Me.Sf3, Me.Sf4, Me.Dovizli_Birim_Fiyat, Me.Doviz_Turu, Me.Indirim, Me.Kdv, Me.Vergi_Kodu, Me.Vergi_Orani, Me.ReasonCode, Me.Tutar, Me.Doviz_Tutari, Me.Kdv_Tutari, Me.Vergi_Tutari, Me.Siparis_Fis_No, Me.Siparis_Tarihi, Me.Puan, Me.Puan_Degeri, Me.Primary})
         Me.DataGridKalemler.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridKalemler.Location = New System.Drawing.Point(0, 0)
@@ -2445,6 +2446,7 @@ Partial Class FrmAlimFaturasi
         Me.SplitContainer0.ResumeLayout(False)
         Me.ResumeLayout(False)
 
+        Me.DataGridKalemler.AllowUserToAddRows = True
     End Sub
 
 End Class
