@@ -282,6 +282,7 @@ Class Session
     End Sub
     Function Scalar(sql As String) As Object
         If sql.Contains("""sys_") Then Ddl.SysTables(Me)
+        LastSql = sql
         Using c = Db.CreateCommand()
             c.CommandText = sql
             Dim v = c.ExecuteScalar()
@@ -329,7 +330,7 @@ Class Session
                 If msg.StartsWith("no such column: ") Then n = 207 : msg = "Invalid column name '" & msg.Substring(16) & "'."
                 If msg.Contains("UNIQUE constraint failed") Then n = 2627 : msg = "Violation of PRIMARY KEY constraint. Cannot insert duplicate key (" & msg & ")."
             End If
-            Console.Error.WriteLine("error " & n & ": " & msg & " in: " & text)
+            Console.Error.WriteLine("error " & n & ": " & msg & " in: " & text & vbLf & "  sqlite: " & LastSql)
             If TranCount > 0 Then
                 Try : Exec0("ROLLBACK") : Catch : End Try
                 TranCount = 0
@@ -378,7 +379,7 @@ Class Session
 
     Sub RunOne(s As Stmt)
         Select Case s.Kind
-            Case "sql" : RunSql(s)
+            Case "sql", "assign", "tableinsert" : RunSql(s)
             Case "block" : RunList(s.Body)
             Case "if"
                 If Truth(s.Cond) Then
@@ -486,22 +487,21 @@ Class Session
                 If ts(k).Is("top") Then k += If(ts(k + 1).Is("("), 4, 2)
                 If ts(k).Kind = TK.Var AndAlso ts(k + 1).Is("=") Then
                     ts = New List(Of Tok)(ts)
-                    Dim d = 0, item = True
+                    Dim d = 0, open = False
                     While k < ts.Count
                         If ts(k).Is("(") Then d += 1
                         If ts(k).Is(")") Then d -= 1
                         If d = 0 AndAlso ts(k).Is("from", "where", "order", "group", "union", "having") Then Exit While
-                        If d = 0 AndAlso item AndAlso ts(k).Kind = TK.Var AndAlso ts(k + 1).Is("=") Then
+                        If d = 0 AndAlso Not open AndAlso ts(k).Kind = TK.Var AndAlso k + 1 < ts.Count AndAlso ts(k + 1).Is("=") Then
                             Dim v = ts(k).Text
                             ts.RemoveRange(k, 2)
                             ts.InsertRange(k, {W("tsql_set"), New Tok(TK.Punct, "("), New Tok(TK.Str, v), New Tok(TK.Punct, ",")})
-                            k += 4 : item = False
-                            d += 1 : Continue While
+                            k += 4 : open = True : Continue While
                         End If
-                        If d = 1 AndAlso Not item AndAlso ts(k).Is(",") Then ts.Insert(k, New Tok(TK.Punct, ")")) : d -= 1 : k += 1 : item = True : Continue While
+                        If d = 0 AndAlso open AndAlso ts(k).Is(",") Then ts.Insert(k, New Tok(TK.Punct, ")")) : k += 2 : open = False : Continue While
                         k += 1
                     End While
-                    If Not item Then ts.Insert(k, New Tok(TK.Punct, ")"))
+                    If open Then ts.Insert(k, New Tok(TK.Punct, ")"))
                     s.Kind = "assign"
                 End If
             ElseIf verb = "INSERT" Then
@@ -532,10 +532,11 @@ Class Session
         End If
     End Sub
 
-    Public LastAffected As Long
+    Public LastAffected As Long, LastSql As String
     ''' <summary>Runs one SQLite statement; its rows with their SQL Server column types, or Nothing.</summary>
     Function Query(sql As String) As ResultSet
         If sql.Contains("""sys_") Then Ddl.SysTables(Me)
+        LastSql = sql
         Using c = Db.CreateCommand()
             c.CommandText = sql
             Using rd = c.ExecuteReader()

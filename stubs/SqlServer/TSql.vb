@@ -135,7 +135,7 @@ Module TSql
         While i < ts.Count
             Dim t = ts(i) : i += 1
             If closer IsNot Nothing AndAlso t.Is(closer) Then r.Add(t) : Return r
-            If t.Is("(") OrElse t.Is("case") Then
+            If t.Children Is Nothing AndAlso (t.Is("(") OrElse t.Is("case")) Then
                 Dim g = New Tok(t.Kind, t.Text)
                 g.Children = NestFrom(ts, i, If(t.Is("("), ")", "end"))
                 If g.Children.Count > 0 AndAlso g.Children.Last.Is(If(t.Is("("), ")", "end")) Then
