@@ -43,7 +43,7 @@ Public Class FrmDovizKarti
                 DataGridView5("ParaAdi", DataGridView5.Rows.Count - 1).Value = DataGridView3("Para_Adi", i).Value
                 ' Column3 holds the rate formatted to 2 decimals, and Button1 saves that text. A
                 ' stored 32.1234 comes back as 32.12 after loading and saving.
-                DataGridView5("column3", DataGridView5.Rows.Count - 1).Value = FormatNumber(DataGridView3("Tur_1", i).Value, 2)
+                DataGridView5("Column3", DataGridView5.Rows.Count - 1).Value = FormatNumber(DataGridView3("Tur_1", i).Value, 2)
                 DataGridView5("Hizli_Satis", DataGridView5.Rows.Count - 1).Value = DataGridView3("Hizli_Satis", i).Value
                 ' A stored Kasa_Kodu that is missing from Kasalar() makes the combo cell raise
                 ' DataError.
@@ -165,7 +165,7 @@ Public Class FrmDovizKarti
         DataGridView5.Rows.Insert(0, 1)
         DataGridView5("ParaAdi", 0).Value = "TURK LIRASI"
         DataGridView5("Sembol", 0).Value = "TL"
-        DataGridView5("column3", 0).Value = "1,00"
+        DataGridView5("Column3", 0).Value = "1,00"
         'tcmb ile döviz güncelle
         For i = 0 To Para_Adi.Count - 1
             DataGridView5.Rows.Insert(i + 1, 1)
@@ -173,7 +173,7 @@ Public Class FrmDovizKarti
             DataGridView5("Sembol", i + 1).Value = Para_Kodu.Item(i).InnerText.ToString
             ' Column3 gets the ForexBuying text with its dot turned into a comma, e.g. "32.1234"
             ' becomes "32,1234", matching the "1,00" written for TL.
-            DataGridView5("column3", i + 1).Value = Replace(Usd_Dolar_Efektif_Alış.Item(i).InnerText.ToString, ".", ",")
+            DataGridView5("Column3", i + 1).Value = Replace(Usd_Dolar_Efektif_Alış.Item(i).InnerText.ToString, ".", ",")
 
         Next
 

@@ -356,7 +356,7 @@ Partial Public Class FrmFaturalar
 
             Try
                 Dim FatNo As String = DataGridGelenFaturalar.Item("Fat_No", DataGridGelenFaturalar.CurrentCell.RowIndex).Value
-                Dim katildirma As String = Mim_GetInvoicePdfRequest(DataGridGelenFaturalar.Item("UUID", DataGridGelenFaturalar.CurrentCell.RowIndex).Value, FatNo, False, True)
+                Dim katildirma As String = Mim_GetInvoicePdfRequest(DataGridGelenFaturalar.Item("uuid", DataGridGelenFaturalar.CurrentCell.RowIndex).Value, FatNo, False, True)
             Catch ex As Exception
                 MsgBox("Fatura Indirilemedi. " & ex.Message, MsgBoxStyle.OkOnly, "EFatura")
             End Try

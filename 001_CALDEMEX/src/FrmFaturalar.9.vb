@@ -10,9 +10,9 @@ Partial Public Class FrmFaturalar
     Private Sub IceAktarToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MenuItemIceAktar.Click
         ' First throws if no loaded invoice matches the UUID of the current row.
         Dim ft = (From c As GelenFatura.Item In Gelenicealınmayanft.items
-                  Where c.uuid = DataGridGelenFaturalar.Item("UUID", DataGridGelenFaturalar.CurrentCell.RowIndex).Value
+                  Where c.uuid = DataGridGelenFaturalar.Item("uuid", DataGridGelenFaturalar.CurrentCell.RowIndex).Value
                   Select c).First
-        FrmGelenFatura.txtuuid.Text = DataGridGelenFaturalar.Item("UUID", DataGridGelenFaturalar.CurrentCell.RowIndex).Value
+        FrmGelenFatura.txtuuid.Text = DataGridGelenFaturalar.Item("uuid", DataGridGelenFaturalar.CurrentCell.RowIndex).Value
         Dim Birim As String
         Dim iz As Integer
         Dim oran As String

@@ -1057,6 +1057,7 @@ Partial Class FrmSatisFaturasi
         DataGridViewCellStyle28.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.DataGridKalemler.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle28
         Me.DataGridKalemler.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridKalemler.AllowUserToAddRows = False
         Me.DataGridKalemler.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Tur, Me.Takip, Me.Birim_Puan, Me.Birim_Deger, Me.Barkod_Kodu, Me.Stok_Kodu, Me.Stok_Adi, Me.Aciklama, Me.Miktar, Me.UreticiKodu, Me.OzelKod, Me.OzelKod1, Me.OzelKod2, Me.OzelKod3, Me.OzelKod4, Me.OzelKod5, Me.OzelKod6, Me.OzelKod7, Me.OzelKod8, Me.OzelKod9, Me.OzelKod10, Me.OzelKod11, Me.OzelKod12, Me.OzelKod13, Me.OzelKod14, Me.OzelKod15, Me.Birim, Me.Birim_Fiyat, Me.Birim_Fiyat2, Me.Kdv_D_H, Me.Dovizli_Birim_Fiyat, Me.Doviz_Turu, Me.Indirim, Me.Kdv, Me.Vergi_Kodu, Me.Vergi_Orani, Me.ReasonCode, Me.Tutar, Me.NetTutar, Me.Doviz_Tutari, Me.Kdv_Tutari, Me.Vergi_Tutari, Me.Siparis_Fis_No, Me.Siparis_Tarihi, Me.Puan, Me.Puan_Degeri, Me.Primary})
         DataGridViewCellStyle27.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle27.BackColor = System.Drawing.SystemColors.Window
@@ -3584,6 +3585,7 @@ Partial Class FrmSatisFaturasi
         Me.SplitContainer0.ResumeLayout(False)
         CType(Me.DataGridView4, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
+        Me.DataGridKalemler.AllowUserToAddRows = True
 
     End Sub
 
