@@ -1,0 +1,146 @@
+Imports System.Data.SqlClient
+Imports F = CALDEMEX.My.MyProject.Forms
+
+''' <summary>
+''' Pick lists of issue 11: the account list (FrmCariListe) writing into invoices and vouchers,
+''' the cash box list (FrmKasalar) with its cash box card, and the account voucher list's save
+''' showing in the account statement (FrmCariHesapHareketleri).
+''' </summary>
+Public Class PickListTests
+
+    Private Shared Sub Hesap(kod As String, adi As String, Optional kilit As String = "Pasif")
+        Using komut As New SqlCommand("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, TIG_Kodu, Kilit, Fiyat_Turu, Ad, Soyad, TC_Kimlik_No, Vergi_Kimlik_No, Sirket_Kodu) VALUES (@p0, @p1, 'Alıcı', 'TIG1', @p2, '1-1.Fiyat', 'Ali', 'Veli', '', '1234567890', @p3)", CALDEMEX.Module1.baglanti)
+            komut.Parameters.AddWithValue("@p0", kod)
+            komut.Parameters.AddWithValue("@p1", adi)
+            komut.Parameters.AddWithValue("@p2", kilit)
+            komut.Parameters.AddWithValue("@p3", TestDb.SirketKodu)
+            komut.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>Opens the account list the way the callers do, searches and picks.</summary>
+    Private Shared Sub Sec(etiket As String, aranan As String)
+        F.FrmCariListe.TextBox6.Text = etiket
+        F.FrmCariListe.Temizle()
+        F.FrmCariListe.Show()
+        F.FrmCariListe.TextBox1.Text = aranan
+        F.FrmCariListe.Gonder()
+    End Sub
+
+    Private Shared Sub Baslat()
+        TestDb.Ac()
+        F.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
+        Hesap("C001", "ALICI TICARET")
+        Hesap("C002", "SATICI SANAYI")
+    End Sub
+
+    <Fact>
+    Public Sub Hesap_satis_faturasina_secilir()
+        Baslat()
+        Sec("Satıs Faturası", "ALICI")
+        Assert.Equal("C001", F.FrmSatisFaturasi.txtcarikod.Text)
+        Assert.Equal("ALICI TICARET", F.FrmSatisFaturasi.txtcariadi.Text)
+        Assert.Equal("TIG1", F.FrmSatisFaturasi.TextBox4.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Hesap_alim_faturasina_ve_sevkiyatina_secilir()
+        Baslat()
+        Sec("Alım Faturası", "SATICI")
+        Sec("Alım Faturası Sevkiyat", "C001")
+        Assert.Equal("C002", F.FrmAlimFaturasi.txtcarikod.Text)
+        Assert.Equal("SATICI SANAYI", F.FrmAlimFaturasi.txtcariadi.Text)
+        Assert.Equal("C001", F.FrmAlimFaturasi.TextBox27.Text)
+        Assert.Equal("ALICI TICARET", F.FrmAlimFaturasi.TextBox28.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Kilitli_hesap_faturanin_kontrolunde_geri_alinir()
+        Baslat()
+        Hesap("C003", "KILITLI LTD", "Etkin")
+        Sec("Alım Faturası", "KILITLI")
+        Assert.Equal("", F.FrmAlimFaturasi.txtcarikod.Text)
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kilitlenmiştir"))
+    End Sub
+
+    <Fact>
+    Public Sub Hesap_hizli_islem_fisine_secilir_ve_kaydedilir()
+        Baslat()
+        Dim fis = F.FrmHizliIslemFisi
+        fis.Show()
+        fis.TxtIslemNo.Text = "HIF-1"
+        Dim g = fis.DataGridListe
+        Dim satir = g.Rows.Add()
+        g.Item("Fis_Turu", satir).Value = "NAKIT TAHSILAT"
+        g.Item("Doviz_Turu", satir).Value = "TL"
+        g.Item("Tutar", satir).Value = 150
+        g.CurrentCell = g.Item("Cari_Kodu", satir)
+        Dim liste = Application.OpenForms.OfType(Of CALDEMEX.FrmCariListe)().Last()
+        Assert.Equal("Hızlı Islem Fisi", liste.TextBox6.Text)
+        liste.TextBox1.Text = "ALICI"
+        liste.Gonder()
+        Assert.Equal("C001", g.Item("Cari_Kodu", satir).Value)
+        fis.BtnKaydet.PerformClick()
+        Assert.Equal("ALICI TICARET", TestDb.Deger("SELECT Cari_Adi FROM TBLNAKIT WHERE IslemNo='HIF-1' AND Cari_Kodu='C001' AND F=0"))
+    End Sub
+
+    <Fact>
+    Public Sub Kasalardan_yapilan_kasa_kasa_fisine_secilir()
+        Baslat()
+        Dim kasalar = F.FrmKasalar
+        kasalar.Show()
+        kasalar.BtnYeni.PerformClick()
+        Dim kodA = F.FrmKasaKarti.TextBox1.Text
+        F.FrmKasaKarti.TextBox2.Text = "MERKEZ KASA"
+        F.FrmKasaKarti.Button1.PerformClick()
+        kasalar.BtnYeni.PerformClick()
+        Dim kodB = F.FrmKasaKarti.TextBox1.Text
+        F.FrmKasaKarti.TextBox2.Text = "SUBE KASA"
+        F.FrmKasaKarti.Button1.PerformClick()
+        Assert.NotEqual(kodA, kodB)
+        Assert.Equal("SUBE KASA", TestDb.Deger("SELECT Kasa_Adi FROM TBLKASA WHERE Kasa_Kodu=@p0", kodB))
+        Assert.Equal(2, kasalar.DataGridView1.RowCount)
+
+        Dim fis = F.FrmKasaFisi
+        fis.Text = "Virman (Borc)"
+        fis.txtIslemNo.Text = "KF-1"
+        fis.txtkaynakkasakodu.Text = kodA
+        fis.txtkaynakkasaadi.Text = "MERKEZ KASA"
+        fis.txttutar.Text = "100"
+        fis.Show()
+        fis.Button1.PerformClick()
+        kasalar.DataGridView1.CurrentCell = kasalar.DataGridView1.Item("Kasa_Adi", 1)
+        kasalar.Gonder()
+        Assert.Equal(kodB, fis.txthedefkasakodu.Text)
+        fis.BtnKaydet.PerformClick()
+        Assert.Equal(100D, CDec(TestDb.Deger("SELECT Borc FROM TBLKASAISL WHERE Islem_No='KF-1' AND Kasa_Kodu=@p0 AND F=0", kodB)))
+    End Sub
+
+    <Fact>
+    Public Sub Fis_listesinden_kaydedilen_cari_fis_ekstrede_gorunur()
+        Baslat()
+        F.FrmCariHesaplar.Show()
+        F.FrmCariHesaplar.BtnFisler.PerformClick()
+        Dim liste = F.FrmCariHesapFisleri
+        liste.ComboBox1.Text = "BORC DEKONTU"
+        liste.EkleToolStripMenuItem.PerformClick()
+        Dim fis = F.FrmCariHesapFisi
+        Assert.True(fis.Visible)
+        Dim g = fis.DataGridView3
+        g.CurrentCell = g.Item("Cari_Kodu", 0)
+        Sec("Cari Hesap Fisleri", "SATICI")
+        g.Item("Borc", 0).Value = 250
+        fis.Button1.PerformClick()
+
+        F.FrmCariHesaplar.Yenile()
+        F.FrmCariHesaplar.DataGridView1.CurrentCell = F.FrmCariHesaplar.DataGridView1.Item("Cari_Kod", 1)
+        Assert.Equal(250D, CDec(F.FrmCariHesaplar.DataGridView1.Item("Bakiye", 1).Value))
+        F.FrmCariHesaplar.BtnEkstre.PerformClick()
+        Dim ekstre = F.FrmCariHesapHareketleri
+        Assert.Equal("C002", ekstre.TxtCariKodu.Text)
+        Assert.Equal(1, ekstre.DataGridView1.RowCount)
+        Assert.Equal(250D, CDec(ekstre.DataGridView1.Item("Borc_Bakiye", 0).Value))
+        Assert.Contains("250", ekstre.Label3.Text)
+    End Sub
+
+End Class
