@@ -244,6 +244,7 @@ Partial Class FrmHizliIslemFisi
         DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Info
         Me.DataGridListe.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle3
         Me.DataGridListe.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.Fis_Turu.Items.AddRange(New Object() {"NAKIT TAHSILAT", "NAKIT ODEME", "KREDI KARTI FISI", "FIRMA KREDI KARTI FISI", "VIRMAN FISI", "GIDER PUSULASI", "BANKAYA YATIRILAN", "BANKADAN CEKILEN"})
         Me.DataGridListe.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Fis_Turu, Me.Banka, Me.BankaHesap, Me.Cari_Kodu, Me.Cari_Adi, Me.Aciklama, Me.Tutar, Me.Doviz_Turu, Me.Banka_Kodu, Me.Banka_Hesap_Kodu})
         Me.DataGridListe.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridListe.Location = New System.Drawing.Point(0, 0)
@@ -288,7 +289,6 @@ Partial Class FrmHizliIslemFisi
         '
         Me.Fis_Turu.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.Nothing
         Me.Fis_Turu.HeaderText = "Fiş Türü"
-        Me.Fis_Turu.Items.AddRange(New Object() {"NAKIT TAHSILAT", "NAKIT ODEME", "KREDI KARTI FISI", "FIRMA KREDI KARTI FISI", "VIRMAN FISI", "GIDER PUSULASI", "BANKAYA YATIRILAN", "BANKADAN CEKILEN"})
         Me.Fis_Turu.Name = "Fis_Turu"
         Me.Fis_Turu.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.Fis_Turu.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic

@@ -223,7 +223,7 @@ Public Class FrmHizliIslemFisi
                     Dim cbx05 As DataGridViewComboBoxCell = DataGridListe.Item("Doviz_Turu", e.RowIndex)
                     If cbx05.Value = "" Then cbx05.Value = Doviz_Turu.Items(0)
                 End If
-                If DataGridListe.CurrentCell.ColumnIndex = DataGridListe.Columns("Cari_kodu").Index Or DataGridListe.CurrentCell.ColumnIndex = DataGridListe.Columns("Cari_adi").Index Then
+                If DataGridListe.CurrentCell.ColumnIndex = DataGridListe.Columns("Cari_Kodu").Index Or DataGridListe.CurrentCell.ColumnIndex = DataGridListe.Columns("Cari_Adi").Index Then
                     ' The picker opens only for types that carry a party. Expense vouchers, bank
                     ' deposits or withdrawals and rows without a type skip it.
                     If DataGridListe.Item("Fis_Turu", DataGridListe.CurrentCell.RowIndex).Value <> "GIDER PUSULASI" And _
@@ -795,7 +795,7 @@ Public Class FrmHizliIslemFisi
         ' Unlike CellEnter, this opens the shared FrmCariListe instance inside this form's MDI
         ' parent. It does not require the party cells to be empty, and it excludes only expense
         ' vouchers and rows without a type.
-        If DataGridListe.CurrentCell.ColumnIndex = DataGridListe.Columns("Cari_kodu").Index Or DataGridListe.CurrentCell.ColumnIndex = DataGridListe.Columns("Cari_adi").Index Then
+        If DataGridListe.CurrentCell.ColumnIndex = DataGridListe.Columns("Cari_Kodu").Index Or DataGridListe.CurrentCell.ColumnIndex = DataGridListe.Columns("Cari_Adi").Index Then
             If DataGridListe.Item("Fis_Turu", DataGridListe.CurrentCell.RowIndex).Value <> "GIDER PUSULASI" And DataGridListe.Item("Fis_Turu", DataGridListe.CurrentCell.RowIndex).Value <> "" Then
                 FrmCariListe.MdiParent = Me.MdiParent
                 FrmCariListe.TextBox6.Text = "Hızlı Islem Fisi"

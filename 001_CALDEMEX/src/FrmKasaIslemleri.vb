@@ -17,7 +17,7 @@ Public Class FrmKasaIslemleri
 
         bs.DataSource = ds.Tables("tblkasaisl")
 
-        DataGridKasaIslemler.DataSource = ""
+        DataGridKasaIslemler.DataSource = Nothing
 
         DataGridKasaIslemler.Refresh()
 

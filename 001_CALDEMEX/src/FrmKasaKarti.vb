@@ -77,7 +77,6 @@ Public Class FrmKasaKarti
             komut2.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
             komut2.CommandType = CommandType.Text
             komut2.ExecuteNonQuery()
-            Numara_Kaydet(seri, kod1, ayrac, kod2, "KASA KODU", FrmGiris.txtsubekodu.Text)
             Numara_Kaydet(seri, kod1, ayrac, kod2, "KASA ISLEM NO", FrmGiris.txtsubekodu.Text)
         Else
             ' MsgBox returns 6 for Yes.

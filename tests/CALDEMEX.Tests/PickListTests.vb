@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports F = CALDEMEX.My.MyProject.Forms
 
 ''' <summary>
 ''' Pick lists of issue 11: the account list (FrmCariListe) writing into invoices and vouchers,
@@ -8,14 +7,12 @@ Imports F = CALDEMEX.My.MyProject.Forms
 ''' </summary>
 Public Class PickListTests
 
+    Private Shared Function F() As CALDEMEX.My.MyProject.MyForms
+        Return CALDEMEX.My.MyProject.Forms
+    End Function
+
     Private Shared Sub Hesap(kod As String, adi As String, Optional kilit As String = "Pasif")
-        Using komut As New SqlCommand("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, TIG_Kodu, Kilit, Fiyat_Turu, Ad, Soyad, TC_Kimlik_No, Vergi_Kimlik_No, Sirket_Kodu) VALUES (@p0, @p1, 'Alıcı', 'TIG1', @p2, '1-1.Fiyat', 'Ali', 'Veli', '', '1234567890', @p3)", CALDEMEX.Module1.baglanti)
-            komut.Parameters.AddWithValue("@p0", kod)
-            komut.Parameters.AddWithValue("@p1", adi)
-            komut.Parameters.AddWithValue("@p2", kilit)
-            komut.Parameters.AddWithValue("@p3", TestDb.SirketKodu)
-            komut.ExecuteNonQuery()
-        End Using
+        Calistir("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, TIG_Kodu, Kilit, Fiyat_Turu, Ad, Soyad, TC_Kimlik_No, Vergi_Kimlik_No, Sirket_Kodu) VALUES (@p0, @p1, 'Alıcı', 'TIG1', @p2, '1-1.Fiyat', 'Ali', 'Veli', '', '1234567890', @p3)", kod, adi, kilit, TestDb.SirketKodu)
     End Sub
 
     ''' <summary>Opens the account list the way the callers do, searches and picks.</summary>
@@ -27,9 +24,26 @@ Public Class PickListTests
         F.FrmCariListe.Gonder()
     End Sub
 
+    Private Shared Sub Calistir(sql As String, ParamArray degerler() As Object)
+        Using komut As New SqlCommand(sql, CALDEMEX.Module1.baglanti)
+            For i = 0 To degerler.Length - 1
+                komut.Parameters.AddWithValue("@p" & i, degerler(i))
+            Next
+            komut.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>A fresh company with the permissions and number series these jobs use.</summary>
     Private Shared Sub Baslat()
         TestDb.Ac()
+        For Each kod In {"201", "213", "214", "215"}
+            Calistir("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi, kod)
+        Next
         F.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
+        For Each seri In {"KASA KODU|K", "KASA ISLEM NO|KI", "CARI FIS NO|CF", "ISLEM NO|I"}
+            Dim p = seri.Split("|"c)
+            Calistir("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, 1, '-', 0, 4, @p2)", p(0), p(1), TestDb.SirketKodu)
+        Next
         Hesap("C001", "ALICI TICARET")
         Hesap("C002", "SATICI SANAYI")
     End Sub
@@ -97,7 +111,9 @@ Public Class PickListTests
         Dim kodB = F.FrmKasaKarti.TextBox1.Text
         F.FrmKasaKarti.TextBox2.Text = "SUBE KASA"
         F.FrmKasaKarti.Button1.PerformClick()
-        Assert.NotEqual(kodA, kodB)
+        ' The second box takes the next box code, not one from the cash transaction series.
+        Assert.Equal("K1-001", kodA)
+        Assert.Equal("K1-002", kodB)
         Assert.Equal("SUBE KASA", TestDb.Deger("SELECT Kasa_Adi FROM TBLKASA WHERE Kasa_Kodu=@p0", kodB))
         Assert.Equal(2, kasalar.DataGridView1.RowCount)
 
