@@ -40,6 +40,7 @@ Public Class PickListTests
             Calistir("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi, kod)
         Next
         F.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
+        Calistir("INSERT INTO TBLDOVKUR (Sembol, Para_Adi, Tur_1, Sirket_Kodu) VALUES ('TL', 'TURK LIRASI', 1, @p0)", TestDb.SirketKodu)
         For Each seri In {"KASA KODU|K", "KASA ISLEM NO|KI", "CARI FIS NO|CF", "ISLEM NO|I"}
             Dim p = seri.Split("|"c)
             Calistir("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, 1, '-', 0, 4, @p2)", p(0), p(1), TestDb.SirketKodu)
