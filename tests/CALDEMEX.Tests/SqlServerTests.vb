@@ -1,0 +1,97 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' The SQL Server stand-in (stubs/SqlServer) as the program reaches it: through Module1's one shared
+''' connection and its helpers (Baglanti_Ac, Sorgu_Calistir, strdeger_al, anadeger_al) and the
+''' SqlCommand/SqlDataAdapter shapes the forms use.
+''' </summary>
+Public Class SqlServerTests
+
+    ''' <summary>A new empty database (CREATE DATABASE from master), with Module1.baglanti open on it.</summary>
+    Private Shared Function YeniVt() As String
+        Dim ad = "S" & Guid.NewGuid().ToString("N").Substring(0, 10)
+        If Module1.baglanti.State <> ConnectionState.Closed Then Module1.Baglanti_Kapat()
+        Module1.Baglanti_Ac(TestDb.Sunucu, "master", TestDb.Kullanici, TestDb.Parola)
+        Module1.Sorgu_Calistir("CREATE DATABASE [" & ad & "]")
+        Module1.Baglanti_Kapat()
+        Module1.Baglanti_Ac(TestDb.Sunucu, ad, TestDb.Kullanici, TestDb.Parola)
+        Module1.Sorgu_Calistir("CREATE TABLE [dbo].[TBLDENEME]( [ID] [int] IDENTITY(1,1) NOT NULL, [Kod] [varchar](50) NULL, " &
+                               "[Tutar] [money] NULL, [Tarih] [datetime] NULL, [F] [bit] NULL, CONSTRAINT [PK_TBLDENEME] PRIMARY KEY CLUSTERED ([ID] ASC)) ON [PRIMARY]")
+        Return ad
+    End Function
+
+    Private Shared Function Ekle(kod As String, tutar As Decimal) As Integer
+        Dim komut As New SqlCommand("INSERT INTO TBLDENEME (Kod,Tutar,Tarih,F) VALUES (@Kod,@Tutar,@Tarih,@F)", Module1.baglanti)
+        komut.Parameters.Add("@Kod", SqlDbType.VarChar).Value = kod
+        komut.Parameters.Add("@Tutar", SqlDbType.Money).Value = tutar
+        komut.Parameters.Add("@Tarih", SqlDbType.DateTime).Value = New Date(2024, 5, 1, 14, 30, 0)
+        komut.Parameters.Add("@F", SqlDbType.Bit).Value = False
+        Return komut.ExecuteNonQuery()
+    End Function
+
+    <Fact>
+    Public Sub Tablo_kurulur_satir_eklenir_okunur_guncellenir()
+        YeniVt()
+        Assert.Equal(1, Ekle("ŞİŞE", 12.5D))
+        Assert.Equal(1, Ekle("ÇAY", 3D))
+
+        Dim kod As String = Nothing
+        Module1.strdeger_al("SELECT Kod FROM TBLDENEME WHERE ID=1", "Kod", "", kod)
+        Assert.Equal("ŞİŞE", kod)
+        Dim sayi As Integer
+        Module1.anadeger_al("SELECT COUNT(*) AS Sayi FROM TBLDENEME WHERE F=0", "Sayi", 0, sayi)
+        Assert.Equal(2, sayi)
+
+        Module1.Sorgu_Calistir("UPDATE TBLDENEME SET Tutar = Tutar + 1, Kod = Kod + '-1' WHERE Kod = 'şişe'")
+        Dim da As New SqlDataAdapter("SELECT TOP (@n) ID, Kod, Tutar, Tarih, F FROM TBLDENEME WITH(NOLOCK) WHERE Tutar > @Alt ORDER BY ID", Module1.baglanti)
+        da.SelectCommand.Parameters.AddWithValue("@n", 5)
+        da.SelectCommand.Parameters.Add("@Alt", SqlDbType.Money).Value = 5D
+        Dim dt As New DataTable
+        da.Fill(dt)
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal("ŞİŞE-1", dt.Rows(0)("Kod"))
+        Assert.Equal(13.5D, dt.Rows(0)("Tutar"))
+        Assert.Equal(New Date(2024, 5, 1, 14, 30, 0), dt.Rows(0)("Tarih"))
+        Assert.Equal(False, dt.Rows(0)("F"))
+        Assert.Equal(GetType(Integer), dt.Columns("ID").DataType)
+    End Sub
+
+    <Fact>
+    Public Sub Acik_okuyucu_varken_ayni_baglantida_ikinci_sorgu_calisir()
+        YeniVt()
+        Ekle("A", 1D) : Ekle("B", 2D)
+        Dim okunan As New List(Of String)
+        Dim dr = New SqlCommand("SELECT ID FROM TBLDENEME ORDER BY ID", Module1.baglanti).ExecuteReader()
+        While dr.Read()
+            Dim kod As String = Nothing
+            Module1.strdeger_al("SELECT Kod FROM TBLDENEME WHERE ID=" & dr("ID").ToString(), "Kod", "", kod)
+            okunan.Add(kod)
+        End While
+        dr.Close()
+        Assert.Equal({"A", "B"}, okunan)
+    End Sub
+
+    <Fact>
+    Public Sub Hatali_sorgu_ve_olmayan_veritabani_SqlException_verir()
+        YeniVt()
+        Dim ex = Assert.Throws(Of SqlException)(Sub() Module1.Sorgu_Calistir("SELECT Yok FROM TBLDENEME"))
+        Assert.Contains("Yok", ex.Message)
+        Assert.Throws(Of SqlException)(Sub() Module1.Sorgu_Calistir("INSERT INTO TBLYOK (A) VALUES (1)"))
+        Module1.Baglanti_Kapat()
+        Assert.Throws(Of SqlException)(Sub() Module1.Baglanti_Ac(TestDb.Sunucu, "YOK" & Guid.NewGuid().ToString("N"), TestDb.Kullanici, TestDb.Parola))
+    End Sub
+
+    ''' <summary>The shape of the forms' save batches: DECLARE, SET from a subquery, IF ... BEGIN ... END, a transaction.</summary>
+    <Fact>
+    Public Sub Yordamsal_toplu_sorgu_calisir_ve_etkilenen_satirlari_sayar()
+        YeniVt()
+        Ekle("A", 1D) : Ekle("A", 2D) : Ekle("B", 4D)
+        Dim komut As New SqlCommand("declare @sayi as int BEGIN TRAN set @sayi=(select count(ID) from TBLDENEME where Kod=@Kod and F=0) " &
+                                    "if @sayi>0 begin UPDATE TBLDENEME SET F='1' WHERE Kod=@Kod end else begin DELETE FROM TBLDENEME end COMMIT", Module1.baglanti)
+        komut.Parameters.Add("@Kod", SqlDbType.VarChar).Value = "a"
+        Assert.Equal(2, komut.ExecuteNonQuery())
+        Dim toplam As String = Nothing
+        Module1.strdeger_al("declare @t money select @t = SUM(Tutar) from TBLDENEME where F=1 select @t AS T", "T", "", toplam)
+        Assert.Equal(3D, CDec(toplam))
+    End Sub
+End Class
