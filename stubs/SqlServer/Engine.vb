@@ -506,7 +506,11 @@ Class Session
                 End If
             ElseIf verb = "INSERT" Then
                 Dim k = at + 1
-                If ts(k).Is("into") Then k += 1
+                If ts(k).Is("into") Then
+                    k += 1
+                ElseIf ts(k).Kind <> TK.Var Then
+                    ts = New List(Of Tok)(ts) : ts.Insert(k, W("INTO")) : k += 1 ' INSERT t (...) without INTO
+                End If
                 If ts(k).Kind = TK.Var Then
                     s.Kind = "tableinsert" : s.Names.Add(ts(k).Text)
                     Dim e = k + 1

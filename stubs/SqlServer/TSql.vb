@@ -47,7 +47,7 @@ Module TSql
             If Char.IsWhiteSpace(c) Then
                 i += 1
             ElseIf c = "-"c AndAlso i + 1 < n AndAlso s(i + 1) = "-"c Then
-                While i < n AndAlso s(i) <> vbLf : i += 1 : End While
+                While i < n AndAlso s(i) <> vbLf AndAlso s(i) <> vbCr : i += 1 : End While
             ElseIf c = "/"c AndAlso i + 1 < n AndAlso s(i + 1) = "*"c Then
                 Dim e = s.IndexOf("*/", i + 2) : i = If(e < 0, n, e + 2)
             ElseIf c = "'"c OrElse ((c = "N"c OrElse c = "n"c) AndAlso i + 1 < n AndAlso s(i + 1) = "'"c) Then
@@ -216,6 +216,12 @@ Class Rewriter
             Dim t = items(i), nx = If(i + 1 < items.Count, items(i + 1), Nothing)
             Dim call_ = nx IsNot Nothing AndAlso nx.Children IsNot Nothing AndAlso nx.Text = "("
             If t.Children IsNot Nothing Then
+                If t.Is("case") AndAlso t.Children.Count > 0 AndAlso t.Children(0).Is("month", "year", "day") Then
+                    ' CASE MONTH(x) WHEN '1': the number is compared as a number, as T-SQL converts it
+                    For k = 1 To t.Children.Count - 1
+                        If t.Children(k).Kind = TK.Str AndAlso t.Children(k - 1).Is("when") AndAlso Regex.IsMatch(t.Children(k).Text, "^\d+$") Then t.Children(k) = New Tok(TK.Num, CInt(t.Children(k).Text).ToString())
+                    Next
+                End If
                 Dim g = New Tok(t.Kind, t.Text) With {.Children = Rw(t.Children), .Close = t.Close}
                 r.Add(g) : i += 1 : Continue While
             End If
@@ -229,7 +235,7 @@ Class Rewriter
                 If i + 1 < items.Count AndAlso items(i).Is("with") AndAlso items(i + 1).Is("ties") Then i += 2
                 Continue While
             End If
-            If t.Kind = TK.Word AndAlso call_ AndAlso (r.Count = 0 OrElse Not r.Last.Is(".")) Then
+            If (t.Kind = TK.Word OrElse t.Kind = TK.Quoted AndAlso S.UserObject(t.Text) IsNot Nothing) AndAlso call_ AndAlso (r.Count = 0 OrElse Not r.Last.Is(".")) Then
                 Dim args = nx.Children
                 Dim name = t.Text.ToLowerInvariant()
                 Select Case name
@@ -345,8 +351,12 @@ Class Rewriter
         Dim r As New List(Of Tok), i = 0
         While i < items.Count
             If Not IsTermItem(items(i)) Then r.Add(items(i)) : i += 1 : Continue While
-            Dim j = i
+            Dim j = i, prevOperand = False
             While j < items.Count AndAlso (IsTermItem(items(j)) OrElse items(j).Is("+", "-"))
+                Dim x = items(j), isOp_ = x.Children Is Nothing AndAlso (IsOp(x) OrElse x.Is("."))
+                ' two operands side by side: the second is an alias (a + b Total)
+                If Not isOp_ AndAlso prevOperand AndAlso Not items(j - 1).Is(".") AndAlso Not (x.Children IsNot Nothing AndAlso x.Text = "(" AndAlso items(j - 1).Kind = TK.Word) Then Exit While
+                prevOperand = Not isOp_
                 j += 1
             End While
             Dim seg = items.Skip(i).Take(j - i).ToList()
