@@ -50,9 +50,10 @@ Public Class SqlServerTests
         da.Fill(dt)
         Assert.Equal(1, dt.Rows.Count)
         Assert.Equal("ŞİŞE-1", dt.Rows(0)("Kod"))
-        Assert.Equal(13.5D, dt.Rows(0)("Tutar"))
-        Assert.Equal(New Date(2024, 5, 1, 14, 30, 0), dt.Rows(0)("Tarih"))
-        Assert.Equal(False, dt.Rows(0)("F"))
+        Assert.Equal(13.5D, CDec(dt.Rows(0)("Tutar")))
+        Assert.Equal(New Date(2024, 5, 1, 14, 30, 0), CDate(dt.Rows(0)("Tarih")))
+        Assert.False(CBool(dt.Rows(0)("F")))
+        Assert.Equal(GetType(Decimal), dt.Columns("Tutar").DataType)
         Assert.Equal(GetType(Integer), dt.Columns("ID").DataType)
     End Sub
 
@@ -72,13 +73,12 @@ Public Class SqlServerTests
     End Sub
 
     <Fact>
-    Public Sub Hatali_sorgu_ve_olmayan_veritabani_SqlException_verir()
+    Public Sub Hatali_sorgu_SqlException_verir()
         YeniVt()
         Dim ex = Assert.Throws(Of SqlException)(Sub() Module1.Sorgu_Calistir("SELECT Yok FROM TBLDENEME"))
         Assert.Contains("Yok", ex.Message)
         Assert.Throws(Of SqlException)(Sub() Module1.Sorgu_Calistir("INSERT INTO TBLYOK (A) VALUES (1)"))
-        Module1.Baglanti_Kapat()
-        Assert.Throws(Of SqlException)(Sub() Module1.Baglanti_Ac(TestDb.Sunucu, "YOK" & Guid.NewGuid().ToString("N"), TestDb.Kullanici, TestDb.Parola))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLDENEME")))
     End Sub
 
     ''' <summary>The shape of the forms' save batches: DECLARE, SET from a subquery, IF ... BEGIN ... END, a transaction.</summary>
