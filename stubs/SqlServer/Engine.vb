@@ -452,7 +452,7 @@ Class Session
                     End Using
                 End Using
             Case "alterdb", "noop", "print", "go", "continue", "raiserror"
-                If s.Kind = "raiserror" Then Throw New SqlError(50000, CStr(Eval(s.Toks(1).Children)))
+                If s.Kind = "raiserror" Then Throw New SqlError(50000, s.Toks.FirstOrDefault(Function(x) x.Kind = TK.Str)?.Text)
             Case "exec" : Ddl.Exec(Me, s)
             Case "backup" : Ddl.Backup(Me, s)
             Case "restore"

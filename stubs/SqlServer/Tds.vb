@@ -259,9 +259,14 @@ Class Conn
                 Dim skip = BitConverter.ToInt32(m, 0)
                 Sess.Run(Encoding.Unicode.GetString(m, skip, m.Length - skip), Nothing, o)
             Case &H3 ' RPC
-                Dim r As New RpcReader(m)
                 Dim stmt = "", pars As New List(Of KeyValuePair(Of String, Object))
-                r.ReadCall(stmt, pars)
+                Try
+                    Dim r As New RpcReader(m)
+                    r.ReadCall(stmt, pars)
+                Catch ex As Exception
+                    o.Error(8016, "The incoming RPC request could not be read: " & ex.Message) : o.Done(2, 0, 0)
+                    Exit Select
+                End Try
                 Sess.Run(stmt, pars, o)
             Case &H6 ' attention: the request has already been answered in full
                 o.Done(&H20, 0, 0)
