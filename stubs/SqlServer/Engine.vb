@@ -452,7 +452,7 @@ Class Session
                     End Using
                 End Using
             Case "alterdb", "noop", "print", "go", "continue", "raiserror"
-                If s.Kind = "raiserror" Then Throw New SqlError(50000, CStr(Eval(s.Toks(1).Children)))
+                If s.Kind = "raiserror" Then Throw New SqlError(50000, s.Toks.FirstOrDefault(Function(x) x.Kind = TK.Str)?.Text)
             Case "exec" : Ddl.Exec(Me, s)
             Case "backup" : Ddl.Backup(Me, s)
             Case "restore"
@@ -506,7 +506,11 @@ Class Session
                 End If
             ElseIf verb = "INSERT" Then
                 Dim k = at + 1
-                If ts(k).Is("into") Then k += 1
+                If ts(k).Is("into") Then
+                    k += 1
+                ElseIf ts(k).Kind <> TK.Var Then
+                    ts = New List(Of Tok)(ts) : ts.Insert(k, W("INTO")) : k += 1 ' INSERT t (...) without INTO
+                End If
                 If ts(k).Kind = TK.Var Then
                     s.Kind = "tableinsert" : s.Names.Add(ts(k).Text)
                     Dim e = k + 1
