@@ -181,7 +181,7 @@ Public Class FrmGiris
             DataGridView2.Refresh()
             If DataGridView2.RowCount > 0 Then
                 KullaniciKodu = DataGridView2.Item("Kullanici_kodu", 0).Value
-                If Trim(DataGridView2.Item("Kullanim_Disi", 0).Value) <> "False" Then
+                If Trim(DataGridView2.Item("Kullanim_Disi", 0).Value) <> "True" Then
                     moduller = ""
                     For Each Deger As DataRow In Lisansdt.Rows()
                         moduller = sifre.DecryptString128Bit(Deger("Col1"), "+")
