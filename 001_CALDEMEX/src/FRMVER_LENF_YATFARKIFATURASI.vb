@@ -88,6 +88,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         silkmt.ExecuteNonQuery()
         FrmFaturalar.Yenile()
     End Sub
+    Private charPosition As Integer
     ''' <summary>
     ''' Called once per page. charPosition is a class-level field that carries the text offset from
     ''' one page to the next.

@@ -8,7 +8,6 @@ Imports System.Web.Script.Serialization
 Imports Tulpep
 Imports Tulpep.NotificationWindow
 
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class FrmVerilenHizmetFaturasi
     Inherits System.Windows.Forms.Form
 

@@ -106,7 +106,7 @@ Partial Public Class FrmVerilenProformaFatura
         End If
 
         ' Columns(name) needs every entry in cols to be an existing grid column name.
-        For Each str In cols.Items
+        For Each str As Object In cols.Items
             If Not SecilenList.Items.Contains(str) Then
 
                 DataGridKalemler.Columns(str.ToString).Visible = False
@@ -175,7 +175,7 @@ Partial Public Class FrmVerilenProformaFatura
 
             ' Grid columns missing from the saved list go to the removed list. Saved names with no
             ' matching grid column stay in the selected list.
-            For Each str In list.Items
+            For Each str As Object In list.Items
                 If Not SecilenList.Items.Contains(str) Then
                     KaldirilanList.Items.Add(str)
                 End If
