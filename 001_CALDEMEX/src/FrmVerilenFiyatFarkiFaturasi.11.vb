@@ -368,7 +368,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
     End Sub
 
     Private Sub Button20_Click(sender As Object, e As EventArgs) Handles Button20.Click
-        FrmDepoListesi.Label1.Text = "Alınan Fiyat Farkı Faturası"
+        FrmDepoListesi.Label1.Text = "Verilen Fiyat Farkı Faturası"
         FrmDepoListesi.MdiParent = Me.MdiParent
         FrmDepoListesi.Show()
     End Sub

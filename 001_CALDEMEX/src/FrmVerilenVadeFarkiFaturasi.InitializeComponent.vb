@@ -1230,7 +1230,6 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         Me.TabPage2.Controls.Add(Me.Label53)
         Me.TabPage2.Controls.Add(Me.Label52)
         Me.TabPage2.Controls.Add(Me.Label51)
-        Me.TabPage2.Controls.Add(Me.Label58)
         Me.TabPage2.Controls.Add(Me.GroupBox11)
         Me.TabPage2.Location = New System.Drawing.Point(4, 25)
         Me.TabPage2.Name = "TabPage2"
@@ -1239,6 +1238,7 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         Me.TabPage2.TabIndex = 1
         Me.TabPage2.Text = "Diger Bilgiler"
         Me.TabPage2.UseVisualStyleBackColor = True
+        Me.TabPage2.AutoScroll = True
         '
         'Label11
         '
@@ -1518,7 +1518,7 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         '
         'TextBox5
         '
-        Me.TextBox5.Location = New System.Drawing.Point(590, 121)
+        Me.TextBox5.Location = New System.Drawing.Point(690, 216)
         Me.TextBox5.Name = "TextBox5"
         Me.TextBox5.Size = New System.Drawing.Size(190, 21)
         Me.TextBox5.TabIndex = 11
@@ -1526,7 +1526,7 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         'CheckBox2
         '
         Me.CheckBox2.AutoSize = True
-        Me.CheckBox2.Location = New System.Drawing.Point(490, 55)
+        Me.CheckBox2.Location = New System.Drawing.Point(590, 150)
         Me.CheckBox2.Name = "CheckBox2"
         Me.CheckBox2.Size = New System.Drawing.Size(108, 17)
         Me.CheckBox2.TabIndex = 9
@@ -1535,7 +1535,7 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         '
         'DtOdemeTarihi
         '
-        Me.DtOdemeTarihi.Location = New System.Drawing.Point(590, 144)
+        Me.DtOdemeTarihi.Location = New System.Drawing.Point(690, 239)
         Me.DtOdemeTarihi.Name = "DtOdemeTarihi"
         Me.DtOdemeTarihi.Size = New System.Drawing.Size(190, 21)
         Me.DtOdemeTarihi.TabIndex = 7
@@ -1544,14 +1544,14 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         '
         Me.ComboBox4.FormattingEnabled = True
         Me.ComboBox4.Items.AddRange(New Object() {"KREDIKARTI/BANKAKARTI", "EFT/HAVALE ", "KAPIDAODEME", "ODEMEARACISI", "DIGER"})
-        Me.ComboBox4.Location = New System.Drawing.Point(590, 97)
+        Me.ComboBox4.Location = New System.Drawing.Point(690, 192)
         Me.ComboBox4.Name = "ComboBox4"
         Me.ComboBox4.Size = New System.Drawing.Size(190, 21)
         Me.ComboBox4.TabIndex = 6
         '
         'TextBox53
         '
-        Me.TextBox53.Location = New System.Drawing.Point(590, 74)
+        Me.TextBox53.Location = New System.Drawing.Point(690, 169)
         Me.TextBox53.Name = "TextBox53"
         Me.TextBox53.Size = New System.Drawing.Size(190, 21)
         Me.TextBox53.TabIndex = 5
@@ -1565,7 +1565,7 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         Me.GroupBox12.Controls.Add(Me.Label56)
         Me.GroupBox12.Controls.Add(Me.Label55)
         Me.GroupBox12.Controls.Add(Me.Label54)
-        Me.GroupBox12.Location = New System.Drawing.Point(821, 56)
+        Me.GroupBox12.Location = New System.Drawing.Point(921, 151)
         Me.GroupBox12.Name = "GroupBox12"
         Me.GroupBox12.Size = New System.Drawing.Size(300, 111)
         Me.GroupBox12.TabIndex = 4
@@ -1635,7 +1635,7 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         'Label53
         '
         Me.Label53.AutoSize = True
-        Me.Label53.Location = New System.Drawing.Point(490, 147)
+        Me.Label53.Location = New System.Drawing.Point(590, 242)
         Me.Label53.Name = "Label53"
         Me.Label53.Size = New System.Drawing.Size(82, 13)
         Me.Label53.TabIndex = 2
@@ -1644,7 +1644,7 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         'Label52
         '
         Me.Label52.AutoSize = True
-        Me.Label52.Location = New System.Drawing.Point(490, 101)
+        Me.Label52.Location = New System.Drawing.Point(590, 196)
         Me.Label52.Name = "Label52"
         Me.Label52.Size = New System.Drawing.Size(97, 13)
         Me.Label52.TabIndex = 1
@@ -1653,7 +1653,7 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         'Label51
         '
         Me.Label51.AutoSize = True
-        Me.Label51.Location = New System.Drawing.Point(490, 78)
+        Me.Label51.Location = New System.Drawing.Point(590, 173)
         Me.Label51.Name = "Label51"
         Me.Label51.Size = New System.Drawing.Size(53, 13)
         Me.Label51.TabIndex = 0
@@ -1996,6 +1996,7 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         Me.GroupBox11.Controls.Add(Me.Label38)
         Me.GroupBox11.Controls.Add(Me.Label39)
         Me.GroupBox11.Controls.Add(Me.Label36)
+        Me.GroupBox11.Controls.Add(Me.Label58)
         Me.GroupBox11.Controls.Add(Me.TxtWebsite)
         Me.GroupBox11.Controls.Add(Me.TxtEPosta)
         Me.GroupBox11.Controls.Add(Me.TxtFax)
@@ -2012,97 +2013,97 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         Me.GroupBox11.Controls.Add(Me.TxtAd)
         Me.GroupBox11.Controls.Add(Me.TxtVergiDairesi)
         Me.GroupBox11.Controls.Add(Me.Label61)
-        Me.GroupBox11.Location = New System.Drawing.Point(6, 6)
+        Me.GroupBox11.Location = New System.Drawing.Point(580, 0)
         Me.GroupBox11.Name = "GroupBox11"
-        Me.GroupBox11.Size = New System.Drawing.Size(460, 400)
-        Me.GroupBox11.Text = "GroupBox11"
+        Me.GroupBox11.Size = New System.Drawing.Size(1250, 88)
+        Me.GroupBox11.Text = "Cari Bilgileri"
         Me.GroupBox11.TabStop = False
         '
         'TxtWebsite
         '
-        Me.TxtWebsite.Location = New System.Drawing.Point(8, 20)
+        Me.TxtWebsite.Location = New System.Drawing.Point(90, 20)
         Me.TxtWebsite.Name = "TxtWebsite"
-        Me.TxtWebsite.Size = New System.Drawing.Size(200, 21)
+        Me.TxtWebsite.Size = New System.Drawing.Size(150, 20)
         '
         'TxtEPosta
         '
-        Me.TxtEPosta.Location = New System.Drawing.Point(8, 46)
+        Me.TxtEPosta.Location = New System.Drawing.Point(8, 44)
         Me.TxtEPosta.Name = "TxtEPosta"
-        Me.TxtEPosta.Size = New System.Drawing.Size(200, 21)
+        Me.TxtEPosta.Size = New System.Drawing.Size(150, 20)
         '
         'TxtFax
         '
-        Me.TxtFax.Location = New System.Drawing.Point(8, 72)
+        Me.TxtFax.Location = New System.Drawing.Point(8, 70)
         Me.TxtFax.Name = "TxtFax"
-        Me.TxtFax.Size = New System.Drawing.Size(200, 21)
+        Me.TxtFax.Size = New System.Drawing.Size(150, 20)
         '
         'CheckSahisSirketi
         '
-        Me.CheckSahisSirketi.Location = New System.Drawing.Point(8, 98)
+        Me.CheckSahisSirketi.Location = New System.Drawing.Point(258, 20)
         Me.CheckSahisSirketi.Name = "CheckSahisSirketi"
-        Me.CheckSahisSirketi.Size = New System.Drawing.Size(150, 17)
+        Me.CheckSahisSirketi.Size = New System.Drawing.Size(150, 20)
         Me.CheckSahisSirketi.Text = "CheckSahisSirketi"
         '
         'TxtAdres
         '
-        Me.TxtAdres.Location = New System.Drawing.Point(8, 124)
+        Me.TxtAdres.Location = New System.Drawing.Point(258, 46)
         Me.TxtAdres.Name = "TxtAdres"
-        Me.TxtAdres.Size = New System.Drawing.Size(200, 21)
+        Me.TxtAdres.Size = New System.Drawing.Size(150, 20)
         '
         'Label41
         '
         Me.Label41.AutoSize = True
-        Me.Label41.Location = New System.Drawing.Point(8, 153)
+        Me.Label41.Location = New System.Drawing.Point(258, 75)
         Me.Label41.Name = "Label41"
         Me.Label41.Text = "Adres"
         '
         'TxtUnvan
         '
-        Me.TxtUnvan.Location = New System.Drawing.Point(110, 150)
+        Me.TxtUnvan.Location = New System.Drawing.Point(340, 72)
         Me.TxtUnvan.Name = "TxtUnvan"
-        Me.TxtUnvan.Size = New System.Drawing.Size(200, 21)
+        Me.TxtUnvan.Size = New System.Drawing.Size(150, 20)
         '
         'TxtTelefon
         '
-        Me.TxtTelefon.Location = New System.Drawing.Point(8, 176)
+        Me.TxtTelefon.Location = New System.Drawing.Point(508, 20)
         Me.TxtTelefon.Name = "TxtTelefon"
-        Me.TxtTelefon.Size = New System.Drawing.Size(200, 21)
+        Me.TxtTelefon.Size = New System.Drawing.Size(150, 20)
         '
         'TxtPostaKodu
         '
-        Me.TxtPostaKodu.Location = New System.Drawing.Point(8, 202)
+        Me.TxtPostaKodu.Location = New System.Drawing.Point(508, 46)
         Me.TxtPostaKodu.Name = "TxtPostaKodu"
-        Me.TxtPostaKodu.Size = New System.Drawing.Size(200, 21)
+        Me.TxtPostaKodu.Size = New System.Drawing.Size(150, 20)
         '
         'TxtUlke
         '
-        Me.TxtUlke.Location = New System.Drawing.Point(8, 228)
+        Me.TxtUlke.Location = New System.Drawing.Point(508, 72)
         Me.TxtUlke.Name = "TxtUlke"
-        Me.TxtUlke.Size = New System.Drawing.Size(200, 21)
+        Me.TxtUlke.Size = New System.Drawing.Size(150, 20)
         '
         'TxtIlce
         '
-        Me.TxtIlce.Location = New System.Drawing.Point(8, 254)
+        Me.TxtIlce.Location = New System.Drawing.Point(758, 20)
         Me.TxtIlce.Name = "TxtIlce"
-        Me.TxtIlce.Size = New System.Drawing.Size(200, 21)
+        Me.TxtIlce.Size = New System.Drawing.Size(150, 20)
         '
         'TxtIl
         '
-        Me.TxtIl.Location = New System.Drawing.Point(8, 280)
+        Me.TxtIl.Location = New System.Drawing.Point(758, 46)
         Me.TxtIl.Name = "TxtIl"
-        Me.TxtIl.Size = New System.Drawing.Size(200, 21)
+        Me.TxtIl.Size = New System.Drawing.Size(150, 20)
         '
         'TxtSoyad
         '
-        Me.TxtSoyad.Location = New System.Drawing.Point(8, 306)
+        Me.TxtSoyad.Location = New System.Drawing.Point(758, 72)
         Me.TxtSoyad.Name = "TxtSoyad"
-        Me.TxtSoyad.Size = New System.Drawing.Size(200, 21)
+        Me.TxtSoyad.Size = New System.Drawing.Size(150, 20)
         '
         'TxtAd
         '
-        Me.TxtAd.Location = New System.Drawing.Point(8, 332)
+        Me.TxtAd.Location = New System.Drawing.Point(1008, 20)
         Me.TxtAd.Name = "TxtAd"
-        Me.TxtAd.Size = New System.Drawing.Size(200, 21)
+        Me.TxtAd.Size = New System.Drawing.Size(150, 20)
         '
         'PrintPreviewDialog1
         '
@@ -2120,14 +2121,14 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         '
         'TxtVergiDairesi
         '
-        Me.TxtVergiDairesi.Location = New System.Drawing.Point(8, 358)
+        Me.TxtVergiDairesi.Location = New System.Drawing.Point(1008, 46)
         Me.TxtVergiDairesi.Name = "TxtVergiDairesi"
-        Me.TxtVergiDairesi.Size = New System.Drawing.Size(200, 21)
+        Me.TxtVergiDairesi.Size = New System.Drawing.Size(150, 20)
         '
         'Label61
         '
         Me.Label61.AutoSize = True
-        Me.Label61.Location = New System.Drawing.Point(8, 387)
+        Me.Label61.Location = New System.Drawing.Point(1008, 75)
         Me.Label61.Name = "Label61"
         Me.Label61.Text = "VergiDairesi"
         '
