@@ -739,7 +739,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
             FATURAYI_CARIYE_ISLE()
             Fisi_Kasaya_Isle()
             Me.BtnKaydet.Enabled = False
-            Me.Close()
+            Dizayn_Ac()
 
             ' Reset only after a successful save; every early Exit Sub leaves them unchanged.
             pcount = 0
