@@ -699,6 +699,7 @@ Partial Class FrmSatisIrsaliyesi
         '
         'DataGridKalemler
         '
+        Me.DataGridKalemler.AllowUserToAddRows = False
         Me.DataGridKalemler.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Tur, Me.Birim_Puan, Me.Birim_Deger, Me.Barkod_Kodu, Me.Stok_Kodu, Me.Stok_Adi, Me.Miktar, Me.Birim, Me.Birim_Fiyat, Me.Birim_Fiyat2, Me.Kdv_D_H, Me.Dovizli_Birim_Fiyat, Me.Doviz_Turu, Me.Indirim, Me.Kdv, Me.Vergi_Kodu, Me.Vergi_Orani, Me.ReasonCode, Me.Tutar, Me.NetTutar, Me.Doviz_Tutari, Me.Kdv_Tutari, Me.Vergi_Tutari, Me.Siparis_Fis_No, Me.Siparis_Tarihi, Me.Puan, Me.Puan_Degeri, Me.Primary, Me.Ozel_Hareket_No, Me.Teslimat_No, Me.Cikis_Izleme_No, Me.Odeme_Sekli, Me.Depo_Kodu, Me.Depo_Adi})
         Me.DataGridKalemler.AllowUserToOrderColumns = True
         Me.DataGridKalemler.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
@@ -2753,6 +2754,7 @@ Partial Class FrmSatisIrsaliyesi
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
+        Me.DataGridKalemler.AllowUserToAddRows = True
     End Sub
 
 End Class

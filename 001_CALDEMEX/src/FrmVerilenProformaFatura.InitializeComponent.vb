@@ -777,6 +777,7 @@ Partial Class FrmVerilenProformaFatura
         '
         'DataGridKalemler
         '
+        Me.DataGridKalemler.AllowUserToAddRows = False
         Me.DataGridKalemler.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Tur, Me.NetTutar, Me.Birim_Puan, Me.Birim_Deger, Me.Barkod_Kodu, Me.Stok_Kodu, Me.Stok_Adi, Me.Miktar, Me.Birim, Me.Birim_Fiyat, Me.Birim_Fiyat2, Me.Kdv_D_H, Me.Dovizli_Birim_Fiyat, Me.Doviz_Turu, Me.Indirim, Me.Kdv, Me.Vergi_Kodu, Me.Vergi_Orani, Me.ReasonCode, Me.Tutar, Me.Doviz_Tutari, Me.Kdv_Tutari, Me.Vergi_Tutari, Me.Ozel_Hareket_No, Me.Teslimat_No, Me.Cikis_Izleme_No, Me.Siparis_Fis_No, Me.Siparis_Tarihi, Me.Odeme_Sekli, Me.Depo_Kodu, Me.Depo_Adi, Me.Puan, Me.Puan_Degeri, Me.Primary})
         Me.DataGridKalemler.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle19
         Me.DataGridKalemler.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
@@ -2133,6 +2134,7 @@ Partial Class FrmVerilenProformaFatura
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
+        Me.DataGridKalemler.AllowUserToAddRows = True
     End Sub
 
 End Class

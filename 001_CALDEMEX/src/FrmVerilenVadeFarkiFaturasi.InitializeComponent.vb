@@ -324,6 +324,7 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         '
         'DataGridKalemler
         '
+        Me.DataGridKalemler.AllowUserToAddRows = False
         Me.DataGridKalemler.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Tur, Me.Kdv, Me.Tutar, Me.Kdv_Tutari, Me.K_Vade_Farki, Me.Vergi_Kodu, Me.Vergi_Orani, Me.ReasonCode, Me.Vergi_Tutari})
         Me.DataGridKalemler.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
         Me.DataGridKalemler.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
@@ -2212,6 +2213,7 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
+        Me.DataGridKalemler.AllowUserToAddRows = True
     End Sub
 
 End Class
