@@ -1,0 +1,2 @@
+Public Class Dialog9
+End Class

@@ -1,0 +1,2 @@
+Public Class FrmCokluRafEtiketi
+End Class

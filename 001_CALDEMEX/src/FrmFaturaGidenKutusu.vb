@@ -1,0 +1,4 @@
+Public Class FrmFaturaGidenKutusu
+    Public Sub Yenile()
+    End Sub
+End Class

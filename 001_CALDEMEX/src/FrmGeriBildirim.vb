@@ -1,0 +1,2 @@
+Public Class FrmGeriBildirim
+End Class

@@ -1,0 +1,2 @@
+Public Class FrmHizliSatisFisleri
+End Class

@@ -1,0 +1,2 @@
+Public Class FrmKarRaporu
+End Class

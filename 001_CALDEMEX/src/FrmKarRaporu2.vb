@@ -1,0 +1,2 @@
+Public Class FrmKarRaporu2
+End Class

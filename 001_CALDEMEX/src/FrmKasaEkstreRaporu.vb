@@ -1,0 +1,2 @@
+Public Class FrmKasaEkstreRaporu
+End Class

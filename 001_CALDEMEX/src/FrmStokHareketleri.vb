@@ -1,0 +1,4 @@
+Public Class FrmStokHareketleri
+    Public Sub StokHareketAra()
+    End Sub
+End Class

@@ -1,0 +1,2 @@
+Public Class FrmStokMiktarRaporu
+End Class

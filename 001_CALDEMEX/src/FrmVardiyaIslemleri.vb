@@ -1,0 +1,2 @@
+Public Class FrmVardiyaIslemleri
+End Class

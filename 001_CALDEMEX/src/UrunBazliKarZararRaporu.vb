@@ -1,0 +1,2 @@
+Public Class UrunBazliKarZararRaporu
+End Class
