@@ -24,10 +24,10 @@ Partial Class FrmVardiyaIslemleri
     Private Sub InitializeComponent()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.TxtKasiyer = New System.Windows.Forms.TextBox()
-        Me.BtnAc = New System.Windows.Forms.Button()
+        Me.TxtCalismaSaati = New System.Windows.Forms.TextBox()
+        Me.BtnKaydet = New System.Windows.Forms.Button()
+        Me.BtnYeni = New System.Windows.Forms.Button()
         Me.BtnKapat = New System.Windows.Forms.Button()
-        Me.CheckBox1 = New System.Windows.Forms.CheckBox()
         Me.LblAcik = New System.Windows.Forms.Label()
         Me.DataGridView1 = New System.Windows.Forms.DataGridView()
         Me.Panel1.SuspendLayout()
@@ -37,10 +37,10 @@ Partial Class FrmVardiyaIslemleri
         'Panel1
         '
         Me.Panel1.Controls.Add(Me.LblAcik)
-        Me.Panel1.Controls.Add(Me.CheckBox1)
         Me.Panel1.Controls.Add(Me.BtnKapat)
-        Me.Panel1.Controls.Add(Me.BtnAc)
-        Me.Panel1.Controls.Add(Me.TxtKasiyer)
+        Me.Panel1.Controls.Add(Me.BtnYeni)
+        Me.Panel1.Controls.Add(Me.BtnKaydet)
+        Me.Panel1.Controls.Add(Me.TxtCalismaSaati)
         Me.Panel1.Controls.Add(Me.Label1)
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
         Me.Panel1.Location = New System.Drawing.Point(0, 0)
@@ -54,45 +54,45 @@ Partial Class FrmVardiyaIslemleri
         Me.Label1.Name = "Label1"
         Me.Label1.AutoSize = True
         Me.Label1.TabIndex = 0
-        Me.Label1.Text = "Kasiyer"
+        Me.Label1.Text = "Çalışma Saati Başlangıcı"
         '
-        'TxtKasiyer
+        'TxtCalismaSaati
         '
-        Me.TxtKasiyer.Location = New System.Drawing.Point(70, 9)
-        Me.TxtKasiyer.Name = "TxtKasiyer"
-        Me.TxtKasiyer.Size = New System.Drawing.Size(200, 20)
-        Me.TxtKasiyer.TabIndex = 1
+        Me.TxtCalismaSaati.Location = New System.Drawing.Point(150, 9)
+        Me.TxtCalismaSaati.Name = "TxtCalismaSaati"
+        Me.TxtCalismaSaati.Size = New System.Drawing.Size(60, 20)
+        Me.TxtCalismaSaati.TabIndex = 1
         '
-        'BtnAc
+        'BtnKaydet
         '
-        Me.BtnAc.Location = New System.Drawing.Point(280, 7)
-        Me.BtnAc.Name = "BtnAc"
-        Me.BtnAc.Size = New System.Drawing.Size(90, 24)
-        Me.BtnAc.TabIndex = 2
-        Me.BtnAc.Text = "Vardiya Aç"
-        Me.BtnAc.UseVisualStyleBackColor = True
+        Me.BtnKaydet.Location = New System.Drawing.Point(216, 7)
+        Me.BtnKaydet.Name = "BtnKaydet"
+        Me.BtnKaydet.Size = New System.Drawing.Size(90, 24)
+        Me.BtnKaydet.TabIndex = 2
+        Me.BtnKaydet.Text = "Kaydet"
+        Me.BtnKaydet.UseVisualStyleBackColor = True
+        '
+        'BtnYeni
+        '
+        Me.BtnYeni.Location = New System.Drawing.Point(330, 7)
+        Me.BtnYeni.Name = "BtnYeni"
+        Me.BtnYeni.Size = New System.Drawing.Size(100, 24)
+        Me.BtnYeni.TabIndex = 3
+        Me.BtnYeni.Text = "Yeni Vardiya"
+        Me.BtnYeni.UseVisualStyleBackColor = True
         '
         'BtnKapat
         '
-        Me.BtnKapat.Location = New System.Drawing.Point(376, 7)
+        Me.BtnKapat.Location = New System.Drawing.Point(436, 7)
         Me.BtnKapat.Name = "BtnKapat"
-        Me.BtnKapat.Size = New System.Drawing.Size(100, 24)
-        Me.BtnKapat.TabIndex = 3
-        Me.BtnKapat.Text = "Vardiya Kapat"
+        Me.BtnKapat.Size = New System.Drawing.Size(110, 24)
+        Me.BtnKapat.TabIndex = 4
+        Me.BtnKapat.Text = "Vardiyayı Kapat"
         Me.BtnKapat.UseVisualStyleBackColor = True
-        '
-        'CheckBox1
-        '
-        Me.CheckBox1.Location = New System.Drawing.Point(10, 42)
-        Me.CheckBox1.Name = "CheckBox1"
-        Me.CheckBox1.AutoSize = True
-        Me.CheckBox1.TabIndex = 4
-        Me.CheckBox1.Text = "Vardiya ile çalış"
-        Me.CheckBox1.UseVisualStyleBackColor = True
         '
         'LblAcik
         '
-        Me.LblAcik.Location = New System.Drawing.Point(200, 44)
+        Me.LblAcik.Location = New System.Drawing.Point(10, 44)
         Me.LblAcik.Name = "LblAcik"
         Me.LblAcik.AutoSize = True
         Me.LblAcik.TabIndex = 5
@@ -131,10 +131,10 @@ Partial Class FrmVardiyaIslemleri
 
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents TxtKasiyer As System.Windows.Forms.TextBox
-    Friend WithEvents BtnAc As System.Windows.Forms.Button
+    Friend WithEvents TxtCalismaSaati As System.Windows.Forms.TextBox
+    Friend WithEvents BtnKaydet As System.Windows.Forms.Button
+    Friend WithEvents BtnYeni As System.Windows.Forms.Button
     Friend WithEvents BtnKapat As System.Windows.Forms.Button
-    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
     Friend WithEvents LblAcik As System.Windows.Forms.Label
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 End Class
