@@ -387,7 +387,7 @@ Partial Public Class FrmCariKart
         If mesaj = 6 Then
             ' anahtar is an Integer, so only a number is concatenated into the Primary_Key literal
             ' of the copy SQL.
-            Dim anahtar As Integer = DataGridView1.Item("Primary_Key", DataGridView1.CurrentCell.RowIndex).Value
+            Dim anahtar As Integer = DataGridCariListe.Item("Primary_Key", DataGridCariListe.CurrentCell.RowIndex).Value
             Numara_Getir("CARI KOD", FrmGiris.txtsubekodu.Text, seri, kod1, ayrac, kod2)
             Dim strCariKod As String = seri & kod1 & ayrac & kod2
             ' The INSERT has no column list, so this select list must match, in count and order,

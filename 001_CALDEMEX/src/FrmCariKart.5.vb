@@ -150,7 +150,7 @@ Partial Public Class FrmCariKart
         End If
     End Sub
 
-    Private Sub SMSGönderToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SMSGönderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SMSGönderToolStripMenuItem.Click
         SMSGondermeFormu.MdiParent = Me.MdiParent
         SMSGondermeFormu.Show()
 
@@ -162,7 +162,7 @@ Partial Public Class FrmCariKart
         SMSGondermeFormu.NumaralariGetir()
     End Sub
 
-    Private Sub HesapEkstreToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub HesapEkstreToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HesapEkstreToolStripMenuItem.Click
         FrmCariHesapHareketleri.MdiParent = Me.MdiParent
         FrmCariHesapHareketleri.Show()
         ' The cell values are assigned to Text by implicit conversion.
@@ -178,13 +178,13 @@ Partial Public Class FrmCariKart
         Bilgileri_Getir()
     End Sub
 
-    Private Sub SfBtnResimEkle_Click(sender As Object, e As EventArgs)
+    Private Sub SfBtnResimEkle_Click(sender As Object, e As EventArgs) Handles SfBtnResimEkle.Click
         ' FilterIndex defaults to 1, so JPG files are listed first.
         OpenFileResim.Filter = "JPG Dosyaları (*.jpg)|*.jpg|PNG Dosyaları (*.png)|*.png|BMP Dosyaları (*.bmp)|*.bmp|GIF Dosyaları (*.gif)|*.gif|Tüm Dosyalar (*.*)|*.*"
         OpenFileResim.ShowDialog()
     End Sub
 
-    Private Sub SfBtnResimSil_Click(sender As Object, e As EventArgs)
+    Private Sub SfBtnResimSil_Click(sender As Object, e As EventArgs) Handles SfBtnResimSil.Click
         ' Removing the picture points the box at the default image in the Dosya folder rather than
         ' clearing it.
         Dim SilinsinMi As Integer = MsgBox("Resim Kaldırılacaktır. Devam Edilsin Mi ?" & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Stok\Stok Kartı", +MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Lumera Soft")
@@ -193,14 +193,14 @@ Partial Public Class FrmCariKart
         End If
     End Sub
 
-    Private Sub BtnResimBuyut_Click(sender As Object, e As EventArgs)
+    Private Sub BtnResimBuyut_Click(sender As Object, e As EventArgs) Handles BtnResimBuyut.Click
         FrmResimGoster.PictureBox1.Image = PicBoxResim.Image
         FrmResimGoster.WindowState = FormWindowState.Maximized
         FrmResimGoster.PictureBox1.Dock = DockStyle.Fill
         FrmResimGoster.Show()
     End Sub
 
-    Private Sub BtnResimYapistir_Click(sender As Object, e As EventArgs)
+    Private Sub BtnResimYapistir_Click(sender As Object, e As EventArgs) Handles BtnResimYapistir.Click
         ' GetImage returns Nothing when the clipboard holds no image.
         If Clipboard.GetImage Is Nothing Then
             MsgBox("Panoda Resim Bulunamadı")
@@ -212,7 +212,7 @@ Partial Public Class FrmCariKart
         End If
     End Sub
 
-    Private Sub BtnResimFarklıKaydet_Click(sender As Object, e As EventArgs)
+    Private Sub BtnResimFarklıKaydet_Click(sender As Object, e As EventArgs) Handles BtnResimFarklıKaydet.Click
         ' The file name comes from the account code. The folder is then opened in the shell.
         SaveImage(Application.StartupPath & "\Dosya\" & TxtCariKodu.Text & ".jpg", PicBoxResim.Image)
         Process.Start(Application.StartupPath & "\Dosya")
