@@ -58,9 +58,10 @@ Public Class ElroVanTests
             If oge IsNot ana.LisansMenuItem Then oge.PerformClick()
         Next
         Assert.Equal(9, ana.MdiChildren.Length)
-        ' Form64 reads the disk serial as it opens; WMI is not implemented under Mono.
-        Assert.Throws(Of NotImplementedException)(Sub() ana.LisansMenuItem.PerformClick())
+        ' Form64 opens in info mode (its Load then stops at the disk serial: no WMI under Mono).
+        ana.LisansMenuItem.PerformClick()
         Assert.Equal("Bilgilendir", Formlar.Form64.Label3.Text)
+        Assert.Equal("Lisans Bilgileri", Formlar.Form64.Text)
         For Each f In ana.MdiChildren
             f.Close()
         Next
