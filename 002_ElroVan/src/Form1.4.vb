@@ -213,6 +213,7 @@ Partial Public Class Form1
                      "INSERT [dbo].[TBLNO] ([Modul], [Seri], [Kod1], [Ayrac], [Kod2], [Kod2_Basamak_Sayisi], [Sirket_Kodu]) VALUES ( 'CEK SENET BORDRO NO', 'BRD" & c & "', '100', '.', '2', '6',@Sirket_Kodu) " & _
                      "INSERT [dbo].[TBLNO] ([Modul], [Seri], [Kod1], [Ayrac], [Kod2], [Kod2_Basamak_Sayisi], [Sirket_Kodu]) VALUES ( 'ACENTA NO', 'ACT" & c & "', '1', '', '1', '6',@Sirket_Kodu) " & _
                      "INSERT [dbo].[TBLNO] ([Modul], [Seri], [Kod1], [Ayrac], [Kod2], [Kod2_Basamak_Sayisi], [Sirket_Kodu]) VALUES ( 'IRSALIYE', '" & c & "', '1', '', '1', '6',@Sirket_Kodu) " & _
+                     "INSERT [dbo].[TBLNO] ([Modul], [Seri], [Kod1], [Ayrac], [Kod2], [Kod2_Basamak_Sayisi], [Sirket_Kodu]) VALUES ( 'ISLEM NO', '', '0', '', '1', '6',@Sirket_Kodu) " & _
                      "INSERT [dbo].[TBLNO] ([Modul], [Seri], [Kod1], [Ayrac], [Kod2], [Kod2_Basamak_Sayisi], [Sirket_Kodu]) VALUES ( 'OTOSERVIS ARAC NO', 'OAN" & c & "', '1', '', '1', '6',@Sirket_Kodu) " & _
                      "INSERT [dbo].[TBLNO] ([Modul], [Seri], [Kod1], [Ayrac], [Kod2], [Kod2_Basamak_Sayisi], [Sirket_Kodu]) VALUES ( 'MEDIKAL ISLEM NO', 'ISL" & c & "', '1', '', '1', '6',@Sirket_Kodu) " & _
                      "INSERT [dbo].[TBLNO] ([Modul], [Seri], [Kod1], [Ayrac], [Kod2], [Kod2_Basamak_Sayisi], [Sirket_Kodu]) VALUES ( 'OTOSERVIS FIS NO', 'OSN" & c & "', '1', '', '1', '6',@Sirket_Kodu) " & _

@@ -13,6 +13,9 @@ Imports System.Data.SqlClient
 ''' TestDb.Ad        the name of the database made by the last Ac().
 ''' TestDb.SirketKodu, SirketAdi, KullaniciKodu, KullaniciAdi, Sifre   the company and user saved by Ac().
 ''' TestDb.Sunucu, Kullanici, Parola   the connection values (Sunucu = 127.0.0.1, Kullanici = sa).
+''' TestDb.Yetkiler(kod, ...)  grants the user these permission codes (TBLYETKI) and loads them as the login does.
+''' TestDb.Sayaclar(modul, ...) number series (TBLNO) of the company for these modules, as ElroVan's company
+'''                  save makes them (series = the module's initials, first number 1).
 ''' TestDb.Deger(sql, ParamArray values)  first value of the first row (Nothing when none) of sql run on
 '''                  Module1.baglanti; values are bound to @p0, @p1, ... in order.
 ''' </summary>
@@ -58,6 +61,20 @@ Public Module TestDb
         giris.TxtKullaniciAdi.Text = KullaniciAdi
         Return Ad
     End Function
+
+    Public Sub Yetkiler(ParamArray kodlar() As String)
+        For Each kod In kodlar
+            Deger("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", KullaniciKodu, KullaniciAdi, kod)
+        Next
+        CALDEMEX.My.MyProject.Forms.FrmGiris.Yetkileri_Getir(KullaniciKodu)
+    End Sub
+
+    Public Sub Sayaclar(ParamArray moduller() As String)
+        For Each ad In moduller
+            Dim seri = String.Concat(ad.Split(" "c).Select(Function(k) k.Substring(0, 1)))
+            Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, '1', '.', 0, 6, @p2)", ad, seri, SirketKodu)
+        Next
+    End Sub
 
     Public Function Deger(sql As String, ParamArray degerler() As Object) As Object
         Using komut As New SqlCommand(sql, Module1.baglanti)
