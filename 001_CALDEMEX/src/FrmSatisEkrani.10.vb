@@ -111,7 +111,7 @@ Partial Public Class FrmSatisEkrani
         Dim NetToplam As String = FormatNumber((tutartoplam + ekvergitoplami + kdvtoplam), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
         NetToplam = NetToplam.Replace(".", "")
         NetToplam = NetToplam.Replace(",", ".")
-        Dim NetGenelIskonto As String = FormatNumber((Indirim), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+        Dim NetGenelIskonto As String = FormatNumber((indirimtoplami), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
         NetGenelIskonto = NetGenelIskonto.Replace(".", "")
         NetGenelIskonto = NetGenelIskonto.Replace(",", ".")
         Dim sqlTOPLAM1 As String

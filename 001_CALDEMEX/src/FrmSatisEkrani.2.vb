@@ -25,8 +25,8 @@ Partial Public Class FrmSatisEkrani
     ''' Both serial ports share parity, data bits and stop bits and differ only in port name and
     ''' baud rate. Creating a SerialPort here does not open the port.
     ''' </summary>
-    Dim teraziport As New SerialPort(portadi, baudrate, parity, databits, stopbits)
-    Dim lcdport As New SerialPort(lcdportadi, lcdbaudrate, parity, databits, stopbits)
+    Dim teraziport As SerialPort = PortOlustur(portadi, baudrate)
+    Dim lcdport As SerialPort = PortOlustur(lcdportadi, lcdbaudrate)
 
     Public Sub New()
         InitializeComponent()

@@ -252,7 +252,7 @@ Partial Public Class FrmSatisEkrani
         ' Alan becomes part of the SQL text, so it must be a column name of TBL_HSSABIT. Only the
         ' branch code is passed as a parameter. A missing row or NULL value reads as False, which
         ' hides the related tab.
-        Dim Sonuc As Object = TekDegerAl("Select " & Alan & " from TBL_HSSABIT WHERE Sirket_Kodu=@SirketKodu", Alan, New SqlParameter("@SirketKodu", FrmGiris.txtsubekodu.Text))
+        Dim Sonuc As Object = TekAlanDegeriAl("Select " & Alan & " from TBL_HSSABIT WHERE Sirket_Kodu=@SirketKodu", Alan, New SqlParameter("@SirketKodu", FrmGiris.txtsubekodu.Text))
         Deger = If(Sonuc Is Nothing, False, CBool(Sonuc))
     End Sub
 
@@ -261,7 +261,7 @@ Partial Public Class FrmSatisEkrani
     ''' DBNull. A SqlParameter can belong to only one command, so callers create new parameters for
     ''' each call.
     ''' </summary>
-    Private Function TekDegerAl(ByVal Sorgu As String, ByVal Alan As String, ByVal ParamArray Parametreler() As SqlParameter) As Object
+    Private Function TekAlanDegeriAl(ByVal Sorgu As String, ByVal Alan As String, ByVal ParamArray Parametreler() As SqlParameter) As Object
         Dim dt As New DataTable
         Using komut As New SqlCommand(Sorgu, Module1.baglanti)
             komut.Parameters.AddRange(Parametreler)
@@ -349,8 +349,8 @@ Partial Public Class FrmSatisEkrani
 
         ' with(nolock) can read uncommitted rows. A missing customer returns Nothing, which
         ' becomes an empty string and clears the box.
-        TextBox3.Text = Convert.ToString(TekDegerAl("SELECT Cari_Adi FROM TBLHSBLIST  with(nolock) WHERE  IslemNo=@IslemNo AND Sirket_Kodu=@SirketKodu", "Cari_Adi", New SqlParameter("@IslemNo", Convert.ToString(tikladilanbuton.Tag)), New SqlParameter("@SirketKodu", FrmGiris.txtsubekodu.Text)))
-        TextBox4.Text = Convert.ToString(TekDegerAl("SELECT Cari_Kod FROM TBLHSBLIST  with(nolock) WHERE  IslemNo=@IslemNo AND Sirket_Kodu=@SirketKodu", "Cari_Kod", New SqlParameter("@IslemNo", Convert.ToString(tikladilanbuton.Tag)), New SqlParameter("@SirketKodu", FrmGiris.txtsubekodu.Text)))
+        TextBox3.Text = Convert.ToString(TekAlanDegeriAl("SELECT Cari_Adi FROM TBLHSBLIST  with(nolock) WHERE  IslemNo=@IslemNo AND Sirket_Kodu=@SirketKodu", "Cari_Adi", New SqlParameter("@IslemNo", Convert.ToString(tikladilanbuton.Tag)), New SqlParameter("@SirketKodu", FrmGiris.txtsubekodu.Text)))
+        TextBox4.Text = Convert.ToString(TekAlanDegeriAl("SELECT Cari_Kod FROM TBLHSBLIST  with(nolock) WHERE  IslemNo=@IslemNo AND Sirket_Kodu=@SirketKodu", "Cari_Kod", New SqlParameter("@IslemNo", Convert.ToString(tikladilanbuton.Tag)), New SqlParameter("@SirketKodu", FrmGiris.txtsubekodu.Text)))
 
         If Application.OpenForms.OfType(Of FrmMusteriEkrani).Any Then
             MusteriEkraninaYolla()

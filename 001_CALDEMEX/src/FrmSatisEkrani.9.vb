@@ -267,8 +267,8 @@ Partial Public Class FrmSatisEkrani
             SorguIceriksatismastdeta.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = toollblislemno.Text
             SorguIceriksatismastdeta.Parameters.Add("@Fis_No", SqlDbType.VarChar, 50).Value = TextBox7.Text
             SorguIceriksatismastdeta.Parameters.Add("@Tarih", SqlDbType.DateTime).Value = Format(Now, "yyyy-MM-dd HH:mm:ss")
-            SorguIceriksatismastdeta.Parameters.Add("@Tip", SqlDbType.VarChar, 50).Value = Format(Now.Date, "yyyy-MM-dd")
-            SorguIceriksatismastdeta.Parameters.Add("@Tur", SqlDbType.VarChar, 50).Value = Format(Now, "HH:mm:ss")
+            SorguIceriksatismastdeta.Parameters.Add("@Tip", SqlDbType.VarChar, 50).Value = DataGridSatis.Item("Tip", i).Value
+            SorguIceriksatismastdeta.Parameters.Add("@Tur", SqlDbType.VarChar, 50).Value = DataGridSatis.Item("Tur", i).Value
             SorguIceriksatismastdeta.Parameters.Add("@Barkod_Kodu", SqlDbType.VarChar, 50).Value = DataGridSatis.Item("BarkodKodu", i).Value
             SorguIceriksatismastdeta.Parameters.Add("@Stok_Kodu", SqlDbType.VarChar, 50).Value = DataGridSatis.Item("StokKodu", i).Value
             SorguIceriksatismastdeta.Parameters.Add("@Stok_Adi", SqlDbType.VarChar, 250).Value = DataGridSatis.Item("StokAdi", i).Value
