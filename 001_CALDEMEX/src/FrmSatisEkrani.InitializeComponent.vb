@@ -1909,6 +1909,7 @@ Partial Class FrmSatisEkrani
         Me.DataGridView7.Size = New System.Drawing.Size(400,150)
         Me.DataGridView7.TabIndex = 152
         Me.DataGridView7.Visible = False
+        Me.DataGridView7.AllowUserToAddRows = False
         '
         'TabUrunAramaListe
         '
@@ -2338,6 +2339,7 @@ Partial Class FrmSatisEkrani
         Me.DataGridView6.Size = New System.Drawing.Size(40,20)
         Me.DataGridView6.TabIndex = 199
         Me.DataGridView6.Visible = False
+        Me.DataGridView6.AllowUserToAddRows = False
         '
         'SplitContainer3.Panel2
         '

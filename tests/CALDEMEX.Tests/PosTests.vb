@@ -91,4 +91,41 @@ Public Class PosTests
         kart.Close()
     End Sub
 
+    ''' <summary>The POS parameters row (TBL_HSSABIT, no scale or display port), a cash box, the numbers and a product.</summary>
+    Private Shared Sub SatisKayitlari()
+        TestDb.Deger("INSERT INTO TBL_HSSABIT (Cari_Kod, Cari_Adi, Depo_Kodu, Depo_Adi, Nakit_Kasa_Kodu, Nakit_Kasa_Adi, K_Karti_Kasa_Kodu, K_Karti_Kasa_Adi, PortAdi, Baudrate, Parity, Databits, Stopbits, LcdPortAdi, LcdBaudrate, TeraziGoster, SikkullanilanlarGoster, UrunAraGoster, BekletmeListesiGoster, UrunAraListeGoster, UrunBilgisiGoster, NotlarGoster, FisYazdir, Sirket_Kodu) VALUES ('P001', 'PERAKENDE', 'D1', 'MERKEZ DEPO', 'K1', 'NAKIT KASA', 'K2', 'POS KASA', '', '0', '0', '0', '0', '', '0', 0, 0, 0, 1, 0, 0, 0, 0, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, Kilit, Sirket_Kodu) VALUES ('P001', 'PERAKENDE', 'Alıcı', 'Pasif', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLDOVKUR (Para_Adi, Sembol, Tur_1, Hizli_Satis, Sirket_Kodu) VALUES ('TÜRK LİRASI', 'TL', 1, 'True', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLVARDPRM (Parametre, Deger, Sirket_Kodu) VALUES ('Çalışma Saati Başlangıcı', '00:00', @p0)", TestDb.SirketKodu)
+        For Each m In {"HIZLI SATIS", "ISLEM NO", "VARDIYA", "CARI KOD", "SATIS FATURA NO"}
+            Sayac(m, Left(m, 1))
+        Next
+        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Fiyat_Birimi, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES ('ST1', 'ELMA', '8690001', 'ADET', 10, 20, @p0)", TestDb.SirketKodu)
+    End Sub
+
+    ''' <summary>MDIAna's "Hızlı Satış": the shift check makes a shift (answered Yes) and shows the POS screen.</summary>
+    Private Shared Function SatisEkraniAc() As FrmSatisEkrani
+        IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, "Ayarlar"))
+        Dim ana As New MDIAna
+        GetType(MDIAna).GetMethod("HızlToolStripMenuItem_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ana, {Nothing, EventArgs.Empty})
+        TestOrtam.Bekle(500)
+        Return CALDEMEX.My.MyProject.Forms.FrmSatisEkrani
+    End Function
+
+    <Fact>
+    Public Sub Satis_ekrani_vardiya_kontrolunden_sonra_acilir_ve_barkodla_satar()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "805", "806", "815")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        Assert.True(se.Visible)
+        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLVARD WHERE Modul='HIZLI SATIS'")))
+        se.TxtBarkod.Text = "8690001"
+        GetType(FrmSatisEkrani).GetMethod("TextBox1_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(se, {se.TxtBarkod, New KeyEventArgs(Keys.Enter)})
+        TestOrtam.Bekle(200)
+        Assert.Equal(1, se.DataGridSatis.Rows.Count)
+        Assert.Equal("10,00", se.Label11.Text)
+    End Sub
+
 End Class
