@@ -210,12 +210,12 @@ Partial Public Class FrmSatisEkrani
                 ' example, 10.12345 with Kdv 18 gives 10.1235 × 1.18 = 11.94573. These lines read
                 ' BirimFiyat, Kdv and Miktar of the new last row, so they must stay after
                 ' StokKoduAra(False), which runs once StokKodu and Tip are set.
-                DataGridSatis("kdvli_Fiyat", DataGridSatis.Rows.Count - 1).Value = Math.Round(CDbl(DataGridSatis("BirimFiyat", DataGridSatis.Rows.Count - 1).Value), 4) * ((DataGridSatis("Kdv", DataGridSatis.Rows.Count - 1).Value + 100) / 100)
+                DataGridSatis("kdvli_fiyat", DataGridSatis.Rows.Count - 1).Value = Math.Round(CDbl(DataGridSatis("BirimFiyat", DataGridSatis.Rows.Count - 1).Value), 4) * ((DataGridSatis("Kdv", DataGridSatis.Rows.Count - 1).Value + 100) / 100)
 
                 ' Line total is Miktar times the VAT price rounded to 2 digits, midpoint away from
                 ' zero, so 0.125 becomes 0.13 rather than the banker's 0.12. For example, a price
                 ' of 11.94573 becomes 11.95, and 3 units give 35.85.
-                DataGridSatis("kdvli_Tutar", DataGridSatis.Rows.Count - 1).Value = DataGridSatis("Miktar", DataGridSatis.Rows.Count - 1).Value * Math.Round(CDbl(DataGridSatis("kdvli_Fiyat", DataGridSatis.Rows.Count - 1).Value), 2, MidpointRounding.AwayFromZero)
+                DataGridSatis("kdvli_tutar", DataGridSatis.Rows.Count - 1).Value = DataGridSatis("Miktar", DataGridSatis.Rows.Count - 1).Value * Math.Round(CDbl(DataGridSatis("kdvli_fiyat", DataGridSatis.Rows.Count - 1).Value), 2, MidpointRounding.AwayFromZero)
                 Satirtoplamlarial()
                 If Application.OpenForms.OfType(Of FrmMusteriEkrani).Any Then
                     MusteriEkraninaYolla()
@@ -253,7 +253,7 @@ Partial Public Class FrmSatisEkrani
                 ' Codes are compared as they stand, without trimming.
                 If DataGridSatis("StokKodu", i).Value = secilen.Tag And DataGridSatis("Tip", i).Value = TextBox13.Text Then
                     DataGridSatis("Miktar", i).Value = CDbl(DataGridSatis("Miktar", i).Value) + CDbl(TextBox2.Text)
-                    DataGridSatis("kdvli_Tutar", i).Value = DataGridSatis("Miktar", i).Value * Math.Round(CDbl(DataGridSatis("kdvli_Fiyat", i).Value), 2, MidpointRounding.AwayFromZero)
+                    DataGridSatis("kdvli_tutar", i).Value = DataGridSatis("Miktar", i).Value * Math.Round(CDbl(DataGridSatis("kdvli_fiyat", i).Value), 2, MidpointRounding.AwayFromZero)
                     celleave()
                     Satirtoplamlarial()
                     If Application.OpenForms.OfType(Of FrmMusteriEkrani).Any Then
@@ -274,9 +274,9 @@ Partial Public Class FrmSatisEkrani
                 ' Scrolls so the newly added row is visible.
                 DataGridSatis.FirstDisplayedScrollingRowIndex = DataGridSatis.RowCount - 1
                 StokKoduAra(False)
-                DataGridSatis("kdvli_Fiyat", DataGridSatis.Rows.Count - 1).Value = Math.Round(CDbl(DataGridSatis("BirimFiyat", DataGridSatis.Rows.Count - 1).Value), 4) * ((DataGridSatis("Kdv", DataGridSatis.Rows.Count - 1).Value + 100) / 100)
+                DataGridSatis("kdvli_fiyat", DataGridSatis.Rows.Count - 1).Value = Math.Round(CDbl(DataGridSatis("BirimFiyat", DataGridSatis.Rows.Count - 1).Value), 4) * ((DataGridSatis("Kdv", DataGridSatis.Rows.Count - 1).Value + 100) / 100)
 
-                DataGridSatis("kdvli_Tutar", DataGridSatis.Rows.Count - 1).Value = DataGridSatis("Miktar", DataGridSatis.Rows.Count - 1).Value * Math.Round(CDbl(DataGridSatis("kdvli_Fiyat", DataGridSatis.Rows.Count - 1).Value), 2, MidpointRounding.AwayFromZero)
+                DataGridSatis("kdvli_tutar", DataGridSatis.Rows.Count - 1).Value = DataGridSatis("Miktar", DataGridSatis.Rows.Count - 1).Value * Math.Round(CDbl(DataGridSatis("kdvli_fiyat", DataGridSatis.Rows.Count - 1).Value), 2, MidpointRounding.AwayFromZero)
                 Satirtoplamlarial()
                 If Application.OpenForms.OfType(Of FrmMusteriEkrani).Any Then
                     MusteriEkraninaYolla()

@@ -469,7 +469,7 @@ Partial Public Class FrmSatisEkrani
                 DataGridSatis.Item("Miktar", I).Value = CDbl(DataGridSatis.Item("Miktar", I).Value) + CDbl(TextBox2.Text)
                 ' The line total uses the VAT price rounded to 2 places, away from zero. For
                 ' example, quantity 3 at 39.995 gives 3 × 40.00 = 120.
-                DataGridSatis.Item("kdvli_Tutar", I).Value = DataGridSatis.Item("Miktar", I).Value * Math.Round(CDbl(DataGridSatis.Item("kdvli_Fiyat", I).Value), 2, MidpointRounding.AwayFromZero)
+                DataGridSatis.Item("kdvli_tutar", I).Value = DataGridSatis.Item("Miktar", I).Value * Math.Round(CDbl(DataGridSatis.Item("kdvli_fiyat", I).Value), 2, MidpointRounding.AwayFromZero)
                 celleave()
                 Satirtoplamlarial()
 
@@ -493,10 +493,10 @@ Partial Public Class FrmSatisEkrani
             StokKoduAra(False)
             ' The VAT price is the net price rounded to 4 places × (100 + Kdv) / 100. For example,
             ' 100 at Kdv 18 gives 118.
-            DataGridSatis.Item("kdvli_Fiyat", DataGridSatis.Rows.Count - 1).Value = Math.Round(CDbl(DataGridSatis.Item("BirimFiyat", DataGridSatis.Rows.Count - 1).Value), 4) * ((DataGridSatis.Item("Kdv", DataGridSatis.Rows.Count - 1).Value + 100) / 100)
+            DataGridSatis.Item("kdvli_fiyat", DataGridSatis.Rows.Count - 1).Value = Math.Round(CDbl(DataGridSatis.Item("BirimFiyat", DataGridSatis.Rows.Count - 1).Value), 4) * ((DataGridSatis.Item("Kdv", DataGridSatis.Rows.Count - 1).Value + 100) / 100)
             ' A new row's total rounds the VAT price to 4 places, unlike the 2 places used when an
             ' existing row is increased.
-            DataGridSatis.Item("kdvli_Tutar", DataGridSatis.Rows.Count - 1).Value = DataGridSatis.Item("Miktar", DataGridSatis.Rows.Count - 1).Value * Math.Round(CDbl(DataGridSatis.Item("kdvli_Fiyat", DataGridSatis.Rows.Count - 1).Value), 4, MidpointRounding.AwayFromZero)
+            DataGridSatis.Item("kdvli_tutar", DataGridSatis.Rows.Count - 1).Value = DataGridSatis.Item("Miktar", DataGridSatis.Rows.Count - 1).Value * Math.Round(CDbl(DataGridSatis.Item("kdvli_fiyat", DataGridSatis.Rows.Count - 1).Value), 4, MidpointRounding.AwayFromZero)
 
             Satirtoplamlarial()
 

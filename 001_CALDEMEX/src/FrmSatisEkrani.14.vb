@@ -214,11 +214,11 @@ Partial Public Class FrmSatisEkrani
             ' and Miktar from the new row, so they must stay after that call.
             StokKoduAra(True)
             ' For example, BirimFiyat 10.12345 with Kdv 18 gives 10.1235 * 1.18 = 11.94573.
-            DataGridSatis.Item("kdvli_Fiyat", DataGridSatis.Rows.Count - 1).Value = Math.Round(CDbl(DataGridSatis.Item("BirimFiyat", DataGridSatis.Rows.Count - 1).Value), 4) * ((DataGridSatis.Item("Kdv", DataGridSatis.Rows.Count - 1).Value + 100) / 100)
+            DataGridSatis.Item("kdvli_fiyat", DataGridSatis.Rows.Count - 1).Value = Math.Round(CDbl(DataGridSatis.Item("BirimFiyat", DataGridSatis.Rows.Count - 1).Value), 4) * ((DataGridSatis.Item("Kdv", DataGridSatis.Rows.Count - 1).Value + 100) / 100)
 
             ' The VAT-inclusive price is rounded to 2 places before multiplying. With the example
             ' above and Miktar 2, that is 11.95 * 2 = 23.90.
-            DataGridSatis.Item("kdvli_Tutar", DataGridSatis.Rows.Count - 1).Value = DataGridSatis.Item("Miktar", DataGridSatis.Rows.Count - 1).Value * Math.Round(CDbl(DataGridSatis.Item("kdvli_Fiyat", DataGridSatis.Rows.Count - 1).Value), 2, MidpointRounding.AwayFromZero)
+            DataGridSatis.Item("kdvli_tutar", DataGridSatis.Rows.Count - 1).Value = DataGridSatis.Item("Miktar", DataGridSatis.Rows.Count - 1).Value * Math.Round(CDbl(DataGridSatis.Item("kdvli_fiyat", DataGridSatis.Rows.Count - 1).Value), 2, MidpointRounding.AwayFromZero)
 
             Satirtoplamlarial()
             If Application.OpenForms().OfType(Of FrmMusteriEkrani).Any Then
@@ -301,9 +301,9 @@ Partial Public Class FrmSatisEkrani
             DataGridSatis.Item("Tip", DataGridSatis.Rows.Count - 1).Value = TextBox13.Text
             DataGridSatis.FirstDisplayedScrollingRowIndex = DataGridSatis.RowCount - 1
             StokKoduAra(True)
-            DataGridSatis.Item("kdvli_Fiyat", DataGridSatis.Rows.Count - 1).Value = Math.Round(CDbl(DataGridSatis.Item("BirimFiyat", DataGridSatis.Rows.Count - 1).Value), 4) * ((DataGridSatis.Item("Kdv", DataGridSatis.Rows.Count - 1).Value + 100) / 100)
+            DataGridSatis.Item("kdvli_fiyat", DataGridSatis.Rows.Count - 1).Value = Math.Round(CDbl(DataGridSatis.Item("BirimFiyat", DataGridSatis.Rows.Count - 1).Value), 4) * ((DataGridSatis.Item("Kdv", DataGridSatis.Rows.Count - 1).Value + 100) / 100)
 
-            DataGridSatis.Item("kdvli_Tutar", DataGridSatis.Rows.Count - 1).Value = DataGridSatis.Item("Miktar", DataGridSatis.Rows.Count - 1).Value * Math.Round(CDbl(DataGridSatis.Item("kdvli_Fiyat", DataGridSatis.Rows.Count - 1).Value), 2, MidpointRounding.AwayFromZero)
+            DataGridSatis.Item("kdvli_tutar", DataGridSatis.Rows.Count - 1).Value = DataGridSatis.Item("Miktar", DataGridSatis.Rows.Count - 1).Value * Math.Round(CDbl(DataGridSatis.Item("kdvli_fiyat", DataGridSatis.Rows.Count - 1).Value), 2, MidpointRounding.AwayFromZero)
 
             Satirtoplamlarial()
             If Application.OpenForms().OfType(Of FrmMusteriEkrani).Any Then

@@ -193,7 +193,7 @@ Partial Public Class FrmSatisEkrani
             ' Single quotes in the branch code are doubled before being put into the SQL text.
             strdeger_al("SELECT Nakit_Kasa_Kodu FROM TBL_HSSABIT WHERE  Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Nakit_Kasa_Kodu", "", KasaKodu)
             strdeger_al("SELECT Nakit_Kasa_Adi FROM TBL_HSSABIT WHERE Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Nakit_Kasa_Adi", "", KasaAdi)
-            DataGridOdemeler.Item("Kasa_kodu", index).Value = KasaKodu
+            DataGridOdemeler.Item("Kasa_Kodu", index).Value = KasaKodu
             DataGridOdemeler.Item("Kasa_Adi", index).Value = KasaAdi
         End If
         ' Any invoice number held from earlier is cleared whenever a payment row is added.
@@ -214,7 +214,7 @@ Partial Public Class FrmSatisEkrani
             DataGridOdemeler.Item("Alacak", index).Value = txtodenecektutar.Text
             strdeger_al("SELECT K_Karti_Kasa_Kodu FROM TBL_HSSABIT WHERE  Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "K_Karti_Kasa_Kodu", "", KasaKodu)
             strdeger_al("SELECT K_Karti_Kasa_Adi FROM TBL_HSSABIT WHERE Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "K_Karti_Kasa_Adi", "", KasaAdi)
-            DataGridOdemeler.Item("Kasa_kodu", index).Value = KasaKodu
+            DataGridOdemeler.Item("Kasa_Kodu", index).Value = KasaKodu
             DataGridOdemeler.Item("Kasa_Adi", index).Value = KasaAdi
         End If
         fatislemno = Nothing
@@ -237,7 +237,7 @@ Partial Public Class FrmSatisEkrani
             ' register being unreachable, and 0 as no bank defined; both return to the sales
             ' screen.
             For i = 0 To DataGridOdemeler.Rows.Count - 1
-                If DataGridOdemeler.Item("Fis_turu", i).Value = "KrediKartı" Then
+                If DataGridOdemeler.Item("Fis_Turu", i).Value = "KrediKartı" Then
                     Degistir = Okc_Inpos.EtkinBankalar()
                     If Degistir Is Nothing Then
                         MsgBox("Satış Işlemi Başlatılamadı. Yazarkasaya Ulaşılamıyor. Lütfen Yetkiliye Başvurunuz")
@@ -262,7 +262,7 @@ Partial Public Class FrmSatisEkrani
                 ' A credit sale needs the invoice panel filled. If it is hidden, the customer
                 ' fields are reset, the ID is prefilled from sabitcarikod and the user is sent to
                 ' the customer panel. Completing the sale must then be started again.
-                If DataGridOdemeler.Item("Fis_turu", i).Value = "Veresiye" Then
+                If DataGridOdemeler.Item("Fis_Turu", i).Value = "Veresiye" Then
                     If GrpboxEafturaBilgileri.Visible = False Then
                         MsgBox("Lütfen Cariyi Seciniz")
                         uprimary_Key.Clear()
@@ -329,13 +329,13 @@ Partial Public Class FrmSatisEkrani
                         ' Example: Kdvli_Tutar 120, NetTutar 90, Kdv 20 gives 90 × 1.2 = 108, so
                         ' 12. This ratio divides that amount by Kdvli_Tutar, and assigning it to
                         ' an Integer rounds it to a whole number.
-                        indirmeyuzde = ((DataGridSatis.Item("Kdvli_Tutar", i).Value - (DataGridSatis.Item("NetTutar", i).Value * ((100 + CDbl(DataGridSatis.Item("Kdv", i).Value)) / 100))) / DataGridSatis.Item("Kdvli_Tutar", i).Value)
-                        indirmetutari = (DataGridSatis.Item("Kdvli_Tutar", i).Value - (DataGridSatis.Item("NetTutar", i).Value * ((100 + CDbl(DataGridSatis.Item("Kdv", i).Value)) / 100)))
+                        indirmeyuzde = ((DataGridSatis.Item("kdvli_tutar", i).Value - (DataGridSatis.Item("NetTutar", i).Value * ((100 + CDbl(DataGridSatis.Item("Kdv", i).Value)) / 100))) / DataGridSatis.Item("kdvli_tutar", i).Value)
+                        indirmetutari = (DataGridSatis.Item("kdvli_tutar", i).Value - (DataGridSatis.Item("NetTutar", i).Value * ((100 + CDbl(DataGridSatis.Item("Kdv", i).Value)) / 100)))
                         Dim okcki%
                         ' Register section for the stock item; -1 is passed as the fallback value.
                         anadeger_al("SELECT OkcKisim FROM TBLSTOK WHERE Stok_Kodu='" & Replace(Convert.ToString(DataGridSatis.Item("StokKodu", i).Value), "'", "''") & "'", "OkcKisim", "-1", okcki)
                         Debug.WriteLine("kalem eklendi")
-                        Dim kalemekl As Boolean = Okc_Inpos.SatisKalemi_Ekle(DataGridSatis.Item("StokAdi", i).Value, DataGridSatis.Item("Kdvli_Fiyat", i).Value, DataGridSatis.Item("Miktar", i).Value, indirmeyuzde, indirmetutari, okcki, DataGridSatis.Item("Birim", i).Value)
+                        Dim kalemekl As Boolean = Okc_Inpos.SatisKalemi_Ekle(DataGridSatis.Item("StokAdi", i).Value, DataGridSatis.Item("kdvli_fiyat", i).Value, DataGridSatis.Item("Miktar", i).Value, indirmeyuzde, indirmetutari, okcki, DataGridSatis.Item("Birim", i).Value)
                         ' If the register rejects any item, the sale returns to the sales screen
                         ' and finishing is disabled.
                         If kalemekl = False Then

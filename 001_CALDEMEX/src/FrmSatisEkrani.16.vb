@@ -100,7 +100,7 @@ Partial Public Class FrmSatisEkrani
                 cmd.CommandType = CommandType.Text
                 ' The time part is midnight, so all entries of a day share one date value.
                 cmd.Parameters.Add("@Tarih", SqlDbType.DateTime).Value = Format(Now.Date, "yyyy-MM-dd")
-                cmd.Parameters.Add("@Fis_Turu", SqlDbType.VarChar, 50).Value = DataGridOdemeler.Item("Fis_turu", t).Value
+                cmd.Parameters.Add("@Fis_Turu", SqlDbType.VarChar, 50).Value = DataGridOdemeler.Item("Fis_Turu", t).Value
                 cmd.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = toollblislemno.Text
                 cmd.Parameters.Add("@Fis_No", SqlDbType.VarChar, 50).Value = TextBox7.Text
                 cmd.Parameters.Add("@Cari_Kodu", SqlDbType.VarChar, 50).Value = TextBox4.Text

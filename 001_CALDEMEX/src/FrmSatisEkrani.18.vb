@@ -522,7 +522,7 @@ Partial Public Class FrmSatisEkrani
                 komutnakit.Parameters.Add("@Batch_No", SqlDbType.VarChar, 50).Value = ""
                 komutnakit.Parameters.Add("@Onay_No", SqlDbType.VarChar, 50).Value = ""
                 komutnakit.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
-                komutnakit.Parameters.Add("@Kasa_Kodu", SqlDbType.VarChar, 50).Value = DataGridOdemeler.Item("Kasa_kodu", I).Value
+                komutnakit.Parameters.Add("@Kasa_Kodu", SqlDbType.VarChar, 50).Value = DataGridOdemeler.Item("Kasa_Kodu", I).Value
                 komutnakit.Parameters.Add("@Kasa_Adi", SqlDbType.VarChar, 50).Value = DataGridOdemeler.Item("Kasa_Adi", I).Value
                 komutnakit.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
                 komutnakit.ExecuteNonQuery()

@@ -344,7 +344,7 @@ Partial Public Class FrmSatisEkrani
                     If GrpboxEafturaBilgileri.Visible = False Then
                         ' Uses the first payment row's Fis_turu, so at least one payment row is
                         ' required. The sale is saved only when the register returns 0.
-                        hata = Okc_Inpos.SatisSonlandir(CStr(gelenfisno), gelenzno, True, CStr(DataGridOdemeler.Item("Fis_turu", 0).Value))
+                        hata = Okc_Inpos.SatisSonlandir(CStr(gelenfisno), gelenzno, True, CStr(DataGridOdemeler.Item("Fis_Turu", 0).Value))
                         If hata = 0 Then
                             SatisiKaydet()
                         Else

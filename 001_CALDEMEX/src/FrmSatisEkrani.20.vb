@@ -18,7 +18,7 @@ Partial Public Class FrmSatisEkrani
                 ' If the token is cancelled before the task starts, Run throws
                 ' OperationCanceledException without calling OdemeEkle.
                 hata = Await Task(Of InposExtError).Run(Function() Okc_Inpos.OdemeEkle(CStr(gelenfisno),
-                                        gelenzno, True, CStr(DataGridOdemeler.Item("Fis_turu", DataGridOdemeler.CurrentRow.Index).Value),
+                                        gelenzno, True, CStr(DataGridOdemeler.Item("Fis_Turu", DataGridOdemeler.CurrentRow.Index).Value),
                                         CDbl(DataGridOdemeler.Item("Alacak", DataGridOdemeler.CurrentRow.Index).Value), icerikTaskToken), icerikTaskToken)
 
             Catch ex As OperationCanceledException

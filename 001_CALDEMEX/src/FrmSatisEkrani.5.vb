@@ -250,7 +250,7 @@ Partial Public Class FrmSatisEkrani
         ' bl starts as False, so a check that never sets it denies the edit.
         Dim bl As Boolean
 
-        If DataGridSatis.CurrentCell.ColumnIndex = DataGridSatis.Columns("Kdvli_Fiyat").Index Then
+        If DataGridSatis.CurrentCell.ColumnIndex = DataGridSatis.Columns("kdvli_fiyat").Index Then
 
 
             ' Code 817 controls both VAT-inclusive price and VAT-inclusive amount edits, and 818
@@ -279,7 +279,7 @@ Partial Public Class FrmSatisEkrani
 
         End If
 
-        If DataGridSatis.CurrentCell.ColumnIndex = DataGridSatis.Columns("Kdvli_Tutar").Index Then
+        If DataGridSatis.CurrentCell.ColumnIndex = DataGridSatis.Columns("kdvli_tutar").Index Then
 
             bl = False
             Call Yetki_Sorgula("817", bl)

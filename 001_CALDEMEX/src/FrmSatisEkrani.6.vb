@@ -94,7 +94,7 @@ Partial Public Class FrmSatisEkrani
             End If
         End If
 
-        If DataGridSatis.CurrentCell.ColumnIndex = DataGridSatis.Columns("Kdvli_Tutar").Index Then
+        If DataGridSatis.CurrentCell.ColumnIndex = DataGridSatis.Columns("kdvli_tutar").Index Then
             ' Edited gross line total: net is recovered by dividing by (100 + Kdv) / 100. For
             ' example, 118 at Kdv 18 gives Tutar 100 and KdvTutari1 18, and Miktar 2 gives
             ' kdvli_fiyat 59 and BirimFiyat 50. Each step reads values written by the step before
@@ -107,7 +107,7 @@ Partial Public Class FrmSatisEkrani
             DataGridSatis.Item("kdvli_tutar", DataGridSatis.CurrentCell.RowIndex).Value = Math.Round(Convert.ToDecimal(DataGridSatis.Item("kdvli_tutar", DataGridSatis.CurrentCell.RowIndex).Value), 4, MidpointRounding.AwayFromZero)
             Satirtoplamlarial()
         End If
-        If DataGridSatis.CurrentCell.ColumnIndex = DataGridSatis.Columns("Kdvli_Fiyat").Index Then
+        If DataGridSatis.CurrentCell.ColumnIndex = DataGridSatis.Columns("kdvli_fiyat").Index Then
             ' Edited gross unit price: Tutar = kdvli_fiyat / ((100 + Kdv) / 100) * Miktar. For
             ' example, 59 at Kdv 18 with Miktar 2 gives Tutar 100, BirimFiyat 50, KdvTutari1 (59 -
             ' 50) * 2 = 18 and kdvli_tutar 118.
@@ -289,7 +289,7 @@ Partial Public Class FrmSatisEkrani
                 If DataGridSatis.Item("StokKodu", i).Value = tikladilanbuton.Tag And DataGridSatis.Item("Tip", i).Value = TextBox13.Text Then
                     DataGridSatis.Item("Miktar", i).Value = CDbl(DataGridSatis.Item("Miktar", i).Value) + CDbl(TextBox2.Text)
                     ' For example, Miktar 2 + 1 = 3 with kdvli_Fiyat 5 gives kdvli_Tutar 15.
-                    DataGridSatis.Item("kdvli_Tutar", i).Value = DataGridSatis.Item("Miktar", i).Value * Math.Round(CDbl(DataGridSatis.Item("kdvli_Fiyat", i).Value), 4, MidpointRounding.AwayFromZero)
+                    DataGridSatis.Item("kdvli_tutar", i).Value = DataGridSatis.Item("Miktar", i).Value * Math.Round(CDbl(DataGridSatis.Item("kdvli_fiyat", i).Value), 4, MidpointRounding.AwayFromZero)
                     celleave()
                     Satirtoplamlarial()
                     If Application.OpenForms.OfType(Of FrmMusteriEkrani).Any Then
@@ -309,8 +309,8 @@ Partial Public Class FrmSatisEkrani
                 DataGridSatis.FirstDisplayedScrollingRowIndex = DataGridSatis.RowCount - 1
                 StokKoduAra(False)
                 ' For example, BirimFiyat 50 at Kdv 18 gives kdvli_Fiyat 59.
-                DataGridSatis.Item("kdvli_Fiyat", DataGridSatis.Rows.Count - 1).Value = Math.Round(CDbl(DataGridSatis.Item("BirimFiyat", DataGridSatis.Rows.Count - 1).Value), 4, MidpointRounding.AwayFromZero) * ((DataGridSatis.Item("Kdv", DataGridSatis.Rows.Count - 1).Value + 100) / 100)
-                DataGridSatis.Item("kdvli_Tutar", DataGridSatis.Rows.Count - 1).Value = DataGridSatis.Item("Miktar", DataGridSatis.Rows.Count - 1).Value * Math.Round(CDbl(DataGridSatis.Item("kdvli_Fiyat", DataGridSatis.Rows.Count - 1).Value), 4, MidpointRounding.AwayFromZero)
+                DataGridSatis.Item("kdvli_fiyat", DataGridSatis.Rows.Count - 1).Value = Math.Round(CDbl(DataGridSatis.Item("BirimFiyat", DataGridSatis.Rows.Count - 1).Value), 4, MidpointRounding.AwayFromZero) * ((DataGridSatis.Item("Kdv", DataGridSatis.Rows.Count - 1).Value + 100) / 100)
+                DataGridSatis.Item("kdvli_tutar", DataGridSatis.Rows.Count - 1).Value = DataGridSatis.Item("Miktar", DataGridSatis.Rows.Count - 1).Value * Math.Round(CDbl(DataGridSatis.Item("kdvli_fiyat", DataGridSatis.Rows.Count - 1).Value), 4, MidpointRounding.AwayFromZero)
                 Satirtoplamlarial()
 
                 If Application.OpenForms.OfType(Of FrmMusteriEkrani).Any Then

@@ -1587,7 +1587,7 @@ Partial Class FrmSatisEkrani
         '
         'Kdvli_Fiyat
         '
-        Me.Kdvli_Fiyat.Name = "Kdvli_Fiyat"
+        Me.Kdvli_Fiyat.Name = "kdvli_fiyat"
         Me.Kdvli_Fiyat.HeaderText = "Fiyat"
         '
         'Indirim
@@ -1609,7 +1609,7 @@ Partial Class FrmSatisEkrani
         '
         'Kdvli_Tutar
         '
-        Me.Kdvli_Tutar.Name = "Kdvli_Tutar"
+        Me.Kdvli_Tutar.Name = "kdvli_tutar"
         Me.Kdvli_Tutar.HeaderText = "Tutar"
         '
         'NetTutar
@@ -2521,7 +2521,7 @@ Partial Class FrmSatisEkrani
         'ToolStripLabel5
         '
         Me.ToolStripLabel5.Name = "ToolStripLabel5"
-        Me.ToolStripLabel5.Text = ""
+        Me.ToolStripLabel5.Text = "F1"
         '
         'ContextMenuStrip1
         '

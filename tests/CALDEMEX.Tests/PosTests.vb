@@ -100,12 +100,14 @@ Public Class PosTests
         For Each m In {"HIZLI SATIS", "ISLEM NO", "VARDIYA", "CARI KOD", "SATIS FATURA NO"}
             Sayac(m, Left(m, 1))
         Next
-        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Fiyat_Birimi, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES ('ST1', 'ELMA', '8690001', 'ADET', 10, 20, @p0)", TestDb.SirketKodu)
+        For Each st In {({"ST1", "ELMA", "8690001", "10"}), ({"ST2", "ARMUT", "8690002", "25"})}
+            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES (@p0, @p1, @p2, 'Ticari Mal', 'ADET', @p3, 20, @p4)", st(0), st(1), st(2), CDec(st(3)), TestDb.SirketKodu)
+        Next
     End Sub
 
     ''' <summary>MDIAna's "Hızlı Satış": the shift check makes a shift (answered Yes) and shows the POS screen.</summary>
     Private Shared Function SatisEkraniAc() As FrmSatisEkrani
-        IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, "Ayarlar"))
+        IO.File.Delete(IO.Path.Combine(Application.StartupPath, "Ayarlar", "DtSatis.dat"))
         Dim ana As New MDIAna
         GetType(MDIAna).GetMethod("HızlToolStripMenuItem_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ana, {Nothing, EventArgs.Empty})
         TestOrtam.Bekle(500)
@@ -125,7 +127,8 @@ Public Class PosTests
         GetType(FrmSatisEkrani).GetMethod("TextBox1_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(se, {se.TxtBarkod, New KeyEventArgs(Keys.Enter)})
         TestOrtam.Bekle(200)
         Assert.Equal(1, se.DataGridSatis.Rows.Count)
-        Assert.Equal("10,00", se.Label11.Text)
+        Console.WriteLine("DBG [" & se.CboxDovizTuru.Text & "] " & se.DataGridSatis.Item("NetTutar", 0).Value & " " & se.DataGridSatis.Item("KdvTutari1", 0).Value & " " & se.DataGridSatis.Item("kdvli_tutar", 0).Value & " " & se.DataGridSatis.Item("Miktar", 0).Value & " " & se.DataGridSatis.Item("BirimFiyat", 0).Value)
+        Assert.Equal("12,00", se.Label11.Text)
     End Sub
 
 End Class
