@@ -573,7 +573,6 @@ Partial Class FrmSatisEkrani
         Me.DataGridOdemeler.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridOdemeler.Name = "DataGridOdemeler"
         Me.DataGridOdemeler.TabIndex = 22
-        Me.DataGridOdemeler.AllowUserToAddRows = False
         '
         'SplitOdemeler.Panel2
         '
@@ -1889,7 +1888,6 @@ Partial Class FrmSatisEkrani
         'TabBekleyenler
         '
         Me.TabBekleyenler.Controls.Add(Me.FlowLayoutPanel3)
-        Me.TabBekleyenler.Controls.Add(Me.DataGridView7)
         Me.TabBekleyenler.Name = "TabBekleyenler"
         Me.TabBekleyenler.TabIndex = 150
         Me.TabBekleyenler.Text = "Bekleyenler"
@@ -2277,6 +2275,7 @@ Partial Class FrmSatisEkrani
         Me.GroupBox1.Controls.Add(Me.TextBox2)
         Me.GroupBox1.Controls.Add(Me.uprimary_Key)
         Me.GroupBox1.Controls.Add(Me.DataGridView6)
+        Me.GroupBox1.Controls.Add(Me.DataGridView7)
         Me.GroupBox1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.TabIndex = 192

@@ -96,12 +96,13 @@ Public Class PosTests
         TestDb.Deger("INSERT INTO TBL_HSSABIT (Cari_Kod, Cari_Adi, Depo_Kodu, Depo_Adi, Nakit_Kasa_Kodu, Nakit_Kasa_Adi, K_Karti_Kasa_Kodu, K_Karti_Kasa_Adi, PortAdi, Baudrate, Parity, Databits, Stopbits, LcdPortAdi, LcdBaudrate, TeraziGoster, SikkullanilanlarGoster, UrunAraGoster, BekletmeListesiGoster, UrunAraListeGoster, UrunBilgisiGoster, NotlarGoster, FisYazdir, Sirket_Kodu) VALUES ('P001', 'PERAKENDE', 'D1', 'MERKEZ DEPO', 'K1', 'NAKIT KASA', 'K2', 'POS KASA', '', '0', '0', '0', '0', '', '0', 0, 0, 0, 1, 0, 0, 0, 0, @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, Kilit, Sirket_Kodu) VALUES ('P001', 'PERAKENDE', 'Alıcı', 'Pasif', @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLDOVKUR (Para_Adi, Sembol, Tur_1, Hizli_Satis, Sirket_Kodu) VALUES ('TÜRK LİRASI', 'TL', 1, 'True', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLPRMTR (Parametre_Adi, Parametre_Degeri, Sirket_Kodu) VALUES ('Fatura Olusturma Limiti', '5000', @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLVARDPRM (Parametre, Deger, Sirket_Kodu) VALUES ('Çalışma Saati Başlangıcı', '00:00', @p0)", TestDb.SirketKodu)
         For Each m In {"HIZLI SATIS", "ISLEM NO", "VARDIYA", "CARI KOD", "SATIS FATURA NO"}
             Sayac(m, Left(m, 1))
         Next
         For Each st In {({"ST1", "ELMA", "8690001", "10"}), ({"ST2", "ARMUT", "8690002", "25"})}
-            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES (@p0, @p1, @p2, 'Ticari Mal', 'ADET', @p3, 20, @p4)", st(0), st(1), st(2), CDec(st(3)), TestDb.SirketKodu)
+            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES (@p0, @p1, @p2, 'Ticari Mal', 'ADET', 5, @p3, 20, @p4)", st(0), st(1), st(2), CDec(st(3)), TestDb.SirketKodu)
         Next
     End Sub
 
@@ -114,21 +115,60 @@ Public Class PosTests
         Return CALDEMEX.My.MyProject.Forms.FrmSatisEkrani
     End Function
 
+    ''' <summary>Calls one of the screen's own (private) event handlers.</summary>
+    Private Shared Sub Olay(se As FrmSatisEkrani, ad As String, sender As Object, e As EventArgs)
+        GetType(FrmSatisEkrani).GetMethod(ad, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(se, {sender, e})
+        TestOrtam.Bekle(100)
+    End Sub
+
+    ''' <summary>Scans ELMA and ARMUT by their barcodes (TxtBarkod, Enter).</summary>
+    Private Shared Sub IkiUrunSat(se As FrmSatisEkrani)
+        For Each barkod In {"8690001", "8690002"}
+            se.TxtBarkod.Text = barkod
+            Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
+        Next
+    End Sub
+
     <Fact>
-    Public Sub Satis_ekrani_vardiya_kontrolunden_sonra_acilir_ve_barkodla_satar()
+    Public Sub Satis_ekrani_vardiya_kontrolunden_sonra_acilir_ve_iki_urun_satar()
         TestDb.Ac()
         TestOrtam.Basla()
-        Yetkiler("801", "803", "805", "806", "815")
+        Yetkiler("801", "803")
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         Assert.True(se.Visible)
         Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLVARD WHERE Modul='HIZLI SATIS'")))
-        se.TxtBarkod.Text = "8690001"
-        GetType(FrmSatisEkrani).GetMethod("TextBox1_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(se, {se.TxtBarkod, New KeyEventArgs(Keys.Enter)})
+        IkiUrunSat(se)
+        Assert.Equal(2, se.DataGridSatis.Rows.Count)
+        Assert.Equal("ST2", se.DataGridSatis.Item("StokKodu", 1).Value)
+        Assert.Equal("42,00", se.Label11.Text)
+        se.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Nakit_ve_kartla_odenen_fis_kaydedilir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806", "815")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.DataGridOdemeler.Item("Alacak", 0).Value = "30"
+        Olay(se, "DataGridOdemeler_CellEndEdit", se.DataGridOdemeler, New DataGridViewCellEventArgs(1, 0))
+        se.BtnOdemeAl_KK.PerformClick()
+        Assert.Equal("0,00", se.txtodenecektutar.Text)
+        se.BtnFisSonlandir.PerformClick()
         TestOrtam.Bekle(200)
-        Assert.Equal(1, se.DataGridSatis.Rows.Count)
-        Console.WriteLine("DBG [" & se.CboxDovizTuru.Text & "] " & se.DataGridSatis.Item("NetTutar", 0).Value & " " & se.DataGridSatis.Item("KdvTutari1", 0).Value & " " & se.DataGridSatis.Item("kdvli_tutar", 0).Value & " " & se.DataGridSatis.Item("Miktar", 0).Value & " " & se.DataGridSatis.Item("BirimFiyat", 0).Value)
-        Assert.Equal("12,00", se.Label11.Text)
+        Assert.Equal(0, se.DataGridSatis.Rows.Count)
+        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
+        Assert.Equal(2L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSDFIS")))
+        Assert.Equal(-2D, CDec(TestDb.Deger("SELECT SUM(Giris_Miktari - Cikis_Miktari) FROM TBLSTHARK")))
+        Assert.Equal(30D, CDec(TestDb.Deger("SELECT Borc FROM TBLKASAISL WHERE Kasa_Kodu='K1'")))
+        Assert.Equal(12D, CDec(TestDb.Deger("SELECT Borc FROM TBLKASAISL WHERE Kasa_Kodu='K2'")))
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Alacak) FROM TBLNAKIT")))
+        se.Close()
     End Sub
 
 End Class
