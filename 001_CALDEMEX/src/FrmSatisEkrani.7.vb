@@ -161,9 +161,7 @@ Partial Public Class FrmSatisEkrani
                 Me.DataGridSatis.Item("DovizTutari", Me.DataGridSatis.Rows.Count - 1).Value = dr10("Doviz_Tutari").ToString
                 Me.DataGridSatis.Item("KdvTutari1", Me.DataGridSatis.Rows.Count - 1).Value = dr10("Kdv_Tutari").ToString
                 ' The price with Kdv is Birim_Fiyat * (100 + Kdv) / 100, rounded to 2 places with
-                ' midpoints away from zero. For example, 10.00 at Kdv 18 gives 11.80. Column names
-                ' are looked up case-insensitively, so "kdvli_fiyat" reaches the Kdvli_Fiyat
-                ' column.
+                ' midpoints away from zero. For example, 10.00 at Kdv 18 gives 11.80.
                 Me.DataGridSatis.Item("kdvli_fiyat", Me.DataGridSatis.Rows.Count - 1).Value = Math.Round(Convert.ToDecimal(dr10("Birim_Fiyat") * ((100 + dr10("Kdv")) / 100)), 2, MidpointRounding.AwayFromZero)
                 ' The line total multiplies the already rounded price by the quantity. For
                 ' example, 1.04 at Kdv 8 rounds to 1.12, and 10 of them give 11.20 rather than the

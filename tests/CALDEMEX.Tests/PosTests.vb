@@ -171,4 +171,28 @@ Public Class PosTests
         se.Close()
     End Sub
 
+    <Fact>
+    Public Sub Fis_bekletilir_ve_geri_cagrilir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "813", "835")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        Dim islemNo = se.toollblislemno.Text
+        se.BtnBeklet.PerformClick()
+        Assert.Equal(0, se.DataGridSatis.Rows.Count)
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT Tutar FROM TBLHSBLIST WHERE F=0 AND IslemNo=@p0", islemNo)))
+        Assert.NotEqual(islemNo, se.toollblislemno.Text)
+
+        se.BtnBListesi.PerformClick()
+        DirectCast(se.FlowLayoutPanel3.Controls(0), Button).PerformClick()
+        TestOrtam.Bekle(100)
+        Assert.Equal(islemNo, se.toollblislemno.Text)
+        Assert.Equal(2, se.DataGridSatis.Rows.Count)
+        Assert.Equal("S", se.DataGridSatis.Item("Tip", 0).Value)
+        Assert.Equal("42,00", se.Label11.Text)
+        se.Close()
+    End Sub
+
 End Class
