@@ -98,7 +98,7 @@ Public Class PosTests
         TestDb.Deger("INSERT INTO TBLDOVKUR (Para_Adi, Sembol, Tur_1, Hizli_Satis, Sirket_Kodu) VALUES ('TÜRK LİRASI', 'TL', 1, 'True', @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLPRMTR (Parametre_Adi, Parametre_Degeri, Sirket_Kodu) VALUES ('Fatura Olusturma Limiti', '5000', @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLVARDPRM (Parametre, Deger, Sirket_Kodu) VALUES ('Çalışma Saati Başlangıcı', '00:00', @p0)", TestDb.SirketKodu)
-        For Each m In {"HIZLI SATIS", "ISLEM NO", "VARDIYA", "CARI KOD", "SATIS FATURA NO"}
+        For Each m In {"HIZLI SATIS", "ISLEM NO", "VARDIYA", "CARI KOD", "SATIS FATURA NO", "CARI FIS NO"}
             Sayac(m, Left(m, 1))
         Next
         For Each st In {({"ST1", "ELMA", "8690001", "10"}), ({"ST2", "ARMUT", "8690002", "25"})}
@@ -109,6 +109,7 @@ Public Class PosTests
     ''' <summary>MDIAna's "Hızlı Satış": the shift check makes a shift (answered Yes) and shows the POS screen.</summary>
     Private Shared Function SatisEkraniAc() As FrmSatisEkrani
         IO.File.Delete(IO.Path.Combine(Application.StartupPath, "Ayarlar", "DtSatis.dat"))
+        CALDEMEX.My.MyProject.Forms.FrmSatisEkrani = Nothing ' an earlier test's screen, still holding its cart
         Dim ana As New MDIAna
         GetType(MDIAna).GetMethod("HızlToolStripMenuItem_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ana, {Nothing, EventArgs.Empty})
         TestOrtam.Bekle(500)
@@ -142,7 +143,6 @@ Public Class PosTests
         Assert.Equal(2, se.DataGridSatis.Rows.Count)
         Assert.Equal("ST2", se.DataGridSatis.Item("StokKodu", 1).Value)
         Assert.Equal("42,00", se.Label11.Text)
-        se.Close()
     End Sub
 
     <Fact>
@@ -168,7 +168,6 @@ Public Class PosTests
         Assert.Equal(30D, CDec(TestDb.Deger("SELECT Borc FROM TBLKASAISL WHERE Kasa_Kodu='K1'")))
         Assert.Equal(12D, CDec(TestDb.Deger("SELECT Borc FROM TBLKASAISL WHERE Kasa_Kodu='K2'")))
         Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Alacak) FROM TBLNAKIT")))
-        se.Close()
     End Sub
 
     <Fact>
@@ -192,7 +191,35 @@ Public Class PosTests
         Assert.Equal(2, se.DataGridSatis.Rows.Count)
         Assert.Equal("S", se.DataGridSatis.Item("Tip", 0).Value)
         Assert.Equal("42,00", se.Label11.Text)
-        se.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Musteriye_fatura_kesilir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFatura.PerformClick()
+        se.Fat_TxtVKNTCKN.Text = "1234567890"
+        se.Fat_Btn_Sorgula.PerformClick()
+        Assert.Equal("C0-001", se.Fat_Txt_CariKod.Text)
+        se.Fat_Txt_CariAdi.Text = "ALICI LTD." : se.Fat_Txt_VergiDairesi.Text = "MERKEZ" : se.Fat_Txt_Adres.Text = "CAD. 1"
+        se.BtnHizliCariKaydet.PerformClick()
+        Assert.Equal("S0-001", se.TxtE_FaturaNo.Text)
+        se.BtnFisSonlandir.PerformClick()
+        TestOrtam.Bekle(200)
+        Assert.Equal("ALICI LTD.", TestDb.Deger("SELECT Cari_Adi FROM TBLCARI WHERE Vergi_Kimlik_No='1234567890'"))
+        Assert.Equal("C0-001", TestDb.Deger("SELECT Cari_Kodu FROM TBL_SGFATURA WHERE Fatura_No='S0-001'"))
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT Net_Tutar FROM TBL_SGFATURA WHERE Fatura_No='S0-001'")))
+        Assert.Equal(2L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA")))
+        ' the invoice is owed and its cash payment pays it; the stock leaves once
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='C0-001'")))
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='C0-001'")))
+        Assert.Equal(-2D, CDec(TestDb.Deger("SELECT SUM(Giris_Miktari - Cikis_Miktari) FROM TBLSTHARK")))
     End Sub
 
 End Class
