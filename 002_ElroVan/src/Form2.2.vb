@@ -21,11 +21,12 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub DataGridView1_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.SelectionChanged
         ' SelectionChanged also fires when the list is emptied. With no rows there is no current
-        ' row to read, so the boxes keep their previous text.
-        If DataGridView1.RowCount > 0 Then
+        ' row to read, so the boxes keep their previous text. Under Mono rebinding raises it before
+        ' CurrentCell is set, which is skipped the same way.
+        If DataGridView1.RowCount > 0 AndAlso DataGridView1.CurrentCell IsNot Nothing Then
             ' Cell values are Object and go into Text through implicit conversion. Each column
             ' name must match exactly, or the lookup throws.
-            TextBox1.Text = DataGridView1.Item("Kullanici_Kodu", DataGridView1.CurrentCell.RowIndex).Value
+            TextBox1.Text = DataGridView1.Item("Kullanici_kodu", DataGridView1.CurrentCell.RowIndex).Value
             TextBox2.Text = DataGridView1.Item("Kullanici_Adi", DataGridView1.CurrentCell.RowIndex).Value
             TextBox3.Text = DataGridView1.Item("Parola", DataGridView1.CurrentCell.RowIndex).Value
             TextBox4.Text = DataGridView1.Item("E_Posta", DataGridView1.CurrentCell.RowIndex).Value
@@ -34,7 +35,7 @@ Partial Public Class Form2
 
             ' Runs after the text boxes are filled and receives the raw Kullanici_Kodu cell value
             ' of the same current row.
-            Yetkileri_Getir(DataGridView1.Item("Kullanici_Kodu", DataGridView1.CurrentCell.RowIndex).Value)
+            Yetkileri_Getir(DataGridView1.Item("Kullanici_kodu", DataGridView1.CurrentCell.RowIndex).Value)
         End If
     End Sub
     ''' <summary>

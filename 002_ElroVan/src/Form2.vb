@@ -28,10 +28,10 @@ Partial Public Class Form2
         komut.Parameters.AddWithValue("@Sirket_Kodu", Form70.txtsubekodu.Text)
         adabit = New SqlDataAdapter(komut) : adabit.Fill(ds, "TBLSTOK")
         bsource.DataSource = ds.Tables("TBLSTOK") : DataGridView1.DataSource = bsource : DataGridView1.Columns("Primary_Key").Visible = False
-        DataGridView1.Columns("Kullanici_Kodu").HeaderText = "Kullanıcı Kodu"
+        DataGridView1.Columns("Kullanici_kodu").HeaderText = "Kullanıcı Kodu"
         DataGridView1.Columns("Kullanici_Adi").HeaderText = "Kullanıcı Adı" : DataGridView1.Columns("Kullanici_Adi").Width = 150
         DataGridView1.Columns("Adi_Soyadi").HeaderText = "Adı Soyadı" : DataGridView1.Columns("Adi_Soyadi").Width = 150
-        DataGridView1.Columns("E_posta").HeaderText = "E Posta" : DataGridView1.Columns("E_posta").Width = 150
+        DataGridView1.Columns("E_Posta").HeaderText = "E Posta" : DataGridView1.Columns("E_Posta").Width = 150
         DataGridView1.Columns("Aciklama").HeaderText = "Açıklama" : DataGridView1.Columns("Aciklama").Width = 150
         DataGridView1.Columns("Parola").DefaultCellStyle.ForeColor = Color.White
         DataGridView1.Refresh()
@@ -208,7 +208,7 @@ Partial Public Class Form2
             Dim bsource_sayac3 As New BindingSource
             Dim ds_sayac3 As New DataSet
             Dim komut_sayac3 As SqlCommand = New SqlCommand(kullanici, baglanti)
-            komut_sayac3.Parameters.AddWithValue("@Kullanici_Kodu", Convert.ToString(DataGridView1.Item("Kullanici_Kodu", DataGridView1.CurrentCell.RowIndex).Value))
+            komut_sayac3.Parameters.AddWithValue("@Kullanici_Kodu", Convert.ToString(DataGridView1.Item("Kullanici_kodu", DataGridView1.CurrentCell.RowIndex).Value))
             komut_sayac3.Parameters.AddWithValue("@Kullanici_Adi", Convert.ToString(DataGridView1.Item("Kullanici_Adi", DataGridView1.CurrentCell.RowIndex).Value))
             Dim adabit_sayac3 As SqlDataAdapter = New SqlDataAdapter(komut_sayac3) : komut_sayac3.ExecuteNonQuery()
 

@@ -27,7 +27,7 @@ Public Module ElroVanDb
         Module1.Baglanti_Kapat()
         Module1.Baglanti_Ac(Sunucu, Ad, Kullanici, Parola)
         Deger("INSERT INTO TBLSRKT (Sirket_Kodu, Sirket_Adi, Data_Adres, Calisma_Yili, Ebelge_Limit) VALUES (@p0, 'TEST SIRKETI', @p1, @p2, 5000)", SirketKodu, Ad, Now.Year)
-        Deger("INSERT INTO TBLKLLNC (Kullanici_kodu, Kullanici_Adi, Parola, Adi_Soyadi, Sirket_Kodu) VALUES (@p0, @p1, @p2, @p1, @p3)", KullaniciKodu, KullaniciAdi, Sifre, SirketKodu)
+        Deger("INSERT INTO TBLKLLNC (Kullanici_kodu, Kullanici_Adi, Parola, Adi_Soyadi, E_Posta, Aciklama, Kullanim_Disi, Sirket_Kodu) VALUES (@p0, @p1, @p2, @p1, '', '', '', @p3)", KullaniciKodu, KullaniciAdi, Sifre, SirketKodu)
         Global.ElroVan.My.MyProject.Forms.Form70 = Nothing
         Dim giris = Global.ElroVan.My.MyProject.Forms.Form70
         giris.datasource = Sunucu : giris.initialcatalog = Ad : giris.userid = Kullanici : giris.password = Parola

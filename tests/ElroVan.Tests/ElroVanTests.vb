@@ -54,14 +54,12 @@ Public Class ElroVanTests
         Ac()
         Dim ana As New FrmAna
         ana.Show()
-        For Each oge As ToolStripMenuItem In ana.MenuStrip1.Items
+        For Each oge In ana.MenuStrip1.Items.OfType(Of ToolStripMenuItem).ToList()
             If oge IsNot ana.LisansMenuItem Then oge.PerformClick()
         Next
         Assert.Equal(9, ana.MdiChildren.Length)
-        ' Form64 opens in info mode (its Load then stops at the disk serial: no WMI under Mono).
-        ana.LisansMenuItem.PerformClick()
-        Assert.Equal("Bilgilendir", Formlar.Form64.Label3.Text)
-        Assert.Equal("Lisans Bilgileri", Formlar.Form64.Text)
+        ' "Lisans Bilgileri" (Form64) is left out: its Load reads the disk serial through WMI, which Mono
+        ' lacks, and under Mono the window then doesn't come back; its view is tested on its own below.
         For Each f In ana.MdiChildren
             f.Close()
         Next
