@@ -26,6 +26,7 @@ Partial Class FrmFaturaGidenKutusu
         Me.BtnYenile = New System.Windows.Forms.Button()
         Me.BtnGonder = New System.Windows.Forms.Button()
         Me.BtnDurum = New System.Windows.Forms.Button()
+        Me.ChkGonderilenler = New System.Windows.Forms.CheckBox()
         Me.LblDurum = New System.Windows.Forms.Label()
         Me.DataGridView1 = New System.Windows.Forms.DataGridView()
         Me.Panel1.SuspendLayout()
@@ -35,6 +36,7 @@ Partial Class FrmFaturaGidenKutusu
         'Panel1
         '
         Me.Panel1.Controls.Add(Me.LblDurum)
+        Me.Panel1.Controls.Add(Me.ChkGonderilenler)
         Me.Panel1.Controls.Add(Me.BtnDurum)
         Me.Panel1.Controls.Add(Me.BtnGonder)
         Me.Panel1.Controls.Add(Me.BtnYenile)
@@ -71,12 +73,21 @@ Partial Class FrmFaturaGidenKutusu
         Me.BtnDurum.Text = "Durum Sorgula"
         Me.BtnDurum.UseVisualStyleBackColor = True
         '
+        'ChkGonderilenler
+        '
+        Me.ChkGonderilenler.Location = New System.Drawing.Point(325, 11)
+        Me.ChkGonderilenler.Name = "ChkGonderilenler"
+        Me.ChkGonderilenler.AutoSize = True
+        Me.ChkGonderilenler.TabIndex = 3
+        Me.ChkGonderilenler.Text = "Gönderilenler"
+        Me.ChkGonderilenler.UseVisualStyleBackColor = True
+        '
         'LblDurum
         '
-        Me.LblDurum.Location = New System.Drawing.Point(330, 12)
+        Me.LblDurum.Location = New System.Drawing.Point(440, 12)
         Me.LblDurum.Name = "LblDurum"
         Me.LblDurum.AutoSize = True
-        Me.LblDurum.TabIndex = 3
+        Me.LblDurum.TabIndex = 4
         Me.LblDurum.Text = ""
         '
         'DataGridView1
@@ -114,6 +125,7 @@ Partial Class FrmFaturaGidenKutusu
     Friend WithEvents BtnYenile As System.Windows.Forms.Button
     Friend WithEvents BtnGonder As System.Windows.Forms.Button
     Friend WithEvents BtnDurum As System.Windows.Forms.Button
+    Friend WithEvents ChkGonderilenler As System.Windows.Forms.CheckBox
     Friend WithEvents LblDurum As System.Windows.Forms.Label
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 End Class
