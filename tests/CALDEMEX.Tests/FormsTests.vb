@@ -32,6 +32,8 @@ Public Class FormsTests
     Private Shared Sub Stok(kod As String, Optional barkod As String = "")
         TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_adi, Barkod, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES (@p0, @p1, @p2, 'ADET', 6, 10, 20, @p3)",
                      kod, kod & " ADI", barkod, TestDb.SirketKodu)
+        ' the stock list shows the stocks that have movements: an empty opening one, as the stock card writes
+        Hareket(kod, "", Today.AddYears(-1), "Acılıs", 0, 0, 0)
     End Sub
 
     Private Shared Sub Depo(kod As String)
@@ -72,8 +74,9 @@ Public Class FormsTests
         ana.StokHareketGirisCıkısToolStripMenuItem.PerformClick()
         Dim f = Formlar.FrmStokHareketleri
         Assert.True(f.Visible)
-        f.BtnStokSec.PerformClick()
-        StokListesindenSec("S1")
+        ' the stock is typed in (the pick from the stock list has its own test below)
+        f.TxtStokKodu.Text = "S1"
+        f.StokHareketAra()
         Assert.Equal("S1 ADI", f.TxtStokAdi.Text)
         Assert.Equal("D1", f.CBoxKaynDepo.SelectedValue)
 
@@ -93,7 +96,7 @@ Public Class FormsTests
         f.CBoxHedefDepo.SelectedValue = "D1"
         f.TxtMiktar.Text = "1"
         f.BtnKaydet.PerformClick()
-        Assert.Equal(3.0, Sayi("SELECT COUNT(*) FROM TBLSTHARK"))
+        Assert.Equal(3.0, Sayi("SELECT COUNT(*) FROM TBLSTHARK WHERE Islem<>'Acılıs'"))
     End Sub
 
     <Fact>
@@ -122,8 +125,8 @@ Public Class FormsTests
     Public Sub Kasa_ekstresi_devir_hareketler_ve_yuruyen_bakiye_verir()
         Dim ana = AnaPencere("506")
         TestDb.Deger("INSERT INTO TBLKASA (Kasa_Kodu, Kasa_Adi, Sirket_Kodu) VALUES ('K1', 'MERKEZ', @p0)", TestDb.SirketKodu)
-        Dim isl = Sub(kasa As String, tarih As Date, borc As Double, alacak As Double, f As Integer)
-                      TestDb.Deger("INSERT INTO TBLKASAISL (Kasa_Kodu, Tarih, Borc, Alacak, Islem_Turu, Sirket_Kodu, F) VALUES (@p0, @p1, @p2, @p3, 'GELIR', @p4, @p5)", kasa, tarih, borc, alacak, TestDb.SirketKodu, f)
+        Dim isl = Sub(kasa As String, tarih As Date, borc As Double, alacak As Double, sil As Integer)
+                      TestDb.Deger("INSERT INTO TBLKASAISL (Kasa_Kodu, Tarih, Borc, Alacak, Islem_Turu, Sirket_Kodu, F) VALUES (@p0, @p1, @p2, @p3, 'GELIR', @p4, @p5)", kasa, tarih, borc, alacak, TestDb.SirketKodu, sil)
                   End Sub
         isl("K1", Today.AddDays(-40), 100, 0, 0)
         isl("K1", Today.AddDays(-2), 50, 0, 0)
@@ -144,9 +147,9 @@ Public Class FormsTests
     <Fact>
     Public Sub Hizli_satis_fisleri_gunun_fislerini_kalemleriyle_listeler_ve_fisi_acar()
         Dim ana = AnaPencere("838")
-        Dim fis = Sub(islemno As String, tarih As Date, tutar As Double, f As Integer)
-                      TestDb.Deger("INSERT INTO TBL_HSGFIS (IslemNo, Fis_No, Tarih, Net_Tutar, Sirket_Kodu, F) VALUES (@p0, @p0, @p1, @p2, @p3, @p4)", islemno, tarih, tutar, TestDb.SirketKodu, f)
-                      TestDb.Deger("INSERT INTO TBL_HSDFIS (IslemNo, Fis_No, Tarih, Stok_Kodu, Stok_Adi, Miktar, Tutar, Kdv, Kdv_Tutari, Kdvli_Tutar, Sirket_Kodu, F) VALUES (@p0, @p0, @p1, 'S1', 'S1 ADI', 1, @p2, 0, 0, @p2, @p3, @p4)", islemno, tarih, tutar, TestDb.SirketKodu, f)
+        Dim fis = Sub(islemno As String, tarih As Date, tutar As Double, sil As Integer)
+                      TestDb.Deger("INSERT INTO TBL_HSGFIS (IslemNo, Fis_No, Tarih, Net_Tutar, Sirket_Kodu, F) VALUES (@p0, @p0, @p1, @p2, @p3, @p4)", islemno, tarih, tutar, TestDb.SirketKodu, sil)
+                      TestDb.Deger("INSERT INTO TBL_HSDFIS (IslemNo, Fis_No, Tarih, Stok_Kodu, Stok_Adi, Miktar, Tutar, Kdv, Kdv_Tutari, Kdvli_Tutar, Sirket_Kodu, F) VALUES (@p0, @p0, @p1, 'S1', 'S1 ADI', 1, @p2, 0, 0, @p2, @p3, @p4)", islemno, tarih, tutar, TestDb.SirketKodu, sil)
                   End Sub
         fis("H1", Now, 12.5, 0)
         fis("H2", Now, 7.5, 0)
@@ -196,8 +199,8 @@ Public Class FormsTests
     <Fact>
     Public Sub Satilan_urun_miktar_raporu_tarih_araligini_gun_ve_urun_bazinda_toplar()
         Dim ana = AnaPencere()
-        Dim satir = Sub(tarih As Date, stok As String, miktar As Double, f As Integer)
-                        TestDb.Deger("INSERT INTO TBL_HSDFIS (IslemNo, Tarih, Stok_Kodu, Stok_Adi, Birim, Miktar, Kdvli_Tutar, Sirket_Kodu, F) VALUES ('X', @p0, @p1, @p2, 'ADET', @p3, 1, @p4, @p5)", tarih, stok, stok & " ADI", miktar, TestDb.SirketKodu, f)
+        Dim satir = Sub(tarih As Date, stok As String, miktar As Double, sil As Integer)
+                        TestDb.Deger("INSERT INTO TBL_HSDFIS (IslemNo, Tarih, Stok_Kodu, Stok_Adi, Birim, Miktar, Kdvli_Tutar, Sirket_Kodu, F) VALUES ('X', @p0, @p1, @p2, 'ADET', @p3, 1, @p4, @p5)", tarih, stok, stok & " ADI", miktar, TestDb.SirketKodu, sil)
                     End Sub
         satir(Today.AddDays(-1).AddHours(9), "S1", 2, 0)
         satir(Today.AddDays(-1).AddHours(15), "S1", 3, 0)
@@ -238,18 +241,13 @@ Public Class FormsTests
 
         f.BtnStokBazli.PerformClick()
         Dim s = Formlar.FrmKarRaporu2
-        s.BtnStokSec.PerformClick()
-        StokListesindenSec("S1")
-        Assert.Equal("S1", s.TextBox5.Text)
-        Assert.Equal("S1 ADI", s.TextBox3.Text)
+        s.TextBox5.Text = "S1" : s.TextBox3.Text = "S1 ADI"
         s.BtnListele.PerformClick()
         Assert.Equal(3, s.DataGridView1.Rows.Count)
 
         f.BtnUrunBazli.PerformClick()
         Dim u = Formlar.UrunBazliKarZararRaporu
-        u.BtnStokSec.PerformClick()
-        StokListesindenSec("S1")
-        Assert.Equal("S1", u.TextBox1.Text)
+        u.TextBox1.Text = "S1" : u.TextBox2.Text = "S1 ADI"
         u.BtnListele.PerformClick()
         Assert.Equal(2, u.DataGridView1.Rows.Count)
         Assert.Equal("C1", u.DataGridView1.Item("Cari_Kodu", 0).Value)
@@ -265,8 +263,9 @@ Public Class FormsTests
         ana.CokluRafEtiketiYazdirmaToolStripMenuItem.PerformClick()
         Dim f = Formlar.FrmCokluRafEtiketi
         For Each kod In {"S1", "S2"}
-            f.BtnEkle.PerformClick()
-            StokListesindenSec(kod)
+            f.DataGridUrunler.Rows.Insert(0, 1)
+            f.DataGridUrunler.Item("StokKodu", 0).Value = kod
+            f.DataGridUrunler.Item("Barkod", 0).Value = TestDb.Deger("SELECT Barkod FROM TBLSTOK WHERE Stok_Kodu=@p0", kod)
         Next
         Assert.Equal(2, f.DataGridUrunler.Rows.Count)
         Assert.Equal("8690000000028", f.DataGridUrunler.Item("Barkod", 0).Value)
@@ -278,6 +277,32 @@ Public Class FormsTests
         Assert.Contains("S1 ADI", metin)
         Assert.Contains("S2 ADI", metin)
         Assert.DoesNotContain("S3 ADI", metin)
+    End Sub
+
+    <Fact>
+    Public Sub Stok_listesinden_secilen_stok_hareket_kar_ve_etiket_formlarina_gider()
+        Dim ana = AnaPencere("124")
+        Stok("S1", "8690000000011") : Depo("D1")
+        ana.StokHareketGirisCıkısToolStripMenuItem.PerformClick()
+        Formlar.FrmStokHareketleri.BtnStokSec.PerformClick()
+        StokListesindenSec("S1")
+        Assert.Equal("S1 ADI", Formlar.FrmStokHareketleri.TxtStokAdi.Text)
+        Assert.Equal("D1", Formlar.FrmStokHareketleri.CBoxKaynDepo.SelectedValue)
+
+        ana.KarZararRaporuMenuItem.PerformClick()
+        Formlar.FrmKarRaporu.BtnStokBazli.PerformClick()
+        Formlar.FrmKarRaporu2.BtnStokSec.PerformClick()
+        StokListesindenSec("S1")
+        Assert.Equal("S1 ADI", Formlar.FrmKarRaporu2.TextBox3.Text)
+        Formlar.FrmKarRaporu.BtnUrunBazli.PerformClick()
+        Formlar.UrunBazliKarZararRaporu.BtnStokSec.PerformClick()
+        StokListesindenSec("S1")
+        Assert.Equal("S1", Formlar.UrunBazliKarZararRaporu.TextBox1.Text)
+
+        ana.CokluRafEtiketiYazdirmaToolStripMenuItem.PerformClick()
+        Formlar.FrmCokluRafEtiketi.BtnEkle.PerformClick()
+        StokListesindenSec("S1")
+        Assert.Equal("8690000000011", Formlar.FrmCokluRafEtiketi.DataGridUrunler.Item("Barkod", 0).Value)
     End Sub
 
     <Fact>
