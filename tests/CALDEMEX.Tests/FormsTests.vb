@@ -306,6 +306,64 @@ Public Class FormsTests
     End Sub
 
     <Fact>
+    Public Sub Giden_kutusu_efatura_ve_earsivi_gonderir_uuid_ve_durumu_saklar()
+        Dim ana = AnaPencere()
+        ' the integrator's address points at the web services stand-in, as a run's config does
+        Dim adres = "http://127.0.0.1:" & If(Environment.GetEnvironmentVariable("WEBSERVICES_PORT"), "8099")
+        Dim ayarlar As Object = GetType(Module1).Assembly.GetType("CALDEMEX.My.MySettings").GetProperty("Default").GetValue(Nothing)
+        ayarlar("EFaturaServisAdresi") = adres & "/v1.0"
+        Dim veri = If(Environment.GetEnvironmentVariable("WEBSERVICES_DATA"), Path.Combine(Path.GetTempPath(), "webservices"))
+        Dim no = (Math.Abs(Guid.NewGuid().GetHashCode()) Mod 100000000).ToString("D8")
+        Dim biz = {"1" & no & "1", "urn:mail:biz" & no & "@test", "BIZ", "u" & no, "p" & no}
+        Dim musteri = {"2" & no & "2", "urn:mail:musteri" & no & "@test", "MUSTERI", "m" & no, "q" & no}
+        Directory.CreateDirectory(veri)
+        File.AppendAllLines(Path.Combine(veri, "mukellefler.txt"), {String.Join(";", biz), String.Join(";", musteri)})
+        Dim c As New Class1
+        TestDb.Deger("INSERT INTO TBLEFAT (Kullanici_Adi, Sifre, Gonderici_Etiket, Dev) VALUES (@p0, @p1, @p2, @p3)",
+                     c.EncryptString128Bit(biz(3), "-"), c.EncryptString128Bit(biz(4), "-"), c.EncryptString128Bit(biz(1), "-"), c.EncryptString128Bit("dev", "-"))
+        TestDb.Deger("UPDATE TBLSRKT SET Vergi_D_No=@p0, Sirket_Adi='BIZ AS', Il='ANKARA' WHERE Sirket_Kodu=@p1", biz(0), TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Vergi_Kimlik_No, Sirket_Kodu) VALUES ('C1', 'MUSTERI AS', @p0, @p1)", musteri(0), TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, TC_Kimlik_No, Ad, Soyad, Sirket_Kodu) VALUES ('C2', 'ALI VELI', '11111111110', 'ALI', 'VELI', @p0)", TestDb.SirketKodu)
+        Dim fatura = Sub(islemno As String, faturano As String, senaryo As String, cari As String, etiket As String, durum As String)
+                         TestDb.Deger("INSERT INTO TBL_SGFATURA (IslemNo, Fatura_No, Senaryo, Cari_Kodu, Etiket, Fatura_Durum_Kodu, UUID, Tarih, Zaman, T_Indirim, T_Kdv, Net_Tutar, Fatura_Tipi, Sirket_Kodu, F) " &
+                                      "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, '', @p6, '10:30:00', 0, 20, 120, 'SATIS', @p7, 0)", islemno, faturano, senaryo, cari, etiket, durum, Today, TestDb.SirketKodu)
+                         TestDb.Deger("INSERT INTO TBL_SDFATURA (IslemNo, Tur, Stok_Kodu, Stok_Adi, Miktar, Birim, Birim_Fiyat, Tutar, Kdv, Kdv_Tutari, Sirket_Kodu, F) " &
+                                      "VALUES (@p0, 'Stok', 'S1', 'VIDA', 2, 'ADET', 50, 100, 20, 20, @p1, 0)", islemno, TestDb.SirketKodu)
+                     End Sub
+        fatura("I1", "EF1", "TICARIFATURA", "C1", musteri(1), "")
+        fatura("I2", "EA1", "EARSIVFATURA", "C2", "", "")
+        fatura("I3", "EF2", "TEMELFATURA", "C1", "urn:mail:yok@test", "")
+        fatura("I4", "KF1", "", "C1", "", "")
+        fatura("I5", "EF0", "TICARIFATURA", "C1", musteri(1), "1000")
+
+        ' the menu item shows only with the e-invoice modules of the licence: opened as its handler opens it
+        Dim f = Formlar.FrmFaturaGidenKutusu
+        f.MdiParent = ana
+        f.Show()
+        Assert.Equal(3, f.DataGridView1.Rows.Count)
+        f.BtnGonder.PerformClick()
+
+        Dim uuid1 = TestDb.Deger("SELECT UUID FROM TBL_SGFATURA WHERE IslemNo='I1'").ToString
+        Dim uuid2 = TestDb.Deger("SELECT UUID FROM TBL_SGFATURA WHERE IslemNo='I2'").ToString
+        Assert.Matches("^[0-9a-f-]{36}$", uuid1)
+        Assert.Matches("^[0-9a-f-]{36}$", uuid2)
+        Assert.Equal("1000", TestDb.Deger("SELECT Fatura_Durum_Kodu FROM TBL_SGFATURA WHERE IslemNo='I1'"))
+        Assert.Equal("Başarılı", TestDb.Deger("SELECT Fatura_Durum_Aciklamasi FROM TBL_SGFATURA WHERE IslemNo='I2'"))
+        ' an alias that is no e-invoice user is refused: that invoice waits in the outbox
+        Assert.Contains("EF2", TestOrtam.Mesajlar.Last())
+        Assert.Equal(1, f.DataGridView1.Rows.Count)
+        Assert.Equal("EF2", f.DataGridView1.Item("Fatura_No", 0).Value)
+
+        ' the service keeps what was sent: its state answers with the scenario and number
+        Assert.Equal("TICARIFATURA", Module1.Mim_EFaturaDurumSorgula(uuid1).profile_id)
+        Assert.Equal("EA1", Module1.Mim_EArsivDurumSorgula(uuid2).id)
+
+        f.ChkGonderilenler.Checked = True
+        Assert.Equal(3, f.DataGridView1.Rows.Count)
+        Assert.Equal("Başarılı", f.DataGridView1.Item("Fatura_Durum_Aciklamasi", 0).Value)
+    End Sub
+
+    <Fact>
     Public Sub Oneri_formu_oneriyi_kullanici_ve_sirketle_kaydeder()
         Dim ana = AnaPencere()
         Dim dosya = Path.Combine(Application.StartupPath, "GeriBildirim.txt")
