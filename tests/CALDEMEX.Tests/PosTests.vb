@@ -222,4 +222,122 @@ Public Class PosTests
         Assert.Equal(-2D, CDec(TestDb.Deger("SELECT SUM(Giris_Miktari - Cikis_Miktari) FROM TBLSTHARK")))
     End Sub
 
+    ' ---- rules and branches the jobs rest on ----
+
+    <Fact>
+    Public Sub Ayni_barkod_tek_satirda_toplanir_iade_modu_eksi_satir_acar()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "804")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        For Each tus In {Keys.Enter, Keys.Enter, Keys.F8, Keys.Enter}
+            se.TxtBarkod.Text = "8690001"
+            Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(tus))
+        Next
+        ' the second scan joins the first line; after F8 the same product is a return line
+        Assert.Equal(2, se.DataGridSatis.Rows.Count)
+        Assert.Equal(2D, CDec(se.DataGridSatis.Item("Miktar", 0).Value))
+        Assert.Equal("I", se.DataGridSatis.Item("Tip", 1).Value)
+        Assert.Equal(-10D, CDec(se.DataGridSatis.Item("BirimFiyat", 1).Value))
+        Assert.Equal("12,00", se.Label11.Text)
+        Assert.Equal("S", se.TextBox13.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Tartili_etiketin_miktari_barkoddan_okunur()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803")
+        SatisKayitlari()
+        TestDb.Deger("INSERT INTO tblbrkdayr (Barkod_Oneki, Aciklama, Bolen, Sirket_Kodu) VALUES ('27', 'Gramaj', 1000, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES ('ST3', 'PEYNIR', '00123', 'Ticari Mal', 'KG', 50, 100, 0, @p0)", TestDb.SirketKodu)
+        Dim se = SatisEkraniAc()
+        se.TxtBarkod.Text = "2700123012505"
+        Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
+        Assert.Equal("ST3", se.DataGridSatis.Item("StokKodu", 0).Value)
+        Assert.Equal(1.25D, CDec(se.DataGridSatis.Item("Miktar", 0).Value))
+        Assert.Equal("125,00", se.Label11.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Odeme_fiyatsiz_satiri_sorar_eksik_tahsilati_kaydetmez_limitte_fatura_ister()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806")
+        SatisKayitlari()
+        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES ('ST9', 'POSET', '8690009', 'Ticari Mal', 'ADET', 0, 0, 20, @p0)", TestDb.SirketKodu)
+        Dim se = SatisEkraniAc()
+        se.TxtBarkod.Text = "8690009"
+        Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
+        ' a single line with no price is asked about; No keeps the cashier on the sale
+        TestOrtam.Cevaplar.Enqueue(DialogResult.No)
+        se.BtnOdemeAl.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Birim Fiyat Girilmemis"))
+        Assert.False(se.PanelOdeme.Visible)
+
+        se.DataGridSatis.Rows.Clear()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.DataGridOdemeler.Item("Alacak", 0).Value = "30"
+        Olay(se, "DataGridOdemeler_CellEndEdit", se.DataGridOdemeler, New DataGridViewCellEventArgs(1, 0))
+        se.BtnFisSonlandir.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Tahsilat Eksik"))
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
+        Assert.Equal(2, se.DataGridSatis.Rows.Count)
+
+        ' at the invoicing limit the customer panel replaces the payments
+        TestDb.Deger("UPDATE TBLPRMTR SET Parametre_Degeri='40'")
+        se.BtnOdemeKapat.PerformClick()
+        se.BtnOdemeAl.PerformClick()
+        Assert.True(se.GrpBoxMusteriBilgileri.Visible)
+        Assert.False(se.SplitContainer5.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub Geri_cagrilan_fis_satilinca_bekleyen_kaydi_kapanir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806", "813", "815", "835")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        Dim islemNo = se.toollblislemno.Text
+        se.BtnBeklet.PerformClick()
+        se.BtnBListesi.PerformClick()
+        DirectCast(se.FlowLayoutPanel3.Controls(0), Button).PerformClick()
+        ' F5: payment, cash, completion; the parked receipt is voided (Yes), then the sale is saved
+        se.TxtBarkod.Text = "x"
+        Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.F5))
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Bekletilen Fiş"))
+        se.BtnFisSonlandir.PerformClick()
+        TestOrtam.Bekle(200)
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLHSBLIST WHERE F=0")))
+        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS WHERE F=0 AND IslemNo=@p0", islemNo)))
+        Assert.Equal(2L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSDFIS WHERE F=0")))
+        Assert.Equal(-2D, CDec(TestDb.Deger("SELECT SUM(Giris_Miktari - Cikis_Miktari) FROM TBLSTHARK WHERE F=0")))
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Borc) FROM TBLKASAISL WHERE F=0")))
+    End Sub
+
+    <Fact>
+    Public Sub Fis_yazdirma_acikken_satis_fisi_toplamlariyla_basilir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806")
+        SatisKayitlari()
+        TestDb.Deger("UPDATE TBL_HSSABIT SET FisYazdir=1")
+        Dim cikti = IO.Path.Combine(Application.StartupPath, "raporlar", "HızlıSatısFisi.frx.print.txt")
+        IO.File.Delete(cikti)
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFisSonlandir.PerformClick()
+        Dim metin = IO.File.ReadAllText(cikti)
+        Assert.Contains("ARMUT", metin)
+        Assert.Contains("42", metin)
+        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
+    End Sub
+
 End Class
