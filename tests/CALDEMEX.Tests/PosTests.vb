@@ -6,24 +6,6 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class PosTests
 
-    ''' <summary>Grants the permission codes the way the login fills them (FrmGiris.DataGridView2: Kod, Onay).</summary>
-    Private Shared Sub Yetkiler(ParamArray kodlar() As String)
-        Dim g = CALDEMEX.My.MyProject.Forms.FrmGiris.DataGridView2
-        g.DataSource = Nothing
-        g.Rows.Clear()
-        If Not g.Columns.Contains("Kod") Then g.Columns.Add("Kod", "Kod")
-        If Not g.Columns.Contains("Onay") Then g.Columns.Add("Onay", "Onay")
-        For Each kod In kodlar
-            Dim i = g.Rows.Add()
-            g.Rows(i).Cells("Kod").Value = kod
-            g.Rows(i).Cells("Onay").Value = True
-        Next
-    End Sub
-
-    Private Shared Sub Sayac(modul As String, seri As String)
-        TestDb.Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, 0, '-', 0, 4, @p2)", modul, seri, TestDb.SirketKodu)
-    End Sub
-
     ''' <summary>Raises Click on a control that has no PerformClick (the tab control).</summary>
     Private Shared Sub Tikla(c As Control)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
@@ -51,22 +33,22 @@ Public Class PosTests
     Public Sub Cari_kart_olusturulur_duzeltilir_kopyalanir_silinir_ve_hareketleri_gosterir()
         TestDb.Ac()
         TestOrtam.Basla()
-        Yetkiler("201", "202", "203", "204", "205")
-        Sayac("CARI KOD", "C")
+        TestDb.Yetkiler("201", "202", "203", "204", "205")
+        TestDb.Sayaclar("CARI KOD")
         Dim kart = KartAc()
 
         kart.BtnYeni.PerformClick()
-        Assert.Equal("C0-001", kart.TxtCariKodu.Text)
+        Assert.Equal("CK1.00001", kart.TxtCariKodu.Text)
         KartDoldur(kart, "MUSTERI A.S.")
         Assert.Equal("Alıcı", kart.TextBox25.Text)
         kart.BtnKaydet.PerformClick()
         TestOrtam.Bekle(300)
-        Assert.Equal("MUSTERI A.S.", TestDb.Deger("SELECT Cari_Adi FROM TBLCARI WHERE Cari_Kod='C0-001'"))
-        Assert.Equal("Alıcı", TestDb.Deger("SELECT Cari_Tipi FROM TBLCARI WHERE Cari_Kod='C0-001'"))
+        Assert.Equal("MUSTERI A.S.", TestDb.Deger("SELECT Cari_Adi FROM TBLCARI WHERE Cari_Kod='CK1.00001'"))
+        Assert.Equal("Alıcı", TestDb.Deger("SELECT Cari_Tipi FROM TBLCARI WHERE Cari_Kod='CK1.00001'"))
         Assert.Equal(1, kart.DataGridCariListe.Rows.Count)
 
         ' A movement of the account, then a code change: the movement follows the new code.
-        TestDb.Deger("INSERT INTO TBLCARIHAR (Cari_Kod, Cari_Adi, Tarih, Borc_Bakiye, Alacak_Bakiye, F, Sirket_Kodu) VALUES ('C0-001', 'MUSTERI A.S.', @p0, 150, 0, '0', @p1)", Now, TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARIHAR (Cari_Kod, Cari_Adi, Tarih, Borc_Bakiye, Alacak_Bakiye, F, Sirket_Kodu) VALUES ('CK1.00001', 'MUSTERI A.S.', @p0, 150, 0, '0', @p1)", Now, TestDb.SirketKodu)
         kart.TxtCariKodu.Text = "C-YENI"
         kart.BtnDuzelt.PerformClick()
         TestOrtam.Bekle(300)
@@ -82,7 +64,7 @@ Public Class PosTests
         ' Copy from the list's menu: a second account under the next code.
         kart.KopyalaToolStripMenuItem.PerformClick()
         Assert.Equal(2L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLCARI WHERE Cari_Adi='MUSTERI A.S.'")))
-        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLCARI WHERE Cari_Kod='C0-002'")))
+        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLCARI WHERE Cari_Kod='CK1.00002'")))
 
         kart.BtnSil.PerformClick()
         TestOrtam.Bekle(200)
@@ -98,9 +80,7 @@ Public Class PosTests
         TestDb.Deger("INSERT INTO TBLDOVKUR (Para_Adi, Sembol, Tur_1, Hizli_Satis, Sirket_Kodu) VALUES ('TÜRK LİRASI', 'TL', 1, 'True', @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLPRMTR (Parametre_Adi, Parametre_Degeri, Sirket_Kodu) VALUES ('Fatura Olusturma Limiti', '5000', @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLVARDPRM (Parametre, Deger, Sirket_Kodu) VALUES ('Çalışma Saati Başlangıcı', '00:00', @p0)", TestDb.SirketKodu)
-        For Each m In {"HIZLI SATIS", "ISLEM NO", "VARDIYA", "CARI KOD", "SATIS FATURA NO", "CARI FIS NO"}
-            Sayac(m, Left(m, 1))
-        Next
+        TestDb.Sayaclar("HIZLI SATIS", "ISLEM NO", "VARDIYA", "CARI KOD", "SATIS FATURA NO", "CARI FIS NO")
         For Each st In {({"ST1", "ELMA", "8690001", "10"}), ({"ST2", "ARMUT", "8690002", "25"})}
             TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES (@p0, @p1, @p2, 'Ticari Mal', 'ADET', 5, @p3, 20, @p4)", st(0), st(1), st(2), CDec(st(3)), TestDb.SirketKodu)
         Next
@@ -134,7 +114,7 @@ Public Class PosTests
     Public Sub Satis_ekrani_vardiya_kontrolunden_sonra_acilir_ve_iki_urun_satar()
         TestDb.Ac()
         TestOrtam.Basla()
-        Yetkiler("801", "803")
+        TestDb.Yetkiler("801", "803")
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         Assert.True(se.Visible)
@@ -149,7 +129,7 @@ Public Class PosTests
     Public Sub Nakit_ve_kartla_odenen_fis_kaydedilir()
         TestDb.Ac()
         TestOrtam.Basla()
-        Yetkiler("801", "803", "806", "815")
+        TestDb.Yetkiler("801", "803", "806", "815")
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         IkiUrunSat(se)
@@ -174,7 +154,7 @@ Public Class PosTests
     Public Sub Fis_bekletilir_ve_geri_cagrilir()
         TestDb.Ac()
         TestOrtam.Basla()
-        Yetkiler("801", "803", "813", "835")
+        TestDb.Yetkiler("801", "803", "813", "835")
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         IkiUrunSat(se)
@@ -197,7 +177,7 @@ Public Class PosTests
     Public Sub Musteriye_fatura_kesilir()
         TestDb.Ac()
         TestOrtam.Basla()
-        Yetkiler("801", "803", "806")
+        TestDb.Yetkiler("801", "803", "806")
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         IkiUrunSat(se)
@@ -206,19 +186,19 @@ Public Class PosTests
         se.BtnFatura.PerformClick()
         se.Fat_TxtVKNTCKN.Text = "1234567890"
         se.Fat_Btn_Sorgula.PerformClick()
-        Assert.Equal("C0-001", se.Fat_Txt_CariKod.Text)
+        Assert.Equal("CK1.00001", se.Fat_Txt_CariKod.Text)
         se.Fat_Txt_CariAdi.Text = "ALICI LTD." : se.Fat_Txt_VergiDairesi.Text = "MERKEZ" : se.Fat_Txt_Adres.Text = "CAD. 1"
         se.BtnHizliCariKaydet.PerformClick()
-        Assert.Equal("S0-001", se.TxtE_FaturaNo.Text)
+        Assert.Equal("SFN1.00001", se.TxtE_FaturaNo.Text)
         se.BtnFisSonlandir.PerformClick()
         TestOrtam.Bekle(200)
         Assert.Equal("ALICI LTD.", TestDb.Deger("SELECT Cari_Adi FROM TBLCARI WHERE Vergi_Kimlik_No='1234567890'"))
-        Assert.Equal("C0-001", TestDb.Deger("SELECT Cari_Kodu FROM TBL_SGFATURA WHERE Fatura_No='S0-001'"))
-        Assert.Equal(42D, CDec(TestDb.Deger("SELECT Net_Tutar FROM TBL_SGFATURA WHERE Fatura_No='S0-001'")))
+        Assert.Equal("CK1.00001", TestDb.Deger("SELECT Cari_Kodu FROM TBL_SGFATURA WHERE Fatura_No='SFN1.00001'"))
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT Net_Tutar FROM TBL_SGFATURA WHERE Fatura_No='SFN1.00001'")))
         Assert.Equal(2L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA")))
         ' the invoice is owed and its cash payment pays it; the stock leaves once
-        Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='C0-001'")))
-        Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='C0-001'")))
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='CK1.00001'")))
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='CK1.00001'")))
         Assert.Equal(-2D, CDec(TestDb.Deger("SELECT SUM(Giris_Miktari - Cikis_Miktari) FROM TBLSTHARK")))
     End Sub
 
@@ -228,7 +208,7 @@ Public Class PosTests
     Public Sub Ayni_barkod_tek_satirda_toplanir_iade_modu_eksi_satir_acar()
         TestDb.Ac()
         TestOrtam.Basla()
-        Yetkiler("801", "803", "804")
+        TestDb.Yetkiler("801", "803", "804")
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         For Each tus In {Keys.Enter, Keys.Enter, Keys.F8, Keys.Enter}
@@ -248,7 +228,7 @@ Public Class PosTests
     Public Sub Tartili_etiketin_miktari_barkoddan_okunur()
         TestDb.Ac()
         TestOrtam.Basla()
-        Yetkiler("801", "803")
+        TestDb.Yetkiler("801", "803")
         SatisKayitlari()
         TestDb.Deger("INSERT INTO tblbrkdayr (Barkod_Oneki, Aciklama, Bolen, Sirket_Kodu) VALUES ('27', 'Gramaj', 1000, @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES ('ST3', 'PEYNIR', '00123', 'Ticari Mal', 'KG', 50, 100, 0, @p0)", TestDb.SirketKodu)
@@ -264,7 +244,7 @@ Public Class PosTests
     Public Sub Odeme_fiyatsiz_satiri_sorar_eksik_tahsilati_kaydetmez_limitte_fatura_ister()
         TestDb.Ac()
         TestOrtam.Basla()
-        Yetkiler("801", "803", "806")
+        TestDb.Yetkiler("801", "803", "806")
         SatisKayitlari()
         TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES ('ST9', 'POSET', '8690009', 'Ticari Mal', 'ADET', 0, 0, 20, @p0)", TestDb.SirketKodu)
         Dim se = SatisEkraniAc()
@@ -299,7 +279,7 @@ Public Class PosTests
     Public Sub Geri_cagrilan_fis_satilinca_bekleyen_kaydi_kapanir()
         TestDb.Ac()
         TestOrtam.Basla()
-        Yetkiler("801", "803", "806", "813", "815", "835")
+        TestDb.Yetkiler("801", "803", "806", "813", "815", "835")
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         IkiUrunSat(se)
@@ -324,7 +304,7 @@ Public Class PosTests
     Public Sub Fis_yazdirma_acikken_satis_fisi_toplamlariyla_basilir()
         TestDb.Ac()
         TestOrtam.Basla()
-        Yetkiler("801", "803", "806")
+        TestDb.Yetkiler("801", "803", "806")
         SatisKayitlari()
         TestDb.Deger("UPDATE TBL_HSSABIT SET FisYazdir=1")
         Dim cikti = IO.Path.Combine(Application.StartupPath, "raporlar", "HızlıSatısFisi.frx.print.txt")
