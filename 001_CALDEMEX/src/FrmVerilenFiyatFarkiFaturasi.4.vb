@@ -63,7 +63,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         Next
 
 
-        DataGridKalemler.Columns("Stok_adi").Width = 300
+        DataGridKalemler.Columns("Stok_Adi").Width = 300
         DataGridKalemler.Columns("Tur").Width = 85
         DataGridKalemler.Columns("Barkod_Kodu").Width = 85
         DataGridKalemler.Columns("Stok_Kodu").Width = 85

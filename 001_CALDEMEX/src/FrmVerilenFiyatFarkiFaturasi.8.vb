@@ -102,7 +102,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 Dim CMD As New SqlCommand(SQLSorgu, baglanti)
                 ' Prefixing "" turns a Nothing cell value into an empty string before it is bound.
                 CMD.Parameters.AddWithValue("@Stok_Kodu", "" & DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value)
-                CMD.Parameters.AddWithValue("@Stok_Adi", "" & DataGridKalemler.Item("Stok_adi", DataGridKalemler.CurrentCell.RowIndex).Value)
+                CMD.Parameters.AddWithValue("@Stok_Adi", "" & DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value)
                 CMD.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
                 Dim DA As New SqlDataAdapter(CMD)
                 DA.Fill(DS, "TBLSTOKhar")
@@ -134,7 +134,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 Dim SQLSorgu As String = "SELECT [Tarih],[Fis_No],[Islem],[Cari_Kodu],[Cari_Adi],[Fiyat],[Birim],[Giris_Miktari],[Cikis_Miktari],[Aciklama] FROM TBLSTHARK WHERE Stok_Kodu=@Stok_Kodu And Stok_Adi=@Stok_Adi And Cari_Kodu=@Cari_Kodu AND Sirket_Kodu=@Sirket_Kodu AND F='0' ORDER BY Tarih DESC"
                 Dim CMD As New SqlCommand(SQLSorgu, baglanti)
                 CMD.Parameters.AddWithValue("@Stok_Kodu", "" & DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value)
-                CMD.Parameters.AddWithValue("@Stok_Adi", "" & DataGridKalemler.Item("Stok_adi", DataGridKalemler.CurrentCell.RowIndex).Value)
+                CMD.Parameters.AddWithValue("@Stok_Adi", "" & DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value)
                 CMD.Parameters.AddWithValue("@Cari_Kodu", txtcarikod.Text)
                 CMD.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
                 Dim DA As New SqlDataAdapter(CMD)

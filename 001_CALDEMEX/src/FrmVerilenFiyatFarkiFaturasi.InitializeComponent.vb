@@ -1584,7 +1584,7 @@ Partial Class FrmVerilenFiyatFarkiFaturasi
         'Birim_Deger
         '
         Me.Birim_Deger.HeaderText = "Birim Deger"
-        Me.Birim_Deger.Name = "Birim_Deger"
+        Me.Birim_Deger.Name = "Birim_deger"
         Me.Birim_Deger.Visible = False
         '
         'Barkod_Kodu
@@ -1640,7 +1640,7 @@ Partial Class FrmVerilenFiyatFarkiFaturasi
         '
         Me.Dovizli_Birim_fiyat.DefaultCellStyle = DataGridViewCellStyle10
         Me.Dovizli_Birim_fiyat.HeaderText = "Dovizli Birim Fiyat"
-        Me.Dovizli_Birim_fiyat.Name = "Dovizli_Birim_fiyat"
+        Me.Dovizli_Birim_fiyat.Name = "Dovizli_Birim_Fiyat"
         '
         'Doviz_Turu
         '
@@ -1716,7 +1716,7 @@ Partial Class FrmVerilenFiyatFarkiFaturasi
         'Siparis_fis_no
         '
         Me.Siparis_fis_no.HeaderText = "Siparis Fis No"
-        Me.Siparis_fis_no.Name = "Siparis_fis_no"
+        Me.Siparis_fis_no.Name = "Siparis_Fis_No"
         '
         'Siparis_Tarihi
         '

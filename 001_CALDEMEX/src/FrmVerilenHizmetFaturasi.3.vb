@@ -134,7 +134,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
             Birim.Items.Add(DataGridView5.Item("Birim", i1).Value)
         Next i1
 
-        DataGridKalemler.Columns("Stok_adi").Width = 300
+        DataGridKalemler.Columns("Stok_Adi").Width = 300
 
         DataGridKalemler.Columns("Tur").Width = 85
         DataGridKalemler.Columns("Barkod_Kodu").Width = 85
@@ -231,7 +231,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
         ' left unchanged.
         If DataGridView4.RowCount = 1 Then
             DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Hizmet_Kodu", 0).Value
-            DataGridKalemler.Item("Stok_adi", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Hizmet_Adi", 0).Value
+            DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Hizmet_Adi", 0).Value
             DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim", 0).Value
             DataGridKalemler.Item("Kdv", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Kdv_Orani", 0).Value
 

@@ -17,7 +17,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
         For Sira = 0 To DataGridKalemler.RowCount - 1
             ' Rows with an empty or unset stock code or name, such as the grid's blank new row,
             ' are skipped and write no movement.
-            If DataGridKalemler.Item("Stok_Kodu", Sira).Value <> "" And DataGridKalemler.Item("Stok_adi", Sira).Value <> "" Then
+            If DataGridKalemler.Item("Stok_Kodu", Sira).Value <> "" And DataGridKalemler.Item("Stok_Adi", Sira).Value <> "" Then
                 ' Unit price is the line's net total divided by its quantity, for example 150 / 3
                 ' = 50.
                 BIRIMFIYATI = DataGridKalemler.Item("NetTutar", Sira).Value / DataGridKalemler.Item("Miktar", Sira).Value
@@ -26,7 +26,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
              " VALUES  (@Stok_Kodu  ,@Stok_Adi   ,@Tarih    ,@IslemNo    ,@Fis_No     ,@Islem      ,@Cari_Kodu       ,@Cari_Adi        ,@Fiyat         ,@Birim          ,@Giris_Miktari  ,@Cikis_Miktari   ,@Bakiye    ,@Aciklama       ,@Sirket_Kodu        ,@Depo_Kodu         ,@Depo_Adi          ,@F         ,@Alis_Fiyat         ,@Kullanici         ,@KayitTarihi ) "
                 Dim cmd As New SqlClient.SqlCommand(SQLStr, baglanti)
                 cmd.Parameters.Add("@Stok_Kodu", SqlDbType.VarChar, 50).Value = DataGridKalemler.Item("Stok_Kodu", Sira).Value
-                cmd.Parameters.Add("@Stok_Adi", SqlDbType.VarChar, 250).Value = DataGridKalemler.Item("Stok_adi", Sira).Value
+                cmd.Parameters.Add("@Stok_Adi", SqlDbType.VarChar, 250).Value = DataGridKalemler.Item("Stok_Adi", Sira).Value
                 cmd.Parameters.Add("@Tarih", SqlDbType.DateTime).Value = Dtfaturatarihi.Value
                 cmd.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
                 cmd.Parameters.Add("@Fis_No", SqlDbType.VarChar, 50).Value = txtfaturano.Text

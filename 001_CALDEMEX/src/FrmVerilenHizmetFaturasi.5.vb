@@ -343,6 +343,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
             FaturaEkle.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
             FaturaEkle.Parameters.Add("@Fatura_No", SqlDbType.VarChar, 50).Value = txtfaturano.Text
             FaturaEkle.Parameters.Add("@Irsaliye_No", SqlDbType.VarChar, 50).Value = txtirsaliyeno.Text
+            FaturaEkle.Parameters.Add("@Irsaliye_IslemNo", SqlDbType.VarChar, 800).Value = ""
             FaturaEkle.Parameters.Add("@Siparis_No", SqlDbType.VarChar, 800).Value = txtsiparisno.Text
             FaturaEkle.Parameters.Add("@Muayene_No", SqlDbType.VarChar, 50).Value = TxtMuayeneNo.Text
             FaturaEkle.Parameters.Add("@Muayene_IslemNo", SqlDbType.VarChar, 50).Value = txtmuayeneislemno.Text
@@ -451,7 +452,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 ' are empty and Tur is Indirim. Rows with only one of the two, and the empty last
                 ' row of the grid, are skipped without a message. In this comparison a Nothing
                 ' cell equals "".
-                If ((DataGridKalemler.Item("Stok_Kodu", satir).Value <> "" And DataGridKalemler.Item("Stok_adi", satir).Value <> "") Or ((DataGridKalemler.Item("Stok_Kodu", satir).Value = "") And (DataGridKalemler.Item("Stok_Adi", satir).Value = "") And DataGridKalemler.Item("Tur", satir).Value = "Indirim")) Then
+                If ((DataGridKalemler.Item("Stok_Kodu", satir).Value <> "" And DataGridKalemler.Item("Stok_Adi", satir).Value <> "") Or ((DataGridKalemler.Item("Stok_Kodu", satir).Value = "") And (DataGridKalemler.Item("Stok_Adi", satir).Value = "") And DataGridKalemler.Item("Tur", satir).Value = "Indirim")) Then
                     FaturaEkleSQL = "INSERT INTO [TBL_SDFATURA]" & _
                 "  ([Fatura_Turu]" & _
                 "    ,[IslemNo]" & _

@@ -95,7 +95,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 Dim Query As String = "SELECT [Tarih],[Fis_No],[Islem],[Cari_Kodu],[Cari_Adi],[Fiyat],[Birim],[Giris_Miktari],[Cikis_Miktari],[Aciklama] FROM TBLSTHARK WHERE Stok_Kodu=@Stok_Kodu And Stok_Adi=@Stok_Adi And Sirket_Kodu=@Sirket_Kodu AND F='0' ORDER BY Tarih DESC"
                 Dim command1 As New SqlCommand(Query, baglanti)
                 command1.Parameters.AddWithValue("@Stok_Kodu", Convert.ToString(DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value))
-                command1.Parameters.AddWithValue("@Stok_Adi", Convert.ToString(DataGridKalemler.Item("Stok_adi", DataGridKalemler.CurrentCell.RowIndex).Value))
+                command1.Parameters.AddWithValue("@Stok_Adi", Convert.ToString(DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value))
                 command1.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
                 Dim dataAdapter1 As New SqlDataAdapter(command1)
                 dataAdapter1.Fill(dataSet1, "TBLSTOKhar")
@@ -125,7 +125,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 Dim Query As String = "SELECT [Tarih],[Fis_No],[Islem],[Cari_Kodu],[Cari_Adi],[Fiyat],[Birim],[Giris_Miktari],[Cikis_Miktari],[Aciklama] FROM TBLSTHARK WHERE Stok_Kodu=@Stok_Kodu And Stok_Adi=@Stok_Adi And Cari_Kodu=@Cari_Kodu AND Sirket_Kodu=@Sirket_Kodu AND F='0' ORDER BY Tarih DESC"
                 Dim command1 As New SqlCommand(Query, baglanti)
                 command1.Parameters.AddWithValue("@Stok_Kodu", Convert.ToString(DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value))
-                command1.Parameters.AddWithValue("@Stok_Adi", Convert.ToString(DataGridKalemler.Item("Stok_adi", DataGridKalemler.CurrentCell.RowIndex).Value))
+                command1.Parameters.AddWithValue("@Stok_Adi", Convert.ToString(DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value))
                 command1.Parameters.AddWithValue("@Cari_Kodu", txtcarikod.Text)
                 command1.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
                 Dim dataAdapter1 As New SqlDataAdapter(command1)

@@ -90,7 +90,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
 
 
         If DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value <> "" Then
-            If DataGridKalemler.Item("Stok_adi", DataGridKalemler.CurrentCell.RowIndex).Value <> "" And DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value <> "" Then
+            If DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value <> "" And DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value <> "" Then
 
 
 
@@ -101,7 +101,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 ' from the login form. Zero rows only shows a warning. The unit stays in the cell.
                 Dim selectTutar As String = "SELECT * FROM TBLHZMT WHERE  Hizmet_Adi=@Hizmet_Adi AND Hizmet_Kodu=@Hizmet_Kodu AND  Birim=@Birim AND Sirket_Kodu=@Sirket_Kodu"
                 Dim KomutTutar As SqlCommand = New SqlCommand(selectTutar, baglanti)
-                KomutTutar.Parameters.AddWithValue("@Hizmet_Adi", DataGridKalemler.Item("Stok_adi", DataGridKalemler.CurrentCell.RowIndex).Value)
+                KomutTutar.Parameters.AddWithValue("@Hizmet_Adi", DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value)
                 KomutTutar.Parameters.AddWithValue("@Hizmet_Kodu", DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value)
                 KomutTutar.Parameters.AddWithValue("@Birim", DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value)
                 KomutTutar.Parameters.AddWithValue("@Sirket_Kodu", My.Forms.FrmGiris.txtsubekodu.Text)

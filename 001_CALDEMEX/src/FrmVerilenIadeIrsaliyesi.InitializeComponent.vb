@@ -26,6 +26,13 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Dim DataGridViewCellStyle17 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle18 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle19 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle20 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle21 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle22 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle23 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle24 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle25 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle26 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
         Me.SplitContainer2 = New System.Windows.Forms.SplitContainer()
         Me.CBoxSenaryo = New System.Windows.Forms.ComboBox()
@@ -37,8 +44,6 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.Label18 = New System.Windows.Forms.Label()
-        Me.Label21 = New System.Windows.Forms.Label()
         Me.DataGridView3 = New System.Windows.Forms.DataGridView()
         Me.CboxPlasiyer = New System.Windows.Forms.ComboBox()
         Me.DataGridView2 = New System.Windows.Forms.DataGridView()
@@ -52,35 +57,6 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.Label6 = New System.Windows.Forms.Label()
         Me.Label7 = New System.Windows.Forms.Label()
         Me.Label8 = New System.Windows.Forms.Label()
-        Me.DataGridKalemler = New System.Windows.Forms.DataGridView()
-        Me.Tur = New System.Windows.Forms.DataGridViewComboBoxColumn()
-        Me.Birim_Puan = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Birim_Deger = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Barkod_Kodu = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Stok_Kodu = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Stok_Adi = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Miktar = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Birim = New System.Windows.Forms.DataGridViewComboBoxColumn()
-        Me.Birim_Fiyat = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Birim_Fiyat2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Kdv_D_H = New System.Windows.Forms.DataGridViewComboBoxColumn()
-        Me.Dovizli_Birim_Fiyat = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Doviz_Turu = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Indirim = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Kdv = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Vergi_Kodu = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Vergi_Orani = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ReasonCode = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Tutar = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.NetTutar = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Doviz_Tutari = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Kdv_Tutari = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Vergi_Tutari = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Siparis_Fis_No = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Siparis_Tarihi = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Puan = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Puan_Degeri = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Primary = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Label24 = New System.Windows.Forms.Label()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabPage3 = New System.Windows.Forms.TabPage()
@@ -103,33 +79,7 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.TxtNot1 = New System.Windows.Forms.TextBox()
         Me.TabPage4 = New System.Windows.Forms.TabPage()
         Me.TabPage5 = New System.Windows.Forms.TabPage()
-        Me.Label23 = New System.Windows.Forms.Label()
-        Me.GroupBox6 = New System.Windows.Forms.GroupBox()
-        Me.GroupBox5 = New System.Windows.Forms.GroupBox()
-        Me.GroupBox4 = New System.Windows.Forms.GroupBox()
         Me.Label29 = New System.Windows.Forms.Label()
-        Me.Label16 = New System.Windows.Forms.Label()
-        Me.TxtToplamTevkifat = New System.Windows.Forms.TextBox()
-        Me.Label66 = New System.Windows.Forms.Label()
-        Me.Label15 = New System.Windows.Forms.Label()
-        Me.Label14 = New System.Windows.Forms.Label()
-        Me.Label13 = New System.Windows.Forms.Label()
-        Me.TxtToplamMasraf = New System.Windows.Forms.TextBox()
-        Me.TxtToplamEkVergiler = New System.Windows.Forms.TextBox()
-        Me.TextBox19 = New System.Windows.Forms.TextBox()
-        Me.TxtToplamKdv = New System.Windows.Forms.TextBox()
-        Me.TxtToplamIndirim = New System.Windows.Forms.TextBox()
-        Me.TextBox22 = New System.Windows.Forms.TextBox()
-        Me.Label17 = New System.Windows.Forms.Label()
-        Me.TxtToplam = New System.Windows.Forms.TextBox()
-        Me.TxtNetTutar = New System.Windows.Forms.TextBox()
-        Me.Label22 = New System.Windows.Forms.Label()
-        Me.TextBox21 = New System.Windows.Forms.TextBox()
-        Me.Label20 = New System.Windows.Forms.Label()
-        Me.TextBox18 = New System.Windows.Forms.TextBox()
-        Me.Label3 = New System.Windows.Forms.Label()
-        Me.TextBox17 = New System.Windows.Forms.TextBox()
-        Me.TextBox3 = New System.Windows.Forms.TextBox()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.SatırEkleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
@@ -138,19 +88,14 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.StokKartınaAitHareketlerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
         Me.DataGridView9 = New System.Windows.Forms.DataGridView()
-        Me.TextBox32 = New System.Windows.Forms.TextBox()
-        Me.Label30 = New System.Windows.Forms.Label()
-        Me.DataGridView10 = New System.Windows.Forms.DataGridView()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.Button3 = New System.Windows.Forms.Button()
         Me.PictureBox2 = New System.Windows.Forms.PictureBox()
         Me.PictureBox3 = New System.Windows.Forms.PictureBox()
-        Me.DataGridView4 = New System.Windows.Forms.DataGridView()
         Me.Label87 = New System.Windows.Forms.Label()
         Me.Label86 = New System.Windows.Forms.Label()
         Me.Label88 = New System.Windows.Forms.Label()
-        Me.RichTextBox1 = New System.Windows.Forms.RichTextBox()
         Me.PanelKolon = New System.Windows.Forms.Panel()
         Me.BtnKolonIptal = New System.Windows.Forms.Button()
         Me.BtnKolonKaydet = New System.Windows.Forms.Button()
@@ -163,16 +108,6 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.Button4 = New System.Windows.Forms.Button()
         Me.DataGridView6 = New System.Windows.Forms.DataGridView()
         Me.TextBox2 = New System.Windows.Forms.TextBox()
-        Me.BtnIptal = New System.Windows.Forms.Button()
-        Me.BtnKaydet = New System.Windows.Forms.Button()
-        Me.TextBox24 = New System.Windows.Forms.TextBox()
-        Me.TextBox20 = New System.Windows.Forms.TextBox()
-        Me.Ozel_Hareket_No = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Teslimat_No = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Cikis_Izleme_No = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Odeme_Sekli = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Depo_Kodu = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.Depo_Adi = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridView7 = New System.Windows.Forms.DataGridView()
         Me.YazdirmaPaneli = New System.Windows.Forms.GroupBox()
         Me.Button16 = New System.Windows.Forms.Button()
@@ -222,8 +157,80 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.txtirsaliyeno = New System.Windows.Forms.TextBox()
         Me.DtFSTarih = New System.Windows.Forms.DateTimePicker()
         Me.CboxParaBirimi = New System.Windows.Forms.ComboBox()
+        Me.DataGridView4 = New System.Windows.Forms.DataGridView()
+        Me.GroupBox4 = New System.Windows.Forms.GroupBox()
+        Me.TxtToplamTevkifat = New System.Windows.Forms.TextBox()
+        Me.TextBox32 = New System.Windows.Forms.TextBox()
+        Me.Label30 = New System.Windows.Forms.Label()
+        Me.DataGridView10 = New System.Windows.Forms.DataGridView()
+        Me.BtnIptal = New System.Windows.Forms.Button()
+        Me.BtnKaydet = New System.Windows.Forms.Button()
+        Me.RichTextBox1 = New System.Windows.Forms.RichTextBox()
+        Me.TextBox24 = New System.Windows.Forms.TextBox()
+        Me.Label23 = New System.Windows.Forms.Label()
+        Me.TextBox22 = New System.Windows.Forms.TextBox()
+        Me.TxtToplam = New System.Windows.Forms.TextBox()
+        Me.Label22 = New System.Windows.Forms.Label()
+        Me.Label20 = New System.Windows.Forms.Label()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.TextBox3 = New System.Windows.Forms.TextBox()
+        Me.TextBox17 = New System.Windows.Forms.TextBox()
+        Me.TextBox18 = New System.Windows.Forms.TextBox()
+        Me.TextBox19 = New System.Windows.Forms.TextBox()
+        Me.TextBox21 = New System.Windows.Forms.TextBox()
+        Me.GroupBox5 = New System.Windows.Forms.GroupBox()
+        Me.GroupBox6 = New System.Windows.Forms.GroupBox()
+        Me.Label18 = New System.Windows.Forms.Label()
+        Me.TextBox20 = New System.Windows.Forms.TextBox()
+        Me.Label21 = New System.Windows.Forms.Label()
+        Me.TxtNetTutar = New System.Windows.Forms.TextBox()
+        Me.Label17 = New System.Windows.Forms.Label()
+        Me.TxtToplamIndirim = New System.Windows.Forms.TextBox()
+        Me.TxtToplamKdv = New System.Windows.Forms.TextBox()
+        Me.TxtToplamEkVergiler = New System.Windows.Forms.TextBox()
+        Me.TxtToplamMasraf = New System.Windows.Forms.TextBox()
+        Me.Label13 = New System.Windows.Forms.Label()
+        Me.Label14 = New System.Windows.Forms.Label()
+        Me.Label15 = New System.Windows.Forms.Label()
+        Me.Label16 = New System.Windows.Forms.Label()
+        Me.Label66 = New System.Windows.Forms.Label()
         Me.Button6 = New System.Windows.Forms.Button()
         Me.SplitContainer3 = New System.Windows.Forms.SplitContainer()
+        Me.DataGridKalemler = New System.Windows.Forms.DataGridView()
+        Me.Tur = New System.Windows.Forms.DataGridViewComboBoxColumn()
+        Me.NetTutar = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Birim_Puan = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Birim_Deger = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Barkod_Kodu = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Stok_Kodu = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Stok_Adi = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Miktar = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Birim = New System.Windows.Forms.DataGridViewComboBoxColumn()
+        Me.Birim_Fiyat = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Birim_Fiyat2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Kdv_D_H = New System.Windows.Forms.DataGridViewComboBoxColumn()
+        Me.Dovizli_Birim_Fiyat = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Doviz_Turu = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Indirim = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Kdv = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Vergi_Kodu = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Vergi_Orani = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Tutar = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ReasonCode = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Doviz_Tutari = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Kdv_Tutari = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Vergi_Tutari = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ozel_Hareket_No = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Teslimat_No = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Cikis_Izleme_No = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Siparis_Fis_No = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Siparis_Tarihi = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Odeme_Sekli = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Depo_Kodu = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Depo_Adi = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Puan = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Puan_Degeri = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Primary = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Panel3 = New System.Windows.Forms.Panel()
         Me.Button20 = New System.Windows.Forms.Button()
         Me.Label71 = New System.Windows.Forms.Label()
@@ -288,7 +295,6 @@ Partial Class FrmVerilenIadeIrsaliyesi
         CType(Me.DataGridView3, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DataGridView2, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DataGridView5, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.DataGridKalemler, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabControl1.SuspendLayout()
         Me.TabPage3.SuspendLayout()
         CType(Me.DataGridView12, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -298,103 +304,89 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.TabPage1.SuspendLayout()
         Me.TabPage4.SuspendLayout()
         Me.TabPage5.SuspendLayout()
-        Me.GroupBox6.SuspendLayout()
-        Me.GroupBox5.SuspendLayout()
-        Me.GroupBox4.SuspendLayout()
         Me.ContextMenuStrip1.SuspendLayout()
         CType(Me.DataGridView9, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.DataGridView10, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel1.SuspendLayout()
         CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.DataGridView4, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.PanelKolon.SuspendLayout()
         CType(Me.DataGridView6, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DataGridView7, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel5.SuspendLayout()
+        CType(Me.DataGridView4, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox4.SuspendLayout()
+        CType(Me.DataGridView10, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox5.SuspendLayout()
+        Me.GroupBox6.SuspendLayout()
         CType(Me.SplitContainer3, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SplitContainer3.Panel1.SuspendLayout()
         Me.SplitContainer3.Panel2.SuspendLayout()
         Me.SplitContainer3.SuspendLayout()
+        CType(Me.DataGridKalemler, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Panel3.SuspendLayout()
         Me.SuspendLayout()
         DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Info
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Control
-        DataGridViewCellStyle2.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        DataGridViewCellStyle2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
         DataGridViewCellStyle2.ForeColor = System.Drawing.SystemColors.WindowText
         DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Window
-        DataGridViewCellStyle3.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        DataGridViewCellStyle3.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
         DataGridViewCellStyle3.ForeColor = System.Drawing.SystemColors.ControlText
         DataGridViewCellStyle3.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle3.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         DataGridViewCellStyle4.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle4.BackColor = System.Drawing.SystemColors.Control
-        DataGridViewCellStyle4.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        DataGridViewCellStyle4.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
         DataGridViewCellStyle4.ForeColor = System.Drawing.SystemColors.WindowText
         DataGridViewCellStyle4.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle4.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle4.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
-        DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
-        DataGridViewCellStyle6.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
-        DataGridViewCellStyle7.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
-        DataGridViewCellStyle8.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
-        DataGridViewCellStyle8.Format = "N2"
-        DataGridViewCellStyle8.NullValue = "0"
-        DataGridViewCellStyle9.Format = "N2"
-        DataGridViewCellStyle10.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
-        DataGridViewCellStyle11.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
-        DataGridViewCellStyle11.Format = "N2"
-        DataGridViewCellStyle11.NullValue = "0"
-        DataGridViewCellStyle12.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
-        DataGridViewCellStyle13.BackColor = System.Drawing.SystemColors.Info
-        DataGridViewCellStyle14.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
-        DataGridViewCellStyle14.BackColor = System.Drawing.SystemColors.Control
-        DataGridViewCellStyle14.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
-        DataGridViewCellStyle14.ForeColor = System.Drawing.SystemColors.WindowText
-        DataGridViewCellStyle14.SelectionBackColor = System.Drawing.SystemColors.Highlight
-        DataGridViewCellStyle14.SelectionForeColor = System.Drawing.SystemColors.HighlightText
-        DataGridViewCellStyle14.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
-        DataGridViewCellStyle15.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
-        DataGridViewCellStyle15.BackColor = System.Drawing.SystemColors.Window
-        DataGridViewCellStyle15.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
-        DataGridViewCellStyle15.ForeColor = System.Drawing.SystemColors.ControlText
-        DataGridViewCellStyle15.SelectionBackColor = System.Drawing.SystemColors.Highlight
-        DataGridViewCellStyle15.SelectionForeColor = System.Drawing.SystemColors.HighlightText
-        DataGridViewCellStyle15.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
-        DataGridViewCellStyle16.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
-        DataGridViewCellStyle16.BackColor = System.Drawing.SystemColors.Control
-        DataGridViewCellStyle16.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
-        DataGridViewCellStyle16.ForeColor = System.Drawing.SystemColors.WindowText
-        DataGridViewCellStyle16.SelectionBackColor = System.Drawing.SystemColors.Highlight
-        DataGridViewCellStyle16.SelectionForeColor = System.Drawing.SystemColors.HighlightText
-        DataGridViewCellStyle16.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
-        DataGridViewCellStyle17.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
-        DataGridViewCellStyle17.BackColor = System.Drawing.SystemColors.Control
-        DataGridViewCellStyle17.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
-        DataGridViewCellStyle17.ForeColor = System.Drawing.SystemColors.WindowText
-        DataGridViewCellStyle17.SelectionBackColor = System.Drawing.SystemColors.Highlight
-        DataGridViewCellStyle17.SelectionForeColor = System.Drawing.SystemColors.HighlightText
-        DataGridViewCellStyle17.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
-        DataGridViewCellStyle18.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
-        DataGridViewCellStyle18.BackColor = System.Drawing.SystemColors.Window
-        DataGridViewCellStyle18.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
-        DataGridViewCellStyle18.ForeColor = System.Drawing.SystemColors.ControlText
-        DataGridViewCellStyle18.SelectionBackColor = System.Drawing.SystemColors.Highlight
-        DataGridViewCellStyle18.SelectionForeColor = System.Drawing.SystemColors.HighlightText
-        DataGridViewCellStyle18.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
-        DataGridViewCellStyle19.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
-        DataGridViewCellStyle19.BackColor = System.Drawing.SystemColors.Control
-        DataGridViewCellStyle19.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
-        DataGridViewCellStyle19.ForeColor = System.Drawing.SystemColors.WindowText
-        DataGridViewCellStyle19.SelectionBackColor = System.Drawing.SystemColors.Highlight
-        DataGridViewCellStyle19.SelectionForeColor = System.Drawing.SystemColors.HighlightText
-        DataGridViewCellStyle19.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        DataGridViewCellStyle10.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle10.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle10.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        DataGridViewCellStyle10.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle10.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle10.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle10.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        DataGridViewCellStyle11.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle11.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle11.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        DataGridViewCellStyle11.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle11.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle11.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle11.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        DataGridViewCellStyle12.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle12.BackColor = System.Drawing.SystemColors.Control
+        DataGridViewCellStyle12.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(162, Byte))
+        DataGridViewCellStyle12.ForeColor = System.Drawing.SystemColors.WindowText
+        DataGridViewCellStyle12.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle12.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle12.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        DataGridViewCellStyle16.BackColor = System.Drawing.SystemColors.Info
+        DataGridViewCellStyle16.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle16.NullValue = "0"
+        DataGridViewCellStyle16.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle16.NullValue = "0"
+        DataGridViewCellStyle16.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle17.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle17.Format = "N2"
+        DataGridViewCellStyle18.NullValue = "0"
+        DataGridViewCellStyle19.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle19.NullValue = "0"
+        DataGridViewCellStyle20.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle21.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
+        DataGridViewCellStyle21.NullValue = "0"
+        DataGridViewCellStyle22.NullValue = "0"
+        DataGridViewCellStyle23.NullValue = "0"
+        DataGridViewCellStyle24.NullValue = "0"
+        DataGridViewCellStyle25.NullValue = "0"
+        DataGridViewCellStyle26.NullValue = "0"
         '
         'SplitContainer1
         '
@@ -545,24 +537,6 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.Label1.TabIndex = 0
         Me.Label1.Text = "Irsaliye No"
         '
-        'Label18
-        '
-        Me.Label18.AutoSize = True
-        Me.Label18.Location = New System.Drawing.Point(0, 85)
-        Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(68, 13)
-        Me.Label18.TabIndex = 26
-        Me.Label18.Text = "Para Birimi"
-        '
-        'Label21
-        '
-        Me.Label21.AutoSize = True
-        Me.Label21.Location = New System.Drawing.Point(6, 107)
-        Me.Label21.Name = "Label21"
-        Me.Label21.Size = New System.Drawing.Size(36, 13)
-        Me.Label21.TabIndex = 39
-        Me.Label21.Text = "Depo"
-        '
         'DataGridView3
         '
         Me.DataGridView3.AllowUserToAddRows = False
@@ -691,184 +665,6 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.Label8.TabIndex = 0
         Me.Label8.Text = "Cari Kodu"
         '
-        'DataGridKalemler
-        '
-        Me.DataGridKalemler.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Tur, Me.Birim_Puan, Me.Birim_Deger, Me.Barkod_Kodu, Me.Stok_Kodu, Me.Stok_Adi, Me.Miktar, Me.Birim, Me.Birim_Fiyat, Me.Birim_Fiyat2, Me.Kdv_D_H, Me.Dovizli_Birim_Fiyat, Me.Doviz_Turu, Me.Indirim, Me.Kdv, Me.Vergi_Kodu, Me.Vergi_Orani, Me.ReasonCode, Me.Tutar, Me.NetTutar, Me.Doviz_Tutari, Me.Kdv_Tutari, Me.Vergi_Tutari, Me.Siparis_Fis_No, Me.Siparis_Tarihi, Me.Puan, Me.Puan_Degeri, Me.Primary, Me.Ozel_Hareket_No, Me.Teslimat_No, Me.Cikis_Izleme_No, Me.Odeme_Sekli, Me.Depo_Kodu, Me.Depo_Adi})
-        Me.DataGridKalemler.AllowUserToAddRows = False
-        Me.DataGridKalemler.AllowUserToOrderColumns = True
-        Me.DataGridKalemler.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
-        Me.DataGridKalemler.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
-        Me.DataGridKalemler.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGridKalemler.DefaultCellStyle = DataGridViewCellStyle3
-        Me.DataGridKalemler.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.DataGridKalemler.Location = New System.Drawing.Point(0, 0)
-        Me.DataGridKalemler.Name = "DataGridKalemler"
-        Me.DataGridKalemler.RowHeadersDefaultCellStyle = DataGridViewCellStyle4
-        Me.DataGridKalemler.RowHeadersWidth = 23
-        Me.DataGridKalemler.Size = New System.Drawing.Size(1370, 322)
-        Me.DataGridKalemler.TabIndex = 49
-        Me.DataGridKalemler.AllowUserToAddRows = True
-        '
-        'Tur
-        '
-        Me.Tur.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.ComboBox
-        Me.Tur.HeaderText = "Tur"
-        Me.Tur.Items.AddRange(New Object() {"Malzeme", "Hizmet", "Indirim", "Sabit Kıymet", "Promosyon", "Depozito", "Masraf"})
-        Me.Tur.Name = "Tur"
-        Me.Tur.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.Tur.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
-        '
-        'Birim_Puan
-        '
-        Me.Birim_Puan.HeaderText = "Birim Puan"
-        Me.Birim_Puan.Name = "Birim_Puan"
-        Me.Birim_Puan.Visible = False
-        '
-        'Birim_Deger
-        '
-        Me.Birim_Deger.HeaderText = "Birim Deger"
-        Me.Birim_Deger.Name = "Birim_Deger"
-        Me.Birim_Deger.Visible = False
-        '
-        'Barkod_Kodu
-        '
-        Me.Barkod_Kodu.HeaderText = "Barkod Kodu"
-        Me.Barkod_Kodu.Name = "Barkod_Kodu"
-        '
-        'Stok_Kodu
-        '
-        Me.Stok_Kodu.HeaderText = "Stok Kodu"
-        Me.Stok_Kodu.Name = "Stok_Kodu"
-        '
-        'Stok_Adi
-        '
-        Me.Stok_Adi.HeaderText = "Stok Adı"
-        Me.Stok_Adi.Name = "Stok_Adi"
-        '
-        'Miktar
-        '
-        Me.Miktar.HeaderText = "Miktar"
-        Me.Miktar.Name = "Miktar"
-        '
-        'Birim
-        '
-        Me.Birim.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.ComboBox
-        Me.Birim.HeaderText = "Birim"
-        Me.Birim.Name = "Birim"
-        Me.Birim.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.Birim.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
-        '
-        'Birim_Fiyat
-        '
-        Me.Birim_Fiyat.DefaultCellStyle = DataGridViewCellStyle5
-        Me.Birim_Fiyat.HeaderText = "Birim Fiyat GİZLİ"
-        Me.Birim_Fiyat.Name = "Birim_Fiyat"
-        Me.Birim_Fiyat.Visible = False
-        '
-        'Birim_Fiyat2
-        '
-        Me.Birim_Fiyat2.DefaultCellStyle = DataGridViewCellStyle6
-        Me.Birim_Fiyat2.HeaderText = "Birim Fiyat"
-        Me.Birim_Fiyat2.Name = "Birim_Fiyat2"
-        '
-        'Kdv_D_H
-        '
-        Me.Kdv_D_H.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.ComboBox
-        Me.Kdv_D_H.HeaderText = "Dahil \ Hariç"
-        Me.Kdv_D_H.Items.AddRange(New Object() {"Dahil", "Hariç"})
-        Me.Kdv_D_H.Name = "Kdv_D_H"
-        '
-        'Dovizli_Birim_Fiyat
-        '
-        Me.Dovizli_Birim_Fiyat.DefaultCellStyle = DataGridViewCellStyle7
-        Me.Dovizli_Birim_Fiyat.HeaderText = "Dovizli Birim Fiyat"
-        Me.Dovizli_Birim_Fiyat.Name = "Dovizli_Birim_Fiyat"
-        '
-        'Doviz_Turu
-        '
-        Me.Doviz_Turu.HeaderText = "Doviz Turu"
-        Me.Doviz_Turu.Name = "Doviz_Turu"
-        '
-        'Indirim
-        '
-        Me.Indirim.HeaderText = "Indirim(%)"
-        Me.Indirim.Name = "Indirim"
-        '
-        'Kdv
-        '
-        Me.Kdv.HeaderText = "Kdv"
-        Me.Kdv.Name = "Kdv"
-        '
-        'Vergi_Kodu
-        '
-        Me.Vergi_Kodu.HeaderText = "Vergi Kodu"
-        Me.Vergi_Kodu.Name = "Vergi_Kodu"
-        '
-        'Vergi_Orani
-        '
-        Me.Vergi_Orani.HeaderText = "Vergi Oranı"
-        Me.Vergi_Orani.Name = "Vergi_Orani"
-        '
-        'ReasonCode
-        '
-        Me.ReasonCode.HeaderText = "ReasonCode"
-        Me.ReasonCode.Name = "ReasonCode"
-        '
-        'Tutar
-        '
-        Me.Tutar.DefaultCellStyle = DataGridViewCellStyle8
-        Me.Tutar.HeaderText = "Tutar"
-        Me.Tutar.Name = "Tutar"
-        '
-        'NetTutar
-        '
-        Me.NetTutar.DefaultCellStyle = DataGridViewCellStyle9
-        Me.NetTutar.HeaderText = "Net Tutar"
-        Me.NetTutar.Name = "NetTutar"
-        '
-        'Doviz_Tutari
-        '
-        Me.Doviz_Tutari.DefaultCellStyle = DataGridViewCellStyle10
-        Me.Doviz_Tutari.HeaderText = "Doviz Tutarı"
-        Me.Doviz_Tutari.Name = "Doviz_Tutari"
-        '
-        'Kdv_Tutari
-        '
-        Me.Kdv_Tutari.DefaultCellStyle = DataGridViewCellStyle11
-        Me.Kdv_Tutari.HeaderText = "Kdv Tutarı"
-        Me.Kdv_Tutari.Name = "Kdv_Tutari"
-        '
-        'Vergi_Tutari
-        '
-        Me.Vergi_Tutari.DefaultCellStyle = DataGridViewCellStyle12
-        Me.Vergi_Tutari.HeaderText = "Vergi Tutarı"
-        Me.Vergi_Tutari.Name = "Vergi_Tutari"
-        '
-        'Siparis_Fis_No
-        '
-        Me.Siparis_Fis_No.HeaderText = "Siparis Fis No"
-        Me.Siparis_Fis_No.Name = "Siparis_Fis_No"
-        '
-        'Siparis_Tarihi
-        '
-        Me.Siparis_Tarihi.HeaderText = "Siparis Tarihi"
-        Me.Siparis_Tarihi.Name = "Siparis_Tarihi"
-        '
-        'Puan
-        '
-        Me.Puan.HeaderText = "Puan"
-        Me.Puan.Name = "Puan"
-        '
-        'Puan_Degeri
-        '
-        Me.Puan_Degeri.HeaderText = "Puan Degeri"
-        Me.Puan_Degeri.Name = "Puan_Degeri"
-        '
-        'Primary
-        '
-        Me.Primary.HeaderText = "Primary"
-        Me.Primary.Name = "Primary"
-        '
         'Label24
         '
         Me.Label24.AutoSize = True
@@ -937,7 +733,7 @@ Partial Class FrmVerilenIadeIrsaliyesi
         '
         Me.DataGridView12.AllowUserToAddRows = False
         Me.DataGridView12.AllowUserToDeleteRows = False
-        Me.DataGridView12.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle13
+        Me.DataGridView12.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
         Me.DataGridView12.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridView12.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridView12.Location = New System.Drawing.Point(3, 3)
@@ -1112,83 +908,6 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.TabPage5.UseVisualStyleBackColor = True
         Me.TabPage5.Text = "Notlar"
         '
-        'Label23
-        '
-        Me.Label23.AutoSize = True
-        Me.Label23.Location = New System.Drawing.Point(9, 16)
-        Me.Label23.Name = "Label23"
-        Me.Label23.Size = New System.Drawing.Size(75, 13)
-        Me.Label23.TabIndex = 10
-        Me.Label23.Text = "Özel Matrah"
-        '
-        'GroupBox6
-        '
-        Me.GroupBox6.Controls.Add(Me.Label18)
-        Me.GroupBox6.Controls.Add(Me.CboxParaBirimi)
-        Me.GroupBox6.Location = New System.Drawing.Point(643, 3)
-        Me.GroupBox6.Name = "GroupBox6"
-        Me.GroupBox6.Size = New System.Drawing.Size(296, 137)
-        Me.GroupBox6.TabIndex = 39
-        Me.GroupBox6.TabStop = False
-        Me.GroupBox6.Text = "Harcama Birimi Bilgileri"
-        '
-        'GroupBox5
-        '
-        Me.GroupBox5.Controls.Add(Me.GroupBox6)
-        Me.GroupBox5.Location = New System.Drawing.Point(324, 3)
-        Me.GroupBox5.Name = "GroupBox5"
-        Me.GroupBox5.Size = New System.Drawing.Size(313, 137)
-        Me.GroupBox5.TabIndex = 5
-        Me.GroupBox5.TabStop = False
-        Me.GroupBox5.Text = "Banka Bilgileri"
-        '
-        'GroupBox4
-        '
-        Me.GroupBox4.Controls.Add(Me.Label29)
-        Me.GroupBox4.Controls.Add(Me.Label21)
-        Me.GroupBox4.Controls.Add(Me.Label23)
-        Me.GroupBox4.Controls.Add(Me.GroupBox5)
-        Me.GroupBox4.Controls.Add(Me.Label16)
-        Me.GroupBox4.Controls.Add(Me.TxtToplamTevkifat)
-        Me.GroupBox4.Controls.Add(Me.Label66)
-        Me.GroupBox4.Controls.Add(Me.Label15)
-        Me.GroupBox4.Controls.Add(Me.Label14)
-        Me.GroupBox4.Controls.Add(Me.Label13)
-        Me.GroupBox4.Controls.Add(Me.TxtToplamMasraf)
-        Me.GroupBox4.Controls.Add(Me.TxtToplamEkVergiler)
-        Me.GroupBox4.Controls.Add(Me.TextBox19)
-        Me.GroupBox4.Controls.Add(Me.TxtToplamKdv)
-        Me.GroupBox4.Controls.Add(Me.TxtToplamIndirim)
-        Me.GroupBox4.Controls.Add(Me.TextBox22)
-        Me.GroupBox4.Controls.Add(Me.Label17)
-        Me.GroupBox4.Controls.Add(Me.TxtToplam)
-        Me.GroupBox4.Controls.Add(Me.TxtNetTutar)
-        Me.GroupBox4.Controls.Add(Me.Label22)
-        Me.GroupBox4.Controls.Add(Me.TextBox21)
-        Me.GroupBox4.Controls.Add(Me.Label20)
-        Me.GroupBox4.Controls.Add(Me.TextBox18)
-        Me.GroupBox4.Controls.Add(Me.Label3)
-        Me.GroupBox4.Controls.Add(Me.TextBox17)
-        Me.GroupBox4.Controls.Add(Me.TextBox3)
-        Me.GroupBox4.Controls.Add(Me.DataGridView9)
-        Me.GroupBox4.Controls.Add(Me.TextBox32)
-        Me.GroupBox4.Controls.Add(Me.Label30)
-        Me.GroupBox4.Controls.Add(Me.DataGridView10)
-        Me.GroupBox4.Controls.Add(Me.DataGridView4)
-        Me.GroupBox4.Controls.Add(Me.RichTextBox1)
-        Me.GroupBox4.Controls.Add(Me.BtnIptal)
-        Me.GroupBox4.Controls.Add(Me.BtnKaydet)
-        Me.GroupBox4.Controls.Add(Me.TextBox24)
-        Me.GroupBox4.Controls.Add(Me.TextBox20)
-        Me.GroupBox4.Controls.Add(Me.TextBox26)
-        Me.GroupBox4.Controls.Add(Me.Label31)
-        Me.GroupBox4.Location = New System.Drawing.Point(3, 3)
-        Me.GroupBox4.Name = "GroupBox4"
-        Me.GroupBox4.Size = New System.Drawing.Size(313, 137)
-        Me.GroupBox4.TabIndex = 0
-        Me.GroupBox4.TabStop = False
-        Me.GroupBox4.Text = "Ödeme Şekli Bilgileri"
-        '
         'Label29
         '
         Me.Label29.AutoSize = True
@@ -1197,219 +916,6 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.Label29.Size = New System.Drawing.Size(112, 13)
         Me.Label29.TabIndex = 1
         Me.Label29.Text = "Ödeme Kanal Kodu"
-        '
-        'Label16
-        '
-        Me.Label16.AutoSize = True
-        Me.Label16.Location = New System.Drawing.Point(3, 23)
-        Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(77, 13)
-        Me.Label16.TabIndex = 8
-        Me.Label16.Text = "Toplam Masraf"
-        '
-        'TxtToplamTevkifat
-        '
-        Me.TxtToplamTevkifat.Location = New System.Drawing.Point(107, 125)
-        Me.TxtToplamTevkifat.Name = "TxtToplamTevkifat"
-        Me.TxtToplamTevkifat.ReadOnly = True
-        Me.TxtToplamTevkifat.Size = New System.Drawing.Size(121, 20)
-        Me.TxtToplamTevkifat.TabIndex = 53
-        Me.TxtToplamTevkifat.TabStop = False
-        Me.TxtToplamTevkifat.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.TxtToplamTevkifat.Visible = False
-        '
-        'Label66
-        '
-        Me.Label66.AutoSize = True
-        Me.Label66.Location = New System.Drawing.Point(3, 129)
-        Me.Label66.Name = "Label66"
-        Me.Label66.Size = New System.Drawing.Size(84, 13)
-        Me.Label66.TabIndex = 52
-        Me.Label66.Text = "Toplam Tevkifat"
-        Me.Label66.Visible = False
-        '
-        'Label15
-        '
-        Me.Label15.AutoSize = True
-        Me.Label15.Location = New System.Drawing.Point(3, 44)
-        Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(75, 13)
-        Me.Label15.TabIndex = 9
-        Me.Label15.Text = "Toplam Indirim"
-        '
-        'Label14
-        '
-        Me.Label14.AutoSize = True
-        Me.Label14.Location = New System.Drawing.Point(3, 107)
-        Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(64, 13)
-        Me.Label14.TabIndex = 10
-        Me.Label14.Text = "Toplam Kdv"
-        '
-        'Label13
-        '
-        Me.Label13.AutoSize = True
-        Me.Label13.Location = New System.Drawing.Point(3, 65)
-        Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(96, 13)
-        Me.Label13.TabIndex = 11
-        Me.Label13.Text = "Toplam Ek Vergiler"
-        '
-        'TxtToplamMasraf
-        '
-        Me.TxtToplamMasraf.Location = New System.Drawing.Point(107, 20)
-        Me.TxtToplamMasraf.Name = "TxtToplamMasraf"
-        Me.TxtToplamMasraf.ReadOnly = True
-        Me.TxtToplamMasraf.Size = New System.Drawing.Size(121, 20)
-        Me.TxtToplamMasraf.TabIndex = 12
-        Me.TxtToplamMasraf.TabStop = False
-        Me.TxtToplamMasraf.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        '
-        'TxtToplamEkVergiler
-        '
-        Me.TxtToplamEkVergiler.Location = New System.Drawing.Point(107, 62)
-        Me.TxtToplamEkVergiler.Name = "TxtToplamEkVergiler"
-        Me.TxtToplamEkVergiler.ReadOnly = True
-        Me.TxtToplamEkVergiler.Size = New System.Drawing.Size(121, 20)
-        Me.TxtToplamEkVergiler.TabIndex = 13
-        Me.TxtToplamEkVergiler.TabStop = False
-        Me.TxtToplamEkVergiler.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        '
-        'TextBox19
-        '
-        Me.TextBox19.Location = New System.Drawing.Point(245, 62)
-        Me.TextBox19.Name = "TextBox19"
-        Me.TextBox19.ReadOnly = True
-        Me.TextBox19.Size = New System.Drawing.Size(121, 20)
-        Me.TextBox19.TabIndex = 28
-        Me.TextBox19.TabStop = False
-        Me.TextBox19.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        '
-        'TxtToplamKdv
-        '
-        Me.TxtToplamKdv.Location = New System.Drawing.Point(107, 104)
-        Me.TxtToplamKdv.Name = "TxtToplamKdv"
-        Me.TxtToplamKdv.ReadOnly = True
-        Me.TxtToplamKdv.Size = New System.Drawing.Size(121, 20)
-        Me.TxtToplamKdv.TabIndex = 14
-        Me.TxtToplamKdv.TabStop = False
-        Me.TxtToplamKdv.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        '
-        'TxtToplamIndirim
-        '
-        Me.TxtToplamIndirim.Location = New System.Drawing.Point(107, 41)
-        Me.TxtToplamIndirim.Name = "TxtToplamIndirim"
-        Me.TxtToplamIndirim.ReadOnly = True
-        Me.TxtToplamIndirim.Size = New System.Drawing.Size(121, 20)
-        Me.TxtToplamIndirim.TabIndex = 15
-        Me.TxtToplamIndirim.TabStop = False
-        Me.TxtToplamIndirim.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        '
-        'TextBox22
-        '
-        Me.TextBox22.Location = New System.Drawing.Point(245, 83)
-        Me.TextBox22.Name = "TextBox22"
-        Me.TextBox22.ReadOnly = True
-        Me.TextBox22.Size = New System.Drawing.Size(121, 20)
-        Me.TextBox22.TabIndex = 36
-        Me.TextBox22.TabStop = False
-        Me.TextBox22.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        '
-        'Label17
-        '
-        Me.Label17.AutoSize = True
-        Me.Label17.Location = New System.Drawing.Point(3, 129)
-        Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(24, 13)
-        Me.Label17.TabIndex = 16
-        Me.Label17.Text = "Net"
-        '
-        'TxtToplam
-        '
-        Me.TxtToplam.Location = New System.Drawing.Point(107, 83)
-        Me.TxtToplam.Name = "TxtToplam"
-        Me.TxtToplam.ReadOnly = True
-        Me.TxtToplam.Size = New System.Drawing.Size(121, 20)
-        Me.TxtToplam.TabIndex = 35
-        Me.TxtToplam.TabStop = False
-        Me.TxtToplam.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        '
-        'TxtNetTutar
-        '
-        Me.TxtNetTutar.Location = New System.Drawing.Point(107, 125)
-        Me.TxtNetTutar.Name = "TxtNetTutar"
-        Me.TxtNetTutar.ReadOnly = True
-        Me.TxtNetTutar.Size = New System.Drawing.Size(121, 20)
-        Me.TxtNetTutar.TabIndex = 17
-        Me.TxtNetTutar.TabStop = False
-        Me.TxtNetTutar.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        '
-        'Label22
-        '
-        Me.Label22.AutoSize = True
-        Me.Label22.Location = New System.Drawing.Point(3, 85)
-        Me.Label22.Name = "Label22"
-        Me.Label22.Size = New System.Drawing.Size(42, 13)
-        Me.Label22.TabIndex = 34
-        Me.Label22.Text = "Toplam"
-        '
-        'TextBox21
-        '
-        Me.TextBox21.Location = New System.Drawing.Point(245, 20)
-        Me.TextBox21.Name = "TextBox21"
-        Me.TextBox21.ReadOnly = True
-        Me.TextBox21.Size = New System.Drawing.Size(121, 20)
-        Me.TextBox21.TabIndex = 27
-        Me.TextBox21.TabStop = False
-        Me.TextBox21.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        '
-        'Label20
-        '
-        Me.Label20.AutoSize = True
-        Me.Label20.Location = New System.Drawing.Point(269, 4)
-        Me.Label20.Name = "Label20"
-        Me.Label20.Size = New System.Drawing.Size(63, 13)
-        Me.Label20.TabIndex = 33
-        Me.Label20.Text = "Işlem Dövizi"
-        '
-        'TextBox18
-        '
-        Me.TextBox18.Location = New System.Drawing.Point(245, 104)
-        Me.TextBox18.Name = "TextBox18"
-        Me.TextBox18.ReadOnly = True
-        Me.TextBox18.Size = New System.Drawing.Size(121, 20)
-        Me.TextBox18.TabIndex = 29
-        Me.TextBox18.TabStop = False
-        Me.TextBox18.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        '
-        'Label3
-        '
-        Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(123, 4)
-        Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(83, 13)
-        Me.Label3.TabIndex = 32
-        Me.Label3.Text = "Yerel Para Birimi"
-        '
-        'TextBox17
-        '
-        Me.TextBox17.Location = New System.Drawing.Point(245, 41)
-        Me.TextBox17.Name = "TextBox17"
-        Me.TextBox17.ReadOnly = True
-        Me.TextBox17.Size = New System.Drawing.Size(121, 20)
-        Me.TextBox17.TabIndex = 30
-        Me.TextBox17.TabStop = False
-        Me.TextBox17.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        '
-        'TextBox3
-        '
-        Me.TextBox3.Location = New System.Drawing.Point(245, 125)
-        Me.TextBox3.Name = "TextBox3"
-        Me.TextBox3.ReadOnly = True
-        Me.TextBox3.Size = New System.Drawing.Size(121, 20)
-        Me.TextBox3.TabIndex = 31
-        Me.TextBox3.TabStop = False
-        Me.TextBox3.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'ContextMenuStrip1
         '
@@ -1466,37 +972,6 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.DataGridView9.TabStop = False
         Me.DataGridView9.Visible = False
         '
-        'TextBox32
-        '
-        Me.TextBox32.Location = New System.Drawing.Point(818, 29)
-        Me.TextBox32.Name = "TextBox32"
-        Me.TextBox32.Size = New System.Drawing.Size(50, 20)
-        Me.TextBox32.TabIndex = 48
-        Me.TextBox32.TabStop = False
-        Me.TextBox32.Visible = False
-        '
-        'Label30
-        '
-        Me.Label30.AutoSize = True
-        Me.Label30.Location = New System.Drawing.Point(876, 2)
-        Me.Label30.Name = "Label30"
-        Me.Label30.Size = New System.Drawing.Size(13, 13)
-        Me.Label30.TabIndex = 47
-        Me.Label30.Text = "0"
-        Me.Label30.Visible = False
-        '
-        'DataGridView10
-        '
-        Me.DataGridView10.AllowUserToAddRows = False
-        Me.DataGridView10.AllowUserToDeleteRows = False
-        Me.DataGridView10.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGridView10.Location = New System.Drawing.Point(874, 35)
-        Me.DataGridView10.Name = "DataGridView10"
-        Me.DataGridView10.ReadOnly = True
-        Me.DataGridView10.Size = New System.Drawing.Size(23, 17)
-        Me.DataGridView10.TabIndex = 46
-        Me.DataGridView10.Visible = False
-        '
         'Panel1
         '
         Me.Panel1.Controls.Add(Me.Label5)
@@ -1546,19 +1021,6 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.PictureBox3.TabIndex = 7
         Me.PictureBox3.TabStop = False
         '
-        'DataGridView4
-        '
-        Me.DataGridView4.AllowUserToAddRows = False
-        Me.DataGridView4.AllowUserToDeleteRows = False
-        Me.DataGridView4.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGridView4.Location = New System.Drawing.Point(55, 137)
-        Me.DataGridView4.Name = "DataGridView4"
-        Me.DataGridView4.ReadOnly = True
-        Me.DataGridView4.Size = New System.Drawing.Size(28, 26)
-        Me.DataGridView4.TabIndex = 39
-        Me.DataGridView4.TabStop = False
-        Me.DataGridView4.Visible = False
-        '
         'Label87
         '
         Me.Label87.AutoSize = True
@@ -1580,16 +1042,6 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.Label88.Name = "Label88"
         Me.Label88.Size = New System.Drawing.Size(55, 13)
         Me.Label88.Text = "Matbu No"
-        '
-        'RichTextBox1
-        '
-        Me.RichTextBox1.Location = New System.Drawing.Point(818, 2)
-        Me.RichTextBox1.Name = "RichTextBox1"
-        Me.RichTextBox1.Size = New System.Drawing.Size(50, 21)
-        Me.RichTextBox1.TabIndex = 42
-        Me.RichTextBox1.TabStop = False
-        Me.RichTextBox1.Text = ""
-        Me.RichTextBox1.Visible = False
         '
         'PanelKolon
         '
@@ -1708,13 +1160,13 @@ Partial Class FrmVerilenIadeIrsaliyesi
         '
         Me.DataGridView6.AllowUserToAddRows = False
         Me.DataGridView6.AllowUserToDeleteRows = False
-        Me.DataGridView6.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle14
+        Me.DataGridView6.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.DataGridView6.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGridView6.DefaultCellStyle = DataGridViewCellStyle15
+        Me.DataGridView6.DefaultCellStyle = DataGridViewCellStyle3
         Me.DataGridView6.Location = New System.Drawing.Point(131, 125)
         Me.DataGridView6.Name = "DataGridView6"
         Me.DataGridView6.ReadOnly = True
-        Me.DataGridView6.RowHeadersDefaultCellStyle = DataGridViewCellStyle16
+        Me.DataGridView6.RowHeadersDefaultCellStyle = DataGridViewCellStyle4
         Me.DataGridView6.Size = New System.Drawing.Size(142, 29)
         Me.DataGridView6.TabIndex = 34
         Me.DataGridView6.TabStop = False
@@ -1728,87 +1180,17 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.TextBox2.Size = New System.Drawing.Size(156, 20)
         Me.TextBox2.TabIndex = 3
         '
-        'BtnIptal
-        '
-        Me.BtnIptal.Image = CType(resources.GetObject("BtnIptal.Image"), System.Drawing.Image)
-        Me.BtnIptal.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.BtnIptal.Location = New System.Drawing.Point(119, 139)
-        Me.BtnIptal.Name = "BtnIptal"
-        Me.BtnIptal.Size = New System.Drawing.Size(93, 35)
-        Me.BtnIptal.TabIndex = 43
-        Me.BtnIptal.Text = "Iptal"
-        Me.BtnIptal.UseVisualStyleBackColor = True
-        '
-        'BtnKaydet
-        '
-        Me.BtnKaydet.Image = CType(resources.GetObject("BtnKaydet.Image"), System.Drawing.Image)
-        Me.BtnKaydet.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.BtnKaydet.Location = New System.Drawing.Point(6, 139)
-        Me.BtnKaydet.Name = "BtnKaydet"
-        Me.BtnKaydet.Size = New System.Drawing.Size(93, 35)
-        Me.BtnKaydet.TabIndex = 41
-        Me.BtnKaydet.Text = "Kaydet"
-        Me.BtnKaydet.UseVisualStyleBackColor = True
-        '
-        'TextBox24
-        '
-        Me.TextBox24.Location = New System.Drawing.Point(372, 57)
-        Me.TextBox24.Name = "TextBox24"
-        Me.TextBox24.ReadOnly = True
-        Me.TextBox24.Size = New System.Drawing.Size(122, 20)
-        Me.TextBox24.TabIndex = 38
-        Me.TextBox24.TabStop = False
-        '
-        'TextBox20
-        '
-        Me.TextBox20.Location = New System.Drawing.Point(372, 34)
-        Me.TextBox20.Name = "TextBox20"
-        Me.TextBox20.ReadOnly = True
-        Me.TextBox20.Size = New System.Drawing.Size(122, 20)
-        Me.TextBox20.TabIndex = 23
-        Me.TextBox20.TabStop = False
-        '
-        'Ozel_Hareket_No
-        '
-        Me.Ozel_Hareket_No.HeaderText = "Ozel Hareket No"
-        Me.Ozel_Hareket_No.Name = "Ozel_Hareket_No"
-        '
-        'Teslimat_No
-        '
-        Me.Teslimat_No.HeaderText = "Teslimat No"
-        Me.Teslimat_No.Name = "Teslimat_No"
-        '
-        'Cikis_Izleme_No
-        '
-        Me.Cikis_Izleme_No.HeaderText = "Cıkıs Izleme No"
-        Me.Cikis_Izleme_No.Name = "Cikis_Izleme_No"
-        '
-        'Odeme_Sekli
-        '
-        Me.Odeme_Sekli.HeaderText = "Odeme Sekli"
-        Me.Odeme_Sekli.Name = "Odeme_Sekli"
-        '
-        'Depo_Kodu
-        '
-        Me.Depo_Kodu.HeaderText = "Depo Kodu"
-        Me.Depo_Kodu.Name = "Depo_Kodu"
-        '
-        'Depo_Adi
-        '
-        Me.Depo_Adi.HeaderText = "Depo Adı"
-        Me.Depo_Adi.Name = "Depo_Adi"
-        '
         'DataGridView7
         '
         Me.DataGridView7.AllowUserToAddRows = False
         Me.DataGridView7.AllowUserToDeleteRows = False
-        Me.DataGridView7.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle17
+        Me.DataGridView7.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle10
         Me.DataGridView7.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGridView7.DefaultCellStyle = DataGridViewCellStyle18
+        Me.DataGridView7.DefaultCellStyle = DataGridViewCellStyle11
         Me.DataGridView7.Location = New System.Drawing.Point(870, 12)
         Me.DataGridView7.Name = "DataGridView7"
         Me.DataGridView7.ReadOnly = True
-        Me.DataGridView7.RowHeadersDefaultCellStyle = DataGridViewCellStyle19
+        Me.DataGridView7.RowHeadersDefaultCellStyle = DataGridViewCellStyle12
         Me.DataGridView7.Size = New System.Drawing.Size(30, 20)
         Me.DataGridView7.TabIndex = 42
         Me.DataGridView7.TabStop = False
@@ -2154,6 +1536,407 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.CboxParaBirimi.TabIndex = 22
         Me.CboxParaBirimi.Text = "Yerel Para Birimi"
         '
+        'DataGridView4
+        '
+        Me.DataGridView4.AllowUserToAddRows = False
+        Me.DataGridView4.AllowUserToDeleteRows = False
+        Me.DataGridView4.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridView4.Location = New System.Drawing.Point(372, 103)
+        Me.DataGridView4.Name = "DataGridView4"
+        Me.DataGridView4.ReadOnly = True
+        Me.DataGridView4.Size = New System.Drawing.Size(26, 37)
+        Me.DataGridView4.TabIndex = 44
+        Me.DataGridView4.Visible = False
+        '
+        'GroupBox4
+        '
+        Me.GroupBox4.Controls.Add(Me.TxtToplamTevkifat)
+        Me.GroupBox4.Controls.Add(Me.TextBox32)
+        Me.GroupBox4.Controls.Add(Me.Label30)
+        Me.GroupBox4.Controls.Add(Me.DataGridView10)
+        Me.GroupBox4.Controls.Add(Me.DataGridView4)
+        Me.GroupBox4.Controls.Add(Me.BtnIptal)
+        Me.GroupBox4.Controls.Add(Me.BtnKaydet)
+        Me.GroupBox4.Controls.Add(Me.RichTextBox1)
+        Me.GroupBox4.Controls.Add(Me.TextBox24)
+        Me.GroupBox4.Controls.Add(Me.Label23)
+        Me.GroupBox4.Controls.Add(Me.TextBox22)
+        Me.GroupBox4.Controls.Add(Me.TxtToplam)
+        Me.GroupBox4.Controls.Add(Me.Label22)
+        Me.GroupBox4.Controls.Add(Me.Label20)
+        Me.GroupBox4.Controls.Add(Me.Label3)
+        Me.GroupBox4.Controls.Add(Me.TextBox3)
+        Me.GroupBox4.Controls.Add(Me.TextBox17)
+        Me.GroupBox4.Controls.Add(Me.TextBox18)
+        Me.GroupBox4.Controls.Add(Me.TextBox19)
+        Me.GroupBox4.Controls.Add(Me.TextBox21)
+        Me.GroupBox4.Controls.Add(Me.GroupBox5)
+        Me.GroupBox4.Controls.Add(Me.TextBox20)
+        Me.GroupBox4.Controls.Add(Me.Label21)
+        Me.GroupBox4.Controls.Add(Me.TxtNetTutar)
+        Me.GroupBox4.Controls.Add(Me.Label17)
+        Me.GroupBox4.Controls.Add(Me.TxtToplamIndirim)
+        Me.GroupBox4.Controls.Add(Me.TxtToplamKdv)
+        Me.GroupBox4.Controls.Add(Me.TxtToplamEkVergiler)
+        Me.GroupBox4.Controls.Add(Me.TxtToplamMasraf)
+        Me.GroupBox4.Controls.Add(Me.Label13)
+        Me.GroupBox4.Controls.Add(Me.Label14)
+        Me.GroupBox4.Controls.Add(Me.Label15)
+        Me.GroupBox4.Controls.Add(Me.Label16)
+        Me.GroupBox4.Controls.Add(Me.Label66)
+        Me.GroupBox4.Controls.Add(Me.Label29)
+        Me.GroupBox4.Controls.Add(Me.DataGridView9)
+        Me.GroupBox4.Controls.Add(Me.TextBox26)
+        Me.GroupBox4.Controls.Add(Me.Label31)
+        Me.GroupBox4.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.GroupBox4.Location = New System.Drawing.Point(0, 0)
+        Me.GroupBox4.Name = "GroupBox4"
+        Me.GroupBox4.Size = New System.Drawing.Size(1101, 191)
+        Me.GroupBox4.TabIndex = 40
+        Me.GroupBox4.TabStop = False
+        '
+        'TxtToplamTevkifat
+        '
+        Me.TxtToplamTevkifat.Location = New System.Drawing.Point(611, 147)
+        Me.TxtToplamTevkifat.Name = "TxtToplamTevkifat"
+        Me.TxtToplamTevkifat.ReadOnly = True
+        Me.TxtToplamTevkifat.Size = New System.Drawing.Size(121, 20)
+        Me.TxtToplamTevkifat.TabIndex = 59
+        Me.TxtToplamTevkifat.TabStop = False
+        Me.TxtToplamTevkifat.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.TxtToplamTevkifat.Visible = False
+        '
+        'TextBox32
+        '
+        Me.TextBox32.Location = New System.Drawing.Point(273, 83)
+        Me.TextBox32.Name = "TextBox32"
+        Me.TextBox32.Size = New System.Drawing.Size(50, 20)
+        Me.TextBox32.TabIndex = 48
+        Me.TextBox32.TabStop = False
+        Me.TextBox32.Visible = False
+        '
+        'Label30
+        '
+        Me.Label30.AutoSize = True
+        Me.Label30.Location = New System.Drawing.Point(286, 104)
+        Me.Label30.Name = "Label30"
+        Me.Label30.Size = New System.Drawing.Size(13, 13)
+        Me.Label30.TabIndex = 47
+        Me.Label30.Text = "0"
+        Me.Label30.Visible = False
+        '
+        'DataGridView10
+        '
+        Me.DataGridView10.AllowUserToAddRows = False
+        Me.DataGridView10.AllowUserToDeleteRows = False
+        Me.DataGridView10.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridView10.Location = New System.Drawing.Point(404, 102)
+        Me.DataGridView10.Name = "DataGridView10"
+        Me.DataGridView10.ReadOnly = True
+        Me.DataGridView10.Size = New System.Drawing.Size(26, 37)
+        Me.DataGridView10.TabIndex = 46
+        Me.DataGridView10.Visible = False
+        '
+        'BtnIptal
+        '
+        Me.BtnIptal.Image = CType(resources.GetObject("BtnIptal.Image"), System.Drawing.Image)
+        Me.BtnIptal.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BtnIptal.Location = New System.Drawing.Point(119, 139)
+        Me.BtnIptal.Name = "BtnIptal"
+        Me.BtnIptal.Size = New System.Drawing.Size(93, 35)
+        Me.BtnIptal.TabIndex = 43
+        Me.BtnIptal.Text = "Iptal"
+        Me.BtnIptal.UseVisualStyleBackColor = True
+        '
+        'BtnKaydet
+        '
+        Me.BtnKaydet.Image = CType(resources.GetObject("BtnKaydet.Image"), System.Drawing.Image)
+        Me.BtnKaydet.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BtnKaydet.Location = New System.Drawing.Point(6, 139)
+        Me.BtnKaydet.Name = "BtnKaydet"
+        Me.BtnKaydet.Size = New System.Drawing.Size(93, 35)
+        Me.BtnKaydet.TabIndex = 41
+        Me.BtnKaydet.Text = "Kaydet"
+        Me.BtnKaydet.UseVisualStyleBackColor = True
+        '
+        'RichTextBox1
+        '
+        Me.RichTextBox1.Location = New System.Drawing.Point(273, 118)
+        Me.RichTextBox1.Name = "RichTextBox1"
+        Me.RichTextBox1.Size = New System.Drawing.Size(50, 21)
+        Me.RichTextBox1.TabIndex = 42
+        Me.RichTextBox1.TabStop = False
+        Me.RichTextBox1.Text = ""
+        Me.RichTextBox1.Visible = False
+        '
+        'TextBox24
+        '
+        Me.TextBox24.Location = New System.Drawing.Point(372, 57)
+        Me.TextBox24.Name = "TextBox24"
+        Me.TextBox24.ReadOnly = True
+        Me.TextBox24.Size = New System.Drawing.Size(122, 20)
+        Me.TextBox24.TabIndex = 38
+        Me.TextBox24.TabStop = False
+        '
+        'Label23
+        '
+        Me.Label23.AutoSize = True
+        Me.Label23.Location = New System.Drawing.Point(268, 60)
+        Me.Label23.Name = "Label23"
+        Me.Label23.Size = New System.Drawing.Size(104, 13)
+        Me.Label23.TabIndex = 37
+        Me.Label23.Text = "Toplam Puan Degeri"
+        '
+        'TextBox22
+        '
+        Me.TextBox22.Location = New System.Drawing.Point(749, 100)
+        Me.TextBox22.Name = "TextBox22"
+        Me.TextBox22.ReadOnly = True
+        Me.TextBox22.Size = New System.Drawing.Size(121, 20)
+        Me.TextBox22.TabIndex = 36
+        Me.TextBox22.TabStop = False
+        Me.TextBox22.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TxtToplam
+        '
+        Me.TxtToplam.Location = New System.Drawing.Point(611, 100)
+        Me.TxtToplam.Name = "TxtToplam"
+        Me.TxtToplam.ReadOnly = True
+        Me.TxtToplam.Size = New System.Drawing.Size(121, 20)
+        Me.TxtToplam.TabIndex = 35
+        Me.TxtToplam.TabStop = False
+        Me.TxtToplam.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Label22
+        '
+        Me.Label22.AutoSize = True
+        Me.Label22.Location = New System.Drawing.Point(508, 103)
+        Me.Label22.Name = "Label22"
+        Me.Label22.Size = New System.Drawing.Size(42, 13)
+        Me.Label22.TabIndex = 34
+        Me.Label22.Text = "Toplam"
+        '
+        'Label20
+        '
+        Me.Label20.AutoSize = True
+        Me.Label20.Location = New System.Drawing.Point(773, 14)
+        Me.Label20.Name = "Label20"
+        Me.Label20.Size = New System.Drawing.Size(63, 13)
+        Me.Label20.TabIndex = 33
+        Me.Label20.Text = "Işlem Dövizi"
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(627, 14)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(83, 13)
+        Me.Label3.TabIndex = 32
+        Me.Label3.Text = "Yerel Para Birimi"
+        '
+        'TextBox3
+        '
+        Me.TextBox3.Location = New System.Drawing.Point(749, 147)
+        Me.TextBox3.Name = "TextBox3"
+        Me.TextBox3.ReadOnly = True
+        Me.TextBox3.Size = New System.Drawing.Size(121, 20)
+        Me.TextBox3.TabIndex = 31
+        Me.TextBox3.TabStop = False
+        Me.TextBox3.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TextBox17
+        '
+        Me.TextBox17.Location = New System.Drawing.Point(749, 54)
+        Me.TextBox17.Name = "TextBox17"
+        Me.TextBox17.ReadOnly = True
+        Me.TextBox17.Size = New System.Drawing.Size(121, 20)
+        Me.TextBox17.TabIndex = 30
+        Me.TextBox17.TabStop = False
+        Me.TextBox17.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TextBox18
+        '
+        Me.TextBox18.Location = New System.Drawing.Point(749, 123)
+        Me.TextBox18.Name = "TextBox18"
+        Me.TextBox18.ReadOnly = True
+        Me.TextBox18.Size = New System.Drawing.Size(121, 20)
+        Me.TextBox18.TabIndex = 29
+        Me.TextBox18.TabStop = False
+        Me.TextBox18.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TextBox19
+        '
+        Me.TextBox19.Location = New System.Drawing.Point(749, 77)
+        Me.TextBox19.Name = "TextBox19"
+        Me.TextBox19.ReadOnly = True
+        Me.TextBox19.Size = New System.Drawing.Size(121, 20)
+        Me.TextBox19.TabIndex = 28
+        Me.TextBox19.TabStop = False
+        Me.TextBox19.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TextBox21
+        '
+        Me.TextBox21.Location = New System.Drawing.Point(749, 30)
+        Me.TextBox21.Name = "TextBox21"
+        Me.TextBox21.ReadOnly = True
+        Me.TextBox21.Size = New System.Drawing.Size(121, 20)
+        Me.TextBox21.TabIndex = 27
+        Me.TextBox21.TabStop = False
+        Me.TextBox21.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'GroupBox5
+        '
+        Me.GroupBox5.Controls.Add(Me.GroupBox6)
+        Me.GroupBox5.Location = New System.Drawing.Point(6, 18)
+        Me.GroupBox5.Name = "GroupBox5"
+        Me.GroupBox5.Size = New System.Drawing.Size(261, 75)
+        Me.GroupBox5.TabIndex = 26
+        Me.GroupBox5.TabStop = False
+        Me.GroupBox5.Text = "Para Birimi"
+        '
+        'GroupBox6
+        '
+        Me.GroupBox6.Controls.Add(Me.Label18)
+        Me.GroupBox6.Controls.Add(Me.CboxParaBirimi)
+        Me.GroupBox6.Location = New System.Drawing.Point(6, 14)
+        Me.GroupBox6.Name = "GroupBox6"
+        Me.GroupBox6.Size = New System.Drawing.Size(244, 45)
+        Me.GroupBox6.TabIndex = 0
+        Me.GroupBox6.TabStop = False
+        Me.GroupBox6.Text = "Genel"
+        '
+        'Label18
+        '
+        Me.Label18.AutoSize = True
+        Me.Label18.Location = New System.Drawing.Point(3, 19)
+        Me.Label18.Name = "Label18"
+        Me.Label18.Size = New System.Drawing.Size(56, 13)
+        Me.Label18.TabIndex = 26
+        Me.Label18.Text = "Para Birimi"
+        '
+        'TextBox20
+        '
+        Me.TextBox20.Location = New System.Drawing.Point(372, 34)
+        Me.TextBox20.Name = "TextBox20"
+        Me.TextBox20.ReadOnly = True
+        Me.TextBox20.Size = New System.Drawing.Size(122, 20)
+        Me.TextBox20.TabIndex = 23
+        Me.TextBox20.TabStop = False
+        '
+        'Label21
+        '
+        Me.Label21.AutoSize = True
+        Me.Label21.Location = New System.Drawing.Point(268, 37)
+        Me.Label21.Name = "Label21"
+        Me.Label21.Size = New System.Drawing.Size(104, 13)
+        Me.Label21.TabIndex = 19
+        Me.Label21.Text = "Toplam Puan Miktarı"
+        '
+        'TxtNetTutar
+        '
+        Me.TxtNetTutar.Location = New System.Drawing.Point(611, 147)
+        Me.TxtNetTutar.Name = "TxtNetTutar"
+        Me.TxtNetTutar.ReadOnly = True
+        Me.TxtNetTutar.Size = New System.Drawing.Size(121, 20)
+        Me.TxtNetTutar.TabIndex = 17
+        Me.TxtNetTutar.TabStop = False
+        Me.TxtNetTutar.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Label17
+        '
+        Me.Label17.AutoSize = True
+        Me.Label17.Location = New System.Drawing.Point(509, 150)
+        Me.Label17.Name = "Label17"
+        Me.Label17.Size = New System.Drawing.Size(24, 13)
+        Me.Label17.TabIndex = 16
+        Me.Label17.Text = "Net"
+        '
+        'TxtToplamIndirim
+        '
+        Me.TxtToplamIndirim.Location = New System.Drawing.Point(611, 54)
+        Me.TxtToplamIndirim.Name = "TxtToplamIndirim"
+        Me.TxtToplamIndirim.ReadOnly = True
+        Me.TxtToplamIndirim.Size = New System.Drawing.Size(121, 20)
+        Me.TxtToplamIndirim.TabIndex = 15
+        Me.TxtToplamIndirim.TabStop = False
+        Me.TxtToplamIndirim.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TxtToplamKdv
+        '
+        Me.TxtToplamKdv.Location = New System.Drawing.Point(611, 123)
+        Me.TxtToplamKdv.Name = "TxtToplamKdv"
+        Me.TxtToplamKdv.ReadOnly = True
+        Me.TxtToplamKdv.Size = New System.Drawing.Size(121, 20)
+        Me.TxtToplamKdv.TabIndex = 14
+        Me.TxtToplamKdv.TabStop = False
+        Me.TxtToplamKdv.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TxtToplamEkVergiler
+        '
+        Me.TxtToplamEkVergiler.Location = New System.Drawing.Point(611, 77)
+        Me.TxtToplamEkVergiler.Name = "TxtToplamEkVergiler"
+        Me.TxtToplamEkVergiler.ReadOnly = True
+        Me.TxtToplamEkVergiler.Size = New System.Drawing.Size(121, 20)
+        Me.TxtToplamEkVergiler.TabIndex = 13
+        Me.TxtToplamEkVergiler.TabStop = False
+        Me.TxtToplamEkVergiler.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TxtToplamMasraf
+        '
+        Me.TxtToplamMasraf.Location = New System.Drawing.Point(611, 30)
+        Me.TxtToplamMasraf.Name = "TxtToplamMasraf"
+        Me.TxtToplamMasraf.ReadOnly = True
+        Me.TxtToplamMasraf.Size = New System.Drawing.Size(121, 20)
+        Me.TxtToplamMasraf.TabIndex = 12
+        Me.TxtToplamMasraf.TabStop = False
+        Me.TxtToplamMasraf.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Label13
+        '
+        Me.Label13.AutoSize = True
+        Me.Label13.Location = New System.Drawing.Point(507, 80)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(96, 13)
+        Me.Label13.TabIndex = 11
+        Me.Label13.Text = "Toplam Ek Vergiler"
+        '
+        'Label14
+        '
+        Me.Label14.AutoSize = True
+        Me.Label14.Location = New System.Drawing.Point(508, 126)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Size = New System.Drawing.Size(64, 13)
+        Me.Label14.TabIndex = 10
+        Me.Label14.Text = "Toplam Kdv"
+        '
+        'Label15
+        '
+        Me.Label15.AutoSize = True
+        Me.Label15.Location = New System.Drawing.Point(507, 57)
+        Me.Label15.Name = "Label15"
+        Me.Label15.Size = New System.Drawing.Size(75, 13)
+        Me.Label15.TabIndex = 9
+        Me.Label15.Text = "Toplam Indirim"
+        '
+        'Label16
+        '
+        Me.Label16.AutoSize = True
+        Me.Label16.Location = New System.Drawing.Point(507, 33)
+        Me.Label16.Name = "Label16"
+        Me.Label16.Size = New System.Drawing.Size(77, 13)
+        Me.Label16.TabIndex = 8
+        Me.Label16.Text = "Toplam Masraf"
+        '
+        'Label66
+        '
+        Me.Label66.AutoSize = True
+        Me.Label66.Location = New System.Drawing.Point(509, 150)
+        Me.Label66.Name = "Label66"
+        Me.Label66.Size = New System.Drawing.Size(84, 13)
+        Me.Label66.TabIndex = 58
+        Me.Label66.Text = "Toplam Tevkifat"
+        Me.Label66.Visible = False
+        '
         'Button6
         '
         Me.Button6.Image = CType(resources.GetObject("Button6.Image"), System.Drawing.Image)
@@ -2180,6 +1963,214 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.SplitContainer3.Size = New System.Drawing.Size(1101, 354)
         Me.SplitContainer3.SplitterDistance = 159
         Me.SplitContainer3.TabIndex = 0
+        '
+        'DataGridKalemler
+        '
+        Me.DataGridKalemler.AllowUserToAddRows = False
+        Me.DataGridKalemler.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Tur, Me.NetTutar, Me.Birim_Puan, Me.Birim_Deger, Me.Barkod_Kodu, Me.Stok_Kodu, Me.Stok_Adi, Me.Miktar, Me.Birim, Me.Birim_Fiyat, Me.Birim_Fiyat2, Me.Kdv_D_H, Me.Dovizli_Birim_Fiyat, Me.Doviz_Turu, Me.Indirim, Me.Kdv, Me.Vergi_Kodu, Me.Vergi_Orani, Me.Tutar, Me.ReasonCode, Me.Doviz_Tutari, Me.Kdv_Tutari, Me.Vergi_Tutari, Me.Ozel_Hareket_No, Me.Teslimat_No, Me.Cikis_Izleme_No, Me.Siparis_Fis_No, Me.Siparis_Tarihi, Me.Odeme_Sekli, Me.Depo_Kodu, Me.Depo_Adi, Me.Puan, Me.Puan_Degeri, Me.Primary})
+        Me.DataGridKalemler.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle16
+        Me.DataGridKalemler.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridKalemler.ContextMenuStrip = Me.ContextMenuStrip1
+        Me.DataGridKalemler.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DataGridKalemler.Location = New System.Drawing.Point(0, 0)
+        Me.DataGridKalemler.Name = "DataGridKalemler"
+        Me.DataGridKalemler.Size = New System.Drawing.Size(1101, 159)
+        Me.DataGridKalemler.TabIndex = 51
+        '
+        'Tur
+        '
+        Me.Tur.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.ComboBox
+        Me.Tur.HeaderText = "Tur"
+        Me.Tur.Items.AddRange(New Object() {"Malzeme", "Indirim", "Hizmet", "Sabit Kıymet", "Depozito", "Masraf"})
+        Me.Tur.Name = "Tur"
+        Me.Tur.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.Tur.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
+        '
+        'NetTutar
+        '
+        Me.NetTutar.DefaultCellStyle = DataGridViewCellStyle17
+        Me.NetTutar.HeaderText = "Net Tutar"
+        Me.NetTutar.Name = "NetTutar"
+        '
+        'Birim_Puan
+        '
+        Me.Birim_Puan.HeaderText = "Birim Puan"
+        Me.Birim_Puan.Name = "Birim_Puan"
+        Me.Birim_Puan.Visible = False
+        '
+        'Birim_Deger
+        '
+        Me.Birim_Deger.HeaderText = "Birim Deger"
+        Me.Birim_Deger.Name = "Birim_Deger"
+        Me.Birim_Deger.Visible = False
+        '
+        'Barkod_Kodu
+        '
+        Me.Barkod_Kodu.HeaderText = "Barkod Kodu"
+        Me.Barkod_Kodu.Name = "Barkod_Kodu"
+        '
+        'Stok_Kodu
+        '
+        Me.Stok_Kodu.HeaderText = "Stok Kodu"
+        Me.Stok_Kodu.Name = "Stok_Kodu"
+        '
+        'Stok_Adi
+        '
+        Me.Stok_Adi.HeaderText = "Stok Adı"
+        Me.Stok_Adi.Name = "Stok_Adi"
+        '
+        'Miktar
+        '
+        Me.Miktar.DefaultCellStyle = DataGridViewCellStyle18
+        Me.Miktar.HeaderText = "Miktar"
+        Me.Miktar.Name = "Miktar"
+        '
+        'Birim
+        '
+        Me.Birim.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.ComboBox
+        Me.Birim.HeaderText = "Birim"
+        Me.Birim.Name = "Birim"
+        Me.Birim.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.Birim.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
+        '
+        'Birim_Fiyat
+        '
+        Me.Birim_Fiyat.DefaultCellStyle = DataGridViewCellStyle19
+        Me.Birim_Fiyat.HeaderText = "Birim Fiyat"
+        Me.Birim_Fiyat.Name = "Birim_Fiyat"
+        Me.Birim_Fiyat.Visible = False
+        '
+        'Birim_Fiyat2
+        '
+        Me.Birim_Fiyat2.DefaultCellStyle = DataGridViewCellStyle20
+        Me.Birim_Fiyat2.HeaderText = "Birim Fiyat"
+        Me.Birim_Fiyat2.Name = "Birim_Fiyat2"
+        '
+        'Kdv_D_H
+        '
+        Me.Kdv_D_H.DisplayStyle = System.Windows.Forms.DataGridViewComboBoxDisplayStyle.ComboBox
+        Me.Kdv_D_H.HeaderText = "Dahil \ Hariç"
+        Me.Kdv_D_H.Items.AddRange(New Object() {"Dahil", "Hariç"})
+        Me.Kdv_D_H.Name = "Kdv_D_H"
+        '
+        'Dovizli_Birim_Fiyat
+        '
+        Me.Dovizli_Birim_Fiyat.DefaultCellStyle = DataGridViewCellStyle21
+        Me.Dovizli_Birim_Fiyat.HeaderText = "Dovizli Birim Fiyat"
+        Me.Dovizli_Birim_Fiyat.Name = "Dovizli_Birim_Fiyat"
+        '
+        'Doviz_Turu
+        '
+        Me.Doviz_Turu.HeaderText = "Doviz Turu"
+        Me.Doviz_Turu.Name = "Doviz_Turu"
+        '
+        'Indirim
+        '
+        Me.Indirim.DefaultCellStyle = DataGridViewCellStyle22
+        Me.Indirim.HeaderText = "Indirim(%)"
+        Me.Indirim.Name = "Indirim"
+        '
+        'Kdv
+        '
+        Me.Kdv.DefaultCellStyle = DataGridViewCellStyle23
+        Me.Kdv.HeaderText = "Kdv"
+        Me.Kdv.Name = "Kdv"
+        '
+        'Vergi_Kodu
+        '
+        Me.Vergi_Kodu.HeaderText = "Vergi Kodu"
+        Me.Vergi_Kodu.Name = "Vergi_Kodu"
+        '
+        'Vergi_Orani
+        '
+        Me.Vergi_Orani.HeaderText = "Vergi Oranı"
+        Me.Vergi_Orani.Name = "Vergi_Orani"
+        '
+        'Tutar
+        '
+        Me.Tutar.DefaultCellStyle = DataGridViewCellStyle24
+        Me.Tutar.HeaderText = "Tutar"
+        Me.Tutar.Name = "Tutar"
+        '
+        'ReasonCode
+        '
+        Me.ReasonCode.HeaderText = "ReasonCode"
+        Me.ReasonCode.Name = "ReasonCode"
+        '
+        'Doviz_Tutari
+        '
+        Me.Doviz_Tutari.DefaultCellStyle = DataGridViewCellStyle16
+        Me.Doviz_Tutari.HeaderText = "Doviz Tutarı"
+        Me.Doviz_Tutari.Name = "Doviz_Tutari"
+        '
+        'Kdv_Tutari
+        '
+        Me.Kdv_Tutari.DefaultCellStyle = DataGridViewCellStyle16
+        Me.Kdv_Tutari.HeaderText = "Kdv Tutarı"
+        Me.Kdv_Tutari.Name = "Kdv_Tutari"
+        '
+        'Vergi_Tutari
+        '
+        Me.Vergi_Tutari.DefaultCellStyle = DataGridViewCellStyle16
+        Me.Vergi_Tutari.HeaderText = "Vergi Tutarı"
+        Me.Vergi_Tutari.Name = "Vergi_Tutari"
+        '
+        'Ozel_Hareket_No
+        '
+        Me.Ozel_Hareket_No.HeaderText = "Ozel Hareket No"
+        Me.Ozel_Hareket_No.Name = "Ozel_Hareket_No"
+        '
+        'Teslimat_No
+        '
+        Me.Teslimat_No.HeaderText = "Teslimat No"
+        Me.Teslimat_No.Name = "Teslimat_No"
+        '
+        'Cikis_Izleme_No
+        '
+        Me.Cikis_Izleme_No.HeaderText = "Cıkıs Izleme No"
+        Me.Cikis_Izleme_No.Name = "Cikis_Izleme_No"
+        '
+        'Siparis_Fis_No
+        '
+        Me.Siparis_Fis_No.HeaderText = "Siparis Fis No"
+        Me.Siparis_Fis_No.Name = "Siparis_Fis_No"
+        '
+        'Siparis_Tarihi
+        '
+        Me.Siparis_Tarihi.HeaderText = "Siparis Tarihi"
+        Me.Siparis_Tarihi.Name = "Siparis_Tarihi"
+        '
+        'Odeme_Sekli
+        '
+        Me.Odeme_Sekli.HeaderText = "Odeme Sekli"
+        Me.Odeme_Sekli.Name = "Odeme_Sekli"
+        '
+        'Depo_Kodu
+        '
+        Me.Depo_Kodu.HeaderText = "Depo Kodu"
+        Me.Depo_Kodu.Name = "Depo_Kodu"
+        '
+        'Depo_Adi
+        '
+        Me.Depo_Adi.HeaderText = "Depo Adı"
+        Me.Depo_Adi.Name = "Depo_Adi"
+        '
+        'Puan
+        '
+        Me.Puan.DefaultCellStyle = DataGridViewCellStyle25
+        Me.Puan.HeaderText = "Puan"
+        Me.Puan.Name = "Puan"
+        '
+        'Puan_Degeri
+        '
+        Me.Puan_Degeri.DefaultCellStyle = DataGridViewCellStyle26
+        Me.Puan_Degeri.HeaderText = "Puan Degeri"
+        Me.Puan_Degeri.Name = "Puan_Degeri"
+        '
+        'Primary
+        '
+        Me.Primary.HeaderText = "Primary"
+        Me.Primary.Name = "Primary"
         '
         'Panel3
         '
@@ -2653,7 +2644,6 @@ Partial Class FrmVerilenIadeIrsaliyesi
         CType(Me.DataGridView3, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DataGridView2, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DataGridView5, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.DataGridKalemler, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabControl1.ResumeLayout(False)
         Me.TabPage3.ResumeLayout(False)
         Me.TabPage3.PerformLayout()
@@ -2668,35 +2658,36 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.TabPage4.ResumeLayout(False)
         Me.TabPage4.PerformLayout()
         Me.TabPage5.ResumeLayout(False)
-        Me.GroupBox6.ResumeLayout(False)
-        Me.GroupBox6.PerformLayout()
-        Me.GroupBox5.ResumeLayout(False)
-        Me.GroupBox5.PerformLayout()
-        Me.GroupBox4.ResumeLayout(False)
-        Me.GroupBox4.PerformLayout()
         Me.ContextMenuStrip1.ResumeLayout(False)
         CType(Me.DataGridView9, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.DataGridView10, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel1.ResumeLayout(False)
         Me.Panel1.PerformLayout()
         CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PictureBox3, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.DataGridView4, System.ComponentModel.ISupportInitialize).EndInit()
         Me.PanelKolon.ResumeLayout(False)
         Me.PanelKolon.PerformLayout()
         CType(Me.DataGridView6, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DataGridView7, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel5.ResumeLayout(False)
         Me.Panel5.PerformLayout()
+        CType(Me.DataGridView4, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox4.ResumeLayout(False)
+        Me.GroupBox4.PerformLayout()
+        CType(Me.DataGridView10, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox5.ResumeLayout(False)
+        Me.GroupBox6.ResumeLayout(False)
+        Me.GroupBox6.PerformLayout()
         Me.SplitContainer3.Panel1.ResumeLayout(False)
         Me.SplitContainer3.Panel2.ResumeLayout(False)
         CType(Me.SplitContainer3, System.ComponentModel.ISupportInitialize).EndInit()
         Me.SplitContainer3.ResumeLayout(False)
+        CType(Me.DataGridKalemler, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel3.ResumeLayout(False)
         Me.Panel3.PerformLayout()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
+        Me.DataGridKalemler.AllowUserToAddRows = True
     End Sub
 
 End Class

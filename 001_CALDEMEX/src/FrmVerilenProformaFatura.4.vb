@@ -43,7 +43,7 @@ Partial Public Class FrmVerilenProformaFatura
                         iki = DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
 
 
-                        DataGridKalemler.Item("Birim_fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = iki
+                        DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = iki
                         ' Points scale by the same conversion factor as the price and then by the
                         ' quantity. Puan_Degeri is the points times Birim_Deger.
                         iki1 = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
@@ -55,7 +55,7 @@ Partial Public Class FrmVerilenProformaFatura
                         iki = DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
 
 
-                        DataGridKalemler.Item("Birim_fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = iki
+                        DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = iki
                         iki1 = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value) * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
                         iki2 = iki1 * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = iki1
@@ -69,7 +69,7 @@ Partial Public Class FrmVerilenProformaFatura
 
                         ' Conversions to a smaller unit round to two decimals and store formatted
                         ' text. Conversions to a larger unit store the raw product.
-                        DataGridKalemler.Item("Birim_fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Round(ikiz1, 2), 2)
+                        DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Round(ikiz1, 2), 2)
 
                         iki1 = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
 
@@ -82,7 +82,7 @@ Partial Public Class FrmVerilenProformaFatura
                         Dim ikiz11 As Double = ikii1
 
 
-                        DataGridKalemler.Item("Birim_fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Round(ikiz11, 2), 2)
+                        DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Round(ikiz11, 2), 2)
 
                         iki1 = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value)
 
@@ -95,7 +95,7 @@ Partial Public Class FrmVerilenProformaFatura
                         Dim ikiz111 As Double = ikii2
 
 
-                        DataGridKalemler.Item("Birim_fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Round(ikiz111, 2), 2)
+                        DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Round(ikiz111, 2), 2)
 
                         iki1 = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
 
@@ -110,7 +110,7 @@ Partial Public Class FrmVerilenProformaFatura
                         Dim ikz As Double = iky
 
 
-                        DataGridKalemler.Item("Birim_fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Round(ikz, 2), 2)
+                        DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Round(ikz, 2), 2)
 
                         iki1 = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
 
@@ -122,7 +122,7 @@ Partial Public Class FrmVerilenProformaFatura
                     ' points are restored.
                     If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
 
-                        DataGridKalemler.Item("Birim_fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
+                        DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
 
                         iki1 = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
                         iki2 = iki1 * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value

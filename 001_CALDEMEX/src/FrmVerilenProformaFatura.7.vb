@@ -75,7 +75,7 @@ Partial Public Class FrmVerilenProformaFatura
 
         For satir = 0 To DataGridKalemler.Rows.Count - 2
             ' The price cell is compared with the number 0, unlike the quantity check above.
-            If DataGridKalemler.Item("Birim_fiyat", satir).Value = 0 And DataGridKalemler.Item("Tur", satir).Value <> "Indirim" Then
+            If DataGridKalemler.Item("Birim_Fiyat", satir).Value = 0 And DataGridKalemler.Item("Tur", satir).Value <> "Indirim" Then
                 uyari = MsgBox("Uyarı : " & vbCr & "Birim Fiyat Girilmemis. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr &
                     Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Verilen Proforma Faturası", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
                 If uyari = 6 Then

@@ -1,0 +1,95 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' The outgoing documents: the service, price-difference, maturity-difference and proforma invoices
+''' opened from FrmFaturalar, the sales and the given return waybills opened from FrmIrsaliyeler,
+''' each entered for a customer with two lines, saved and reopened, on the SQL Server stand-in.
+''' </summary>
+Public Class SalesTests
+
+    ''' <summary>A fresh database with the number series, a customer and two stock cards.</summary>
+    Private Shared Sub Hazirla(ParamArray yetkiler() As String)
+        TestDb.Ac()
+        TestOrtam.Basla()
+        For Each seriAdi As String In {"ISLEM NO", "SATIS FATURA NO", "IRSALIYE"}
+            TestDb.Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, 'S', 0, '-', 0, 4, @p1)", seriAdi, TestDb.SirketKodu)
+        Next
+        TestDb.Deger("INSERT INTO TBLDOVKUR (Sembol, Para_Adi, Tur_1, Sirket_Kodu) VALUES ('TL', 'TURK LIRASI', 1, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, Kilit, Sirket_Kodu) VALUES ('M001', 'MUSTERI A.S.', 'Alıcı', 'Pasif', @p0)", TestDb.SirketKodu)
+        For Each s In {"ST1", "ST2"}
+            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Fiyat_Birimi, Sirket_Kodu) VALUES (@p0, @p1, 'ADET', @p2)", s, "URUN " & s, TestDb.SirketKodu)
+        Next
+        Dim g = CALDEMEX.My.MyProject.Forms.FrmGiris.DataGridView2
+        g.DataSource = Nothing
+        If Not g.Columns.Contains("Kod") Then g.Columns.Add("Kod", "Kod")
+        If Not g.Columns.Contains("Onay") Then g.Columns.Add("Onay", "Onay")
+        g.Rows.Clear()
+        For Each kod In yetkiler
+            Dim i = g.Rows.Add()
+            g.Rows(i).Cells("Kod").Value = kod
+            g.Rows(i).Cells("Onay").Value = True
+        Next
+    End Sub
+
+    ''' <summary>Two lines of 2 x 10 (ST1) and 3 x 20 (ST2) at 18 % VAT.</summary>
+    Private Shared Sub Satirlar(grid As DataGridView, tur As String)
+        For i = 0 To 1
+            grid.Rows.Insert(i, 1)
+            grid.Item("Tur", i).Value = tur
+            grid.Item("Stok_Kodu", i).Value = "ST" & (i + 1)
+            grid.Item("Stok_Adi", i).Value = "URUN ST" & (i + 1)
+            grid.Item("Miktar", i).Value = CStr(2 + i)
+            grid.Item("Birim", i).Value = "ADET"
+            grid.Item("Birim_Fiyat", i).Value = CStr(10 * (i + 1))
+            grid.Item("Kdv", i).Value = "18"
+            grid.Item("Kdv_D_H", i).Value = "Hariç"
+            grid.Item("Tutar", i).Value = "0"
+        Next
+    End Sub
+
+    Private Shared Function ListeAc() As FrmFaturalar
+        Dim l As FrmFaturalar = CALDEMEX.My.MyProject.Forms.FrmFaturalar
+        l.Show()
+        TestOrtam.Bekle(50)
+        Return l
+    End Function
+
+    ''' <summary>Closes the form, lists the sales invoices and opens the saved one as FrmFaturalar does.</summary>
+    Private Shared Sub Yeniden_ac(liste As FrmFaturalar, islemNo As String, f As Form)
+        f.Close()
+        liste.Yenile()
+        Dim grid = liste.DataGridSatisFaturalari
+        Dim satir = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("IslemNo").Value) = islemNo)
+        grid.CurrentCell = satir.Cells("IslemNo")
+        liste.Incele()
+        TestOrtam.Bekle(50)
+    End Sub
+
+    <Fact>
+    Public Sub Verilen_hizmet_faturasi_kaydedilir_ve_listeden_acilir()
+        Hazirla("315", "316", "1700")
+        TestDb.Deger("UPDATE TBLSRKT SET FatKalemleriDahil=1")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[09] VERILEN HIZMET FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
+        Assert.True(f.Visible)
+        Assert.Equal("S0-001", f.txtfaturano.Text)
+        f.txtcarikod.Text = "M001"
+        f.txtcariadi.Text = "MUSTERI A.S."
+        Satirlar(f.DataGridKalemler, "Malzeme")
+        f.Satirtoplamlarial()
+        f.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(100)
+        Dim islemNo = f.TxtIslemNo.Text
+        Assert.Equal("S0-001", TestDb.Deger("SELECT Fatura_No FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(94.4, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo)), 2)
+        Assert.Equal(5.0, CDbl(TestDb.Deger("SELECT SUM(Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo)), 2)
+        Assert.True(f.GroupBox13.Visible)
+        Yeniden_ac(liste, islemNo, f)
+        Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
+        Assert.Equal("M001", g.txtcarikod.Text)
+        Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+    End Sub
+End Class
