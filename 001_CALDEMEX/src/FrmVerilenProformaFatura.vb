@@ -125,7 +125,7 @@ Partial Public Class FrmVerilenProformaFatura
     Dim SQLQuery4 As String
     Dim SQLQuery5 As String
     Dim kdvstr As String
-    Dim cols As ListBox
+    Dim cols As New ListBox
     Dim uyarildimi As Boolean
 
 End Class

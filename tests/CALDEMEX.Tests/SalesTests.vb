@@ -92,4 +92,88 @@ Public Class SalesTests
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
     End Sub
+
+    <Fact>
+    Public Sub Verilen_fiyat_farki_faturasi_kaydedilir_ve_listeden_acilir()
+        Hazirla("315", "316")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[14] VERILEN FIYAT FARKI FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenFiyatFarkiFaturasi
+        Assert.True(f.Visible)
+        f.txtcarikod.Text = "M001"
+        f.txtcariadi.Text = "MUSTERI A.S."
+        Satirlar(f.DataGridKalemler, "Malzeme")
+        f.Satirtoplamlarial()
+        f.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(100)
+        Dim islemNo = f.TxtIslemNo.Text
+        Assert.Equal("S0-001", TestDb.Deger("SELECT Fatura_No FROM TBL_SGFATURA WHERE IslemNo=@p0 AND Fatura_Turu='14' AND F=0", islemNo))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(94.4, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo)), 2)
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE IslemNo=@p0", islemNo)))
+        Assert.True(f.GroupBox13.Visible)
+        Yeniden_ac(liste, islemNo, f)
+        Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenFiyatFarkiFaturasi
+        Assert.Equal("M001", g.txtcarikod.Text)
+        Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+    End Sub
+
+    <Fact>
+    Public Sub Verilen_vade_farki_faturasi_kaydedilir_ve_listeden_acilir()
+        Hazirla("315", "316")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[07] VERILEN VADE FARKI FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenVadeFarkiFaturasi
+        Assert.True(f.Visible)
+        f.txtcarikod.Text = "M001"
+        f.txtcariadi.Text = "MUSTERI A.S."
+        For i = 0 To 1
+            f.DataGridKalemler.Rows.Insert(i, 1)
+            f.DataGridKalemler.Item("Tur", i).Value = "Vade Farkı"
+            f.DataGridKalemler.Item("Tutar", i).Value = CStr(50 * (i + 1))
+            f.DataGridKalemler.Item("Kdv", i).Value = "18"
+            f.DataGridKalemler.Item("Vergi_Orani", i).Value = "0"
+        Next
+        f.Satirtoplamial()
+        f.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(100)
+        Dim islemNo = f.TxtIslemNo.Text
+        Assert.Equal("S0-001", TestDb.Deger("SELECT Fatura_No FROM TBL_SGFATURA WHERE IslemNo=@p0 AND Fatura_Turu='07' AND F=0", islemNo))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(177.0, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo)), 2)
+        Assert.True(f.GroupBox13.Visible)
+        Yeniden_ac(liste, islemNo, f)
+        Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenVadeFarkiFaturasi
+        Assert.Equal("M001", g.txtcarikod.Text)
+        Assert.Equal(100.0, CDbl(g.DataGridKalemler.Item("Tutar", 1).Value), 2)
+    End Sub
+
+    <Fact>
+    Public Sub Verilen_proforma_fatura_kaydedilir_ve_listeden_acilir()
+        Hazirla("315", "316")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[10] VERILEN PROFORMA FATURA"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenProformaFatura
+        Assert.True(f.Visible)
+        f.txtcarikod.Text = "M001"
+        f.txtcariadi.Text = "MUSTERI A.S."
+        Satirlar(f.DataGridKalemler, "Malzeme")
+        f.Satirtoplamlarial()
+        f.Button9.PerformClick()
+        TestOrtam.Bekle(100)
+        Dim islemNo = f.TxtIslemNo.Text
+        Assert.Equal("S0-001", TestDb.Deger("SELECT Fatura_No FROM TBL_SGFATURA WHERE IslemNo=@p0 AND Fatura_Turu='10' AND F=0", islemNo))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        ' A proforma posts nothing to the account or the stock.
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLCARIHAR WHERE IslemNo=@p0", islemNo)))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE IslemNo=@p0", islemNo)))
+        Assert.True(f.GroupBox13.Visible)
+        Yeniden_ac(liste, islemNo, f)
+        Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenProformaFatura
+        Assert.Equal("M001", g.txtcarikod.Text)
+        Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+    End Sub
 End Class
