@@ -1063,6 +1063,8 @@ Partial Class FrmSatisIrsaliyesi
         Me.DtDTarih.Name = "DtDTarih"
         Me.DtDTarih.Size = New System.Drawing.Size(156, 21)
         Me.DtDTarih.TabIndex = 1
+        Me.DtDTarih.CustomFormat = "dd.MM.yyyy HH:mm:ss"
+        Me.DtDTarih.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         '
         'DtFSTarih
         '
@@ -1070,6 +1072,8 @@ Partial Class FrmSatisIrsaliyesi
         Me.DtFSTarih.Name = "DtFSTarih"
         Me.DtFSTarih.Size = New System.Drawing.Size(156, 21)
         Me.DtFSTarih.TabIndex = 59
+        Me.DtFSTarih.CustomFormat = "dd.MM.yyyy HH:mm:ss"
+        Me.DtFSTarih.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         '
         'CBoxEtiket
         '

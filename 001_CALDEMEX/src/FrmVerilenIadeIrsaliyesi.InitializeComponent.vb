@@ -1474,6 +1474,8 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.DtDTarih.Name = "DtDTarih"
         Me.DtDTarih.Size = New System.Drawing.Size(156, 20)
         Me.DtDTarih.TabIndex = 1
+        Me.DtDTarih.CustomFormat = "dd.MM.yyyy HH:mm:ss"
+        Me.DtDTarih.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         '
         'CBoxEtiket
         '
@@ -1525,6 +1527,8 @@ Partial Class FrmVerilenIadeIrsaliyesi
         Me.DtFSTarih.Name = "DtFSTarih"
         Me.DtFSTarih.Size = New System.Drawing.Size(156, 21)
         Me.DtFSTarih.TabIndex = 59
+        Me.DtFSTarih.CustomFormat = "dd.MM.yyyy HH:mm:ss"
+        Me.DtFSTarih.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         '
         'CboxParaBirimi
         '

@@ -17,7 +17,7 @@ Public Class SalesTests
         TestDb.Deger("INSERT INTO TBLDOVKUR (Sembol, Para_Adi, Tur_1, Sirket_Kodu) VALUES ('TL', 'TURK LIRASI', 1, @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, Kilit, Sirket_Kodu) VALUES ('M001', 'MUSTERI A.S.', 'Alıcı', 'Pasif', @p0)", TestDb.SirketKodu)
         For Each s In {"ST1", "ST2"}
-            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Fiyat_Birimi, Sirket_Kodu) VALUES (@p0, @p1, 'ADET', @p2)", s, "URUN " & s, TestDb.SirketKodu)
+            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Fiyat_Birimi, Birim1, Birim2, Birim3, Alis_Fiyati1, Sirket_Kodu) VALUES (@p0, @p1, 'ADET', 'ADET', 'KOLI', 'PALET', 5, @p2)", s, "URUN " & s, TestDb.SirketKodu)
         Next
         Dim g = CALDEMEX.My.MyProject.Forms.FrmGiris.DataGridView2
         g.DataSource = Nothing
@@ -175,5 +175,59 @@ Public Class SalesTests
         Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenProformaFatura
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+    End Sub
+
+    ''' <summary>Enters a waybill of the given type from FrmIrsaliyeler for the customer with two lines, saves it,
+    ''' checks its header, lines and postings, and reopens it from the list.</summary>
+    Private Shared Sub Irsaliye(tur As String, kod As String)
+        Hazirla("311", "312")
+        TestDb.Deger("UPDATE TBLSRKT SET IrsKalemleriDahil=1, Ch_Irs_Degeri=1")
+        Dim liste As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
+        liste.Show()
+        liste.ComboBox1.Text = tur
+        liste.Ekle()
+        Dim f = Acik(kod)
+        Assert.True(f.Visible)
+        Assert.Equal("S0-001", Bul(f, "txtirsaliyeno").Text)
+        Bul(f, "txtcarikod").Text = "M001"
+        Bul(f, "txtcariadi").Text = "MUSTERI A.S."
+        Satirlar(CType(Bul(f, "DataGridKalemler"), DataGridView), "Malzeme")
+        If kod = "16" Then CType(f, FrmSatisIrsaliyesi).Satirtoplamlarial() Else CType(f, FrmVerilenIadeIrsaliyesi).Satirtoplamlarial()
+        CType(Bul(f, "BtnKaydet"), Button).PerformClick()
+        TestOrtam.Bekle(100)
+        Dim islemNo = Bul(f, "TxtIslemNo").Text
+        Assert.Equal("S0-001", TestDb.Deger("SELECT Irsaliye_No FROM TBL_SGIRSALIYE WHERE IslemNo=@p0 AND Irsaliye_Turu=@p1 AND F=0", islemNo, kod))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo)))
+        ' Both waybills take the goods out of stock and debit the customer.
+        Assert.Equal(5.0, CDbl(TestDb.Deger("SELECT SUM(Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo)), 2)
+        Assert.Equal(94.4, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo)), 2)
+        f.Close()
+        liste.TabControl1.SelectedIndex = 1
+        liste.YeniLoad()
+        Dim grid = liste.DataGridSatisIrsaliyeler
+        grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("IslemNo").Value) = islemNo).Cells("IslemNo")
+        liste.Incele()
+        Dim g = Acik(kod)
+        Assert.Equal("M001", Bul(g, "txtcarikod").Text)
+        Assert.Equal("ST2", CType(Bul(g, "DataGridKalemler"), DataGridView).Item("Stok_Kodu", 1).Value)
+    End Sub
+
+    Private Shared Function Acik(kod As String) As Form
+        If kod = "16" Then Return CALDEMEX.My.MyProject.Forms.FrmSatisIrsaliyesi
+        Return CALDEMEX.My.MyProject.Forms.FrmVerilenIadeIrsaliyesi
+    End Function
+
+    Private Shared Function Bul(f As Form, ad As String) As Control
+        Return f.Controls.Find(ad, True).First()
+    End Function
+
+    <Fact>
+    Public Sub Satis_irsaliyesi_kaydedilir_ve_listeden_acilir()
+        Irsaliye("[16] SATIS IRSALIYESI", "16")
+    End Sub
+
+    <Fact>
+    Public Sub Verilen_iade_irsaliyesi_kaydedilir_ve_listeden_acilir()
+        Irsaliye("[23] VERILEN IADE IRSALIYESI", "23")
     End Sub
 End Class
