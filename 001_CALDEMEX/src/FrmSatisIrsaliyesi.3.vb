@@ -186,7 +186,7 @@ Partial Public Class FrmSatisIrsaliyesi
         Call Satirtoplamlarial()
     End Sub
 
-    Private Sub SatırEkleToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SatırEkleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SatırEkleToolStripMenuItem.Click
         ' Inserts a blank line above the current one.
         DataGridKalemler.Rows.Insert(DataGridKalemler.CurrentCell.RowIndex, 1)
     End Sub
