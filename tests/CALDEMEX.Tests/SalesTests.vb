@@ -9,6 +9,10 @@ Public Class SalesTests
 
     ''' <summary>A fresh database with the number series, a customer and two stock cards.</summary>
     Private Shared Sub Hazirla(ParamArray yetkiler() As String)
+        ' Default form instances left open by an earlier test would be reused.
+        For Each onceki In Application.OpenForms.Cast(Of Form)().ToList()
+            If onceki IsNot CALDEMEX.My.MyProject.Forms.FrmGiris Then onceki.Close()
+        Next
         TestDb.Ac()
         TestOrtam.Basla()
         For Each seriAdi As String In {"ISLEM NO", "SATIS FATURA NO", "IRSALIYE"}
@@ -229,5 +233,65 @@ Public Class SalesTests
     <Fact>
     Public Sub Verilen_iade_irsaliyesi_kaydedilir_ve_listeden_acilir()
         Irsaliye("[23] VERILEN IADE IRSALIYESI", "23")
+    End Sub
+
+    ''' <summary>Opens a new service invoice for the customer with two lines, ready to save.</summary>
+    Private Shared Function Hizmet_faturasi(liste As FrmFaturalar) As FrmVerilenHizmetFaturasi
+        liste.ComboBox1.Text = "[09] VERILEN HIZMET FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
+        f.txtcarikod.Text = "M001"
+        f.txtcariadi.Text = "MUSTERI A.S."
+        Satirlar(f.DataGridKalemler, "Malzeme")
+        f.Satirtoplamlarial()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Yeniden_kaydedilen_fatura_onceki_kaydini_ve_hareketlerini_iptal_eder()
+        Hazirla("315", "316")
+        Dim liste = ListeAc()
+        Dim f = Hizmet_faturasi(liste)
+        f.BtnKaydet.PerformClick()
+        Dim islemNo = f.TxtIslemNo.Text
+        Yeniden_ac(liste, islemNo, f)
+        Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
+        g.DataGridKalemler.Item("Miktar", 0).Value = "4"
+        g.Satirtoplamlarial()
+        g.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(50)
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(118.0, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", islemNo)), 2)
+        Assert.Equal(94.4, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=1", islemNo)), 2)
+    End Sub
+
+    <Fact>
+    Public Sub Kilitli_cariye_fatura_kaydedilmez()
+        Hazirla("315", "316")
+        TestDb.Deger("UPDATE TBLCARI SET Kilit='Etkin' WHERE Cari_Kod='M001'")
+        Dim f = Hizmet_faturasi(ListeAc())
+        f.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(50)
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kilitlenmiştir"))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLCARIHAR")))
+    End Sub
+
+    <Fact>
+    Public Sub Fiyat_farki_faturasinda_secilen_depo_bu_faturaya_yazilir()
+        Hazirla("315", "316")
+        TestDb.Deger("INSERT INTO TBLDPSABIT (Depo_Kodu, Depo_Adi, Aciklama, Sirket_Kodu) VALUES ('D1', 'ANA DEPO', 'MERKEZ', @p0)", TestDb.SirketKodu)
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[14] VERILEN FIYAT FARKI FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenFiyatFarkiFaturasi
+        f.Panel3.Visible = True
+        f.Button20.PerformClick()
+        Dim depo = CALDEMEX.My.MyProject.Forms.FrmDepoListesi
+        depo.DataGridView1.CurrentCell = depo.DataGridView1.Rows(0).Cells(1)
+        depo.Gonder()
+        Assert.Equal("ANA DEPO", f.TextBox64.Text)
+        Assert.False(Application.OpenForms.OfType(Of FrmAlinanFiyatFarkiFaturasi)().Any())
     End Sub
 End Class
