@@ -1165,12 +1165,12 @@ Partial Class FrmVerilenFiyatFarkiFaturasi
         'ComboBox6
         '
         Me.ComboBox6.FormattingEnabled = True
-        Me.ComboBox6.Items.AddRange(New Object() {"ALIM", "ISTISNA", "TEVKIFAT", "IHRACKAYITLI"})
         Me.ComboBox6.Location = New System.Drawing.Point(75, 106)
         Me.ComboBox6.Name = "ComboBox6"
         Me.ComboBox6.Size = New System.Drawing.Size(156, 21)
         Me.ComboBox6.TabIndex = 35
-        Me.ComboBox6.Text = "ALIM"
+        Me.ComboBox6.Items.AddRange(New Object() {"SATIS", "ISTISNA", "TEVKIFAT", "IHRACKAYITLI"})
+        Me.ComboBox6.Text = "SATIS"
         '
         'DtIrsaliyeTarihi
         '

@@ -481,12 +481,12 @@ Partial Class FrmVerilenIadeIrsaliyesi
         'ComboBox6
         '
         Me.ComboBox6.FormattingEnabled = True
-        Me.ComboBox6.Items.AddRange(New Object() {"SATIS", "ISTISNA", "TEVKIFAT", "OZELMATRAH", "IHRACKAYITLI"})
         Me.ComboBox6.Location = New System.Drawing.Point(92, 114)
         Me.ComboBox6.Name = "ComboBox6"
         Me.ComboBox6.Size = New System.Drawing.Size(156, 21)
         Me.ComboBox6.TabIndex = 50
-        Me.ComboBox6.Text = "SATIS"
+        Me.ComboBox6.Items.AddRange(New Object() {"SEVK", "MATBUDAN"})
+        Me.ComboBox6.Text = "SEVK"
         '
         'Label62
         '

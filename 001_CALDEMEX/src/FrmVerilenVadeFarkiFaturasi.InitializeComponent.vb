@@ -1079,12 +1079,12 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         'ComboBox6
         '
         Me.ComboBox6.FormattingEnabled = True
-        Me.ComboBox6.Items.AddRange(New Object() {"ALIM", "ISTISNA", "TEVKIFAT"})
         Me.ComboBox6.Location = New System.Drawing.Point(75, 106)
         Me.ComboBox6.Name = "ComboBox6"
         Me.ComboBox6.Size = New System.Drawing.Size(156, 21)
         Me.ComboBox6.TabIndex = 54
-        Me.ComboBox6.Text = "ALIM"
+        Me.ComboBox6.Items.AddRange(New Object() {"SATIS", "ISTISNA", "TEVKIFAT", "IHRACKAYITLI"})
+        Me.ComboBox6.Text = "SATIS"
         '
         'Label62
         '
@@ -1237,9 +1237,9 @@ Partial Class FrmVerilenVadeFarkiFaturasi
         Me.TabPage2.Padding = New System.Windows.Forms.Padding(3)
         Me.TabPage2.Size = New System.Drawing.Size(1093, 91)
         Me.TabPage2.TabIndex = 1
-        Me.TabPage2.Text = "Diger Bilgiler"
         Me.TabPage2.UseVisualStyleBackColor = True
         Me.TabPage2.AutoScroll = True
+        Me.TabPage2.Text = "Cari Bilgileri"
         '
         'Label11
         '
