@@ -120,6 +120,10 @@ Public Class StartTests
         Dim adlar = yapraklar.Select(Function(o) o.Name).Except(atla).ToList()
         Assert.True(adlar.Count > 60)
         Dim hatalar As New List(Of String)
+        ' Mono hands an exception thrown in a form's Load to Application.ThreadException
+        Dim yakalanan As Exception = Nothing
+        Dim yakala As Threading.ThreadExceptionEventHandler = Sub(o, e) yakalanan = e.Exception
+        AddHandler Application.ThreadException, yakala
         For Each isim As String In adlar
             ' a new main window for each item, so that one form's failure does not spoil the next
             Dim ana = AnaPencere()
@@ -130,25 +134,27 @@ Public Class StartTests
             Dim paneller As Control() = {ana.GroupBox13, ana.MetroPanel3, ana.PanelGrupBazlıRapor}
             Dim once = Application.OpenForms.Cast(Of Form)().ToList()
             TestOrtam.Basla()
+            yakalanan = Nothing
             Try
                 oge.PerformClick()
                 TestOrtam.Bekle(50)
-                Dim yeni = Application.OpenForms.Cast(Of Form)().Where(Function(f) Not once.Contains(f)).ToList()
+                If yakalanan IsNot Nothing AndAlso Not (oge Is ana.LisansBilgileriToolStripMenuItem AndAlso TypeOf yakalanan Is NotImplementedException) Then Throw yakalanan
+                Dim yeni = Application.OpenForms.Cast(Of Form)().Where(Function(f) Not once.Contains(f))
                 If TestOrtam.Mesajlar.Any(Function(m) m.Contains("Yetkiniz Yoktur")) Then
                     hatalar.Add(oge.Text & ": refused")
-                ElseIf yeni.Count = 0 AndAlso Not paneller.Any(Function(p) p.Visible) AndAlso TestOrtam.Mesajlar.Count = 0 Then
+                ElseIf Not yeni.Any() AndAlso Not paneller.Any(Function(p) p.Visible) AndAlso TestOrtam.Mesajlar.Count = 0 Then
                     hatalar.Add(oge.Text & ": nothing opened")
                 End If
-                For Each f In yeni
-                    f.Dispose()
-                Next
-            Catch ex As NotImplementedException When oge Is ana.LisansBilgileriToolStripMenuItem
-                ' the licence form reads the disk serial through WMI, which Mono lacks
             Catch ex As Exception
                 hatalar.Add(oge.Text & ": " & ex.GetType().Name & " " & ex.Message)
+            Finally
+                For Each acilan In Application.OpenForms.Cast(Of Form)().Where(Function(f) Not once.Contains(f)).ToList()
+                    acilan.Dispose()
+                Next
             End Try
             Kapat(ana)
         Next
+        RemoveHandler Application.ThreadException, yakala
         Assert.True(hatalar.Count = 0, String.Join(vbLf, hatalar))
     End Sub
 
