@@ -6,6 +6,15 @@ Imports System.IO
 ''' </summary>
 Public Class StartTests
 
+    Shared Sub New()
+        ' the forms opened from the menu reach the web services stand-in, not the outside addresses
+        Dim adres = "http://127.0.0.1:" & If(Environment.GetEnvironmentVariable("WEBSERVICES_PORT"), "8099")
+        Dim ayarlar As Object = GetType(Module1).Assembly.GetType("CALDEMEX.My.MySettings").GetProperty("Default").GetValue(Nothing)
+        ayarlar("CALDEMEX_OztekWebServis_OztekSmsWebService") = adres & "/webservis/service.php"
+        ayarlar("EFaturaServisAdresi") = adres & "/v1.0"
+        ayarlar("DovizKurlariAdresi") = adres & "/kurlar/today.xml"
+    End Sub
+
     Private Shared ReadOnly Property Formlar As CALDEMEX.My.MyProject.MyForms
         Get
             Return CALDEMEX.My.MyProject.Forms
@@ -99,12 +108,21 @@ Public Class StartTests
         End Try
     End Sub
 
+    ''' <summary>The menu item, the exception and the place in the program where it was thrown.</summary>
+    Private Shared Function Hata(oge As ToolStripMenuItem, ex As Exception) As String
+        Dim ic = ex.GetBaseException()
+        Dim yer = If(ic.StackTrace, "").Split(CChar(vbLf)).FirstOrDefault(Function(l) l.Contains(" CALDEMEX."))
+        Return oge.Text & ": " & ic.GetType().Name & " " & ic.Message & " " & Trim(yer)
+    End Function
+
     <Fact>
     Public Sub Ana_pencerenin_her_menusu_hedefini_acar()
         TestDb.Ac()
         Yetkiler("1", "100", "101", "106", "111", "124", "130", "134", "135", "136", "142", "143", "144", "149", "150", "151", "152", "153",
                  "200", "201", "206", "207", "235", "300", "314", "318", "320", "321", "500", "501", "504", "506",
                  "800", "801", "824", "830", "832", "833", "838", "839", "840")
+        ' the voucher counter that ElroVan makes for a company
+        TestDb.Deger("INSERT INTO TBLNO (Modul, Sirket_Kodu, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi) VALUES ('CARI FIS NO', @p0, 'CF', 1, '-', 0, 4)", TestDb.SirketKodu)
         ' items that end the session or write backups are left out here
         Dim atla = {"KapatToolStripMenuItem", "YedeklemeIslemiToolStripMenuItem", "CloseAllToolStripMenuItem"}
         Dim yapraklar As New List(Of ToolStripMenuItem)
@@ -138,15 +156,17 @@ Public Class StartTests
             Try
                 oge.PerformClick()
                 TestOrtam.Bekle(50)
-                If yakalanan IsNot Nothing AndAlso Not (oge Is ana.LisansBilgileriToolStripMenuItem AndAlso TypeOf yakalanan Is NotImplementedException) Then Throw yakalanan
                 Dim yeni = Application.OpenForms.Cast(Of Form)().Where(Function(f) Not once.Contains(f))
-                If TestOrtam.Mesajlar.Any(Function(m) m.Contains("Yetkiniz Yoktur")) Then
+                If yakalanan IsNot Nothing Then
+                    ' only the licence form may fail, on WMI, which Mono lacks
+                    If Not (oge Is ana.LisansBilgileriToolStripMenuItem AndAlso TypeOf yakalanan Is NotImplementedException) Then hatalar.Add(Hata(oge, yakalanan))
+                ElseIf TestOrtam.Mesajlar.Any(Function(m) m.Contains("Yetkiniz Yoktur")) Then
                     hatalar.Add(oge.Text & ": refused")
                 ElseIf Not yeni.Any() AndAlso Not paneller.Any(Function(p) p.Visible) AndAlso TestOrtam.Mesajlar.Count = 0 Then
                     hatalar.Add(oge.Text & ": nothing opened")
                 End If
             Catch ex As Exception
-                hatalar.Add(oge.Text & ": " & ex.GetType().Name & " " & ex.Message)
+                hatalar.Add(Hata(oge, ex))
             Finally
                 For Each acilan In Application.OpenForms.Cast(Of Form)().Where(Function(f) Not once.Contains(f)).ToList()
                     acilan.Dispose()
