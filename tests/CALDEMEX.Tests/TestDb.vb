@@ -63,16 +63,16 @@ Public Module TestDb
     End Function
 
     Public Sub Yetkiler(ParamArray kodlar() As String)
-        For Each kod In kodlar
+        For Each kod As String In kodlar
             Deger("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", KullaniciKodu, KullaniciAdi, kod)
         Next
         CALDEMEX.My.MyProject.Forms.FrmGiris.Yetkileri_Getir(KullaniciKodu)
     End Sub
 
     Public Sub Sayaclar(ParamArray moduller() As String)
-        For Each ad In moduller
-            Dim seri = String.Concat(ad.Split(" "c).Select(Function(k) k.Substring(0, 1)))
-            Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, '1', '.', 0, 6, @p2)", ad, seri, SirketKodu)
+        For Each modulAdi As String In moduller
+            Dim seri = String.Concat(modulAdi.Split(" "c).Select(Function(k) k.Substring(0, 1)))
+            Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, '1', '.', 0, 6, @p2)", modulAdi, seri, SirketKodu)
         Next
     End Sub
 
