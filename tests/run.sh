@@ -26,7 +26,7 @@ for t in CALDEMEX ElroVan; do
   OUT="$WORK/$t.out"
   # the runner sits beside the tests, so that Application.StartupPath is the tests' folder
   cp "$RUNNER_DIR"/xunit.console.exe* "$RUNNER_DIR"/xunit.runner.*.dll "$BIN"/
-  (cd "$BIN" && xvfb-run -a mono xunit.console.exe $t.Tests.dll -noappdomain -parallel none -noshadow) 2>&1 | tee "$OUT" || RC=1
+  (cd "$BIN" && timeout 1800 xvfb-run -a mono xunit.console.exe $t.Tests.dll -noappdomain -parallel none -noshadow) 2>&1 | tee "$OUT" || RC=1
   L=$(grep -E "^ *$t.Tests +Total:" "$OUT" | tail -1 || true)
   T=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$L"); F=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$L")
   E=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$L"); S=$(sed -E 's/.*Skipped: ([0-9]+).*/\1/' <<<"$L")
