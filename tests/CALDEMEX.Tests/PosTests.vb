@@ -73,7 +73,7 @@ Public Class PosTests
         kart.Close()
     End Sub
 
-    ''' <summary>The POS parameters row (TBL_HSSABIT, no scale or display port), a cash box, the numbers and a product.</summary>
+    ''' <summary>The POS parameters row (TBL_HSSABIT, no scale or display port), a cash box, the numbers and two products.</summary>
     Private Shared Sub SatisKayitlari()
         TestDb.Deger("INSERT INTO TBL_HSSABIT (Cari_Kod, Cari_Adi, Depo_Kodu, Depo_Adi, Nakit_Kasa_Kodu, Nakit_Kasa_Adi, K_Karti_Kasa_Kodu, K_Karti_Kasa_Adi, PortAdi, Baudrate, Parity, Databits, Stopbits, LcdPortAdi, LcdBaudrate, TeraziGoster, SikkullanilanlarGoster, UrunAraGoster, BekletmeListesiGoster, UrunAraListeGoster, UrunBilgisiGoster, NotlarGoster, FisYazdir, Sirket_Kodu) VALUES ('P001', 'PERAKENDE', 'D1', 'MERKEZ DEPO', 'K1', 'NAKIT KASA', 'K2', 'POS KASA', '', '0', '0', '0', '0', '', '0', 0, 0, 0, 1, 0, 0, 0, 0, @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, Kilit, Sirket_Kodu) VALUES ('P001', 'PERAKENDE', 'Alıcı', 'Pasif', @p0)", TestDb.SirketKodu)
@@ -318,6 +318,28 @@ Public Class PosTests
         Assert.Contains("ARMUT", metin)
         Assert.Contains("42", metin)
         Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
+    End Sub
+
+    <Fact>
+    Public Sub Yuzde_indirim_satirin_altina_eklenir_ve_kaydedilen_fise_gecer()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        TestDb.Yetkiler("801", "803", "806", "841")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.DataGridSatis.CurrentCell = se.DataGridSatis.Item("StokAdi", 0)
+        se.Txtindirim.Text = "%10"
+        se.BtnIndirim.PerformClick()
+        ' ELMA 12 less 10 %, and ARMUT 30
+        Assert.Equal("Indirim", se.DataGridSatis.Item("Tur", 1).Value)
+        Assert.Equal("40,80", se.Label11.Text)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFisSonlandir.PerformClick()
+        Assert.Equal(40.8D, CDec(TestDb.Deger("SELECT Net_Tutar FROM TBL_HSGFIS")))
+        Assert.Equal(1D, CDec(TestDb.Deger("SELECT T_Indirim FROM TBL_HSGFIS"))) ' before VAT
+        Assert.Equal(40.8D, CDec(TestDb.Deger("SELECT Borc FROM TBLKASAISL")))
     End Sub
 
 End Class
