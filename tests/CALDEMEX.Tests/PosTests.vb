@@ -131,6 +131,7 @@ Public Class PosTests
         TestOrtam.Basla()
         TestDb.Yetkiler("801", "803", "806", "815")
         SatisKayitlari()
+        TestDb.Deger("UPDATE TBL_HSSABIT SET BekletmeListesiGoster=0") ' its tab leaves the screen; the stock lookups still work
         Dim se = SatisEkraniAc()
         IkiUrunSat(se)
         se.BtnOdemeAl.PerformClick()
