@@ -343,4 +343,41 @@ Public Class PosTests
         Assert.Equal(40.8D, CDec(TestDb.Deger("SELECT Borc FROM TBLKASAISL")))
     End Sub
 
+    <Fact>
+    Public Sub EArsiv_modulunde_fatura_earsiv_serisinden_numara_alir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        TestDb.Yetkiler("801", "803", "806", "1100", "1200")
+        SatisKayitlari()
+        ' the company's integrator account (stubs/WebServices, as tests/run.sh starts it) and its e-archive series
+        Dim adres = "http://127.0.0.1:" & If(Environment.GetEnvironmentVariable("WEBSERVICES_PORT"), "8099")
+        Dim ayarlar As Object = GetType(Module1).Assembly.GetType("CALDEMEX.My.MySettings").GetProperty("Default").GetValue(Nothing)
+        ayarlar("EFaturaServisAdresi") = adres & "/v1.0"
+        Dim vkn = "8" & (Math.Abs(Guid.NewGuid().GetHashCode()) Mod 1000000000).ToString("D9")
+        IO.File.AppendAllText(IO.Path.Combine(If(Environment.GetEnvironmentVariable("WEBSERVICES_DATA"), IO.Path.Combine(IO.Path.GetTempPath(), "webservices")), "mukellefler.txt"),
+                              String.Join(";", {vkn, "urn:mail:" & vkn & "@test", "BIZ", "u" & vkn, "p" & vkn}) & vbLf)
+        Dim c As New Class1
+        TestDb.Deger("INSERT INTO TBLEFAT (Kullanici_Adi, Sifre, Gonderici_Etiket, Dev) VALUES (@p0, @p1, @p2, @p3)",
+                     c.EncryptString128Bit("u" & vkn, "-"), c.EncryptString128Bit("p" & vkn, "-"), c.EncryptString128Bit("urn:mail:" & vkn & "@test", "-"), c.EncryptString128Bit("dev", "-"))
+        Module1.Token_Al()
+        TestDb.Deger("INSERT INTO TBLEARSSERI (Seri, Yil, No, Karakter, Okc, Okcserino, Tarih) VALUES ('EAR', @p0, 6, 13, 1, @p1, @p2)", Now.Year, Okc_Inpos.serialNo, Today.AddDays(-1))
+
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFatura.PerformClick()
+        se.Fat_TxtVKNTCKN.Text = "12345678901"
+        se.Fat_Btn_Sorgula.PerformClick()
+        Assert.Equal("EARSIVFATURA", se.CBoxSenaryo.Text)
+        se.Fat_Txt_CariAdi.Text = "AHMET YILMAZ" : se.Fat_Txt_Ad.Text = "AHMET" : se.Fat_Txt_Soyad.Text = "YILMAZ"
+        se.BtnHizliCariKaydet.PerformClick()
+        Dim no = "EAR" & Now.Year & "000000007"
+        Assert.Equal(no, se.TxtE_FaturaNo.Text)
+        se.BtnFisSonlandir.PerformClick()
+        Assert.Equal("12345678901", TestDb.Deger("SELECT TC_Kimlik_No FROM TBLCARI WHERE Cari_Adi='AHMET YILMAZ'"))
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT Net_Tutar FROM TBL_SGFATURA WHERE Fatura_No=@p0", no)))
+        Assert.Equal(7, CInt(TestDb.Deger("SELECT No FROM TBLEARSSERI")))
+    End Sub
+
 End Class
