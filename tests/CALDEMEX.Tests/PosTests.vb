@@ -6,6 +6,12 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class PosTests
 
+    ''' <summary>TestDb.Yetkiler on a rights grid that another test may have filled by hand (its own Kod/Onay columns).</summary>
+    Private Shared Sub Yetkiler(ParamArray kodlar() As String)
+        With CALDEMEX.My.MyProject.Forms.FrmGiris.DataGridView2 : .DataSource = Nothing : .Columns.Clear() : End With
+        TestDb.Yetkiler(kodlar)
+    End Sub
+
     ''' <summary>Raises Click on a control that has no PerformClick (the tab control).</summary>
     Private Shared Sub Tikla(c As Control)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
@@ -33,7 +39,7 @@ Public Class PosTests
     Public Sub Cari_kart_olusturulur_duzeltilir_kopyalanir_silinir_ve_hareketleri_gosterir()
         TestDb.Ac()
         TestOrtam.Basla()
-        TestDb.Yetkiler("201", "202", "203", "204", "205")
+        Yetkiler("201", "202", "203", "204", "205")
         TestDb.Sayaclar("CARI KOD")
         Dim kart = KartAc()
 
@@ -114,7 +120,7 @@ Public Class PosTests
     Public Sub Satis_ekrani_vardiya_kontrolunden_sonra_acilir_ve_iki_urun_satar()
         TestDb.Ac()
         TestOrtam.Basla()
-        TestDb.Yetkiler("801", "803")
+        Yetkiler("801", "803")
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         Assert.True(se.Visible)
@@ -129,7 +135,7 @@ Public Class PosTests
     Public Sub Nakit_ve_kartla_odenen_fis_kaydedilir()
         TestDb.Ac()
         TestOrtam.Basla()
-        TestDb.Yetkiler("801", "803", "806", "815")
+        Yetkiler("801", "803", "806", "815")
         SatisKayitlari()
         TestDb.Deger("UPDATE TBL_HSSABIT SET BekletmeListesiGoster=0") ' its tab leaves the screen; the stock lookups still work
         Dim se = SatisEkraniAc()
@@ -155,7 +161,7 @@ Public Class PosTests
     Public Sub Fis_bekletilir_ve_geri_cagrilir()
         TestDb.Ac()
         TestOrtam.Basla()
-        TestDb.Yetkiler("801", "803", "813", "835")
+        Yetkiler("801", "803", "813", "835")
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         IkiUrunSat(se)
@@ -178,7 +184,7 @@ Public Class PosTests
     Public Sub Musteriye_fatura_kesilir()
         TestDb.Ac()
         TestOrtam.Basla()
-        TestDb.Yetkiler("801", "803", "806")
+        Yetkiler("801", "803", "806")
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         IkiUrunSat(se)
@@ -209,7 +215,7 @@ Public Class PosTests
     Public Sub Ayni_barkod_tek_satirda_toplanir_iade_modu_eksi_satir_acar()
         TestDb.Ac()
         TestOrtam.Basla()
-        TestDb.Yetkiler("801", "803", "804")
+        Yetkiler("801", "803", "804")
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         For Each tus In {Keys.Enter, Keys.Enter, Keys.F8, Keys.Enter}
@@ -229,7 +235,7 @@ Public Class PosTests
     Public Sub Tartili_etiketin_miktari_barkoddan_okunur()
         TestDb.Ac()
         TestOrtam.Basla()
-        TestDb.Yetkiler("801", "803")
+        Yetkiler("801", "803")
         SatisKayitlari()
         TestDb.Deger("INSERT INTO tblbrkdayr (Barkod_Oneki, Aciklama, Bolen, Sirket_Kodu) VALUES ('27', 'Gramaj', 1000, @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES ('ST3', 'PEYNIR', '00123', 'Ticari Mal', 'KG', 50, 100, 0, @p0)", TestDb.SirketKodu)
@@ -245,7 +251,7 @@ Public Class PosTests
     Public Sub Odeme_fiyatsiz_satiri_sorar_eksik_tahsilati_kaydetmez_limitte_fatura_ister()
         TestDb.Ac()
         TestOrtam.Basla()
-        TestDb.Yetkiler("801", "803", "806")
+        Yetkiler("801", "803", "806")
         SatisKayitlari()
         TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES ('ST9', 'POSET', '8690009', 'Ticari Mal', 'ADET', 0, 0, 20, @p0)", TestDb.SirketKodu)
         Dim se = SatisEkraniAc()
@@ -280,7 +286,7 @@ Public Class PosTests
     Public Sub Geri_cagrilan_fis_satilinca_bekleyen_kaydi_kapanir()
         TestDb.Ac()
         TestOrtam.Basla()
-        TestDb.Yetkiler("801", "803", "806", "813", "815", "835")
+        Yetkiler("801", "803", "806", "813", "815", "835")
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         IkiUrunSat(se)
@@ -305,7 +311,7 @@ Public Class PosTests
     Public Sub Fis_yazdirma_acikken_satis_fisi_toplamlariyla_basilir()
         TestDb.Ac()
         TestOrtam.Basla()
-        TestDb.Yetkiler("801", "803", "806")
+        Yetkiler("801", "803", "806")
         SatisKayitlari()
         TestDb.Deger("UPDATE TBL_HSSABIT SET FisYazdir=1")
         Dim cikti = IO.Path.Combine(Application.StartupPath, "raporlar", "HızlıSatısFisi.frx.print.txt")
@@ -325,7 +331,7 @@ Public Class PosTests
     Public Sub Yuzde_indirim_satirin_altina_eklenir_ve_kaydedilen_fise_gecer()
         TestDb.Ac()
         TestOrtam.Basla()
-        TestDb.Yetkiler("801", "803", "806", "841")
+        Yetkiler("801", "803", "806", "841")
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         IkiUrunSat(se)
@@ -347,7 +353,7 @@ Public Class PosTests
     Public Sub EArsiv_modulunde_fatura_earsiv_serisinden_numara_alir()
         TestDb.Ac()
         TestOrtam.Basla()
-        TestDb.Yetkiler("801", "803", "806", "1100", "1200")
+        Yetkiler("801", "803", "806", "1100", "1200")
         SatisKayitlari()
         ' the company's integrator account (stubs/WebServices, as tests/run.sh starts it) and its e-archive series
         Dim adres = "http://127.0.0.1:" & If(Environment.GetEnvironmentVariable("WEBSERVICES_PORT"), "8099")
