@@ -263,7 +263,7 @@ Partial Class FrmGrupStokListesi
         'Stok_adi
         '
         Me.Stok_adi.HeaderText = "Stok Adı"
-        Me.Stok_adi.Name = "Stok_adi"
+        Me.Stok_adi.Name = "Stok_Adi"
         '
         'Kdv_Oran1
         '

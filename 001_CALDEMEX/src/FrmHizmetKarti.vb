@@ -149,8 +149,8 @@ Public Class FrmHizmetKarti
         da.Fill(ds, "primk")
         bin.DataSource = ds.Tables("primk")
         DataGridHizmetler.DataSource = bin
-        DataGridHizmetler.Columns("Hizmet_adi").Width = 200
-        DataGridHizmetler.Columns("Hizmet_adi").HeaderText = "Hizmet Adı"
+        DataGridHizmetler.Columns("Hizmet_Adi").Width = 200
+        DataGridHizmetler.Columns("Hizmet_Adi").HeaderText = "Hizmet Adı"
         DataGridHizmetler.Columns("Hizmet_Kodu").HeaderText = "Hizmet Kodu"
         DataGridHizmetler.Columns("Primary_Key").Visible = False
         DataGridHizmetler.Columns("F").Visible = False

@@ -17,7 +17,7 @@ Public Class FrmHizmetListesi
 
         ' These column names come from TBLHZMT through SELECT *. If one is missing, Columns.Item
         ' throws.
-        DataGridView1.Columns.Item("Hizmet_adi").Width = 200
+        DataGridView1.Columns.Item("Hizmet_Adi").Width = 200
         DataGridView1.Columns.Item("Primary_Key").Visible = False
         DataGridView1.Columns.Item("F").Visible = False
         DataGridView1.Columns.Item("Sirket_Kodu").Visible = False
