@@ -180,7 +180,7 @@ Public Class FrmBirimKarti
         If uyari = 6 Then
             Dim ds1 As New DataSet
             Dim cmd1 As String
-            cmd1 = "UPDATE [TBLSTOK] SET [Birim1] = @yeni WHERE [Sirket_Kodu]=@sirket AND [Birim1]=@eski   UPDATE [TBLSTOK] SET [Birim2] = @yeni WHERE [Sirket_Kodu]=@sirket AND [Birim2]=@eski  UPDATE [TBLSTOK] SET [Birim3] = @yeni WHERE [Sirket_Kodu]=@sirket AND [Birim3]=@eski"
+            cmd1 = "UPDATE [TBLSTOK] SET [Birim1] = @yeni WHERE [Sirket_Kodu]=@sirket AND [Birim1]=@eski   UPDATE [TBLSTOK] SET [Birim2] = @yeni WHERE [Sirket_Kodu]=@sirket AND [Birim2]=@eski  UPDATE [TBLSTOK] SET [Birim3] = @yeni WHERE [Sirket_Kodu]=@sirket AND [Birim3]=@eski  UPDATE [TBLSTOK] SET [Fiyat_Birimi] = @yeni WHERE [Sirket_Kodu]=@sirket AND [Fiyat_Birimi]=@eski"
             Dim baglantim1 As New SqlCommand(cmd1, baglanti)
             baglantim1.Parameters.AddWithValue("@yeni", TextBox1.Text)
             baglantim1.Parameters.AddWithValue("@sirket", FrmGiris.txtsubekodu.Text)

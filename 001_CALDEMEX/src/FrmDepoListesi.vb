@@ -88,8 +88,8 @@ Public Class FrmDepoListesi
 
 
         If Label1.Text = "Hızlı Satıs Ekranı" Then
-            FrmSatisEkrani.txtdepoadi.Text = DataGridView1("Depo_Kodu", DataGridView1.CurrentCell.RowIndex).Value
-            FrmSatisEkrani.txtdepokodu.Text = DataGridView1("Depo_Adi", DataGridView1.CurrentCell.RowIndex).Value
+            FrmSatisEkrani.txtdepokodu.Text = DataGridView1("Depo_Kodu", DataGridView1.CurrentCell.RowIndex).Value
+            FrmSatisEkrani.txtdepoadi.Text = DataGridView1("Depo_Adi", DataGridView1.CurrentCell.RowIndex).Value
 
             Hide()
         End If

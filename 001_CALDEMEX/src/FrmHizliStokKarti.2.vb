@@ -64,7 +64,7 @@ Partial Public Class FrmHizliStokKarti
                 ",[Risk]  " &
                 ",[Zaman_Birimi]  " &
                 ",[Kdv_Oran1]  " &
-                ",[Fiyat_Birimi]  " &
+                ",[Fiyat_Birimi],[Birim1]  " &
                 ",[Grup_Kodu]  " &
                 ",[Azami_Miktar]  " &
                 ",[Asgari_Miktar]  " &
@@ -94,7 +94,7 @@ Partial Public Class FrmHizliStokKarti
                 ",@Risk  " &
                 ",@Zaman_Birimi  " &
                 ",@Kdv_Oran1  " &
-                ",@Fiyat_Birimi  " &
+                ",@Fiyat_Birimi,@Fiyat_Birimi  " &
                 ",@Grup_Kodu  " &
                 ",@Azami_Miktar  " &
                 ",@Asgari_Miktar  " &

@@ -181,7 +181,7 @@ Partial Public Class FrmHizliStokKarti
                                       " ,[Risk] = @Risk " &
                                       " ,[Zaman_Birimi] = @Zaman_Birimi " &
                                       " ,[Kdv_Oran1] = @Kdv_Oran1 " &
-                                      " ,[Fiyat_Birimi] = @Fiyat_Birimi " &
+                                      " ,[Fiyat_Birimi] = @Fiyat_Birimi, [Birim1] = @Fiyat_Birimi " &
                                       " ,[Grup_Kodu] = @Grup_Kodu " &
                                       " ,[Asgari_Miktar] = @Asgari_Miktar " &
                                       " ,[Alis_Fiyati1] = @Alis_Fiyati1 " &
@@ -439,7 +439,7 @@ Partial Public Class FrmHizliStokKarti
             Dim kayitlibarkodUyari As String
             strdeger_al("Select Parametre_Degeri FROM TBLPRMTR WHERE Parametre_Adi='Kayıtlı Urun Uyarısı' AND Sirket_Kodu='" & sirketkodu & "'", "Parametre_Degeri", "", kayitlibarkodUyari)
             ' The registered-product warning appears only when the parameter is 1.
-            If kayitlibarkodUyari = 1 Then
+            If kayitlibarkodUyari = "1" Then
                 MsgBox("Kayıtlı Ürün", , "Uyarı")
             End If
             BilgileriGetir()

@@ -48,6 +48,7 @@ Public Class FrmSayimHareketIsleme
           FETCH NEXT FROM _sayim INTO  @stokkodu,@stokadi,@birim, @asilmiktar,@depokodu,@fisno,@depoadi,@primarykey 
           WHILE @@FETCH_STATUS <> -1       
           begin  
+ set @StokMiktar=NULL 
  SELECT   @StokMiktar= (SUM(TBLSTHARK.Giris_Miktari)- SUM(TBLSTHARK.Cikis_Miktari))   
  FROM         dbo.TBLSTOK RIGHT OUTER JOIN   
               TBLSTHARK ON dbo.TBLSTOK.Stok_Kodu = TBLSTHARK.Stok_Kodu   
@@ -83,7 +84,7 @@ Public Class FrmSayimHareketIsleme
        set @girismiktar=@miktar 
        set @cikismiktar=0 
        end 
-       if (@stokkodu=NULL) 
+       if (@StokMiktar IS NULL) 
        begin 
        set @miktar=@asilmiktar 
        set @aciklama='DEVIR' 

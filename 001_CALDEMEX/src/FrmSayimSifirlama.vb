@@ -80,13 +80,12 @@ Public Class FrmSayimSifirlama
                                     & " END"
 
                 ' The first part of the batch ends in "END" with no trailing space, so the leading
-                ' tab keeps it from running into "set". The insert lists values by position, so
-                ' they must follow the column order of TBLSTHARK.
+                ' tab keeps it from running into "set".
                 sorgu += vbTab & "set @StokAdi=(SELECT TOP 1 Stok_Adi FROM TBLSTOK WHERE (Stok_Kodu=@stokkodu) AND (Sirket_Kodu=@prmSubeKodu))" _
                       & vbTab & "set @ftno=@prmFisNo" _
                       & vbTab & "set @Tarih=(SELECT TOP 1 Tarih " _
                       & " FROM TBLSTSAYIM WHERE Fis_No=@prmFisNo)" _
-                      & vbTab & "insert into TBLSTHARK " _
+                      & vbTab & "insert into TBLSTHARK (Stok_Kodu,Stok_Adi,Tarih,Fis_No,Islem,Cari_Kodu,Cari_Adi,Fiyat,Birim,Giris_Miktari,Cikis_Miktari,Bakiye,Aciklama,Sirket_Kodu,Depo_Kodu,Depo_Adi,F,Alis_Fiyat,Kullanici,KayitTarihi) " _
                       & " values (@stokkodu,@StokAdi,@tarih,@ftno,'SAYIM','','','0'," _
                       & vbTab & "@birim,@girismiktar,@cikismiktar,'0'," _
                       & vbTab & "@aciklama,@sirketkodu,@depokodu,@depoadi,'0','0',@prmKullanici,GETDATE())" _

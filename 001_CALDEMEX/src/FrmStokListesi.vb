@@ -440,7 +440,7 @@ Public Class FrmStokListesi
             Dim bin As New BindingSource
             Dim da As SqlDataAdapter
             ' Company and stock code go in as parameters, so quotes in them need no escaping here.
-            str = "SELECT Barkod, Stok_Kodu,Stok_Adi,Fiyat_Birimi,Kdv_Oran1,Satis_Fiyati1,Satis_Fiyati2,Satis_Fiyati3,Satis_Fiyati4,Fiyat_Birimi FROM TBLSTOK A WHERE Sirket_Kodu=@SirketKodu AND Stok_Kodu = @StokKodu"
+            str = "SELECT Barkod, Stok_Kodu,Stok_Adi,Fiyat_Birimi,Kdv_Oran1,Satis_Fiyati1,Satis_Fiyati2,Satis_Fiyati3,Satis_Fiyati4,Birim1,Birim2,Birim3 FROM TBLSTOK A WHERE Sirket_Kodu=@SirketKodu AND Stok_Kodu = @StokKodu"
             Dim komut As New SqlCommand(str, baglanti)
             komut.Parameters.AddWithValue("@SirketKodu", FrmGiris.txtsubekodu.Text)
             komut.Parameters.AddWithValue("@StokKodu", Convert.ToString(DataGridStoklar.Item("Stok_Kodu", DataGridStoklar.CurrentCell.RowIndex).Value))

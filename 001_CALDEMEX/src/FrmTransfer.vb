@@ -137,7 +137,7 @@ Public Sub Excel_Oku()
             " ,[Risk]" &
             " ,[Zaman_Birimi]" &
             " ,[Kdv_Oran1]" &
-            " ,[Fiyat_Birimi]" &
+            " ,[Fiyat_Birimi],[Birim1]" &
             " ,[Grup_Kodu]" &
             " ,[Azami_Miktar]" &
             " ,[Asgari_Miktar]" &
@@ -166,7 +166,7 @@ Public Sub Excel_Oku()
             " ,@Risk " &
             " ,@Zaman_Birimi " &
             " ,@Kdv_Oran1 " &
-            " ,@Fiyat_Birimi " &
+            " ,@Fiyat_Birimi,@Fiyat_Birimi " &
             " ,@Grup_Kodu " &
             " ,@Azami_Miktar " &
             " ,@Asgari_Miktar " &
