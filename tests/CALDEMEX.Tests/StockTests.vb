@@ -1,0 +1,296 @@
+Imports System.Reflection
+
+''' <summary>
+''' Stock forms of issue 14: the stock card, the group-based bulk edit, the Excel import and price
+''' update, the counting cycle and the best-seller report, on a fresh database each.
+''' </summary>
+Public Class StockTests
+
+    Private Shared Function F() As CALDEMEX.My.MyProject.MyForms
+        Return CALDEMEX.My.MyProject.Forms
+    End Function
+
+    ''' <summary>Exceptions the forms' event handlers raised (Mono reports them here instead of throwing).</summary>
+    Private Shared ReadOnly Hatalar As New List(Of Exception)
+    Private Shared Dinleniyor As Boolean
+
+    ''' <summary>A fresh company with a unit, a group, a warehouse, the number series and the rights these jobs use.</summary>
+    Private Shared Sub Baslat()
+        ' default instances left by an earlier test are dropped, so each test starts with fresh forms
+        With F()
+            .FrmHizliStokKarti = Nothing : .FrmGrupStokListesi = Nothing : .FrmTransfer = Nothing : .FrmSayimGirisi = Nothing
+            .FrmSayimHareketIsleme = Nothing : .FrmSayimIptal = Nothing : .FrmSayimSifirlama = Nothing : .FrmCokSatilanlar = Nothing : .FrmStokListesi = Nothing
+        End With
+        TestDb.Ac()
+        For Each kod In {"130", "131", "132", "134", "135", "136"}
+            TestDb.Deger("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi, kod)
+        Next
+        F.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
+        For Each seri In {"STOK KODU|S", "ISLEM NO|I", "SAYIM FIS NO|SY"}
+            Dim p = seri.Split("|"c)
+            TestDb.Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, 1, '-', 0, 4, @p2)", p(0), p(1), TestDb.SirketKodu)
+        Next
+        TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES ('ADET', 'C62', '', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLSTGRUP (Grup_Kodu, Grup_Adi, Aciklama, Sirket_Kodu) VALUES ('G1', 'GIDA', '', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLDPSABIT (Depo_Kodu, Depo_Adi, Aciklama, Sirket_Kodu) VALUES ('D1', 'MERKEZ', '', @p0)", TestDb.SirketKodu)
+        IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, "Ayarlar"))
+        TestOrtam.Basla()
+        Hatalar.Clear()
+        If Not Dinleniyor Then AddHandler Application.ThreadException, Sub(s, e) Hatalar.Add(e.Exception)
+        Dinleniyor = True
+    End Sub
+
+    ''' <summary>Fails with the handlers' exceptions and the messages shown, if any handler threw.</summary>
+    Private Shared Sub HataYok()
+        Assert.True(Hatalar.Count = 0, String.Join(vbLf, Hatalar.Select(Function(x) x.ToString())) & vbLf & String.Join(vbLf, TestOrtam.Mesajlar))
+    End Sub
+
+    ''' <summary>A product as the stock card saves it, with its opening movement in warehouse D1.</summary>
+    Private Shared Sub Urun(kod As String, adi As String, miktar As Double, Optional barkod As String = "", Optional fiyat As Decimal = 10)
+        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Fiyat_Birimi, Birim1, Grup_Kodu, Kdv_Oran1, Alis_Fiyati1, Alis_Fiyati2, Alis_Fiyati3, Alis_Fiyati4, Satis_Fiyati1, Satis_Fiyati2, Satis_Fiyati3, Satis_Fiyati4, Sira, Plu_No, OkcKisim, Sirket_Kodu) VALUES (@p0, @p1, @p2, 'ADET', 'ADET', 'G1', 10, 5, 0, 0, 0, @p3, 0, 0, 0, 0, 0, 0, @p4)", kod, adi, barkod, fiyat, TestDb.SirketKodu)
+        Hareket(kod, adi, "Acılıs", "", miktar, 0, Today)
+    End Sub
+
+    Private Shared Sub Hareket(kod As String, adi As String, islem As String, fisNo As String, giris As Double, cikis As Double, tarih As Date, Optional fiyat As Decimal = 0)
+        TestDb.Deger("INSERT INTO TBLSTHARK (Stok_Kodu, Stok_Adi, Tarih, Fis_No, Islem, Fiyat, Birim, Giris_Miktari, Cikis_Miktari, Sirket_Kodu, Depo_Kodu, Depo_Adi, F) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, 'ADET', @p6, @p7, @p8, 'D1', 'MERKEZ', 0)", kod, adi, tarih, fisNo, islem, fiyat, giris, cikis, TestDb.SirketKodu)
+    End Sub
+
+    ''' <summary>A workbook with one sheet holding these rows (numbers as numbers, the rest as text), written as a minimal .xlsx.</summary>
+    Private Shared Function Xlsx(ParamArray satirlar()() As Object) As String
+        Dim yol = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xlsx")
+        Dim sayfa As New Text.StringBuilder("<worksheet xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main""><sheetData>")
+        For Each satir In satirlar
+            sayfa.Append("<row>")
+            For Each h In satir
+                If TypeOf h Is String Then
+                    sayfa.Append("<c t=""inlineStr""><is><t>").Append(Security.SecurityElement.Escape(CStr(h))).Append("</t></is></c>")
+                Else
+                    sayfa.Append("<c><v>").Append(Convert.ToString(h, Globalization.CultureInfo.InvariantCulture)).Append("</v></c>")
+                End If
+            Next
+            sayfa.Append("</row>")
+        Next
+        sayfa.Append("</sheetData></worksheet>")
+        Const R = "http://schemas.openxmlformats.org/officeDocument/2006/relationships"
+        Using zip As New Ionic.Zip.ZipFile
+            zip.AddEntry("[Content_Types].xml", "<Types xmlns=""http://schemas.openxmlformats.org/package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/xl/workbook.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml""/><Override PartName=""/xl/worksheets/sheet1.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml""/></Types>")
+            zip.AddEntry("_rels/.rels", "<Relationships xmlns=""http://schemas.openxmlformats.org/package/2006/relationships""><Relationship Id=""rId1"" Type=""" & R & "/officeDocument"" Target=""xl/workbook.xml""/></Relationships>")
+            zip.AddEntry("xl/workbook.xml", "<workbook xmlns=""http://schemas.openxmlformats.org/spreadsheetml/2006/main"" xmlns:r=""" & R & """><sheets><sheet name=""Sayfa1"" sheetId=""1"" r:id=""rId1""/></sheets></workbook>")
+            zip.AddEntry("xl/_rels/workbook.xml.rels", "<Relationships xmlns=""http://schemas.openxmlformats.org/package/2006/relationships""><Relationship Id=""rId1"" Type=""" & R & "/worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>")
+            zip.AddEntry("xl/worksheets/sheet1.xml", sayfa.ToString())
+            zip.Save(yol)
+        End Using
+        Return yol
+    End Function
+
+    ''' <summary>Answers the next file dialog with this file, as a user typing its name and pressing Open.</summary>
+    Private Shared Sub DosyaSec(yol As String)
+        TestOrtam.Diyaloglar.Enqueue(
+            Sub(pencere)
+                Dim b = BindingFlags.NonPublic Or BindingFlags.Instance
+                Dim diyalog = pencere.GetType().GetField("owner", b).GetValue(pencere)
+                CType(GetType(FileDialog).GetField("fileNameComboBox", b).GetValue(diyalog), ComboBox).Text = yol
+                CType(GetType(FileDialog).GetField("openSaveButton", b).GetValue(diyalog), Button).PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>Types the column numbers into a mapping grid: field name -> column number in the sheet.</summary>
+    Private Shared Sub Esle(grid As DataGridView, adKolonu As String, siraKolonu As String, ParamArray eslesme() As String)
+        For Each e In eslesme
+            Dim p = e.Split("="c)
+            Dim satir = grid.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells(adKolonu).Value) = p(0))
+            If satir Is Nothing Then Throw New Exception(String.Join("|", grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(adKolonu).Value))) & " / " & String.Join(vbLf, TestOrtam.Mesajlar) & String.Join(vbLf, Hatalar))
+            satir.Cells(siraKolonu).Value = p(1)
+        Next
+    End Sub
+
+    ''' <summary>Waits until the stock card's background reload of its product list has ended.</summary>
+    Private Shared Sub Yuklenir(kart As FrmHizliStokKarti)
+        Do
+            TestOrtam.Bekle(100)
+        Loop While kart.BackgroundWorker1.IsBusy
+        TestOrtam.Bekle(100)
+    End Sub
+
+    <Fact>
+    Public Sub Stok_karti_yapilir_duzeltilir_silinir()
+        Baslat()
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        ' an unknown barcode opens a new card with the next stock code
+        kart.TxtBarkod.Text = "8690000000011"
+        kart.barkodara()
+        Assert.Equal("S1-001", kart.TxtStokKodu.Text)
+        kart.TxtStokAdi.Text = "ELMA"
+        kart.TxtStMiktar.Text = "5"
+        kart.TxtSatisFiyati1.Text = "12,50"
+        kart.BtnKaydet.PerformClick()
+        Yuklenir(kart)
+        Assert.Equal("ELMA", TestDb.Deger("SELECT Stok_Adi FROM TBLSTOK WHERE Barkod='8690000000011'"))
+        Assert.Equal("ADET", TestDb.Deger("SELECT Birim1 FROM TBLSTOK WHERE Stok_Kodu='S1-001'"))
+        ' the price is typed with VAT (20 %) and kept without it
+        Assert.Equal(10.4167D, CDec(TestDb.Deger("SELECT Satis_Fiyati1 FROM TBLSTOK WHERE Stok_Kodu='S1-001'")))
+        Assert.Equal(5.0, CDbl(TestDb.Deger("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE Stok_Kodu='S1-001' AND Depo_Kodu='D1'")))
+
+        ' after the save the list shows the product and its details are loaded from the selected row
+        Assert.Equal("ELMA", kart.TxtStokAdi.Text)
+        kart.TxtStokAdi.Text = "YESIL ELMA"
+        kart.BtnDuzelt.PerformClick()
+        Yuklenir(kart)
+        Assert.Equal("YESIL ELMA", TestDb.Deger("SELECT Stok_Adi FROM TBLSTOK WHERE Stok_Kodu='S1-001'"))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE Stok_Kodu='S1-001' AND Stok_Adi<>'YESIL ELMA'")))
+
+        Assert.Equal("YESIL ELMA", kart.DataGridStoklar.Item("Stok_Adi", kart.DataGridStoklar.CurrentCell.RowIndex).Value)
+        kart.BtnSil.PerformClick()
+        Yuklenir(kart)
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTOK WHERE Stok_Kodu='S1-001'")))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE Stok_Kodu='S1-001' AND F=0")))
+        kart.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Grup_bazli_liste_toplu_duzeltir()
+        Baslat()
+        Urun("A1", "SUT", 0)
+        Urun("A2", "PEYNIR", 0)
+        Dim liste = F.FrmGrupStokListesi
+        liste.Show()
+        liste.CboxGrupAdi.SelectedValue = "G1"
+        TestOrtam.Bekle(100)
+        Dim grid = liste.DataGridStoklar
+        Assert.Equal(2, grid.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+        Dim satir = grid.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Stok_Kodu").Value) = "A1")
+        ' prices are shown and typed with VAT (10 %) and saved without it
+        Assert.Equal(11.0, CDbl(satir.Cells("Satis_Fiyati1").Value))
+        satir.Cells("Stok_Adi").Value = "TAM YAGLI SUT"
+        satir.Cells("Satis_Fiyati1").Value = "22"
+        liste.Button2.PerformClick()
+        Assert.Equal("TAM YAGLI SUT", TestDb.Deger("SELECT Stok_Adi FROM TBLSTOK WHERE Stok_Kodu='A1'"))
+        Assert.Equal(20D, CDec(TestDb.Deger("SELECT Satis_Fiyati1 FROM TBLSTOK WHERE Stok_Kodu='A1'")))
+        Assert.Equal("PEYNIR", TestDb.Deger("SELECT Stok_Adi FROM TBLSTOK WHERE Stok_Kodu='A2'"))
+        liste.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Excel_urun_aktarimi_ve_fiyat_guncellemesi()
+        Baslat()
+        Dim dosya = Xlsx(New Object() {"8691", "K1", "CAY", 7, "ADET", 20, 30, 45, "D1", "MERKEZ", "G2"},
+                         New Object() {"8692", "K2", "KAHVE", 3, "ADET", 20, 50, 80, "D1", "MERKEZ", "G2"})
+        Dim t = F.FrmTransfer
+        t.Show()
+        DosyaSec(dosya)
+        t.Button1.PerformClick()
+        Esle(t.DataGridView1, "Ad", "Sira", "Barkod Kodu=1", "Stok Kodu=2", "Stok Adı=3", "Miktar=4", "Fiyat Birimi=5", "Kdv Oran1=6",
+             "Alış Fiyatı1=7", "Satış Fiyatı1=8", "Depo Kodu=9", "Depo Adı=10", "Grup Kodu=11")
+        t.Button2.PerformClick()
+        Assert.Equal("KAHVE", TestDb.Deger("SELECT Stok_Adi FROM TBLSTOK WHERE Barkod='8692'"))
+        Assert.Equal("ADET", TestDb.Deger("SELECT Birim1 FROM TBLSTOK WHERE Stok_Kodu='K1'"))
+        Assert.Equal(7.0, CDbl(TestDb.Deger("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE Stok_Kodu='K1' AND Depo_Kodu='D1'")))
+        Assert.Equal("G2", TestDb.Deger("SELECT Grup_Kodu FROM TBLSTGRUP WHERE Grup_Kodu='G2'"))
+
+        ' price update: the sheet's barcodes pick the products, the prices replace theirs
+        Dim fiyatlar = Xlsx(New Object() {"8692", 55, 90, 91, 92, 93})
+        t.TabControl1.SelectedTab = t.TabFiyat
+        DosyaSec(fiyatlar)
+        t.BtnDosyaacfiyat.PerformClick()
+        Esle(t.DataGridAlanlarFiyat, "AdFiyat", "SiraFiyat", "Barkod Kodu=1", "Alış Fiyatı1=2", "Satış Fiyatı1=3", "Satış Fiyatı2=4", "Satış Fiyatı3=5", "Satış Fiyatı4=6")
+        t.BtnGetir.PerformClick()
+        t.BtnFiyatBaslat.PerformClick()
+        Assert.Equal(90D, CDec(TestDb.Deger("SELECT Satis_Fiyati1 FROM TBLSTOK WHERE Stok_Kodu='K2'")))
+        Assert.Equal(55D, CDec(TestDb.Deger("SELECT Alis_Fiyati1 FROM TBLSTOK WHERE Stok_Kodu='K2'")))
+        Assert.Equal(45D, CDec(TestDb.Deger("SELECT Satis_Fiyati1 FROM TBLSTOK WHERE Stok_Kodu='K1'")))
+        t.Close()
+        HataYok()
+    End Sub
+
+    ''' <summary>Enters one count line in a new slip of warehouse D1, as the count entry form does.</summary>
+    Private Shared Function Say(kod As String, adi As String, miktar As Double) As String
+        Dim g = F.FrmSayimGirisi
+        g.Show()
+        g.ToolStripButton3.PerformClick()
+        g.TextBox1.Text = "D1" : g.TextBox2.Text = "MERKEZ"
+        g.TextBox4.Text = kod : g.TextBox3.Text = adi
+        g.ComboBox1.Text = "ADET"
+        g.TextBox5.Text = CStr(miktar)
+        g.Fiili_Stok_goster()
+        g.BindingNavigatorAddNewItem.PerformClick()
+        Return g.TextBox8.Text
+    End Function
+
+    <Fact>
+    Public Sub Sayim_girilir_islenir_ve_iptal_edilir()
+        Baslat()
+        Urun("A1", "SUT", 10)
+        Urun("A2", "PEYNIR", 4)
+        Dim fis = Say("A1", "SUT", 12)
+        Assert.Equal("SY1-001", fis)
+        Assert.Equal(12.0, CDbl(TestDb.Deger("SELECT Miktar FROM TBLSTSAYIM WHERE Fis_No=@p0 AND Stok_Kodu='A1'", fis)))
+        Assert.Equal("ADET", TestDb.Deger("SELECT Birim FROM TBLSTSAYIM WHERE Fis_No=@p0", fis))
+
+        Dim isle = F.FrmSayimHareketIsleme
+        isle.Show()
+        isle.TextBox1.Text = fis
+        isle.DateTimePicker1.Value = Today
+        isle.Button1.PerformClick()
+        Assert.Equal("SAYIM FAZLASI", TestDb.Deger("SELECT Aciklama FROM TBLSTHARK WHERE Islem='SAYIM' AND Fis_No=@p0", fis))
+        Assert.Equal(12.0, CDbl(TestDb.Deger("SELECT SUM(Giris_Miktari)-SUM(Cikis_Miktari) FROM TBLSTHARK WHERE Stok_Kodu='A1' AND F=0")))
+        Assert.Equal("1", TestDb.Deger("SELECT Kontrol FROM TBLSTSAYIM WHERE Fis_No=@p0", fis))
+        ' the posting draws a transaction number through IslemNoGetir, then the line's own through fn_islemnogetir
+        Assert.Equal("2", TestDb.Deger("SELECT IslemNo FROM TBLSTHARK WHERE Islem='SAYIM' AND Fis_No=@p0", fis))
+
+        Dim iptal = F.FrmSayimIptal
+        iptal.Show()
+        iptal.txtfisno.Text = fis
+        iptal.DtTarih.Value = Today
+        iptal.BtnTamam.PerformClick()
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE Fis_No=@p0", fis)))
+        Assert.Equal("0", TestDb.Deger("SELECT Kontrol FROM TBLSTSAYIM WHERE Fis_No=@p0", fis))
+        Assert.Equal(10.0, CDbl(TestDb.Deger("SELECT SUM(Giris_Miktari)-SUM(Cikis_Miktari) FROM TBLSTHARK WHERE Stok_Kodu='A1' AND F=0")))
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Sayilmayan_urunler_sifirlanir()
+        Baslat()
+        Urun("A1", "SUT", 10)
+        Urun("A2", "PEYNIR", 4)
+        Dim fis = Say("A1", "SUT", 10)
+        Dim s = F.FrmSayimSifirlama
+        s.Show()
+        s.TextBox1.Text = fis
+        s.Button1.PerformClick()
+        Assert.Equal(0.0, CDbl(TestDb.Deger("SELECT SUM(Giris_Miktari)-SUM(Cikis_Miktari) FROM TBLSTHARK WHERE Stok_Kodu='A2' AND F=0")))
+        Assert.Equal(10.0, CDbl(TestDb.Deger("SELECT SUM(Giris_Miktari)-SUM(Cikis_Miktari) FROM TBLSTHARK WHERE Stok_Kodu='A1' AND F=0")))
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub En_cok_satilanlar_raporu_gosterilir()
+        Baslat()
+        Urun("A1", "SUT", 100)
+        Urun("A2", "PEYNIR", 100)
+        Hareket("A1", "SUT", "Satıs Faturası", "F1", 0, 3, Today, 10)
+        Hareket("A2", "PEYNIR", "Satıs Faturası", "F2", 0, 8, Today, 10)
+        Hareket("A1", "SUT", "Satıs Faturası", "F3", 0, 2, Today.AddDays(-40), 10)
+        Dim r = F.FrmCokSatilanlar
+        r.Show()
+        r.DateTimePicker1.Value = Today.AddDays(-1)
+        r.DateTimePicker2.Value = Today.AddDays(1)
+        r.RadioMiktar.Checked = True
+        Dim once = Application.OpenForms.Cast(Of Form)().ToList()
+        r.BtnOnizleme.PerformClick()
+        Dim rapor = Application.OpenForms.Cast(Of Form)().First(Function(x) Not once.Contains(x) AndAlso x.Controls.ContainsKey("TxtRapor"))
+        Dim satirlar = rapor.Controls("TxtRapor").Text.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Contains("EnCokSatilanMiktar.frx", satirlar(0))
+        Dim i = Array.IndexOf(satirlar, "[UrunBilgileri]")
+        Assert.Equal("A2" & vbTab & "PEYNIR" & vbTab & "ADET" & vbTab & "8", satirlar(i + 2))
+        Assert.Equal("A1" & vbTab & "SUT" & vbTab & "ADET" & vbTab & "3", satirlar(i + 3))
+        rapor.Close()
+        r.Close()
+        HataYok()
+    End Sub
+
+End Class
