@@ -290,7 +290,7 @@ Partial Public Class FrmHizliStokKarti
 
         CBoxBirim.Text = Me.DataGridStoklar.Item("Birim", DataGridStoklar.CurrentCell.RowIndex).Value
         ' Math.Round to two places rounds midpoints to even, so 3.456 shows 3.46.
-        Dim stmiktar As Double = Math.Round(Me.DataGridStoklar.Item("miktar", DataGridStoklar.CurrentCell.RowIndex).Value, 2)
+        Dim stmiktar As Double = Math.Round(Me.DataGridStoklar.Item("Miktar", DataGridStoklar.CurrentCell.RowIndex).Value, 2)
         TxtStMiktar.Text = stmiktar
         CBoxDepo.SelectedValue = Me.DataGridStoklar.Item("Depo_Kodu", DataGridStoklar.CurrentCell.RowIndex).Value
         CheckTerazi.Checked = (Me.DataGridStoklar.Item("Terazi", DataGridStoklar.CurrentCell.RowIndex).Value)

@@ -133,7 +133,9 @@ Public Class StockTests
         Assert.Equal(10.4167D, CDec(TestDb.Deger("SELECT Satis_Fiyati1 FROM TBLSTOK WHERE Stok_Kodu='S1-001'")))
         Assert.Equal(5.0, CDbl(TestDb.Deger("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE Stok_Kodu='S1-001' AND Depo_Kodu='D1'")))
 
-        ' after the save the list shows the product and its details are loaded from the selected row
+        ' after the save the list shows the product; a click on its row loads it
+        kart.DataGridStoklar.CurrentCell = kart.DataGridStoklar.Item("Stok_Adi", 0)
+        kart.BilgileriGetir()
         Assert.Equal("ELMA", kart.TxtStokAdi.Text)
         kart.TxtStokAdi.Text = "YESIL ELMA"
         kart.BtnDuzelt.PerformClick()
