@@ -295,4 +295,20 @@ Public Class StockTests
         HataYok()
     End Sub
 
+    <Fact>
+    Public Sub Terazi_urunleri_listelenir()
+        Baslat()
+        Urun("T1", "DOMATES", 0, "20001")
+        Urun("T2", "ELMA", 0, "20002")
+        TestDb.Deger("UPDATE TBLSTOK SET Terazi=1, PLU_No=7, PLU_Tipi=1, Risk=3 WHERE Stok_Kodu='T1'")
+        Dim t = F.FrmTeraziUrunleri
+        t.Show()
+        Assert.Equal(1, t.DataGridTeraziUrunleri.RowCount)
+        Assert.Equal("(1) Ağırlıklı", t.DataGridTeraziUrunleri.Item("PLU_Tipi", 0).Value)
+        Assert.Equal(11D, CDec(t.DataGridTeraziUrunleri.Item("SatisFiyati", 0).Value))
+        ' the send ("Ürünleri Gönder") writes the scale's Access file through OleDb, which Mono does not implement: not run here
+        t.Close()
+        HataYok()
+    End Sub
+
 End Class
