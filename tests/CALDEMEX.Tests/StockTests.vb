@@ -19,7 +19,7 @@ Public Class StockTests
         ' default instances left by an earlier test are dropped, so each test starts with fresh forms
         With F()
             .FrmHizliStokKarti = Nothing : .FrmGrupStokListesi = Nothing : .FrmTransfer = Nothing : .FrmSayimGirisi = Nothing
-            .FrmSayimHareketIsleme = Nothing : .FrmSayimIptal = Nothing : .FrmSayimSifirlama = Nothing : .FrmCokSatilanlar = Nothing : .FrmStokListesi = Nothing
+            .FrmSayimHareketIsleme = Nothing : .FrmSayimIptal = Nothing : .FrmSayimSifirlama = Nothing : .FrmCokSatilanlar = Nothing : .FrmStokListesi = Nothing : .FrmDepoListesi = Nothing : .FrmBirimKarti = Nothing
         End With
         TestDb.Ac()
         For Each kod In {"130", "131", "132", "134", "135", "136"}
@@ -292,6 +292,71 @@ Public Class StockTests
         Assert.Equal("A1" & vbTab & "SUT" & vbTab & "ADET" & vbTab & "3", satirlar(i + 3))
         rapor.Close()
         r.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Sayim_urunu_ve_deposu_listelerden_secilir()
+        Baslat()
+        Urun("A1", "SUT", 10)
+        Dim g = F.FrmSayimGirisi
+        g.Show()
+        g.ToolStripButton3.PerformClick()
+        g.Button1.PerformClick()
+        F.FrmDepoListesi.DataGridView1.CurrentCell = F.FrmDepoListesi.DataGridView1.Item(1, 0)
+        F.FrmDepoListesi.Gonder()
+        Assert.Equal("D1", g.TextBox1.Text)
+        Assert.Equal("MERKEZ", g.TextBox2.Text)
+        ' the product list shows the columns the user chose
+        TestDb.Deger("UPDATE TBLKLLNC SET StokListesiAlanlari='Stok_Kodu,Stok_Adi,Miktar'")
+        g.Button2.PerformClick()
+        Dim liste = F.FrmStokListesi
+        liste.DataGridStoklar.CurrentCell = liste.DataGridStoklar.Rows(0).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        liste.Gonder()
+        ' the unit offered is the card's unit; the book quantity is the warehouse's
+        Assert.Equal("A1", g.TextBox4.Text)
+        Assert.Equal("ADET", g.ComboBox1.Text)
+        Assert.Equal("10", g.TextBox7.Text)
+        g.TextBox5.Text = "7"
+        g.BindingNavigatorAddNewItem.PerformClick()
+        Assert.Equal(-3.0, CDbl(TestDb.Deger("SELECT Fark FROM TBLSTSAYIM WHERE Stok_Kodu='A1'")))
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Sayim_hareketsiz_urunu_devir_olarak_isler()
+        Baslat()
+        Urun("A1", "SUT", 10)
+        Urun("A3", "YENI URUN", 0)
+        TestDb.Deger("DELETE FROM TBLSTHARK WHERE Stok_Kodu='A3'")
+        Dim fis = Say("A1", "SUT", 12)
+        Say("A3", "YENI URUN", 4)
+        Dim isle = F.FrmSayimHareketIsleme
+        isle.Show()
+        isle.TextBox1.Text = fis
+        isle.Button1.PerformClick()
+        ' an item with no movement in the warehouse is posted whole as a carry-over, not against the previous item's stock
+        Assert.Equal("DEVIR", TestDb.Deger("SELECT Aciklama FROM TBLSTHARK WHERE Islem='SAYIM' AND Stok_Kodu='A3'"))
+        Assert.Equal(4.0, CDbl(TestDb.Deger("SELECT Giris_Miktari FROM TBLSTHARK WHERE Islem='SAYIM' AND Stok_Kodu='A3'")))
+        Assert.Equal(2.0, CDbl(TestDb.Deger("SELECT Giris_Miktari FROM TBLSTHARK WHERE Islem='SAYIM' AND Stok_Kodu='A1'")))
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Birim_adi_degisince_urunlerin_birimi_de_degisir()
+        Baslat()
+        Urun("A1", "SUT", 10)
+        TestDb.Deger("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, '105', '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi)
+        F.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
+        Dim b = F.FrmBirimKarti
+        b.Show()
+        b.DataGridView1.CurrentCell = b.DataGridView1.Item(1, 0)
+        b.TextBox1.Text = "KUTU"
+        b.Guncelle()
+        Assert.Equal("KUTU", TestDb.Deger("SELECT Birim FROM TBLSTBIRIM"))
+        Assert.Equal("KUTU", TestDb.Deger("SELECT Fiyat_Birimi FROM TBLSTOK WHERE Stok_Kodu='A1'"))
+        Assert.Equal("KUTU", TestDb.Deger("SELECT Birim1 FROM TBLSTOK WHERE Stok_Kodu='A1'"))
+        b.Close()
         HataYok()
     End Sub
 
