@@ -19,7 +19,7 @@ Public Class StockTests
         ' default instances left by an earlier test are dropped, so each test starts with fresh forms
         With F()
             .FrmHizliStokKarti = Nothing : .FrmGrupStokListesi = Nothing : .FrmTransfer = Nothing : .FrmSayimGirisi = Nothing
-            .FrmSayimHareketIsleme = Nothing : .FrmSayimIptal = Nothing : .FrmSayimSifirlama = Nothing : .FrmCokSatilanlar = Nothing : .FrmStokListesi = Nothing : .FrmDepoListesi = Nothing : .FrmBirimKarti = Nothing
+            .FrmSayimHareketIsleme = Nothing : .FrmSayimIptal = Nothing : .FrmSayimSifirlama = Nothing : .FrmCokSatilanlar = Nothing : .FrmStokListesi = Nothing : .FrmDepoListesi = Nothing : .FrmBirimKarti = Nothing : .FrmSatisRaporu = Nothing
         End With
         TestDb.Ac()
         For Each kod In {"130", "131", "132", "134", "135", "136"}
@@ -357,6 +357,27 @@ Public Class StockTests
         Assert.Equal("KUTU", TestDb.Deger("SELECT Fiyat_Birimi FROM TBLSTOK WHERE Stok_Kodu='A1'"))
         Assert.Equal("KUTU", TestDb.Deger("SELECT Birim1 FROM TBLSTOK WHERE Stok_Kodu='A1'"))
         b.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Cari_bazda_aylik_satis_raporu()
+        Baslat()
+        For Each f In {"C1|2026-01-10|100", "C1|2026-01-20|50", "C1|2026-03-05|30", "C2|2026-01-11|999"}
+            Dim p = f.Split("|"c)
+            TestDb.Deger("INSERT INTO TBL_SGFATURA (Cari_Kodu, Cari_Adi, Tarih, Net_Tutar, F, Sirket_Kodu) VALUES (@p0, 'X', @p1, @p2, 0, @p3)", p(0), Date.Parse(p(1), Globalization.CultureInfo.InvariantCulture), CDec(p(2)), TestDb.SirketKodu)
+        Next
+        Dim r = F.FrmSatisRaporu
+        r.Show()
+        r.TextBox1.Text = "C1" : r.TextBox2.Text = "ALICI"
+        r.Button1.PerformClick()
+        Dim g = r.DataGridToplamlar
+        Assert.Equal(2, g.Rows.Cast(Of DataGridViewRow).Count(Function(x) Not x.IsNewRow))
+        Assert.Equal("Ocak", g.Item("Ay", 0).Value)
+        Assert.Equal(150D, CDec(g.Item("Toplam", 0).Value))
+        Assert.Equal("Mart", g.Item("Ay", 1).Value)
+        Assert.Equal(FormatNumber(180, 2), r.TxtGenelToplam.Text)
+        r.Close()
         HataYok()
     End Sub
 
