@@ -363,8 +363,8 @@ Public Class StockTests
     <Fact>
     Public Sub Cari_bazda_aylik_satis_raporu()
         Baslat()
-        For Each f In {"C1|2026-01-10|100", "C1|2026-01-20|50", "C1|2026-03-05|30", "C2|2026-01-11|999"}
-            Dim p = f.Split("|"c)
+        For Each fatura In {"C1|2026-01-10|100", "C1|2026-01-20|50", "C1|2026-03-05|30", "C2|2026-01-11|999"}
+            Dim p = fatura.Split("|"c)
             TestDb.Deger("INSERT INTO TBL_SGFATURA (Cari_Kodu, Cari_Adi, Tarih, Net_Tutar, F, Sirket_Kodu) VALUES (@p0, 'X', @p1, @p2, 0, @p3)", p(0), Date.Parse(p(1), Globalization.CultureInfo.InvariantCulture), CDec(p(2)), TestDb.SirketKodu)
         Next
         Dim r = F.FrmSatisRaporu
