@@ -5,6 +5,7 @@ Imports System.Reflection
 ''' update, the counting cycle and the best-seller report, on a fresh database each.
 ''' </summary>
 Public Class StockTests
+    Implements IDisposable
 
     Private Shared Function F() As CALDEMEX.My.MyProject.MyForms
         Return CALDEMEX.My.MyProject.Forms
@@ -14,13 +15,22 @@ Public Class StockTests
     Private Shared ReadOnly Hatalar As New List(Of Exception)
     Private Shared Dinleniyor As Boolean
 
+    ''' <summary>Closes the forms these tests use (their default instances), so that each test, and the next test class, starts with fresh ones.</summary>
+    Private Shared Sub Birak()
+        With F()
+            .FrmHizliStokKarti = Nothing : .FrmGrupStokListesi = Nothing : .FrmTransfer = Nothing : .FrmSayimGirisi = Nothing : .FrmSayimFisListesi = Nothing
+            .FrmSayimHareketIsleme = Nothing : .FrmSayimIptal = Nothing : .FrmSayimSifirlama = Nothing : .FrmCokSatilanlar = Nothing : .FrmStokListesi = Nothing
+            .FrmDepoListesi = Nothing : .FrmBirimKarti = Nothing : .FrmSatisRaporu = Nothing : .FrmTeraziUrunleri = Nothing
+        End With
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Birak()
+    End Sub
+
     ''' <summary>A fresh company with a unit, a group, a warehouse, the number series and the rights these jobs use.</summary>
     Private Shared Sub Baslat()
-        ' default instances left by an earlier test are dropped, so each test starts with fresh forms
-        With F()
-            .FrmHizliStokKarti = Nothing : .FrmGrupStokListesi = Nothing : .FrmTransfer = Nothing : .FrmSayimGirisi = Nothing
-            .FrmSayimHareketIsleme = Nothing : .FrmSayimIptal = Nothing : .FrmSayimSifirlama = Nothing : .FrmCokSatilanlar = Nothing : .FrmStokListesi = Nothing : .FrmDepoListesi = Nothing : .FrmBirimKarti = Nothing : .FrmSatisRaporu = Nothing
-        End With
+        Birak()
         TestDb.Ac()
         For Each kod In {"130", "131", "132", "134", "135", "136"}
             TestDb.Deger("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi, kod)
