@@ -55,9 +55,10 @@ Public Class StockTests
         Assert.True(Hatalar.Count = 0, String.Join(vbLf, Hatalar.Select(Function(x) x.ToString())) & vbLf & String.Join(vbLf, TestOrtam.Mesajlar))
     End Sub
 
-    ''' <summary>A product as the stock card saves it, with its opening movement in warehouse D1.</summary>
+    ''' <summary>A product as the stock card and the Excel import save it, with its opening movement in warehouse D1.</summary>
     Private Shared Sub Urun(kod As String, adi As String, miktar As Double, Optional barkod As String = "", Optional fiyat As Decimal = 10)
-        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Fiyat_Birimi, Birim1, Grup_Kodu, Kdv_Oran1, Alis_Fiyati1, Alis_Fiyati2, Alis_Fiyati3, Alis_Fiyati4, Satis_Fiyati1, Satis_Fiyati2, Satis_Fiyati3, Satis_Fiyati4, Sira, Plu_No, OkcKisim, Sirket_Kodu) VALUES (@p0, @p1, @p2, 'ADET', 'ADET', 'G1', 10, 5, 0, 0, 0, @p3, 0, 0, 0, 0, 0, 0, @p4)", kod, adi, barkod, fiyat, TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Turu, Stok_Kodu, Stok_Adi, Barkod, Fiyat_Birimi, Birim1, Grup_Kodu, Kdv_Oran1, Alis_Fiyati1, Alis_Fiyati2, Alis_Fiyati3, Alis_Fiyati4, Satis_Fiyati1, Satis_Fiyati2, Satis_Fiyati3, Satis_Fiyati4, Sira, Plu_No, PLU_Tipi, OkcKisim, MuafiyetKodu, Risk, Zaman_Birimi, Asgari_Miktar, Azami_Miktar, Terazi, SKullanilan, YerliUretim, TETT, Sirket_Kodu) " &
+                     "VALUES ('Ticari Mal', @p0, @p1, @p2, 'ADET', 'ADET', 'G1', 10, 5, 0, 0, 0, @p3, 0, 0, 0, 0, 0, 0, -1, '', 0, '', 0, 0, 0, 0, 0, '9998-12-31', @p4)", kod, adi, barkod, fiyat, TestDb.SirketKodu)
         Hareket(kod, adi, "Acılıs", "", miktar, 0, Today)
     End Sub
 
@@ -159,6 +160,40 @@ Public Class StockTests
         Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTOK WHERE Stok_Kodu='S1-001'")))
         Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE Stok_Kodu='S1-001' AND F=0")))
         kart.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Kayitli_barkod_karti_getirir_uyari_parametreyle_gelir()
+        Baslat()
+        Urun("A1", "SUT", 10, "8691111111111")
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        ' without the TBLPRMTR row the known barcode opens the card with no warning
+        kart.TxtBarkod.Text = "8691111111111"
+        kart.barkodara()
+        Assert.Equal("SUT", kart.TxtStokAdi.Text)
+        Assert.Equal("A1", kart.TxtStokKodu.Text)
+        Assert.False(kart.BtnKaydet.Enabled)
+        Assert.Empty(TestOrtam.Mesajlar)
+        TestDb.Deger("INSERT INTO TBLPRMTR (Parametre_Adi, Parametre_Degeri, Sirket_Kodu) VALUES ('Kayıtlı Urun Uyarısı', '1', @p0)", TestDb.SirketKodu)
+        kart.barkodara()
+        Assert.Contains("Kayıtlı Ürün", TestOrtam.Mesajlar)
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Ean13_barkodu_kontrol_basamagiyla_uretilir()
+        Baslat()
+        TestDb.Deger("INSERT INTO TBLNO (Modul, Kod1, Sirket_Kodu) VALUES ('EAN13', 869000000001, @p0)", TestDb.SirketKodu)
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        kart.BtnBarkodHazirla.PerformClick()
+        Assert.Equal("8690000000012", kart.TxtBarkod.Text)
+        kart.BtnBarkodHazirla.PerformClick()
+        Assert.Equal("8690000000029", kart.TxtBarkod.Text)
         HataYok()
     End Sub
 
