@@ -20,7 +20,7 @@ Public Class StockTests
         With F()
             .FrmHizliStokKarti = Nothing : .FrmGrupStokListesi = Nothing : .FrmTransfer = Nothing : .FrmSayimGirisi = Nothing : .FrmSayimFisListesi = Nothing
             .FrmSayimHareketIsleme = Nothing : .FrmSayimIptal = Nothing : .FrmSayimSifirlama = Nothing : .FrmCokSatilanlar = Nothing : .FrmStokListesi = Nothing
-            .FrmDepoListesi = Nothing : .FrmBirimKarti = Nothing : .FrmSatisRaporu = Nothing : .FrmTeraziUrunleri = Nothing
+            .FrmDepoListesi = Nothing : .FrmBirimKarti = Nothing : .FrmSatisRaporu = Nothing : .FrmTeraziUrunleri = Nothing : .FrmGrupKarti = Nothing : .FrmDepoKarti = Nothing
         End With
     End Sub
 
@@ -423,6 +423,66 @@ Public Class StockTests
         Assert.Equal("Mart", g.Item("Ay", 1).Value)
         Assert.Equal(FormatNumber(180, 2), r.TxtGenelToplam.Text)
         r.Close()
+        HataYok()
+    End Sub
+
+    ''' <summary>Gives the user these rights and the number series of these modules.</summary>
+    Private Shared Sub Yetki(ParamArray kodlar() As String)
+        For Each kod In kodlar
+            TestDb.Deger("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi, kod)
+        Next
+        F.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
+    End Sub
+
+    Private Shared Sub NoSerisi(modul As String, onek As String)
+        TestDb.Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, 1, '-', 0, 4, @p2)", modul, onek, TestDb.SirketKodu)
+    End Sub
+
+    <Fact>
+    Public Sub Grup_karti_yeni_grup_kaydeder_ve_kod_degisikligini_urunlere_tasir()
+        Baslat()
+        Yetki("107", "108")
+        NoSerisi("STOK GRUP KODU", "G")
+        Urun("A1", "SUT", 0)
+        Dim g = F.FrmGrupKarti
+        g.Show()
+        g.ToolStripButton1.PerformClick()
+        Assert.Equal("G1-001", g.TextBox1.Text)
+        g.TextBox1.Text = "G2" : g.TextBox2.Text = "ICECEK"
+        g.BindingNavigatorAddNewItem.PerformClick()
+        Assert.Equal("ICECEK", TestDb.Deger("SELECT Grup_Adi FROM TBLSTGRUP WHERE Grup_Kodu='G2'"))
+        ' a new code for the selected group is carried to its products
+        Dim satir = g.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Grup_Kodu").Value) = "G1")
+        g.DataGridView1.CurrentCell = satir.Cells("Grup_Kodu")
+        g.TextBox1.Text = "GIDA1" : g.TextBox2.Text = "GIDA"
+        g.Guncelle()
+        Assert.Equal("GIDA1", TestDb.Deger("SELECT Grup_Kodu FROM TBLSTOK WHERE Stok_Kodu='A1'"))
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTGRUP WHERE Grup_Kodu='GIDA1'")))
+        g.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Depo_karti_yeni_depo_kaydeder_ve_kod_degisikligini_hareketlere_tasir()
+        Baslat()
+        Yetki("112", "113", "115")
+        NoSerisi("DEPO KODU", "D")
+        Urun("A1", "SUT", 5)
+        Dim d = F.FrmDepoKarti
+        d.Show()
+        d.BtnYeni.PerformClick()
+        d.TextBox2.Text = "SUBE DEPO"
+        d.BtnKaydet.PerformClick()
+        Assert.Equal("SUBE DEPO", TestDb.Deger("SELECT Depo_Adi FROM TBLDPSABIT WHERE Depo_Kodu='D1-001'"))
+        ' renaming D1 moves its stock movements with it
+        Dim satir = d.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Depo_Kodu").Value) = "D1")
+        d.DataGridView1.CurrentCell = satir.Cells("Depo_Kodu")
+        d.Bilgileri_Getir()
+        d.TextBox1.Text = "MRK" : d.TextBox2.Text = "MERKEZ DEPO"
+        d.BtnDuzelt.PerformClick()
+        Assert.Equal(5.0, CDbl(TestDb.Deger("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE Depo_Kodu='MRK' AND Depo_Adi='MERKEZ DEPO'")))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE Depo_Kodu='D1'")))
+        d.Close()
         HataYok()
     End Sub
 
