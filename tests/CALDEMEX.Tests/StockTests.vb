@@ -184,6 +184,32 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Raf_ve_urun_etiketi_secili_urun_icin_yazdirilir()
+        Baslat()
+        Yetki("152", "153")
+        Urun("A1", "SUT", 10, "8691111111111")
+        Urun("A2", "PEYNIR", 10, "8692222222222")
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        Dim satir = kart.DataGridStoklar.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Stok_Kodu").Value) = "A2")
+        kart.DataGridStoklar.CurrentCell = satir.Cells("Stok_Adi")
+        Dim raf = IO.Path.Combine(Application.StartupPath, "raporlar", "RafEtiketi.frx.print.txt")
+        IO.File.Delete(raf)
+        kart.BtnRafEtiketiYazdir.PerformClick()
+        Dim metin = IO.File.ReadAllText(raf)
+        Assert.Contains("PEYNIR", metin)
+        Assert.DoesNotContain("SUT", metin)
+        ' the product label asks for the number of copies
+        TestOrtam.Girdiler.Enqueue("3")
+        kart.BtnUrunEtiketiYazdir.PerformClick()
+        metin = IO.File.ReadAllText(IO.Path.Combine(Application.StartupPath, "raporlar", "UrunEtiketi.frx.print.txt"))
+        Assert.Contains("Kopya: 3", metin)
+        Assert.Contains("8692222222222", metin)
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Ean13_barkodu_kontrol_basamagiyla_uretilir()
         Baslat()
         TestDb.Deger("INSERT INTO TBLNO (Modul, Kod1, Sirket_Kodu) VALUES ('EAN13', 869000000001, @p0)", TestDb.SirketKodu)
