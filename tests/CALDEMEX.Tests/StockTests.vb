@@ -20,7 +20,7 @@ Public Class StockTests
         With F()
             .FrmHizliStokKarti = Nothing : .FrmGrupStokListesi = Nothing : .FrmTransfer = Nothing : .FrmSayimGirisi = Nothing : .FrmSayimFisListesi = Nothing
             .FrmSayimHareketIsleme = Nothing : .FrmSayimIptal = Nothing : .FrmSayimSifirlama = Nothing : .FrmCokSatilanlar = Nothing : .FrmStokListesi = Nothing
-            .FrmDepoListesi = Nothing : .FrmBirimKarti = Nothing : .FrmSatisRaporu = Nothing : .FrmTeraziUrunleri = Nothing : .FrmGrupKarti = Nothing : .FrmDepoKarti = Nothing
+            .FrmDepoListesi = Nothing : .FrmBirimKarti = Nothing : .FrmSatisRaporu = Nothing : .FrmTeraziUrunleri = Nothing : .FrmGrupKarti = Nothing : .FrmDepoKarti = Nothing : .FrmHizmetKarti = Nothing : .FrmHizmetListesi = Nothing
         End With
     End Sub
 
@@ -509,6 +509,25 @@ Public Class StockTests
         Assert.Equal(5.0, CDbl(TestDb.Deger("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE Depo_Kodu='MRK' AND Depo_Adi='MERKEZ DEPO'")))
         Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE Depo_Kodu='D1'")))
         d.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Hizmet_listesinden_hizmet_karti_acilir_ve_kaydedilir()
+        Baslat()
+        NoSerisi("HIZMET KODU", "H")
+        Dim liste = F.FrmHizmetListesi
+        liste.Show()
+        liste.EkleToolStripMenuItem.PerformClick()
+        Dim kart = F.FrmHizmetKarti
+        kart.BtnYeni.PerformClick()
+        Assert.Equal("H1-001", kart.TxtHizmetKodu.Text)
+        kart.TxtHizmetAdi.Text = "NAKLIYE" : kart.TxtKdv.Text = "20" : kart.CBoxBirim.Text = "ADET"
+        kart.BtnKaydet.PerformClick()
+        Assert.Equal("NAKLIYE", TestDb.Deger("SELECT Hizmet_Adi FROM TBLHZMT WHERE Hizmet_Kodu='H1-001'"))
+        liste.Yenile()
+        Assert.Equal("NAKLIYE", liste.DataGridView1.Item("Hizmet_Adi", 0).Value)
+        kart.Close() : liste.Close()
         HataYok()
     End Sub
 
