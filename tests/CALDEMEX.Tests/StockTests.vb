@@ -184,6 +184,33 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Stok_kartinin_resmi_kaydedilir_ve_geri_yuklenir()
+        Baslat()
+        Dim resim = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
+        Using bmp As New Drawing.Bitmap(8, 6)
+            bmp.SetPixel(1, 1, Drawing.Color.Red)
+            bmp.Save(resim, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        kart.TxtBarkod.Text = "8693333333333"
+        kart.barkodara()
+        kart.TxtStokAdi.Text = "RESIMLI"
+        DosyaSec(resim)
+        kart.SfBtnResimEkle.PerformClick()
+        Assert.Equal(8, kart.PicBoxResim.Image.Width)
+        kart.BtnKaydet.PerformClick()
+        Yuklenir(kart)
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTMULT WHERE Stok_Kodu='S1-001'")))
+        kart.PicBoxResim.Image = Nothing
+        kart.DataGridStoklar.CurrentCell = kart.DataGridStoklar.Item("Stok_Adi", 0)
+        kart.BilgileriGetir()
+        Assert.Equal(6, kart.PicBoxResim.Image.Height)
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Raf_ve_urun_etiketi_secili_urun_icin_yazdirilir()
         Baslat()
         Yetki("152", "153")
