@@ -207,6 +207,10 @@ Public Class StockTests
         kart.DataGridStoklar.CurrentCell = kart.DataGridStoklar.Item("Stok_Adi", 0)
         kart.BilgileriGetir()
         Assert.Equal(6, kart.PicBoxResim.Image.Height)
+        ' the picture goes with the deleted product (it is saved without a company code)
+        kart.BtnSil.PerformClick()
+        Yuklenir(kart)
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTMULT WHERE Stok_Kodu='S1-001'")))
         HataYok()
     End Sub
 
