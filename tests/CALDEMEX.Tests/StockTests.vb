@@ -20,7 +20,7 @@ Public Class StockTests
         With F()
             .FrmHizliStokKarti = Nothing : .FrmGrupStokListesi = Nothing : .FrmTransfer = Nothing : .FrmSayimGirisi = Nothing : .FrmSayimFisListesi = Nothing
             .FrmSayimHareketIsleme = Nothing : .FrmSayimIptal = Nothing : .FrmSayimSifirlama = Nothing : .FrmCokSatilanlar = Nothing : .FrmStokListesi = Nothing
-            .FrmDepoListesi = Nothing : .FrmBirimKarti = Nothing : .FrmSatisRaporu = Nothing : .FrmTeraziUrunleri = Nothing : .FrmGrupKarti = Nothing : .FrmDepoKarti = Nothing : .FrmHizmetKarti = Nothing : .FrmHizmetListesi = Nothing
+            .FrmDepoListesi = Nothing : .FrmBirimKarti = Nothing : .FrmSatisRaporu = Nothing : .FrmTeraziUrunleri = Nothing : .FrmGrupKarti = Nothing : .FrmDepoKarti = Nothing : .FrmHizmetKarti = Nothing : .FrmHizmetListesi = Nothing : .FrmGrupListesi = Nothing
         End With
     End Sub
 
@@ -559,6 +559,30 @@ Public Class StockTests
         liste.Yenile()
         Assert.Equal("NAKLIYE", liste.DataGridView1.Item("Hizmet_Adi", 0).Value)
         kart.Close() : liste.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Grup_listesi_kullanilan_grubu_silmez_bosu_siler_ve_secileni_stok_listesine_verir()
+        Baslat()
+        Urun("A1", "SUT", 0)
+        TestDb.Deger("INSERT INTO TBLSTGRUP (Grup_Kodu, Grup_Adi, Aciklama, Sirket_Kodu) VALUES ('G2', 'BOS', '', @p0)", TestDb.SirketKodu)
+        ' the group list is opened from the product list's group button
+        F.FrmStokListesi.Show()
+        CType(F.FrmStokListesi.TabPage2.Parent, TabControl).SelectedTab = F.FrmStokListesi.TabPage2
+        F.FrmStokListesi.Button5.PerformClick()
+        Dim liste = F.FrmGrupListesi
+        Dim sec = Sub(kod As String) liste.DataGridView1.CurrentCell = liste.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Grup_Kodu").Value) = kod).Cells("Grup_Kodu")
+        sec("G1")
+        liste.Sil()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.StartsWith("Silmek Istediginiz Kayit Silinememektedir"))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTGRUP")))
+        sec("G2")
+        liste.Sil()
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTGRUP WHERE Grup_Kodu='G2'")))
+        sec("G1")
+        liste.Gonder()
+        Assert.Equal("G1", F.FrmStokListesi.TextBox8.Text)
         HataYok()
     End Sub
 
