@@ -1,0 +1,297 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' The outgoing documents: the service, price-difference, maturity-difference and proforma invoices
+''' opened from FrmFaturalar, the sales and the given return waybills opened from FrmIrsaliyeler,
+''' each entered for a customer with two lines, saved and reopened, on the SQL Server stand-in.
+''' </summary>
+Public Class SalesTests
+
+    ''' <summary>A fresh database with the number series, a customer and two stock cards.</summary>
+    Private Shared Sub Hazirla(ParamArray yetkiler() As String)
+        ' Default form instances left open by an earlier test would be reused.
+        For Each onceki In Application.OpenForms.Cast(Of Form)().ToList()
+            If onceki IsNot CALDEMEX.My.MyProject.Forms.FrmGiris Then onceki.Close()
+        Next
+        TestDb.Ac()
+        TestOrtam.Basla()
+        For Each seriAdi As String In {"ISLEM NO", "SATIS FATURA NO", "IRSALIYE"}
+            TestDb.Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, 'S', 0, '-', 0, 4, @p1)", seriAdi, TestDb.SirketKodu)
+        Next
+        TestDb.Deger("INSERT INTO TBLDOVKUR (Sembol, Para_Adi, Tur_1, Sirket_Kodu) VALUES ('TL', 'TURK LIRASI', 1, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, Kilit, Sirket_Kodu) VALUES ('M001', 'MUSTERI A.S.', 'Alıcı', 'Pasif', @p0)", TestDb.SirketKodu)
+        For Each s In {"ST1", "ST2"}
+            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Fiyat_Birimi, Birim1, Birim2, Birim3, Alis_Fiyati1, Sirket_Kodu) VALUES (@p0, @p1, 'ADET', 'ADET', 'KOLI', 'PALET', 5, @p2)", s, "URUN " & s, TestDb.SirketKodu)
+        Next
+        Dim g = CALDEMEX.My.MyProject.Forms.FrmGiris.DataGridView2
+        g.DataSource = Nothing
+        If Not g.Columns.Contains("Kod") Then g.Columns.Add("Kod", "Kod")
+        If Not g.Columns.Contains("Onay") Then g.Columns.Add("Onay", "Onay")
+        g.Rows.Clear()
+        For Each kod In yetkiler
+            Dim i = g.Rows.Add()
+            g.Rows(i).Cells("Kod").Value = kod
+            g.Rows(i).Cells("Onay").Value = True
+        Next
+    End Sub
+
+    ''' <summary>Two lines of 2 x 10 (ST1) and 3 x 20 (ST2) at 18 % VAT.</summary>
+    Private Shared Sub Satirlar(grid As DataGridView, tur As String)
+        For i = 0 To 1
+            grid.Rows.Insert(i, 1)
+            grid.Item("Tur", i).Value = tur
+            grid.Item("Stok_Kodu", i).Value = "ST" & (i + 1)
+            grid.Item("Stok_Adi", i).Value = "URUN ST" & (i + 1)
+            grid.Item("Miktar", i).Value = CStr(2 + i)
+            grid.Item("Birim", i).Value = "ADET"
+            grid.Item("Birim_Fiyat", i).Value = CStr(10 * (i + 1))
+            grid.Item("Kdv", i).Value = "18"
+            grid.Item("Kdv_D_H", i).Value = "Hariç"
+            grid.Item("Tutar", i).Value = "0"
+        Next
+    End Sub
+
+    Private Shared Function ListeAc() As FrmFaturalar
+        Dim l As FrmFaturalar = CALDEMEX.My.MyProject.Forms.FrmFaturalar
+        l.Show()
+        TestOrtam.Bekle(50)
+        Return l
+    End Function
+
+    ''' <summary>Closes the form, lists the sales invoices and opens the saved one as FrmFaturalar does.</summary>
+    Private Shared Sub Yeniden_ac(liste As FrmFaturalar, islemNo As String, f As Form)
+        f.Close()
+        liste.Yenile()
+        Dim grid = liste.DataGridSatisFaturalari
+        Dim satir = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("IslemNo").Value) = islemNo)
+        grid.CurrentCell = satir.Cells("IslemNo")
+        liste.Incele()
+        TestOrtam.Bekle(50)
+    End Sub
+
+    <Fact>
+    Public Sub Verilen_hizmet_faturasi_kaydedilir_ve_listeden_acilir()
+        Hazirla("315", "316", "1700")
+        TestDb.Deger("UPDATE TBLSRKT SET FatKalemleriDahil=1")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[09] VERILEN HIZMET FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
+        Assert.True(f.Visible)
+        Assert.Equal("S0-001", f.txtfaturano.Text)
+        f.txtcarikod.Text = "M001"
+        f.txtcariadi.Text = "MUSTERI A.S."
+        Satirlar(f.DataGridKalemler, "Malzeme")
+        f.Satirtoplamlarial()
+        f.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(100)
+        Dim islemNo = f.TxtIslemNo.Text
+        Assert.Equal("S0-001", TestDb.Deger("SELECT Fatura_No FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(94.4, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo)), 2)
+        Assert.Equal(5.0, CDbl(TestDb.Deger("SELECT SUM(Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo)), 2)
+        Assert.True(f.GroupBox13.Visible)
+        Yeniden_ac(liste, islemNo, f)
+        Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
+        Assert.Equal("M001", g.txtcarikod.Text)
+        Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+    End Sub
+
+    <Fact>
+    Public Sub Verilen_fiyat_farki_faturasi_kaydedilir_ve_listeden_acilir()
+        Hazirla("315", "316")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[14] VERILEN FIYAT FARKI FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenFiyatFarkiFaturasi
+        Assert.True(f.Visible)
+        f.txtcarikod.Text = "M001"
+        f.txtcariadi.Text = "MUSTERI A.S."
+        Satirlar(f.DataGridKalemler, "Malzeme")
+        f.Satirtoplamlarial()
+        f.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(100)
+        Dim islemNo = f.TxtIslemNo.Text
+        Assert.Equal("S0-001", TestDb.Deger("SELECT Fatura_No FROM TBL_SGFATURA WHERE IslemNo=@p0 AND Fatura_Turu='14' AND F=0", islemNo))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(94.4, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo)), 2)
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE IslemNo=@p0", islemNo)))
+        Assert.True(f.GroupBox13.Visible)
+        Yeniden_ac(liste, islemNo, f)
+        Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenFiyatFarkiFaturasi
+        Assert.Equal("M001", g.txtcarikod.Text)
+        Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+    End Sub
+
+    <Fact>
+    Public Sub Verilen_vade_farki_faturasi_kaydedilir_ve_listeden_acilir()
+        Hazirla("315", "316")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[07] VERILEN VADE FARKI FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenVadeFarkiFaturasi
+        Assert.True(f.Visible)
+        f.txtcarikod.Text = "M001"
+        f.txtcariadi.Text = "MUSTERI A.S."
+        For i = 0 To 1
+            f.DataGridKalemler.Rows.Insert(i, 1)
+            f.DataGridKalemler.Item("Tur", i).Value = "Vade Farkı"
+            f.DataGridKalemler.Item("Tutar", i).Value = CStr(50 * (i + 1))
+            f.DataGridKalemler.Item("Kdv", i).Value = "18"
+            f.DataGridKalemler.Item("Vergi_Orani", i).Value = "0"
+        Next
+        f.Satirtoplamial()
+        f.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(100)
+        Dim islemNo = f.TxtIslemNo.Text
+        Assert.Equal("S0-001", TestDb.Deger("SELECT Fatura_No FROM TBL_SGFATURA WHERE IslemNo=@p0 AND Fatura_Turu='07' AND F=0", islemNo))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(177.0, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo)), 2)
+        Assert.True(f.GroupBox13.Visible)
+        Yeniden_ac(liste, islemNo, f)
+        Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenVadeFarkiFaturasi
+        Assert.Equal("M001", g.txtcarikod.Text)
+        Assert.Equal(100.0, CDbl(g.DataGridKalemler.Item("Tutar", 1).Value), 2)
+    End Sub
+
+    <Fact>
+    Public Sub Verilen_proforma_fatura_kaydedilir_ve_listeden_acilir()
+        Hazirla("315", "316")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[10] VERILEN PROFORMA FATURA"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenProformaFatura
+        Assert.True(f.Visible)
+        f.txtcarikod.Text = "M001"
+        f.txtcariadi.Text = "MUSTERI A.S."
+        Satirlar(f.DataGridKalemler, "Malzeme")
+        f.Satirtoplamlarial()
+        f.Button9.PerformClick()
+        TestOrtam.Bekle(100)
+        Dim islemNo = f.TxtIslemNo.Text
+        Assert.Equal("S0-001", TestDb.Deger("SELECT Fatura_No FROM TBL_SGFATURA WHERE IslemNo=@p0 AND Fatura_Turu='10' AND F=0", islemNo))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        ' A proforma posts nothing to the account or the stock.
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLCARIHAR WHERE IslemNo=@p0", islemNo)))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE IslemNo=@p0", islemNo)))
+        Assert.True(f.GroupBox13.Visible)
+        Yeniden_ac(liste, islemNo, f)
+        Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenProformaFatura
+        Assert.Equal("M001", g.txtcarikod.Text)
+        Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+    End Sub
+
+    ''' <summary>Enters a waybill of the given type from FrmIrsaliyeler for the customer with two lines, saves it,
+    ''' checks its header, lines and postings, and reopens it from the list.</summary>
+    Private Shared Sub Irsaliye(tur As String, kod As String)
+        Hazirla("311", "312")
+        TestDb.Deger("UPDATE TBLSRKT SET IrsKalemleriDahil=1, Ch_Irs_Degeri=1")
+        Dim liste As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
+        liste.Show()
+        liste.ComboBox1.Text = tur
+        liste.Ekle()
+        Dim f = Acik(kod)
+        Assert.True(f.Visible)
+        Assert.Equal("S0-001", Bul(f, "txtirsaliyeno").Text)
+        Bul(f, "txtcarikod").Text = "M001"
+        Bul(f, "txtcariadi").Text = "MUSTERI A.S."
+        Satirlar(CType(Bul(f, "DataGridKalemler"), DataGridView), "Malzeme")
+        If kod = "16" Then CType(f, FrmSatisIrsaliyesi).Satirtoplamlarial() Else CType(f, FrmVerilenIadeIrsaliyesi).Satirtoplamlarial()
+        CType(Bul(f, "BtnKaydet"), Button).PerformClick()
+        TestOrtam.Bekle(100)
+        Dim islemNo = Bul(f, "TxtIslemNo").Text
+        Assert.Equal("S0-001", TestDb.Deger("SELECT Irsaliye_No FROM TBL_SGIRSALIYE WHERE IslemNo=@p0 AND Irsaliye_Turu=@p1 AND F=0", islemNo, kod))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo)))
+        ' Both waybills take the goods out of stock and debit the customer.
+        Assert.Equal(5.0, CDbl(TestDb.Deger("SELECT SUM(Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo)), 2)
+        Assert.Equal(94.4, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo)), 2)
+        f.Close()
+        liste.TabControl1.SelectedIndex = 1
+        liste.YeniLoad()
+        Dim grid = liste.DataGridSatisIrsaliyeler
+        grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("IslemNo").Value) = islemNo).Cells("IslemNo")
+        liste.Incele()
+        Dim g = Acik(kod)
+        Assert.Equal("M001", Bul(g, "txtcarikod").Text)
+        Assert.Equal("ST2", CType(Bul(g, "DataGridKalemler"), DataGridView).Item("Stok_Kodu", 1).Value)
+    End Sub
+
+    Private Shared Function Acik(kod As String) As Form
+        If kod = "16" Then Return CALDEMEX.My.MyProject.Forms.FrmSatisIrsaliyesi
+        Return CALDEMEX.My.MyProject.Forms.FrmVerilenIadeIrsaliyesi
+    End Function
+
+    Private Shared Function Bul(f As Form, ad As String) As Control
+        Return f.Controls.Find(ad, True).First()
+    End Function
+
+    <Fact>
+    Public Sub Satis_irsaliyesi_kaydedilir_ve_listeden_acilir()
+        Irsaliye("[16] SATIS IRSALIYESI", "16")
+    End Sub
+
+    <Fact>
+    Public Sub Verilen_iade_irsaliyesi_kaydedilir_ve_listeden_acilir()
+        Irsaliye("[23] VERILEN IADE IRSALIYESI", "23")
+    End Sub
+
+    ''' <summary>Opens a new service invoice for the customer with two lines, ready to save.</summary>
+    Private Shared Function Hizmet_faturasi(liste As FrmFaturalar) As FrmVerilenHizmetFaturasi
+        liste.ComboBox1.Text = "[09] VERILEN HIZMET FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
+        f.txtcarikod.Text = "M001"
+        f.txtcariadi.Text = "MUSTERI A.S."
+        Satirlar(f.DataGridKalemler, "Malzeme")
+        f.Satirtoplamlarial()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Yeniden_kaydedilen_fatura_onceki_kaydini_ve_hareketlerini_iptal_eder()
+        Hazirla("315", "316")
+        Dim liste = ListeAc()
+        Dim f = Hizmet_faturasi(liste)
+        f.BtnKaydet.PerformClick()
+        Dim islemNo = f.TxtIslemNo.Text
+        Yeniden_ac(liste, islemNo, f)
+        Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
+        g.DataGridKalemler.Item("Miktar", 0).Value = "4"
+        g.Satirtoplamlarial()
+        g.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(50)
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(118.0, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", islemNo)), 2)
+        Assert.Equal(94.4, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=1", islemNo)), 2)
+    End Sub
+
+    <Fact>
+    Public Sub Kilitli_cariye_fatura_kaydedilmez()
+        Hazirla("315", "316")
+        TestDb.Deger("UPDATE TBLCARI SET Kilit='Etkin' WHERE Cari_Kod='M001'")
+        Dim f = Hizmet_faturasi(ListeAc())
+        f.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(50)
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kilitlenmiştir"))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLCARIHAR")))
+    End Sub
+
+    <Fact>
+    Public Sub Fiyat_farki_faturasinda_secilen_depo_bu_faturaya_yazilir()
+        Hazirla("315", "316")
+        TestDb.Deger("INSERT INTO TBLDPSABIT (Depo_Kodu, Depo_Adi, Aciklama, Sirket_Kodu) VALUES ('D1', 'ANA DEPO', 'MERKEZ', @p0)", TestDb.SirketKodu)
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[14] VERILEN FIYAT FARKI FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenFiyatFarkiFaturasi
+        f.Panel3.Visible = True
+        f.Button20.PerformClick()
+        Dim depo = CALDEMEX.My.MyProject.Forms.FrmDepoListesi
+        depo.DataGridView1.CurrentCell = depo.DataGridView1.Rows(0).Cells(1)
+        depo.Gonder()
+        Assert.Equal("ANA DEPO", f.TextBox64.Text)
+        Assert.False(Application.OpenForms.OfType(Of FrmAlinanFiyatFarkiFaturasi)().Any())
+    End Sub
+End Class
