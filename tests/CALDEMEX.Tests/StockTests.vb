@@ -393,6 +393,17 @@ Public Class StockTests
         Assert.Equal("A2" & vbTab & "PEYNIR" & vbTab & "ADET" & vbTab & "8", satirlar(i + 2))
         Assert.Equal("A1" & vbTab & "SUT" & vbTab & "ADET" & vbTab & "3", satirlar(i + 3))
         rapor.Close()
+        ' by amount: price with the card's VAT (10 %) times the quantity sold
+        r.RadioTutar.Checked = True
+        once = Application.OpenForms.Cast(Of Form)().ToList()
+        r.BtnOnizleme.PerformClick()
+        rapor = Application.OpenForms.Cast(Of Form)().First(Function(x) Not once.Contains(x) AndAlso x.Controls.ContainsKey("TxtRapor"))
+        satirlar = rapor.Controls("TxtRapor").Text.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Contains("EnCokSatilanTutar.frx", satirlar(0))
+        i = Array.IndexOf(satirlar, "[UrunBilgileri]")
+        Assert.Equal("A2" & vbTab & "PEYNIR" & vbTab & "88", satirlar(i + 2))
+        Assert.Equal("A1" & vbTab & "SUT" & vbTab & "33", satirlar(i + 3))
+        rapor.Close()
         r.Close()
         HataYok()
     End Sub
