@@ -64,7 +64,6 @@ Partial Class FrmFaturaDizaynSabit
         Me.ComboBox1.Name = "ComboBox1"
         Me.ComboBox1.Size = New System.Drawing.Size(148, 21)
         Me.ComboBox1.TabIndex = 47
-        Me.ComboBox1.Text = "FATURA"
         '
         'SplitContainer1
         '
@@ -128,6 +127,7 @@ Partial Class FrmFaturaDizaynSabit
         CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.SplitContainer1.ResumeLayout(False)
         Me.ResumeLayout(False)
+        Me.ComboBox1.Text = "FATURA"
 
     End Sub
 

@@ -47,7 +47,8 @@ Public Class FrmIptal
                         Dim FaturaSil1 As String = " UPDATE TBLCARIHAR   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@SirketKodu " _
                                        & " UPDATE TBL_SGFATURA SET F='1' WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@SirketKodu " _
                                        & " UPDATE TBL_SDFATURA SET F='1' WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@SirketKodu  " _
-                                       & " UPDATE TBLSTHARK    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@SirketKodu"
+                                       & " UPDATE TBLSTHARK    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@SirketKodu" _
+                                       & " UPDATE TBLKASAISL   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@IslemNo AND F=0 AND Sirket_Kodu=@SirketKodu "
 
                         ' All four UPDATEs go to the server as one batch sharing one parameter
                         ' set.
