@@ -248,6 +248,7 @@ Partial Class FrmHizliIslemFisi
         Me.DataGridListe.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Fis_Turu, Me.Banka, Me.BankaHesap, Me.Cari_Kodu, Me.Cari_Adi, Me.Aciklama, Me.Tutar, Me.Doviz_Turu, Me.Banka_Kodu, Me.Banka_Hesap_Kodu})
         Me.DataGridListe.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridListe.Location = New System.Drawing.Point(0, 0)
+        Me.DataGridListe.AllowUserToAddRows = False
         Me.DataGridListe.Name = "DataGridListe"
         Me.DataGridListe.Size = New System.Drawing.Size(944, 375)
         Me.DataGridListe.TabIndex = 53

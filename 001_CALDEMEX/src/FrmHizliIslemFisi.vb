@@ -754,6 +754,7 @@ Public Class FrmHizliIslemFisi
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Currencies load first so the CellEnter default has an item to use.
         Dovizleri_Getir()
+        DataGridListe.AllowUserToAddRows = True
         CBoxKasa.DataSource = Kasalar()
         CBoxKasa.DisplayMember = "Kasa_Adi"
         CBoxKasa.ValueMember = "Kasa_Kodu"

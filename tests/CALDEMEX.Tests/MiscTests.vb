@@ -1,0 +1,85 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' The remaining forms of issue 14 ("Others"): cash vouchers, account vouchers, POS parameters,
+''' currencies, invoice layout, document cancel, tax lists, official info, company IBANs, picture
+''' viewer, salespeople, cash account codes, parcel-service orders, TIG codes.
+''' </summary>
+Public Class MiscTests
+
+    Private Shared Function F() As CALDEMEX.My.MyProject.MyForms
+        Return CALDEMEX.My.MyProject.Forms
+    End Function
+
+    Private Shared Sub Calistir(sql As String, ParamArray degerler() As Object)
+        TestDb.Deger(sql, degerler)
+    End Sub
+
+    ''' <summary>A fresh company with rights, number series, the TL currency, a cash box and two accounts.</summary>
+    Private Shared Sub Baslat(ParamArray yetkiler() As String)
+        TestDb.Ac()
+        For Each kod In yetkiler
+            Calistir("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi, kod)
+        Next
+        F.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
+        For Each seri In {"CARI FIS NO|CF", "ISLEM NO|I", "PLASIYER NO|P"}
+            Dim p = seri.Split("|"c)
+            Calistir("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, 1, '-', 0, 4, @p2)", p(0), p(1), TestDb.SirketKodu)
+        Next
+        Calistir("INSERT INTO TBLDOVKUR (Sembol, Para_Adi, Tur_1, Sirket_Kodu) VALUES ('TL', 'TURK LIRASI', 1, @p0)", TestDb.SirketKodu)
+        Calistir("INSERT INTO TBLKASA (Kasa_Kodu, Kasa_Adi, Sirket_Kodu) VALUES ('K01', 'MERKEZ KASA', @p0)", TestDb.SirketKodu)
+        For Each c In {"C001|ALICI TICARET|Alıcı", "C002|SATICI SANAYI|Satıcı"}
+            Dim p = c.Split("|"c)
+            Calistir("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, Kilit, Sirket_Kodu) VALUES (@p0, @p1, @p2, 'Pasif', @p3)", p(0), p(1), p(2), TestDb.SirketKodu)
+        Next
+    End Sub
+
+    Private Shared Function Sayi(sql As String, ParamArray degerler() As Object) As Decimal
+        Return CDec(If(TestDb.Deger(sql, degerler), 0))
+    End Function
+
+    <Fact>
+    Public Sub Kasa_islemlerinden_gelir_fisi_kaydedilir_ve_silinir()
+        Baslat("529")
+        Dim islemler = F.FrmKasaIslemleri
+        islemler.Show()
+        islemler.GelirEkleToolStripMenuItem.PerformClick()
+        Dim fis = F.FrmKasaFisi
+        Assert.True(fis.Visible)
+        Assert.Equal("K01", fis.txtkaynakkasakodu.Text)
+        fis.txttutar.Text = "250"
+        fis.txtaciklama.Text = "KIRA GELIRI"
+        fis.BtnKaydet.PerformClick()
+        Dim no = fis.txtIslemNo.Text
+        Assert.Equal(250D, Sayi("SELECT Borc FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K01' AND Islem_Turu='Gelir' AND F=0", no))
+
+        islemler.Yenile()
+        Assert.Equal(1, islemler.DataGridKasaIslemler.RowCount)
+        islemler.DataGridKasaIslemler.CurrentCell = islemler.DataGridKasaIslemler.Item("Islem_No", 0)
+        islemler.SilToolStripMenuItem.PerformClick()
+        Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLKASAISL WHERE Islem_No=@p0 AND F=0", no))
+    End Sub
+
+    <Fact>
+    Public Sub Kasa_islemlerinden_cari_tahsilat_hizli_islem_fisiyle_kaydedilir()
+        Baslat("508")
+        Dim islemler = F.FrmKasaIslemleri
+        islemler.Show()
+        islemler.CariHesapTahsilarıToolStripMenuItem.PerformClick()
+        Dim fis = F.FrmHizliIslemFisi
+        Dim g = fis.DataGridListe
+        g.Rows.Add()
+        ' entering the type cell gives the row the first type and the first currency
+        g.CurrentCell = g.Item("Fis_Turu", 0)
+        Assert.Equal("NAKIT TAHSILAT", g.Item("Fis_Turu", 0).Value)
+        Assert.Equal("TL", g.Item("Doviz_Turu", 0).Value)
+        g.Item("Cari_Kodu", 0).Value = "C001"
+        g.Item("Cari_Adi", 0).Value = "ALICI TICARET"
+        g.Item("Tutar", 0).Value = 400
+        Dim no = fis.TxtIslemNo.Text
+        fis.BtnKaydet.PerformClick()
+        Assert.Equal(400D, Sayi("SELECT Alacak FROM TBLNAKIT WHERE IslemNo=@p0 AND Cari_Kodu='C001' AND F=0", no))
+        Assert.Equal(400D, Sayi("SELECT Alacak_Bakiye FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='C001' AND F=0", no))
+        Assert.Equal(400D, Sayi("SELECT Borc FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K01' AND F=0", no))
+    End Sub
+End Class
