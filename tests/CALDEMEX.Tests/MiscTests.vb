@@ -82,4 +82,37 @@ Public Class MiscTests
         Assert.Equal(400D, Sayi("SELECT Alacak_Bakiye FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='C001' AND F=0", no))
         Assert.Equal(400D, Sayi("SELECT Borc FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K01' AND F=0", no))
     End Sub
+
+    <Fact>
+    Public Sub Cari_fis_listesinden_nakit_tahsilat_kasaya_islenir_ve_listeden_silinir()
+        Baslat("213", "214")
+        Dim liste = F.FrmCariHesapFisleri
+        liste.Show()
+        liste.ComboBox1.Text = "NAKIT TAHSILAT"
+        liste.EkleToolStripMenuItem.PerformClick()
+        Dim fis = F.FrmCariHesapFisi
+        Assert.Equal("K01", fis.TextBox12.Text)
+        Dim g = fis.DataGridView3
+        Dim r = g.Rows.Add()
+        g.Item("Cari_Kodu", r).Value = "C001"
+        g.Item("Cari_Adi", r).Value = "ALICI TICARET"
+        For Each k In {"Borc", "Dovizli_Borc", "Dovizli_Alacak", "Tutar"}
+            g.Item(k, r).Value = 0
+        Next
+        g.Item("Alacak", r).Value = 300
+        Dim fisNo = fis.TxtFisNo.Text
+        Dim no = fis.txtIslemNo.Text
+        fis.Button1.PerformClick()
+        Assert.Equal(300D, Sayi("SELECT Alacak FROM TBLNAKIT WHERE IslemNo=@p0 AND Fis_No=@p1 AND F=0", no, fisNo))
+        Assert.Equal(300D, Sayi("SELECT Alacak_Bakiye FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='C001' AND F=0", no))
+        Assert.Equal(300D, Sayi("SELECT Borc FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K01' AND F=0", no))
+
+        ' deleting the voucher from the list takes its cash row with it
+        liste.Yenile()
+        liste.DataGridView1.CurrentCell = liste.DataGridView1.Item("Fis_No", 0)
+        liste.SilToolStripMenuItem.PerformClick()
+        Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
+        Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", no))
+        Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLKASAISL WHERE Islem_No=@p0 AND F=0", no))
+    End Sub
 End Class
