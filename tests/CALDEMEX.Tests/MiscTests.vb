@@ -115,4 +115,40 @@ Public Class MiscTests
         Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", no))
         Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLKASAISL WHERE Islem_No=@p0 AND F=0", no))
     End Sub
+
+    <Fact>
+    Public Sub Satis_ekrani_parametreleri_eklenir_duzeltilir_silinir()
+        Baslat()
+        Dim p = F.Satis_Ekrani_Parametreler
+        p.Show()
+        p.BtnYeni.PerformClick()
+        p.TxtCariKod.Text = "C001" : p.TxtCariadi.Text = "ALICI TICARET"
+        p.TxtNKasaKodu.Text = "K01" : p.TxtNKasaAdi.Text = "MERKEZ KASA"
+        p.TxtDepoKodu.Text = "D01" : p.TxtDepoAdi.Text = "ANA DEPO"
+        p.CBoxPort.Text = "/dev/ttyS0" : p.TxtDatabits.Text = "8" : p.TxtStopbits.Text = "1"
+        p.CBoxParity.SelectedItem = IO.Ports.Parity.Odd
+        p.CheckTerazi.Checked = False
+        p.BtnKaydet.PerformClick()
+        Assert.Equal("K01", TestDb.Deger("SELECT Nakit_Kasa_Kodu FROM TBL_HSSABIT WHERE Cari_Kod='C001' AND Sirket_Kodu=@p0", TestDb.SirketKodu))
+        Assert.Equal(1, p.DataGridView1.RowCount)
+
+        ' the row comes back into the fields, its parity as the list index
+        p.DataGridView1.CurrentCell = p.DataGridView1.Item("Cari_Kod", 0)
+        p.bilgilerigetir()
+        Assert.Equal(IO.Ports.Parity.Odd, p.CBoxParity.SelectedItem)
+        Assert.False(p.CheckTerazi.Checked)
+        p.CBoxParity.SelectedItem = IO.Ports.Parity.Even
+        p.TxtDepoKodu.Text = "D02"
+        p.BtnDuzelt.PerformClick()
+        Assert.Equal("D02", TestDb.Deger("SELECT Depo_Kodu FROM TBL_HSSABIT WHERE Sirket_Kodu=@p0", TestDb.SirketKodu))
+        ' the POS screen reads the port settings back as numbers
+        Dim tamam As Boolean
+        CALDEMEX.Module1.TeraziPortBilgileriGetir(tamam)
+        Assert.Equal(CInt(IO.Ports.Parity.Even), CALDEMEX.Module1.parity)
+        Assert.Equal(8, CALDEMEX.Module1.databits)
+
+        p.DataGridView1.CurrentCell = p.DataGridView1.Item("Cari_Kod", 0)
+        p.BtnSil.PerformClick()
+        Assert.Null(TestDb.Deger("SELECT Primary_Key FROM TBL_HSSABIT WHERE Sirket_Kodu=@p0", TestDb.SirketKodu))
+    End Sub
 End Class
