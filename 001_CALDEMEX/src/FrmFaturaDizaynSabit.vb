@@ -56,7 +56,7 @@ Public Class FrmFaturaDizaynSabit
             komut2.Parameters.AddWithValue("@Degeri", Convert.ToString(DataGridView1("Degeri", z).Value))
             komut2.Parameters.AddWithValue("@String_Deger", Convert.ToString(DataGridView1("String_Deger", z).Value))
             komut2.Parameters.AddWithValue("@Artis_Orani", Convert.ToString(DataGridView1("Artis_Orani", z).Value))
-            komut2.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
+            komut2.Parameters.AddWithValue("@Sirket_Kodu", Convert.ToString(DataGridView1("Sirket_Kodu", z).Value))
             Dim da2 As New SqlDataAdapter(komut2)
             komut2.ExecuteNonQuery()
         Next

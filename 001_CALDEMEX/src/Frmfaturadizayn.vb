@@ -72,7 +72,7 @@ Public Class FrmFaturaDizayn
             cmdp.Parameters.AddWithValue("@alan", DataGridView1.Item("Alan_Adi", i).Value & "")
             cmdp.Parameters.AddWithValue("@x", DataGridView1.Item("X", i).Value & "")
             cmdp.Parameters.AddWithValue("@y", DataGridView1.Item("Y", i).Value & "")
-            cmdp.Parameters.AddWithValue("@sirket", FrmGiris.txtsubekodu.Text)
+            cmdp.Parameters.AddWithValue("@sirket", DataGridView1.Item("Sirket_Kodu", i).Value & "")
             Dim vers As New SqlDataAdapter(cmdp)
             cmdp.ExecuteNonQuery()
 

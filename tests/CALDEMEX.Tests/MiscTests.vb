@@ -151,4 +151,47 @@ Public Class MiscTests
         p.BtnSil.PerformClick()
         Assert.Null(TestDb.Deger("SELECT Primary_Key FROM TBL_HSSABIT WHERE Sirket_Kodu=@p0", TestDb.SirketKodu))
     End Sub
+
+    <Fact>
+    Public Sub Doviz_tanimlari_eklenir_duzeltilir_silinir()
+        Baslat()
+        Dim d = F.FrmDovizTanimlama
+        d.Show()
+        d.TextBox1.Text = "USD" : d.TextBox2.Text = "DOLAR"
+        d.BindingNavigatorAddNewItem.PerformClick()
+        d.TextBox1.Text = "EUR" : d.TextBox2.Text = "AVRO"
+        d.BindingNavigatorAddNewItem.PerformClick()
+        Assert.Equal(2D, Sayi("SELECT COUNT(*) FROM TBLDOV WHERE Sirket_Kodu=@p0", TestDb.SirketKodu))
+        d.BindingNavigatorMoveLastItem.PerformClick()
+        Assert.Equal("EUR", d.TextBox1.Text)
+        d.TextBox2.Text = "EURO"
+        d.ToolStripButton1.PerformClick()
+        Assert.Equal("EURO", TestDb.Deger("SELECT Para_Adi FROM TBLDOV WHERE Sembol='EUR' AND Sirket_Kodu=@p0", TestDb.SirketKodu))
+        Assert.Equal("DOLAR", TestDb.Deger("SELECT Para_Adi FROM TBLDOV WHERE Sembol='USD' AND Sirket_Kodu=@p0", TestDb.SirketKodu))
+        d.DataGridView1.CurrentCell = d.DataGridView1.Item("Sembol", 0)
+        d.BindingNavigatorDeleteItem.PerformClick()
+        Assert.Null(TestDb.Deger("SELECT Sembol FROM TBLDOV WHERE Sembol='USD'"))
+        Assert.Equal("EUR", d.TextBox1.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Fatura_dizayni_ve_sabit_degerleri_kaydedilir()
+        Baslat()
+        ' the rows a new company gets from the setup program
+        Calistir("INSERT INTO TBLDZYNTXT (Dizayn_Turu, Alan_Adi, X, Y, Sirket_Kodu) VALUES ('FATURA', 'Cari Adı', 10, 20, @p0)", TestDb.SirketKodu)
+        Calistir("INSERT INTO TBLDZYNTXTSABIT (Dizayn_Turu, Deger_Adi, Degeri, String_Deger, Artis_Orani, Sirket_Kodu) VALUES ('FATURA', 'Ust Font Boyut', '10', '', 0, @p0)", TestDb.SirketKodu)
+        Dim d = F.FrmFaturaDizayn
+        d.Show()
+        Assert.Equal("FATURA", d.ComboBox1.Text)
+        d.DataGridView1.Item("X", 0).Value = 55
+        d.Button1.PerformClick()
+        Assert.Equal(55, CInt(TestDb.Deger("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu=@p0", TestDb.SirketKodu)))
+
+        Dim s = F.FrmFaturaDizaynSabit
+        s.Show()
+        Assert.Equal(1, s.DataGridView1.RowCount)
+        s.DataGridView1.Item("Degeri", 0).Value = "12"
+        s.Button1.PerformClick()
+        Assert.Equal("12", TestDb.Deger("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Sirket_Kodu=@p0", TestDb.SirketKodu))
+    End Sub
 End Class
