@@ -194,4 +194,55 @@ Public Class MiscTests
         s.Button1.PerformClick()
         Assert.Equal("12", TestDb.Deger("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Sirket_Kodu=@p0", TestDb.SirketKodu))
     End Sub
+
+    ''' <summary>The main window as the login leaves it (the rights are already in FrmGiris).</summary>
+    Private Shared Function AnaPencere() As CALDEMEX.MDIAna
+        F.MDIAna.Show()
+        Return F.MDIAna
+    End Function
+
+    Private Shared Sub Kapat(ana As CALDEMEX.MDIAna)
+        TestOrtam.Basla()
+        TestOrtam.Cevaplar.Enqueue(DialogResult.Yes)
+        TestOrtam.Cevaplar.Enqueue(DialogResult.No)
+        ana.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Iptal_satis_faturasini_kasasiyla_ve_hizli_satis_fisini_iptal_eder()
+        Baslat("318", "840")
+        Calistir("INSERT INTO TBL_SGFATURA (Fatura_Turu, Fatura_No, IslemNo, Tarih, F, Sirket_Kodu) VALUES ('02', 'SF-1', 'I-9', GETDATE(), 0, @p0)", TestDb.SirketKodu)
+        Calistir("INSERT INTO TBL_SDFATURA (Fatura_No, IslemNo, Stok_Kodu, F, Sirket_Kodu) VALUES ('SF-1', 'I-9', 'S1', 0, @p0)", TestDb.SirketKodu)
+        Calistir("INSERT INTO TBLCARIHAR (Cari_Kod, IslemNo, Borc_Bakiye, F, Sirket_Kodu) VALUES ('C001', 'I-9', 100, 0, @p0)", TestDb.SirketKodu)
+        Calistir("INSERT INTO TBLKASAISL (Islem_No, Kasa_Kodu, Borc, F, Sirket_Kodu) VALUES ('I-9', 'K01', 100, 0, @p0)", TestDb.SirketKodu)
+        Calistir("INSERT INTO TBL_HSGFIS (Fis_No, IslemNo, Net_Tutar, Tarih, F, Sirket_Kodu) VALUES ('HS-1', 'I-10', 50, GETDATE(), 0, @p0)", TestDb.SirketKodu)
+        Calistir("INSERT INTO TBLKASAISL (Islem_No, Kasa_Kodu, Borc, F, Sirket_Kodu) VALUES ('I-10', 'K01', 50, 0, @p0)", TestDb.SirketKodu)
+        Dim ana = AnaPencere()
+        Try
+            ana.FaturaIrsaliyeIptalToolStripMenuItem.PerformClick()
+            Dim iptal = F.FrmIptal
+            Assert.True(iptal.Visible AndAlso iptal.RadioFatura.Checked)
+            iptal.TxtNo.Text = "SF-1"
+            iptal.BtnGoster.PerformClick()
+            Assert.Equal("SATIS FATURASI", iptal.DataGridView1.Item("Fatura_Turu", 0).Value)
+            TestOrtam.Basla()
+            iptal.BtnIptalEt.PerformClick()
+            For Each t In {"TBL_SGFATURA", "TBL_SDFATURA", "TBLCARIHAR"}
+                Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM " & t & " WHERE IslemNo='I-9' AND F=0"))
+            Next
+            Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLKASAISL WHERE Islem_No='I-9' AND F=0"))
+            iptal.Close()
+
+            ana.MenuItemSatisFisiIptal.PerformClick()
+            iptal = F.FrmIptal
+            Assert.True(iptal.RadioHizliSatisFisi.Checked AndAlso Not iptal.RadioFatura.Enabled)
+            iptal.TxtNo.Text = "HS-1"
+            iptal.BtnGoster.PerformClick()
+            iptal.BtnIptalEt.PerformClick()
+            Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBL_HSGFIS WHERE IslemNo='I-10' AND F=0"))
+            Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLKASAISL WHERE Islem_No='I-10' AND F=0"))
+        Finally
+            Kapat(ana)
+        End Try
+    End Sub
 End Class
