@@ -40,9 +40,9 @@ Public Class FrmResmiBilgiler
         If TextBox1.Text = "Satıs Faturası" Then
             ' Inserting at index 0 places the new entry at the top, so row 0 below is the row just
             ' added.
-            FrmSatisFaturasi.DataGridKalemler.Rows.Insert(0, 1)
-            FrmSatisFaturasi.DataGridKalemler.Item("Ad", 0).Value = DataGridView1.Item("Resmi_Bilgi_Kodu", DataGridView1.CurrentCell.RowIndex).Value
-            FrmSatisFaturasi.DataGridKalemler.Item("Degeri", 0).Value = DataGridView1.Item("Resmi_Bilgi_Degeri", DataGridView1.CurrentCell.RowIndex).Value
+            FrmSatisFaturasi.DataGridResmiBilgiler.Rows.Insert(0, 1)
+            FrmSatisFaturasi.DataGridResmiBilgiler.Item("Ad", 0).Value = DataGridView1.Item("Resmi_Bilgi_Kodu", DataGridView1.CurrentCell.RowIndex).Value
+            FrmSatisFaturasi.DataGridResmiBilgiler.Item("Degeri", 0).Value = DataGridView1.Item("Resmi_Bilgi_Degeri", DataGridView1.CurrentCell.RowIndex).Value
         End If
         If TextBox1.Text = "Verilen Fiyat Farkı Faturası" Then
             FrmVerilenFiyatFarkiFaturasi.DataGridView13.Rows.Insert(0, 1)

@@ -27,7 +27,7 @@ Public Class FrmSirketIbanListesi
 
     Private Sub DataGridIban_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridIban.CellDoubleClick
         FrmSatisFaturasi.txtIban.Text = DataGridIban("Iban", DataGridIban.CurrentCell.RowIndex).Value
-        FrmSatisFaturasi.txtBankaAdi.Text = DataGridIban("Banka_adi", DataGridIban.CurrentCell.RowIndex).Value
+        FrmSatisFaturasi.txtBankaAdi.Text = DataGridIban("Banka_Adi", DataGridIban.CurrentCell.RowIndex).Value
         FrmSatisFaturasi.txtSubeAdi.Text = DataGridIban("Sube_Adi", DataGridIban.CurrentCell.RowIndex).Value
         FrmSatisFaturasi.txtParaBirimi.Text = DataGridIban("Para_Birimi", DataGridIban.CurrentCell.RowIndex).Value
         ' Hidden rather than closed, so the form instance stays open for reuse.

@@ -34,6 +34,11 @@ Public Class MiscTests
         Next
     End Sub
 
+    ''' <summary>Runs a form's private event handler as its control would.</summary>
+    Private Shared Sub Isle(form As Form, handler As String, ParamArray args() As Object)
+        form.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, args)
+    End Sub
+
     Private Shared Function Sayi(sql As String, ParamArray degerler() As Object) As Decimal
         Return CDec(If(TestDb.Deger(sql, degerler), 0))
     End Function
@@ -245,4 +250,61 @@ Public Class MiscTests
             Kapat(ana)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Satis_faturasina_vergi_tevkifat_muafiyet_resmi_bilgi_ve_iban_secilir()
+        Baslat()
+        Calistir("INSERT INTO TBLVERGILER (Vergi_Kodu, Vergi_Aciklamasi, Vergi_Orani, Istisna_Zorunlulugu) VALUES ('0015', 'KDV', 18, 0)")
+        Calistir("INSERT INTO TBLVERGILER (Vergi_Kodu, Vergi_Aciklamasi, Vergi_Orani, Istisna_Zorunlulugu) VALUES ('9015', 'KDV TEVKIFAT', 0, 1)")
+        Calistir("INSERT INTO TBLTVKFT (Kod, Aciklama, Oran) VALUES ('602', 'ETUT PROJE', 90)")
+        Calistir("INSERT INTO TBLMUAFIYET (Kod, Aciklama, Tur) VALUES ('301', 'MAL IHRACATI', 'KDV')")
+        Calistir("INSERT INTO TBLRSMBLG (Resmi_Bilgi_Kodu, Resmi_Bilgi_Degeri, Sirket_Kodu) VALUES ('MERSISNO', '0123456789', @p0)", TestDb.SirketKodu)
+        Calistir("INSERT INTO TBLSRKTBNK (Iban, Banka_Adi, Sube_Adi, Para_Birimi, Sirket_Kodu) VALUES ('TR000000000000000000000001', 'ZIRAAT', 'MERKEZ', 'TL', @p0)", TestDb.SirketKodu)
+        IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, "Ayarlar"))
+        Dim fatura = F.FrmSatisFaturasi
+        fatura.Show()
+        Dim g = fatura.DataGridKalemler
+        Dim r = g.Rows.Add()
+        g.Item("Stok_Kodu", r).Value = "S1" : g.Item("Stok_Adi", r).Value = "KALEM" : g.Item("Tur", r).Value = "Malzeme"
+        ' a double click on an empty tax code cell opens the tax list for this invoice
+        g.CurrentCell = g.Item("Vergi_Kodu", r)
+        Isle(fatura, "DataGridkalemler_CellDoubleClick", g, New DataGridViewCellEventArgs(g.CurrentCell.ColumnIndex, r))
+        Dim vergi = F.FrmVergiListesi
+        Assert.True(vergi.Visible)
+        Assert.Equal("Satıs Faturası", vergi.TextBox1.Text)
+        vergi.DataGridView1.CurrentCell = vergi.DataGridView1.Item("Vergi_Kodu", 1)
+        vergi.Gonder()
+        Assert.Equal("9015", g.Item("Vergi_Kodu", r).Value)
+        ' code 9015 asks for the withholding reason
+        Dim tevkifat = F.FrmKdvTevkifatListesi
+        Assert.True(tevkifat.Visible)
+        tevkifat.DataGridView1.CurrentCell = tevkifat.DataGridView1.Item("Kod", 0)
+        tevkifat.Gonder()
+        Assert.Equal("602", g.Item("ReasonCode", r).Value)
+        Assert.Equal(90.0F, CSng(g.Item("Vergi_Orani", r).Value))
+
+        fatura.Button6.PerformClick()
+        TestOrtam.Bekle(100)
+        Dim muafiyet = F.FrmMuafiyetler
+        muafiyet.DataGridView1.CurrentCell = muafiyet.DataGridView1.Item("Kod", 0)
+        muafiyet.Gonder()
+        Assert.Equal("301", fatura.TextBox8.Text)
+
+        fatura.BindingNavigatorAddNewItem.PerformClick()
+        Dim resmi = F.FrmResmiBilgiler
+        resmi.DataGridView1.CurrentCell = resmi.DataGridView1.Item("Resmi_Bilgi_Kodu", 0)
+        resmi.gonder()
+        Assert.Equal("MERSISNO", fatura.DataGridResmiBilgiler.Item("Ad", 0).Value)
+        Assert.Equal("0123456789", fatura.DataGridResmiBilgiler.Item("Degeri", 0).Value)
+
+        ' the button sits on a tab page that is not shown
+        Isle(fatura, "BtnIbanBilgileri_Click", fatura.BtnIbanBilgileri, EventArgs.Empty)
+        Dim iban = F.FrmSirketIbanListesi
+        iban.DataGridIban.CurrentCell = iban.DataGridIban.Item("Iban", 0)
+        Isle(iban, "DataGridIban_CellDoubleClick", iban.DataGridIban, New DataGridViewCellEventArgs(0, 0))
+        Assert.Equal("TR000000000000000000000001", fatura.txtIban.Text)
+        Assert.Equal("ZIRAAT", fatura.txtBankaAdi.Text)
+        Assert.Equal("TL", fatura.txtParaBirimi.Text)
+    End Sub
 End Class
+
