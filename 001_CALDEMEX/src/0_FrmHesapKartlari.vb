@@ -119,7 +119,7 @@ Public Class FrmHesapKartları
         FrmHesapKartiEkle.TxtHesapAdi.Text = DataGridView1.Item("HesapAdi", DataGridView1.CurrentCell.RowIndex).Value
         FrmHesapKartiEkle.CboxAnaHesap.SelectedValue = DataGridView1.Item("AnaHesapKodu", DataGridView1.CurrentCell.RowIndex).Value
         ' Main accounts have no parent, so the parent picker is hidden and cleared.
-        If DataGridView1.Item("Anahesap", DataGridView1.CurrentCell.RowIndex).Value = True Then
+        If DataGridView1.Item("AnaHesap", DataGridView1.CurrentCell.RowIndex).Value = True Then
             FrmHesapKartiEkle.Label3.Visible = False
             FrmHesapKartiEkle.CboxAnaHesap.Visible = False
             FrmHesapKartiEkle.CboxAnaHesap.Text = ""

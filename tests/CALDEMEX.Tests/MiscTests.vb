@@ -306,5 +306,116 @@ Public Class MiscTests
         Assert.Equal("ZIRAAT", fatura.txtBankaAdi.Text)
         Assert.Equal("TL", fatura.txtParaBirimi.Text)
     End Sub
-End Class
 
+    <Fact>
+    Public Sub Plasiyer_karti_eklenir_adi_degisince_belgelere_yayilir_ve_silinir()
+        Baslat()
+        Dim ana = AnaPencere()
+        Try
+            ana.PlasiyerKartiToolStripMenuItem.PerformClick()
+            Dim k = F.FrmPlasiyerKarti
+            TestOrtam.Bekle(100)
+            k.BtnYeni.PerformClick()
+            Assert.Equal("P1-001", k.TxtPlasiyerKodu.Text)
+            k.TxtPlasiyerAdi.Text = "AHMET"
+            k.BtnKaydet.PerformClick()
+            Assert.Equal("AHMET", TestDb.Deger("SELECT Plasiyer_Adi FROM TBLPLSYR WHERE Plasiyer_Kodu='P1-001' AND Sirket_Kodu=@p0", TestDb.SirketKodu))
+
+            Calistir("UPDATE TBLCARI SET Plasiyer_Kodu='P1-001', Plasiyer_Adi='AHMET' WHERE Cari_Kod='C001'")
+            Calistir("INSERT INTO TBL_SGFATURA (Fatura_No, IslemNo, Plasiyer_Kodu, Plasiyer_Adi, F, Sirket_Kodu) VALUES ('SF-1', 'I-1', 'P1-001', 'AHMET', 0, @p0)", TestDb.SirketKodu)
+            k.DataGridListe.CurrentCell = k.DataGridListe.Item("Plasiyer_Kodu", 0)
+            Isle(k, "DataGridListe_CellClick", k.DataGridListe, New DataGridViewCellEventArgs(0, 0))
+            k.TxtPlasiyerKodu.Text = "P2" : k.TxtPlasiyerAdi.Text = "AHMET YILMAZ"
+            k.BtnDuzelt.PerformClick()
+            Assert.Equal("AHMET YILMAZ", TestDb.Deger("SELECT Plasiyer_Adi FROM TBLCARI WHERE Cari_Kod='C001' AND Plasiyer_Kodu='P2'"))
+            Assert.Equal("AHMET YILMAZ", TestDb.Deger("SELECT Plasiyer_Adi FROM TBL_SGFATURA WHERE Fatura_No='SF-1' AND Plasiyer_Kodu='P2'"))
+
+            k.DataGridListe.CurrentCell = k.DataGridListe.Item("Plasiyer_Kodu", 0)
+            k.BtnSil.PerformClick()
+            Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLPLSYR"))
+        Finally
+            Kapat(ana)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Plasiyer_raporu_temsilcinin_faturalarini_ve_primini_gosterir()
+        Baslat()
+        Calistir("INSERT INTO TBLPLSYR (Plasiyer_Kodu, Plasiyer_Adi, Sirket_Kodu) VALUES ('P1', 'AHMET', @p0)", TestDb.SirketKodu)
+        Calistir("INSERT INTO TBLPLSYR (Plasiyer_Kodu, Plasiyer_Adi, Sirket_Kodu) VALUES ('P2', 'MEHMET', @p0)", TestDb.SirketKodu)
+        Calistir("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Birim_Puan, Puan_Degeri, Sirket_Kodu) VALUES ('S1', 'KALEM', 2, 1.5, @p0)", TestDb.SirketKodu)
+        For Each fat In {"SF-1|P1", "SF-2|P2"}
+            Dim p = fat.Split("|"c)
+            Calistir("INSERT INTO TBL_SGFATURA (Fatura_No, IslemNo, Tarih, Plasiyer_Kodu, F, Sirket_Kodu) VALUES (@p0, @p0, GETDATE(), @p1, 0, @p2)", p(0), p(1), TestDb.SirketKodu)
+            Calistir("INSERT INTO TBL_SDFATURA (Fatura_No, IslemNo, Stok_Kodu, Miktar, F, Sirket_Kodu) VALUES (@p0, @p0, 'S1', 4, 0, @p1)", p(0), TestDb.SirketKodu)
+        Next
+        Dim r = F.FrmPlasiyerRaporu
+        r.Show()
+        r.CBoxPlasiyer.SelectedValue = "P1"
+        r.BtnYazdir.PerformClick()
+        r.BtnOnizlemeBankaKredileri.PerformClick()
+        Dim pencere = Application.OpenForms.Cast(Of Form)().Last(Function(o) o.Text.Contains("PlasiyerRpr"))
+        Dim metin = pencere.Controls("TxtRapor").Text
+        pencere.Close()
+        Dim faturalar = metin.Substring(metin.IndexOf("[Faturalar]"))
+        faturalar = faturalar.Substring(0, faturalar.IndexOf("[", 2))
+        Assert.Contains("SF-1", faturalar)
+        Assert.DoesNotContain("SF-2", faturalar)
+        ' bonus: Birim_Puan x Puan_Degeri x Miktar = 2 x 1,5 x 4
+        Assert.Contains("12", metin.Substring(metin.IndexOf("[FaturaDetaylari]")))
+        Assert.Contains("İlişki Faturalar: Faturalar(Fatura_No) -> FaturaDetaylari(Fatura_No)", metin)
+    End Sub
+
+    <Fact>
+    Public Sub Resim_goster_resmi_secilen_boyutta_gosterir()
+        Baslat()
+        Calistir("DELETE FROM TBLCARI")
+        Dim kart = F.FrmCariKart
+        kart.Show()
+        kart.PicBoxResim.Image = New Drawing.Bitmap(40, 30)
+        Isle(kart, "BtnResimBuyut_Click", kart.BtnResimBuyut, EventArgs.Empty)
+        Dim g = F.FrmResimGoster
+        Assert.True(g.Visible)
+        Assert.Same(kart.PicBoxResim.Image, g.PictureBox1.Image)
+        g.ComboBox1.SelectedItem = "Zoom"
+        Assert.Equal(PictureBoxSizeMode.Zoom, g.PictureBox1.SizeMode)
+    End Sub
+
+    <Fact>
+    Public Sub Kasa_hesap_kartlari_ana_ve_alt_hesapla_bakiyesini_gosterir()
+        Baslat()
+        Dim ana = AnaPencere()
+        Try
+            ana.HesapKartlariToolStripMenuItem.PerformClick()
+            Dim liste = F.FrmHesapKartları
+            liste.AnaHesapEkleToolStripMenuItem.PerformClick()
+            F.FrmHesapKartiEkle.TxtHesapKodu.Text = "770"
+            F.FrmHesapKartiEkle.TxtHesapAdi.Text = "GIDERLER"
+            F.FrmHesapKartiEkle.Button1.PerformClick()
+            liste.HesapEkleToolStripMenuItem.PerformClick()
+            Dim ekle = F.FrmHesapKartiEkle
+            ekle.TxtHesapKodu.Text = "770.01"
+            ekle.TxtHesapAdi.Text = "KIRA"
+            ekle.CboxAnaHesap.SelectedValue = "770"
+            ekle.Button1.PerformClick()
+            Assert.Equal("770", TestDb.Deger("SELECT AnaHesapKodu FROM TBLKSHESAP WHERE HesapKodu='770.01' AND SirketKodu=@p0", TestDb.SirketKodu))
+            Calistir("INSERT INTO TBLKASAISL (Islem_No, Kasa_Kodu, Alacak, Borc, Hesap_Kodu, F, Sirket_Kodu) VALUES ('I-1', 'K01', 50, 0, '770.01', 0, @p0)", TestDb.SirketKodu)
+            liste.Yenile()
+            Assert.Equal(-50D, CDec(liste.DataGridView1.Item("Tutar", 1).Value))
+
+            ' a sub account is opened, renamed and saved
+            liste.DataGridView1.CurrentCell = liste.DataGridView1.Item("HesapKodu", 1)
+            liste.MenuItemIncele.PerformClick()
+            ekle = F.FrmHesapKartiEkle
+            Assert.Equal("770.01", ekle.TxtHesapKodu.Text)
+            ekle.TxtHesapAdi.Text = "KIRA GIDERI"
+            ekle.Button1.PerformClick()
+            Assert.Equal("KIRA GIDERI", Trim(TestDb.Deger("SELECT HesapAdi FROM TBLKSHESAP WHERE HesapKodu='770.01'")))
+            liste.DataGridView1.CurrentCell = liste.DataGridView1.Item("HesapKodu", 1)
+            liste.SilToolStripMenuItem.PerformClick()
+            Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLKSHESAP"))
+        Finally
+            Kapat(ana)
+        End Try
+    End Sub
+End Class
