@@ -18,14 +18,8 @@ Public Class MiscTests
     ''' <summary>A fresh company with rights, number series, the TL currency, a cash box and two accounts.</summary>
     Private Shared Sub Baslat(ParamArray yetkiler() As String)
         TestDb.Ac()
-        For Each kod In yetkiler
-            Calistir("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi, kod)
-        Next
-        F.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
-        For Each seri In {"CARI FIS NO|CF", "ISLEM NO|I", "PLASIYER NO|P"}
-            Dim p = seri.Split("|"c)
-            Calistir("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, 1, '-', 0, 4, @p2)", p(0), p(1), TestDb.SirketKodu)
-        Next
+        TestDb.Yetkiler(yetkiler)
+        TestDb.Sayaclar("CARI FIS NO", "ISLEM NO", "PLASIYER NO")
         Calistir("INSERT INTO TBLDOVKUR (Sembol, Para_Adi, Tur_1, Sirket_Kodu) VALUES ('TL', 'TURK LIRASI', 1, @p0)", TestDb.SirketKodu)
         Calistir("INSERT INTO TBLKASA (Kasa_Kodu, Kasa_Adi, Sirket_Kodu) VALUES ('K01', 'MERKEZ KASA', @p0)", TestDb.SirketKodu)
         For Each c In {"C001|ALICI TICARET|Alıcı", "C002|SATICI SANAYI|Satıcı"}
@@ -316,13 +310,13 @@ Public Class MiscTests
             Dim k = F.FrmPlasiyerKarti
             TestOrtam.Bekle(100)
             k.BtnYeni.PerformClick()
-            Assert.Equal("P1-001", k.TxtPlasiyerKodu.Text)
+            Assert.Equal("PN1.00001", k.TxtPlasiyerKodu.Text)
             k.TxtPlasiyerAdi.Text = "AHMET"
             k.BtnKaydet.PerformClick()
-            Assert.Equal("AHMET", TestDb.Deger("SELECT Plasiyer_Adi FROM TBLPLSYR WHERE Plasiyer_Kodu='P1-001' AND Sirket_Kodu=@p0", TestDb.SirketKodu))
+            Assert.Equal("AHMET", TestDb.Deger("SELECT Plasiyer_Adi FROM TBLPLSYR WHERE Plasiyer_Kodu='PN1.00001' AND Sirket_Kodu=@p0", TestDb.SirketKodu))
 
-            Calistir("UPDATE TBLCARI SET Plasiyer_Kodu='P1-001', Plasiyer_Adi='AHMET' WHERE Cari_Kod='C001'")
-            Calistir("INSERT INTO TBL_SGFATURA (Fatura_No, IslemNo, Plasiyer_Kodu, Plasiyer_Adi, F, Sirket_Kodu) VALUES ('SF-1', 'I-1', 'P1-001', 'AHMET', 0, @p0)", TestDb.SirketKodu)
+            Calistir("UPDATE TBLCARI SET Plasiyer_Kodu='PN1.00001', Plasiyer_Adi='AHMET' WHERE Cari_Kod='C001'")
+            Calistir("INSERT INTO TBL_SGFATURA (Fatura_No, IslemNo, Plasiyer_Kodu, Plasiyer_Adi, F, Sirket_Kodu) VALUES ('SF-1', 'I-1', 'PN1.00001', 'AHMET', 0, @p0)", TestDb.SirketKodu)
             k.DataGridListe.CurrentCell = k.DataGridListe.Item("Plasiyer_Kodu", 0)
             Isle(k, "DataGridListe_CellClick", k.DataGridListe, New DataGridViewCellEventArgs(0, 0))
             k.TxtPlasiyerKodu.Text = "P2" : k.TxtPlasiyerAdi.Text = "AHMET YILMAZ"
