@@ -412,4 +412,36 @@ Public Class MiscTests
             Kapat(ana)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Tig_kodu_eklenir_kod_degisince_carilere_yayilir_secilir_ve_silinir()
+        Baslat("223", "224", "225", "226")
+        TestDb.Sayaclar("TIG KODU")
+        Calistir("DELETE FROM TBLCARI")
+        Dim t = F.FrmTigKarti
+        t.TextBox3.Text = "Cari Kart"
+        t.Show()
+        t.BtnYeni.PerformClick()
+        Dim kod = t.TxtTigKodu.Text
+        Assert.Equal("TK1.00001", kod)
+        t.TxtTigAdi.Text = "TOPTANCILAR"
+        t.BtnKaydet.PerformClick()
+        Assert.Equal("TOPTANCILAR", TestDb.Deger("SELECT TIG_Adi FROM TBL_TIG WHERE TIG_Kodu=@p0 AND Sirket_Kodu=@p1", kod, TestDb.SirketKodu))
+
+        Calistir("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, TIG_Kodu, Sirket_Kodu) VALUES ('C009', 'TOPTAN AS', @p0, @p1)", kod, TestDb.SirketKodu)
+        t.DataGridTig.CurrentCell = t.DataGridTig.Item("TIG_Kodu", 0)
+        t.TxtTigKodu.Text = "TOPTAN"
+        t.BtnDuzelt.PerformClick()
+        Assert.Equal("TOPTAN", TestDb.Deger("SELECT TIG_Kodu FROM TBLCARI WHERE Cari_Kod='C009'"))
+
+        t.DataGridTig.CurrentCell = t.DataGridTig.Item("TIG_Kodu", 0)
+        t.Gonder()
+        Assert.Equal("TOPTAN", F.FrmCariKart.TextBox40.Text)
+
+        t = F.FrmTigKarti
+        t.Show()
+        t.DataGridTig.CurrentCell = t.DataGridTig.Item("TIG_Kodu", 0)
+        t.BtnSil.PerformClick()
+        Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBL_TIG"))
+    End Sub
 End Class
