@@ -42,7 +42,7 @@ Public Class PaketServis_SiparisListesi
             strdeger_al("Select COUNT(Primary_Key) as Ksayi FROM TBLCARI  with(nolock) WHERE (Telefon1='" & tirnakDuzelt(TextBox7.Text) & "' OR Telefon2='" & tirnakDuzelt(TextBox10.Text) & "' OR Cep_Telefonu='" & tirnakDuzelt(TextBox8.Text) & "' OR Fax='" & tirnakDuzelt(TextBox9.Text) & "') AND Sirket_Kodu='" & tirnakDuzelt(FrmGiris.txtsubekodu.Text) & "'", "Ksayi", 0, kayitvarmi)
             ' Uses the same WHERE as the count above. -1 is the default passed in for when no row
             ' is found.
-            strdeger_al("Select Primary_Key FROM TBLCARI  with(nolock) WHERE (Telefon1='" & tirnakDuzelt(TextBox7.Text) & "' OR Telefon2='" & tirnakDuzelt(TextBox10.Text) & "' OR Cep_Telefonu='" & tirnakDuzelt(TextBox8.Text) & "' OR Fax='" & tirnakDuzelt(TextBox9.Text) & "') AND Sirket_Kodu='" & tirnakDuzelt(FrmGiris.txtsubekodu.Text) & "'", "Primary_Key", -1, cariPrimaryKey)
+            anadeger_al("Select Primary_Key FROM TBLCARI  with(nolock) WHERE (Telefon1='" & tirnakDuzelt(TextBox7.Text) & "' OR Telefon2='" & tirnakDuzelt(TextBox10.Text) & "' OR Cep_Telefonu='" & tirnakDuzelt(TextBox8.Text) & "' OR Fax='" & tirnakDuzelt(TextBox9.Text) & "') AND Sirket_Kodu='" & tirnakDuzelt(FrmGiris.txtsubekodu.Text) & "'", "Primary_Key", -1, cariPrimaryKey)
             ' Zero matches inserts a new card. Otherwise the row with cariPrimaryKey is
             ' overwritten.
             If kayitvarmi = 0 Then ' yeni cari ekleniyor .
@@ -334,6 +334,11 @@ Public Class PaketServis_SiparisListesi
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Me.Close()
+    End Sub
+
+    Private Sub TextBox7_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox7.KeyDown
+        ' The caller's number typed into "Telefon 1" finds the customer and the last open order.
+        If e.KeyCode = Keys.Enter Then SiparisiBul(TextBox7.Text)
     End Sub
 
 

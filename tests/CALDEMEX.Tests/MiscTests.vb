@@ -444,4 +444,43 @@ Public Class MiscTests
         t.BtnSil.PerformClick()
         Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBL_TIG"))
     End Sub
+
+    <Fact>
+    Public Sub Paket_servis_musteriyi_kaydeder_ve_telefonla_acik_siparisini_bulur()
+        Baslat()
+        TestDb.Sayaclar("CARI KOD")
+        Dim ana = AnaPencere()
+        Try
+            ana.PaketServisToolStripMenuItem.PerformClick()
+            Dim p = F.PaketServis_SiparisListesi
+            p.TextBox6.Text = "AYSE KAYA" : p.TextBox7.Text = "2125550000" : p.TextBox11.Text = "CICEK SK. 5"
+            p.Button1.PerformClick()
+            Dim kod = CStr(TestDb.Deger("SELECT Cari_Kod FROM TBLCARI WHERE Telefon1='2125550000' AND Sirket_Kodu=@p0", TestDb.SirketKodu))
+            Assert.Equal("CK1.00001", kod)
+            ' the same number again updates that customer instead of adding one
+            p.TextBox11.Text = "GUL SK. 7"
+            p.Button1.PerformClick()
+            Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLCARI WHERE Telefon1='2125550000'"))
+            Assert.Equal("GUL SK. 7", TestDb.Deger("SELECT Adres FROM TBLCARI WHERE Cari_Kod=@p0", kod))
+            p.Close()
+
+            ' a parked order of this customer
+            Calistir("INSERT INTO TBLHSBLIST (Fis_No, IslemNo, Cari_Kod, Cari_Adi, F, Sirket_Kodu) VALUES ('HS-5', 'I-5', @p0, 'AYSE KAYA', 0, @p1)", kod, TestDb.SirketKodu)
+            Calistir("INSERT INTO TBL_HSGFIS (Fis_No, IslemNo, Cari_Kodu, Cari_Adi, Tarih, zaman, F, Sirket_Kodu) VALUES ('HS-5', 'I-5', @p0, 'AYSE KAYA', GETDATE(), '12:30:00', 0, @p1)", kod, TestDb.SirketKodu)
+            For Each satir In {"PIDE|2|10|20", "AYRAN|3|5|15"}
+                Dim s = satir.Split("|"c)
+                Calistir("INSERT INTO TBL_HSDFIS (Fis_No, IslemNo, Cari_Kodu, Stok_Adi, Miktar, Birim, Birim_Fiyat, Kdv, Kdvli_Tutar, F, Sirket_Kodu) VALUES ('HS-5', 'I-5', @p0, @p1, @p2, 'ADET', @p3, 0, @p4, 0, @p5)", kod, s(0), CInt(s(1)), CInt(s(2)), CInt(s(3)), TestDb.SirketKodu)
+            Next
+            ana.PaketServisToolStripMenuItem.PerformClick()
+            p = F.PaketServis_SiparisListesi
+            p.TextBox7.Text = "2125550000"
+            Isle(p, "TextBox7_KeyDown", p.TextBox7, New KeyEventArgs(Keys.Enter))
+            Assert.Equal("AYSE KAYA", p.TextBox6.Text)
+            Assert.Equal(2, p.DataGridView1.RowCount)
+            Assert.Equal("Durumu : Teslim Edilmedi", p.MetroLabel2.Text)
+            Assert.Equal("Tutar: " & FormatNumber(35, 2), p.MetroLabel4.Text)
+        Finally
+            Kapat(ana)
+        End Try
+    End Sub
 End Class
