@@ -323,7 +323,11 @@ Public Class PaketServis_SiparisListesi
             'satır bulunamadı yani sipariş yok siyah ekran öngörülüyor
         Else
             ' fisno still holds the receipt SiparisiBul found for the phone it was given.
-            FrmSatisEkrani.Fis_Bilgileri_Getir(fisno)
+            ' The POS screen loads a receipt by its transaction number, not by its receipt number.
+            Dim islemNoKomut As New SqlCommand("SELECT IslemNo FROM TBLHSBLIST WHERE Fis_No=@Fis_No AND F='0' AND Sirket_Kodu=@Sirket_Kodu", baglanti)
+            islemNoKomut.Parameters.AddWithValue("@Fis_No", If(fisno, ""))
+            islemNoKomut.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
+            FrmSatisEkrani.Fis_Bilgileri_Getir(Convert.ToString(islemNoKomut.ExecuteScalar()))
             FrmSatisEkrani.TextBox7.Text = fisno
         End If
 
