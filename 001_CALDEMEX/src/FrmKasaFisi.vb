@@ -398,39 +398,39 @@ Public Class FrmKasaFisi
             ' character. A value matching no branch leaves the desk and amount fields untouched.
             If drm("Islem_Turu") = "Kur Farkı (Borc)" Then
                 strdeger_al("Select Kasa_Kodu FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasakodu.Text)
-                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasaadi.Text)
+                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Adi", "", txtkaynakkasaadi.Text)
                 dbldeger_al("SELECT Borc FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Borc", 0, tutar)
                 txttutar.Text = FormatNumber(tutar, 2)
 
             End If
             If drm("Islem_Turu") = "Kur Farkı (Alacak)" Then
                 strdeger_al("Select Kasa_Kodu FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasakodu.Text)
-                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasaadi.Text)
+                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Adi", "", txtkaynakkasaadi.Text)
                 dbldeger_al("SELECT Alacak FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Alacak", 0, tutar)
                 txttutar.Text = FormatNumber(tutar, 2)
             End If
             If drm("Islem_Turu") = "Acılıs (Borc)" Then
                 strdeger_al("Select Kasa_Kodu FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasakodu.Text)
-                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasaadi.Text)
+                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Adi", "", txtkaynakkasaadi.Text)
                 dbldeger_al("SELECT Borc FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Borc", 0, tutar)
                 txttutar.Text = FormatNumber(tutar, 2)
 
             End If
             If drm("Islem_Turu") = "Acılıs (Alacak)" Then
                 strdeger_al("Select Kasa_Kodu FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasakodu.Text)
-                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasaadi.Text)
+                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Adi", "", txtkaynakkasaadi.Text)
                 dbldeger_al("SELECT Alacak FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Alacak", 0, tutar)
                 txttutar.Text = FormatNumber(tutar, 2)
             End If
             If drm("Islem_Turu").ToString = "Gelir" Then
                 strdeger_al("Select Kasa_Kodu FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasakodu.Text)
-                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasaadi.Text)
+                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Adi", "", txtkaynakkasaadi.Text)
                 dbldeger_al("SELECT Borc FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Borc", 0, tutar)
                 txttutar.Text = FormatNumber(tutar, 2)
             End If
             If drm("Islem_Turu") = "Gider" Then
                 strdeger_al("Select Kasa_Kodu FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasakodu.Text)
-                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasaadi.Text)
+                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Adi", "", txtkaynakkasaadi.Text)
                 dbldeger_al("SELECT Alacak FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0  AND Sirket_Kodu='" & subeKoduSql & "'", "Alacak", 0, tutar)
                 txttutar.Text = FormatNumber(tutar, 2)
             End If
@@ -439,9 +439,9 @@ Public Class FrmKasaFisi
                 ' Borc>0 row, mirroring how the save writes a transfer. The amount comes from the
                 ' Alacak side.
                 strdeger_al("Select Kasa_Kodu FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Alacak>0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasakodu.Text)
-                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Alacak>0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasaadi.Text)
+                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Alacak>0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Adi", "", txtkaynakkasaadi.Text)
                 strdeger_al("SELECT Kasa_Kodu FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Borc>0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txthedefkasakodu.Text)
-                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Borc>0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txthedefkasaadi.Text)
+                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Borc>0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Adi", "", txthedefkasaadi.Text)
                 dbldeger_al("SELECT Alacak FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Alacak>0 AND Sirket_Kodu='" & subeKoduSql & "'", "Alacak", 0, tutar)
                 txttutar.Text = FormatNumber(tutar, 2)
             End If
@@ -449,9 +449,9 @@ Public Class FrmKasaFisi
                 ' The desk lookups match the other transfer type. Here the amount is taken from
                 ' the Borc>0 row; both rows carry the same figure when saved from this form.
                 strdeger_al("SELECT Kasa_Kodu FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Alacak>0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasakodu.Text)
-                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Alacak>0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txtkaynakkasaadi.Text)
+                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Alacak>0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Adi", "", txtkaynakkasaadi.Text)
                 strdeger_al("SELECT Kasa_Kodu FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Borc>0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txthedefkasakodu.Text)
-                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Borc>0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Kodu", "", txthedefkasaadi.Text)
+                strdeger_al("SELECT Kasa_Adi FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Borc>0 AND Sirket_Kodu='" & subeKoduSql & "'", "Kasa_Adi", "", txthedefkasaadi.Text)
                 dbldeger_al("SELECT Borc FROM TBLKASAISL WHERE Islem_No='" & islemNoSql & "' AND F=0 AND Borc>0 AND Sirket_Kodu='" & subeKoduSql & "'", "Borc", 0, tutar)
                 txttutar.Text = FormatNumber(tutar, 2)
             End If

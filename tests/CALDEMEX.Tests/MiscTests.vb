@@ -483,4 +483,52 @@ Public Class MiscTests
             Kapat(ana)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Kasa_virmani_incelemeden_acilip_yeniden_kaydedilince_iki_kasayi_korur()
+        Baslat("520")
+        Calistir("INSERT INTO TBLKASA (Kasa_Kodu, Kasa_Adi, Sirket_Kodu) VALUES ('K02', 'SUBE KASA', @p0)", TestDb.SirketKodu)
+        Dim islemler = F.FrmKasaIslemleri
+        islemler.Show()
+        islemler.CBoxKasa.SelectedValue = "K01"
+        islemler.VirmanBorcToolStripMenuItem.PerformClick()
+        Dim fis = F.FrmKasaFisi
+        fis.txthedefkasakodu.Text = "K02" : fis.txthedefkasaadi.Text = "SUBE KASA"
+        fis.txttutar.Text = "100"
+        fis.BtnKaydet.PerformClick()
+        Dim no = fis.txtIslemNo.Text
+        fis.Close()
+
+        islemler.Yenile()
+        islemler.DataGridKasaIslemler.CurrentCell = islemler.DataGridKasaIslemler.Item("Islem_No", 0)
+        islemler.IncelToolStripMenuItem.PerformClick()
+        fis = F.FrmKasaFisi
+        Assert.Equal(no, fis.txtIslemNo.Text)
+        Assert.Equal("K02", fis.txthedefkasakodu.Text)
+        Assert.Equal("SUBE KASA", fis.txthedefkasaadi.Text)
+        fis.txttutar.Text = "150"
+        fis.BtnKaydet.PerformClick()
+        Assert.Equal(2D, Sayi("SELECT COUNT(*) FROM TBLKASAISL WHERE Islem_No=@p0 AND F=0", no))
+        Assert.Equal(150D, Sayi("SELECT Borc FROM TBLKASAISL WHERE Islem_No=@p0 AND F=0 AND Kasa_Kodu='K02' AND Kasa_Adi='SUBE KASA'", no))
+        Assert.Equal(150D, Sayi("SELECT Alacak FROM TBLKASAISL WHERE Islem_No=@p0 AND F=0 AND Kasa_Kodu='K01' AND Kasa_Adi='MERKEZ KASA'", no))
+    End Sub
+
+    <Fact>
+    Public Sub Hizli_islem_fisinde_tutmayan_virman_kaydedilmez()
+        Baslat()
+        Dim fis = F.FrmHizliIslemFisi
+        fis.Show()
+        Dim g = fis.DataGridListe
+        For Each tutar In {500, -300}
+            Dim r = g.Rows.Add()
+            g.Item("Fis_Turu", r).Value = "VIRMAN FISI"
+            g.Item("Doviz_Turu", r).Value = "TL"
+            g.Item("Cari_Kodu", r).Value = If(tutar > 0, "C001", "C002")
+            g.Item("Tutar", r).Value = tutar
+        Next
+        fis.TxtIslemNo.Text = "V-1"
+        fis.BtnKaydet.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Virman Fişlerinde Tutar Uyuşmazlıgı"))
+        Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo='V-1'"))
+    End Sub
 End Class
