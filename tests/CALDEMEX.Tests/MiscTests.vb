@@ -17,6 +17,10 @@ Public Class MiscTests
 
     ''' <summary>A fresh company with rights, number series, the TL currency, a cash box and two accounts.</summary>
     Private Shared Sub Baslat(ParamArray yetkiler() As String)
+        ' voucher windows left open by earlier tests would carry their rows into this one
+        For Each acik In Application.OpenForms.Cast(Of Form)().Where(Function(o) TypeOf o Is CALDEMEX.FrmHizliIslemFisi OrElse TypeOf o Is CALDEMEX.FrmKasaFisi OrElse TypeOf o Is CALDEMEX.FrmCariHesapFisi).ToList()
+            acik.Close()
+        Next
         TestDb.Ac()
         TestDb.Yetkiler(yetkiler)
         TestDb.Sayaclar("CARI FIS NO", "ISLEM NO", "PLASIYER NO")
@@ -530,5 +534,6 @@ Public Class MiscTests
         fis.BtnKaydet.PerformClick()
         Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Virman Fişlerinde Tutar Uyuşmazlıgı"))
         Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo='V-1'"))
+        fis.Close()
     End Sub
 End Class
