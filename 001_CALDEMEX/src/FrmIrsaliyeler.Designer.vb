@@ -88,6 +88,7 @@ Partial Class FrmIrsaliyeler
         Me.DataGridAlimIrsaliyeler.Name = "DataGridAlimIrsaliyeler"
         Me.DataGridAlimIrsaliyeler.Size = New System.Drawing.Size(883, 358)
         Me.DataGridAlimIrsaliyeler.TabIndex = 0
+        Me.DataGridAlimIrsaliyeler.Columns.Add(New System.Windows.Forms.DataGridViewCheckBoxColumn() With {.Name = "AlIrsSec", .HeaderText = ""})
         '
         'ContextMenuStrip2
         '
@@ -226,6 +227,7 @@ Partial Class FrmIrsaliyeler
         Me.DataGridSatisIrsaliyeler.Name = "DataGridSatisIrsaliyeler"
         Me.DataGridSatisIrsaliyeler.Size = New System.Drawing.Size(883, 358)
         Me.DataGridSatisIrsaliyeler.TabIndex = 0
+        Me.DataGridSatisIrsaliyeler.Columns.Add(New System.Windows.Forms.DataGridViewCheckBoxColumn() With {.Name = "StIrsSec", .HeaderText = ""})
         '
         'GroupBox1
         '
