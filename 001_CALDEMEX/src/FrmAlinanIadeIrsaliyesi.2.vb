@@ -58,7 +58,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         For i = 0 To DataGridView5.RowCount - 1
             Birim.Items.Add(DataGridView5("Birim", i).Value)
         Next
-        DataGridKalemler.Columns.Item("Stok_adi").Width = 300
+        DataGridKalemler.Columns.Item("Stok_Adi").Width = 300
         DataGridKalemler.Columns.Item("Tur").Width = 85
         DataGridKalemler.Columns.Item("Barkod_Kodu").Width = 85
         DataGridKalemler.Columns.Item("Stok_Kodu").Width = 85

@@ -22,13 +22,17 @@ Public Class PurchaseTests
         TestDb.Yetkiler(kodlar)
         TestDb.Sayaclar("ALIM FATURA NO", "ISLEM NO")
         TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, TIG_Kodu, Kilit, Fiyat_Turu, TC_Kimlik_No, Vergi_Kimlik_No, Sirket_Kodu) VALUES ('S001', 'TEDARIKCI A.S.', 'Satıcı', 'T1', 'Pasif', '1-1.Fiyat', '', '1111111111', @p0)", TestDb.SirketKodu)
-        ' invoice lines post stock movements (the company setting; a rule test turns it off)
-        TestDb.Deger("UPDATE TBLSRKT SET FatKalemleriDahil=1")
+        ' invoice and waybill lines post stock movements, waybills post to the account (the company's settings)
+        TestDb.Deger("UPDATE TBLSRKT SET FatKalemleriDahil=1, IrsKalemleriDahil=1, Ch_Irs_Degeri=1")
+        ' the line columns the user shows (saved by the documents' column panel)
+        TestDb.Deger("UPDATE TBLKLLNC SET FaturaAlanlari=@p0, IrsaliyeAlanlari=@p0", "Tur,Stok_Kodu,Stok_Adi,Miktar,Birim,Birim_Fiyat2,Kdv,Tutar")
         ' the documents open on the company's currencies and warehouses
         TestDb.Deger("INSERT INTO TBLDOVKUR (Sembol, Sirket_Kodu) VALUES ('TL', @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLDPSABIT (Depo_Kodu, Depo_Adi, Sirket_Kodu) VALUES ('D1', 'ANA DEPO', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLKASA (Kasa_Kodu, Kasa_Adi, Sirket_Kodu) VALUES ('K1', 'MERKEZ KASA', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLHZMT (Hizmet_Kodu, Hizmet_Adi, Birim, Kdv_Orani, Aciklama, F, Sirket_Kodu) VALUES ('HZ1', 'NAKLIYE', 'ADET', 20, '', 0, @p0)", TestDb.SirketKodu)
         For Each s In {"ST1", "ST2"}
-            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_adi, Barkod, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Satis_Fiyati2, Satis_Fiyati3, Satis_Fiyati4, Kdv_Oran1, Sirket_Kodu) VALUES (@p0, @p1, '', 'ADET', 10, 15, 15, 15, 15, 20, @p2)", s, "URUN " & s, TestDb.SirketKodu)
+            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_adi, Barkod, Fiyat_Birimi, Birim1, Birim2, Birim3, Alis_Fiyati1, Satis_Fiyati1, Satis_Fiyati2, Satis_Fiyati3, Satis_Fiyati4, Kdv_Oran1, Sirket_Kodu) VALUES (@p0, @p1, '', 'ADET', 'ADET', '', '', 10, 15, 15, 15, 15, 20, @p2)", s, "URUN " & s, TestDb.SirketKodu)
             ' the stock list shows stocks with movements: an empty opening one, as the stock card writes
             TestDb.Deger("INSERT INTO TBLSTHARK (Stok_Kodu, Stok_Adi, Tarih, Islem, IslemNo, Giris_Miktari, Cikis_Miktari, Depo_Kodu, Depo_Adi, Sirket_Kodu, F) VALUES (@p0, @p1, @p2, 'Acılıs', 'ACILIS', 0, 0, '', '', @p3, 0)", s, "URUN " & s, Today.AddYears(-1), TestDb.SirketKodu)
         Next
@@ -117,6 +121,158 @@ Public Class PurchaseTests
         Assert.Equal(faturaNo, fat.txtfaturano.Text)
         Assert.Equal("S001", fat.txtcarikod.Text)
         Assert.Equal("ST2", fat.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+    End Sub
+
+    ''' <summary>The waybill list in the main window (as FrmSatisFaturasi opens it), adding a waybill of this type.</summary>
+    Private Shared Function IrsaliyeListesi(ana As MDIAna, tur As String) As FrmIrsaliyeler
+        Dim liste = F.FrmIrsaliyeler
+        liste.MdiParent = ana
+        liste.Show()
+        liste.ComboBox1.Text = tur
+        liste.EkleMenuItem.PerformClick()
+        Return liste
+    End Function
+
+    <Fact>
+    Public Sub Alinan_iade_faturasi_kasadan_kaydedilir_listelenir_ve_yeniden_acilir()
+        Dim ana = AnaPencere("314", "315", "316")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        Dim liste = F.FrmFaturalar
+        liste.ComboBox1.Text = "[03] ALINAN IADE FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim fat = F.FrmAlinanIadeFaturasi
+        Dim islemNo = fat.TxtIslemNo.Text
+        CariSec(fat.Button1)
+        fat.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(fat.DataGridKalemler, AddressOf fat.StokKoduAra)
+        fat.CBoxKasa.SelectedValue = "K1"
+        fat.SfBtnKaydet.PerformClick()
+
+        Assert.Equal("03", TestDb.Deger("SELECT Fatura_Turu FROM TBL_AGFATURA WHERE IslemNo=@p0 AND Cari_Kodu='S001' AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        ' the returned goods come back in; the supplier is credited and paid from the cash box
+        Assert.Equal(5.0, Sayi("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(60.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", islemNo))
+        Assert.Equal(60.0, Sayi("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", islemNo))
+        Assert.Equal(60.0, Sayi("SELECT SUM(Alacak) FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K1' AND F=0", islemNo))
+
+        fat.Close()
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.Yenile()
+        liste.DataGridAlimFaturalari.CurrentCell = liste.DataGridAlimFaturalari.Rows(0).Cells("Fatura_No")
+        liste.Incelemenuitem.PerformClick()
+        Assert.Equal("S001", F.FrmAlinanIadeFaturasi.txtcarikod.Text)
+        Assert.Equal("ST1", F.FrmAlinanIadeFaturasi.DataGridKalemler.Item("Stok_Kodu", 0).Value)
+    End Sub
+
+    <Fact>
+    Public Sub Alinan_hizmet_faturasi_hizmet_listesinden_kaydedilir_listelenir_ve_yeniden_acilir()
+        Dim ana = AnaPencere("314", "315", "316")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        Dim liste = F.FrmFaturalar
+        liste.ComboBox1.Text = "[04] ALINAN HIZMET FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim fat = F.FrmAlinanHizmetFaturasi
+        Dim islemNo = fat.TxtIslemNo.Text
+        CariSec(fat.Button1)
+        Dim g = fat.DataGridKalemler
+        For i = 0 To 1
+            If g.Rows.Count <= i OrElse g.Rows(i).IsNewRow Then g.Rows.Insert(i, 1)
+            ' entering an empty line's code cell opens the service list, which sends the service back
+            g.CurrentCell = g.Item("Stok_Kodu", i)
+            Dim hizmetler = F.FrmHizmetListesi
+            Assert.True(hizmetler.Visible)
+            hizmetler.DataGridView1.CurrentCell = hizmetler.DataGridView1.Item("Hizmet_Kodu", 0)
+            hizmetler.Gonder()
+            g.CurrentCell = g.Item("Miktar", i)
+            g.BeginEdit(True)
+            g.EditingControl.Text = CStr(i + 2)
+            g.EndEdit()
+            g.CurrentCell = g.Item("Birim_Fiyat2", i)
+            g.BeginEdit(True)
+            g.EditingControl.Text = "10"
+            g.EndEdit()
+        Next
+        fat.BtnKaydet.PerformClick()
+
+        Assert.Equal("04", TestDb.Deger("SELECT Fatura_Turu FROM TBL_AGFATURA WHERE IslemNo=@p0 AND Cari_Kodu='S001' AND F=0", islemNo))
+        Assert.Equal("NAKLIYE", TestDb.Deger("SELECT MIN(Stok_Adi) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0 HAVING COUNT(*)=2", islemNo))
+        ' typed prices include VAT (the company has no VAT setting: "Dahil")
+        Assert.Equal(50.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", islemNo))
+
+        fat.Close()
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.Yenile()
+        liste.DataGridAlimFaturalari.CurrentCell = liste.DataGridAlimFaturalari.Rows(0).Cells("Fatura_No")
+        liste.Incelemenuitem.PerformClick()
+        Assert.Equal("S001", F.FrmAlinanHizmetFaturasi.txtcarikod.Text)
+        Assert.Equal("HZ1", F.FrmAlinanHizmetFaturasi.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+    End Sub
+
+    <Fact>
+    Public Sub Alim_irsaliyesi_kaydedilir_listelenir_yeniden_acilir_ve_alim_faturasina_donusur()
+        Dim ana = AnaPencere("311", "312", "313")
+        Dim liste = IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
+        Dim irs = F.FrmAlimIrsaliyesi
+        Assert.True(irs.Visible)
+        Dim islemNo = irs.TxtIslemNo.Text
+        irs.txtirsaliyeno.Text = "A-0001"
+        CariSec(irs.Button1)
+        irs.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(irs.DataGridKalemler, AddressOf irs.StokKoduAra)
+        irs.BtnKaydet.PerformClick()
+
+        Assert.Equal("A-0001", TestDb.Deger("SELECT Irsaliye_No FROM TBL_AGIRSALIYE WHERE IslemNo=@p0 AND Irsaliye_Turu='17' AND Cari_Kodu='S001' AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(5.0, Sayi("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo))
+
+        irs.Close()
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.YeniLoad()
+        Dim satirlar = liste.DataGridAlimIrsaliyeler
+        Assert.Equal(1, satirlar.Rows.Count)
+        satirlar.CurrentCell = satirlar.Rows(0).Cells("Irsaliye_No")
+        liste.InceleMenuItem.PerformClick()
+        Assert.Equal("A-0001", F.FrmAlimIrsaliyesi.txtirsaliyeno.Text)
+        Assert.Equal("ST2", F.FrmAlimIrsaliyesi.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+        F.FrmAlimIrsaliyesi.Close()
+
+        ' the ticked waybill becomes a purchase invoice of its supplier and lines
+        satirlar.Item("AlIrsSec", 0).Value = True
+        liste.SatısFaturasıToolStripMenuItem.PerformClick()
+        Dim fat = F.FrmAlimFaturasi
+        Assert.Equal("S001", fat.txtcarikod.Text)
+        Assert.Equal("Satıcı", fat.TextBox32.Text)
+        Assert.Equal("ST2", fat.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+        fat.txtfaturano.Text = "F-1"
+        fat.SfBtnKaydet.PerformClick()
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA a JOIN TBL_AGFATURA g ON g.IslemNo=a.IslemNo WHERE g.Fatura_No='F-1' AND g.Cari_Kodu='S001' AND a.F=0"))
+    End Sub
+
+    <Fact>
+    Public Sub Alinan_iade_irsaliyesi_kaydedilir_listelenir_ve_yeniden_acilir()
+        Dim ana = AnaPencere("311", "312")
+        Dim liste = IrsaliyeListesi(ana, "[22] ALINAN IADE IRSALIYESI")
+        Dim irs = F.FrmAlinanIadeIrsaliyesi
+        Assert.True(irs.Visible)
+        Dim islemNo = irs.TxtIslemNo.Text
+        irs.txtirsaliyeno.Text = "R-0001"
+        CariSec(irs.Button1)
+        irs.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(irs.DataGridKalemler, AddressOf irs.StokKoduAra)
+        irs.BtnKaydet.PerformClick()
+
+        Assert.Equal("R-0001", TestDb.Deger("SELECT Irsaliye_No FROM TBL_AGIRSALIYE WHERE IslemNo=@p0 AND Irsaliye_Turu='22' AND Cari_Kodu='S001' AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(5.0, Sayi("SELECT SUM(Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo))
+
+        irs.Close()
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.YeniLoad()
+        liste.DataGridAlimIrsaliyeler.CurrentCell = liste.DataGridAlimIrsaliyeler.Rows(0).Cells("Irsaliye_No")
+        liste.InceleMenuItem.PerformClick()
+        Assert.Equal("R-0001", F.FrmAlinanIadeIrsaliyesi.txtirsaliyeno.Text)
+        Assert.Equal("ST1", F.FrmAlinanIadeIrsaliyesi.DataGridKalemler.Item("Stok_Kodu", 0).Value)
     End Sub
 
 End Class
