@@ -269,8 +269,8 @@ Partial Public Class FrmAlimIrsaliyesi
         If oku3.Read Then
             TxtCarikod.Text = oku3("Cari_Kodu").ToString
             Txtcariadi.Text = oku3("Cari_Adi").ToString
-            DtDTarih.Text = oku3("D_Tarih").ToString
-            DtFSTarih.Text = oku3("F_Sevk_Tarihi").ToString
+            DtDTarih.Value = CDate(oku3("D_Tarih"))
+            DtFSTarih.Value = CDate(oku3("F_Sevk_Tarihi"))
             txtirsaliyeno.Text = oku3("Irsaliye_No").ToString
             TextBox2.Text = oku3("Zaman").ToString
             ComboBox3.Text = oku3("Senaryo").ToString

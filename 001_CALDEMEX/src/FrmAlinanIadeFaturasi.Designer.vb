@@ -922,6 +922,7 @@ Partial Class FrmAlinanIadeFaturasi
         Me.DataGridKalemler.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridKalemler.AllowUserToAddRows = False
         Me.DataGridKalemler.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Tur, Me.Takip, Me.NetTutar, Me.Birim_Puan, Me.Birim_Deger, Me.Barkod_Kodu, Me.Stok_Kodu, Me.Stok_Adi, Me.Miktar, Me.Birim, Me.Birim_Fiyat, Me.Birim_Fiyat2, Me.Kdv_D_H, Me.Sf1, Me.Sf2, Me.Sf3, Me.Sf4, Me.Dovizli_Birim_Fiyat, Me.Doviz_Turu, Me.Indirim, Me.Kdv, Me.Vergi_Kodu, Me.Vergi_Orani, Me.ReasonCode, Me.Tutar, Me.Doviz_Tutari, Me.Kdv_Tutari, Me.Vergi_Tutari, Me.Siparis_Fis_No, Me.Siparis_Tarihi, Me.Puan, Me.Puan_Degeri, Me.Primary})
+        For Each ad In {"Ozel_Hareket_No", "Teslimat_No", "Cikis_Izleme_No", "Odeme_Sekli", "Depo_Kodu", "Depo_Adi"} : Me.DataGridKalemler.Columns.Add(New System.Windows.Forms.DataGridViewTextBoxColumn() With {.Name = ad, .Visible = False}) : Next
         Me.DataGridKalemler.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridKalemler.Location = New System.Drawing.Point(0, 0)
         Me.DataGridKalemler.Name = "DataGridKalemler"

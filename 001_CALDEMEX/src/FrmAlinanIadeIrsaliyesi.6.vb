@@ -182,8 +182,8 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         If sorguoku.Read = True Then
             TxtCarikod.Text = sorguoku("Cari_Kodu").ToString
             Txtcariadi.Text = sorguoku("Cari_Adi").ToString
-            DtDTarih.Text = sorguoku("D_Tarih").ToString
-            DtFSTarih.Text = sorguoku("F_Sevk_Tarihi").ToString
+            DtDTarih.Value = CDate(sorguoku("D_Tarih"))
+            DtFSTarih.Value = CDate(sorguoku("F_Sevk_Tarihi"))
             txtirsaliyeno.Text = sorguoku("Irsaliye_No").ToString
             TextBox2.Text = sorguoku("Zaman").ToString
             ComboBox3.Text = sorguoku("Senaryo").ToString

@@ -308,7 +308,7 @@ Partial Public Class FrmIrsaliyeler
                 FrmAlimFaturasi.Satirtoplamlarial()
                 ' The note date comes from the row holding the current cell, even when several
                 ' notes are ticked.
-                FrmAlimFaturasi.DtIrsaliyeTarihi.Text = DataGridAlimIrsaliyeler.Item("D_Tarih", DataGridAlimIrsaliyeler.CurrentCell.RowIndex).Value
+                FrmAlimFaturasi.DtIrsaliyeTarihi.Value = DataGridAlimIrsaliyeler.Item("D_Tarih", DataGridAlimIrsaliyeler.CurrentCell.RowIndex).Value
             End If
         Else
             MsgBox("Uyarı : " &

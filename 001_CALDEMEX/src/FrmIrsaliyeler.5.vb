@@ -164,7 +164,7 @@ Partial Public Class FrmIrsaliyeler
                 Call FrmVerilenIadeFaturasi.Satirtoplamlarial()
                 ' The delivery-note date is taken from the grid's current row, whichever note that
                 ' is, even when several notes were ticked.
-                FrmVerilenIadeFaturasi.DtIrsaliyeTarihi.Text = DataGridSatisIrsaliyeler("D_Tarih", DataGridSatisIrsaliyeler.CurrentCell.RowIndex).Value
+                FrmVerilenIadeFaturasi.DtIrsaliyeTarihi.Value = DataGridSatisIrsaliyeler("D_Tarih", DataGridSatisIrsaliyeler.CurrentCell.RowIndex).Value
             End If
 
             ' Tab 0 holds purchase delivery notes. They become a received return invoice, using
@@ -287,7 +287,7 @@ Partial Public Class FrmIrsaliyeler
                 Call FrmAlinanIadeFaturasi.Satirtoplamlarial()
                 ' The delivery-note date is taken from the current row of the purchase grid,
                 ' whichever note that is, even when several notes were ticked.
-                FrmAlinanIadeFaturasi.DtIrsaliyeTarihi.Text = DataGridAlimIrsaliyeler("D_Tarih", DataGridAlimIrsaliyeler.CurrentCell.RowIndex).Value
+                FrmAlinanIadeFaturasi.DtIrsaliyeTarihi.Value = DataGridAlimIrsaliyeler("D_Tarih", DataGridAlimIrsaliyeler.CurrentCell.RowIndex).Value
             End If
 
         Else

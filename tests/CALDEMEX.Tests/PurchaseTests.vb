@@ -26,6 +26,8 @@ Public Class PurchaseTests
         TestDb.Deger("UPDATE TBLSRKT SET FatKalemleriDahil=1, IrsKalemleriDahil=1, Ch_Irs_Degeri=1")
         ' the line columns the user shows (saved by the documents' column panel)
         TestDb.Deger("UPDATE TBLKLLNC SET FaturaAlanlari=@p0, IrsaliyeAlanlari=@p0", "Tur,Stok_Kodu,Stok_Adi,Miktar,Birim,Birim_Fiyat2,Kdv,Tutar")
+        ' purchase prices are entered with VAT included (the company's VAT setting)
+        TestDb.Deger("INSERT INTO TBLKDVPRM (AL_Kdv_D_H, ST_Kdv_D_H, Sirket_Kodu) VALUES ('Dahil', 'Dahil', @p0)", TestDb.SirketKodu)
         ' the documents open on the company's currencies and warehouses
         TestDb.Deger("INSERT INTO TBLDOVKUR (Sembol, Sirket_Kodu) VALUES ('TL', @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLDPSABIT (Depo_Kodu, Depo_Adi, Sirket_Kodu) VALUES ('D1', 'ANA DEPO', @p0)", TestDb.SirketKodu)
@@ -197,7 +199,7 @@ Public Class PurchaseTests
 
         Assert.Equal("04", TestDb.Deger("SELECT Fatura_Turu FROM TBL_AGFATURA WHERE IslemNo=@p0 AND Cari_Kodu='S001' AND F=0", islemNo))
         Assert.Equal("NAKLIYE", TestDb.Deger("SELECT MIN(Stok_Adi) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0 HAVING COUNT(*)=2", islemNo))
-        ' typed prices include VAT (the company has no VAT setting: "Dahil")
+        ' typed prices include VAT
         Assert.Equal(50.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", islemNo))
 
         fat.Close()
@@ -225,6 +227,7 @@ Public Class PurchaseTests
         Assert.Equal("A-0001", TestDb.Deger("SELECT Irsaliye_No FROM TBL_AGIRSALIYE WHERE IslemNo=@p0 AND Irsaliye_Turu='17' AND Cari_Kodu='S001' AND F=0", islemNo))
         Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
         Assert.Equal(5.0, Sayi("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(60.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", islemNo))
 
         irs.Close()
         CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
@@ -264,7 +267,9 @@ Public Class PurchaseTests
 
         Assert.Equal("R-0001", TestDb.Deger("SELECT Irsaliye_No FROM TBL_AGIRSALIYE WHERE IslemNo=@p0 AND Irsaliye_Turu='22' AND Cari_Kodu='S001' AND F=0", islemNo))
         Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
-        Assert.Equal(5.0, Sayi("SELECT SUM(Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo))
+        ' the goods a customer returns come in, credited to the account at the sale price with VAT
+        Assert.Equal(5.0, Sayi("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(90.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", islemNo))
 
         irs.Close()
         CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
