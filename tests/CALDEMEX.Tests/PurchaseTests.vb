@@ -280,4 +280,93 @@ Public Class PurchaseTests
         Assert.Equal("ST1", F.FrmAlinanIadeIrsaliyesi.DataGridKalemler.Item("Stok_Kodu", 0).Value)
     End Sub
 
+    ''' <summary>Opens a new purchase invoice from the list, for supplier S001 with the two lines.</summary>
+    Private Shared Function YeniAlimFaturasi(ana As MDIAna) As FrmAlimFaturasi
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        F.FrmFaturalar.ComboBox1.Text = "[01] ALIM FATURASI"
+        F.FrmFaturalar.EkleToolStripMenuItem1.PerformClick()
+        Dim fat = F.FrmAlimFaturasi
+        CariSec(fat.Button1)
+        fat.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(fat.DataGridKalemler, AddressOf fat.StokKoduAra)
+        Return fat
+    End Function
+
+    <Fact>
+    Public Sub Alim_faturasi_kilitli_cariye_kaydedilmez_ve_ayar_kapaliyken_stoga_islenmez()
+        Dim ana = AnaPencere("314", "315")
+        Dim fat = YeniAlimFaturasi(ana)
+        Dim islemNo = fat.TxtIslemNo.Text
+        TestDb.Deger("UPDATE TBLCARI SET Kilit='Etkin' WHERE Cari_Kod='S001'")
+        fat.SfBtnKaydet.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kilitlenmiştir"))
+        Assert.Equal("", fat.txtcarikod.Text)
+        Assert.Equal(0.0, Sayi("SELECT COUNT(*) FROM TBL_AGFATURA WHERE IslemNo=@p0", islemNo))
+
+        ' unlocked, with the company's "invoice lines to stock" setting off: account yes, stock no
+        TestDb.Deger("UPDATE TBLCARI SET Kilit='Pasif' WHERE Cari_Kod='S001'")
+        TestDb.Deger("UPDATE TBLSRKT SET FatKalemleriDahil=0")
+        CariSec(fat.Button1)
+        fat.SfBtnKaydet.PerformClick()
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(60.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(0.0, Sayi("SELECT COUNT(*) FROM TBLSTHARK WHERE IslemNo=@p0", islemNo))
+    End Sub
+
+    <Fact>
+    Public Sub Yeniden_acilip_kaydedilen_alim_faturasi_eski_kayitlarini_iptal_eder()
+        Dim ana = AnaPencere("314", "315", "316")
+        Dim fat = YeniAlimFaturasi(ana)
+        Dim islemNo = fat.TxtIslemNo.Text
+        fat.SfBtnKaydet.PerformClick()
+        Dim liste = F.FrmFaturalar
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.Yenile()
+        liste.DataGridAlimFaturalari.CurrentCell = liste.DataGridAlimFaturalari.Rows(0).Cells("Fatura_No")
+        liste.Incelemenuitem.PerformClick()
+        fat = F.FrmAlimFaturasi
+        ' the second line goes from 3 to 5 and the invoice is saved again
+        Dim g = fat.DataGridKalemler
+        g.CurrentCell = g.Item("Miktar", 1)
+        g.BeginEdit(True)
+        g.EditingControl.Text = "5"
+        g.EndEdit()
+        fat.SfBtnKaydet.PerformClick()
+
+        Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGFATURA WHERE IslemNo=@p0 AND F=1", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(7.0, Sayi("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(84.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", islemNo))
+        liste.Yenile()
+        Assert.Equal(1, liste.DataGridAlimFaturalari.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Iki_alim_irsaliyesi_tek_faturada_ayni_kalemleri_toplar()
+        Dim ana = AnaPencere("311", "313")
+        Dim liste As FrmIrsaliyeler = Nothing
+        For Each no In {"A-1", "A-2"}
+            liste = IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
+            Dim irs = F.FrmAlimIrsaliyesi
+            irs.txtirsaliyeno.Text = no
+            CariSec(irs.Button1)
+            irs.sbtdepoadi = "D1-ANA DEPO"
+            Kalemler(irs.DataGridKalemler, AddressOf irs.StokKoduAra)
+            irs.BtnKaydet.PerformClick()
+        Next
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.YeniLoad()
+        Dim satirlar = liste.DataGridAlimIrsaliyeler
+        Assert.Equal(2, satirlar.Rows.Count)
+        satirlar.Item("AlIrsSec", 0).Value = True
+        satirlar.Item("AlIrsSec", 1).Value = True
+        satirlar.CurrentCell = satirlar.Rows(0).Cells("Irsaliye_No")
+        liste.SatısFaturasıToolStripMenuItem.PerformClick()
+        Dim g = F.FrmAlimFaturasi.DataGridKalemler
+        Dim miktarlar = Enumerable.Range(0, g.Rows.Count).Where(Function(i) Not g.Rows(i).IsNewRow).
+            ToDictionary(Function(i) CStr(g.Item("Stok_Kodu", i).Value), Function(i) CDbl(g.Item("Miktar", i).Value))
+        Assert.Equal(New Dictionary(Of String, Double) From {{"ST1", 4}, {"ST2", 6}}, miktarlar)
+    End Sub
+
 End Class
