@@ -758,6 +758,7 @@ Partial Class FormAlinanProformaFatura
         DataGridViewCellStyle30.BackColor = System.Drawing.SystemColors.Info
         Me.DataGridKalemler.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle30
         Me.DataGridKalemler.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridKalemler.AllowUserToAddRows = False
         Me.DataGridKalemler.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Tur, Me.NetTutar, Me.Birim_Puan, Me.Birim_Deger, Me.Barkod_Kodu, Me.Stok_Kodu, Me.Stok_Adi, Me.Miktar, Me.Birim, Me.Birim_Fiyat, Me.Birim_Fiyat2, Me.Kdv_D_H, Me.Dovizli_Birim_Fiyat, Me.Doviz_Turu, Me.Indirim, Me.Kdv, Me.Vergi_Kodu, Me.Vergi_Orani, Me.ReasonCode, Me.Tutar, Me.Doviz_Tutari, Me.Kdv_Tutari, Me.Vergi_Tutari, Me.Ozel_Hareket_No, Me.Teslimat_No, Me.Cikis_Izleme_No, Me.Siparis_Fis_No, Me.Siparis_Tarihi, Me.Odeme_Sekli, Me.Depo_Kodu, Me.Depo_Adi, Me.Puan, Me.Puan_Degeri, Me.Primary})
         Me.DataGridKalemler.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridKalemler.Location = New System.Drawing.Point(0, 0)
@@ -2050,6 +2051,7 @@ Partial Class FormAlinanProformaFatura
         Me.PanelKolon.PerformLayout()
         Me.ResumeLayout(False)
 
+        Me.DataGridKalemler.AllowUserToAddRows = True
     End Sub
 
 End Class

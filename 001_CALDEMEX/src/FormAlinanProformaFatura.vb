@@ -110,7 +110,7 @@ Partial Public Class FormAlinanProformaFatura
     ''' This ListBox field is not declared WithEvents, so no Handles clause can bind to it. It is
     ''' Nothing until assigned.
     ''' </summary>
-    Dim cols As ListBox
+    Dim cols As New ListBox
     ''' <summary>
     ''' This flag starts False in every new instance of the form.
     ''' </summary>

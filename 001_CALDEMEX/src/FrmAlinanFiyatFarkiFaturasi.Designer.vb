@@ -1448,6 +1448,7 @@ Partial Class FrmAlinanFiyatFarkiFaturasi
         DataGridViewCellStyle23.BackColor = System.Drawing.SystemColors.Info
         Me.DataGridkalemler.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle23
         Me.DataGridkalemler.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridkalemler.AllowUserToAddRows = False
         Me.DataGridkalemler.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Tur, Me.NetTutar, Me.Birim_Puan, Me.Birim_Deger, Me.Barkod_Kodu, Me.Stok_Kodu, Me.Stok_Adi, Me.Miktar, Me.Birim, Me.Birim_Fiyat, Me.Birim_Fiyat2, Me.Kdv_D_H, Me.Dovizli_Birim_Fiyat, Me.Doviz_Turu, Me.Indirim, Me.Kdv, Me.Vergi_Kodu, Me.Vergi_Orani, Me.Tutar, Me.ReasonCode, Me.Doviz_Tutari, Me.Kdv_Tutari, Me.Vergi_Tutari, Me.Ozel_Hareket_No, Me.Teslimat_No, Me.Cikis_Izleme_No, Me.Siparis_Fis_No, Me.Siparis_Tarihi, Me.Odeme_Sekli, Me.Depo_Kodu, Me.Depo_Adi, Me.Puan, Me.Puan_Degeri, Me.Primary})
         Me.DataGridkalemler.ContextMenuStrip = Me.ContextMenuStrip1
         Me.DataGridkalemler.Dock = System.Windows.Forms.DockStyle.Fill
@@ -2006,6 +2007,7 @@ Partial Class FrmAlinanFiyatFarkiFaturasi
         Me.PanelKolon.PerformLayout()
         Me.ResumeLayout(False)
 
+        Me.DataGridkalemler.AllowUserToAddRows = True
     End Sub
 
 End Class

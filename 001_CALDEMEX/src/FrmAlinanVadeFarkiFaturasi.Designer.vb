@@ -182,6 +182,7 @@ Partial Class FrmAlinanVadeFarkiFaturasi
         DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Info
         Me.DataGridkalemler.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
         Me.DataGridkalemler.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridkalemler.AllowUserToAddRows = False
         Me.DataGridkalemler.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Tur, Me.Kdv, Me.Tutar, Me.Kdv_Tutari, Me.K_Vade_Farki, Me.Vergi_Kodu, Me.Vergi_Orani, Me.ReasonCode, Me.Vergi_Tutari})
         Me.DataGridkalemler.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridkalemler.Location = New System.Drawing.Point(0, 0)
@@ -1163,6 +1164,7 @@ Partial Class FrmAlinanVadeFarkiFaturasi
         Me.SplitContainer2.ResumeLayout(False)
         Me.ResumeLayout(False)
 
+        Me.DataGridkalemler.AllowUserToAddRows = True
     End Sub
     Friend WithEvents SplitContainer3 As System.Windows.Forms.SplitContainer
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox

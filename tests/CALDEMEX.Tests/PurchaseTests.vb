@@ -79,14 +79,18 @@ Public Class PurchaseTests
         Dim liste = F.FrmFaturalar
         Assert.True(liste.Visible)
         Assert.Same(ana, liste.MdiParent)
-        For Each tur In {"[01] ALIM FATURASI", "[03] ALINAN IADE FATURASI", "[04] ALINAN HIZMET FATURASI"}
+        Dim onceki = Application.OpenForms.Cast(Of Form)().ToList()
+        ' the purchase-side types: [01] [03] [04] [05] [08] [13]
+        Dim turler = liste.ComboBox1.Items.Cast(Of String)().Where(Function(t) t.Contains(" ALIM ") OrElse t.Contains(" ALINAN ")).ToList()
+        Assert.Equal(6, turler.Count)
+        For Each tur In turler
             liste.ComboBox1.Text = tur
             liste.EkleToolStripMenuItem1.PerformClick()
         Next
-        Assert.True(F.FrmAlimFaturasi.Visible)
-        Assert.True(F.FrmAlinanIadeFaturasi.Visible)
-        Assert.True(F.FrmAlinanHizmetFaturasi.Visible)
-        ' each takes the next number of the purchase series and its own transaction number
+        ' each type opens its own document form in the main window
+        Dim acilanlar = Application.OpenForms.Cast(Of Form)().Except(onceki).Where(Function(x) x.MdiParent Is ana).Select(Function(x) x.Name).Distinct()
+        Assert.Equal(6, acilanlar.Count())
+        ' the purchase types take the next numbers of the purchase series and their own transaction numbers
         Dim nolar = {F.FrmAlimFaturasi.txtfaturano.Text, F.FrmAlinanIadeFaturasi.txtfaturano.Text, F.FrmAlinanHizmetFaturasi.TxtFaturaNo.Text}
         Assert.Equal(3, nolar.Where(Function(n) n <> "").Distinct().Count())
         Assert.Equal(3, {F.FrmAlimFaturasi.TxtIslemNo.Text, F.FrmAlinanIadeFaturasi.TxtIslemNo.Text, F.FrmAlinanHizmetFaturasi.TxtIslemNo.Text}.Distinct().Count())
