@@ -350,6 +350,9 @@ Public Class MiscTests
         Dim r = F.FrmPlasiyerRaporu
         r.Show()
         r.CBoxPlasiyer.SelectedValue = "P1"
+        r.BtnYenile.PerformClick()
+        Assert.Equal(1, r.DataGridListe.RowCount)
+        Assert.Equal("SF-1", r.DataGridListe.Item("Fatura_No", 0).Value)
         r.BtnYazdir.PerformClick()
         r.BtnOnizlemeBankaKredileri.PerformClick()
         Dim pencere = Application.OpenForms.Cast(Of Form)().Last(Function(o) o.Text.Contains("PlasiyerRpr"))
