@@ -539,4 +539,24 @@ Public Class MiscTests
         Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo='V-1'"))
         fis.Close()
     End Sub
+
+    <Fact>
+    Public Sub Irsaliye_iptali_cari_ve_stok_hareketini_sirket_ayarina_gore_iptal_eder()
+        Baslat("318")
+        Calistir("UPDATE TBLSRKT SET Ch_Irs_Degeri=0, IrsKalemleriDahil=1 WHERE Sirket_Kodu=@p0", TestDb.SirketKodu)
+        Calistir("INSERT INTO TBL_SGIRSALIYE (Irsaliye_Turu, Irsaliye_No, IslemNo, D_Tarih, F, Sirket_Kodu) VALUES ('16', 'SI-1', 'I-20', GETDATE(), 0, @p0)", TestDb.SirketKodu)
+        Calistir("INSERT INTO TBLCARIHAR (Cari_Kod, IslemNo, Borc_Bakiye, F, Sirket_Kodu) VALUES ('C001', 'I-20', 70, 0, @p0)", TestDb.SirketKodu)
+        Calistir("INSERT INTO TBLSTHARK (Stok_Kodu, IslemNo, F, Sirket_Kodu) VALUES ('S1', 'I-20', 0, @p0)", TestDb.SirketKodu)
+        Dim iptal = F.FrmIptal
+        iptal.Show()
+        iptal.RadioIrsaliye.Checked = True
+        iptal.TxtNo.Text = "SI-1"
+        iptal.BtnGoster.PerformClick()
+        Assert.Equal("Satış Irsaliyesi", iptal.DataGridView1.Item("Irsaliye_Turu", 0).Value)
+        iptal.BtnIptalEt.PerformClick()
+        Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBL_SGIRSALIYE WHERE IslemNo='I-20' AND F=0"))
+        Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLSTHARK WHERE IslemNo='I-20' AND F=0"))
+        ' the company does not post waybills to accounts, so the account movement stays
+        Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLCARIHAR WHERE IslemNo='I-20' AND F=0"))
+    End Sub
 End Class
