@@ -21,17 +21,21 @@ if [ -f stubs/WebServices/bin/Debug/net10.0/WebServices.dll ]; then
 fi
 RUNNER_DIR=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)
 PASS=0; FAIL=0; RC=0
+# each test class runs in a process of its own: the forms' default instances and the one shared
+# connection stay within the class that made them
 for t in CALDEMEX ElroVan; do
   BIN=tests/$t.Tests/bin/Debug/net48
-  OUT="$WORK/$t.out"
   # the runner sits beside the tests, so that Application.StartupPath is the tests' folder
   cp "$RUNNER_DIR"/xunit.console.exe* "$RUNNER_DIR"/xunit.runner.*.dll "$BIN"/
-  (cd "$BIN" && timeout 1800 xvfb-run -a mono xunit.console.exe $t.Tests.dll -noappdomain -parallel none -noshadow) 2>&1 | tee "$OUT" || RC=1
-  L=$(grep -E "^ *$t.Tests +Total:" "$OUT" | tail -1 || true)
-  T=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$L"); F=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$L")
-  E=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$L"); S=$(sed -E 's/.*Skipped: ([0-9]+).*/\1/' <<<"$L")
-  [[ "$T" =~ ^[0-9]+$ ]] || { RC=1; continue; }
-  PASS=$((PASS + T - F - E - S)); FAIL=$((FAIL + F + E))
+  for c in $(grep -l "<Fact" tests/$t.Tests/*.vb | xargs sed -n 's/^Public Class \([A-Za-z0-9_]*\).*/\1/p'); do
+    OUT="$WORK/$t.$c.out"
+    (cd "$BIN" && timeout 900 xvfb-run -a mono xunit.console.exe $t.Tests.dll -noappdomain -parallel none -noshadow -class "$t.Tests.$c") 2>&1 | tee "$OUT" || RC=1
+    L=$(grep -E "^ *$t.Tests +Total:" "$OUT" | tail -1 || true)
+    T=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$L"); F=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$L")
+    E=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$L"); S=$(sed -E 's/.*Skipped: ([0-9]+).*/\1/' <<<"$L")
+    [[ "$T" =~ ^[0-9]+$ ]] || { RC=1; echo "$t.Tests.$c: no result"; continue; }
+    PASS=$((PASS + T - F - E - S)); FAIL=$((FAIL + F + E))
+  done
 done
 echo "$PASS passed, $FAIL failed"
 [ "$FAIL" -eq 0 ] && [ "$RC" -eq 0 ]
