@@ -37,5 +37,6 @@ for t in CALDEMEX ElroVan; do
     PASS=$((PASS + T - F - E - S)); FAIL=$((FAIL + F + E))
   done
 done
+[ "$FAIL" -eq 0 ] || { echo "--- SQL Server stand-in log (last lines) ---"; tail -n 40 "$WORK/sql.log" 2>/dev/null || true; }
 echo "$PASS passed, $FAIL failed"
 [ "$FAIL" -eq 0 ] && [ "$RC" -eq 0 ]
