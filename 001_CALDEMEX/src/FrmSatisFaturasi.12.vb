@@ -224,7 +224,7 @@ Partial Public Class FrmSatisFaturasi
                     DataGridKalemler("Kdv_D_H", satirno).Value = "Hariç"
                     DataGridKalemler("Birim_Fiyat", satirno).Value = drr("Birim_Fiyat")
                     DataGridKalemler("Dovizli_Birim_Fiyat", satirno).Value = 0
-                    DataGridKalemler("Doviz_turu", satirno).Value = drr("Doviz_Turu")
+                    DataGridKalemler("Doviz_Turu", satirno).Value = drr("Doviz_Turu")
                     DataGridKalemler("Indirim", satirno).Value = drr("Indirim")
                     DataGridKalemler("Kdv", satirno).Value = drr("Kdv")
                     DataGridKalemler("Vergi_Kodu", satirno).Value = drr("Vergi_Kodu")

@@ -46,7 +46,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                         ' pack of 12 at 2.50 each costs 30. This branch stores the product
                         ' unrounded.
                         birim_deger1 = DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Alis_Fiyati1", 0).Value
-                        DataGridKalemler.Item("Birim_fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = birim_deger1
+                        DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = birim_deger1
                         ' Points use the same ratio as the price and are multiplied by the
                         ' quantity. Their value is points times Birim_Deger. For example, 2 points
                         ' per unit with Birim2_Miktar 12 and quantity 3 gives 72 points.
@@ -60,7 +60,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                         ' Birim3_Miktar counts Birim2 in one Birim3, so both ratios multiply: 10
                         ' packs of 12 at 2.50 each gives 300.
                         birim_deger1 = DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Alis_Fiyati1", 0).Value
-                        DataGridKalemler.Item("Birim_fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = birim_deger1
+                        DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = birim_deger1
                         Dim puann As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value) * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
                         Dim puandeger As Double = puann * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puann
@@ -73,7 +73,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                         ' pack of 12 gives 2.50.
                         birim_deger1 = DataGridView4.Item("Alis_Fiyati1", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim yuvarla As Double = birim_deger1
-                        DataGridKalemler.Item("Birim_fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yuvarla, 2), 2)
+                        DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yuvarla, 2), 2)
                         Dim puann As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
                         Dim puandeger As Double = puann * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puann
@@ -83,7 +83,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                     If fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim3", 0).Value And fiyatbirimi = DataGridView4.Item("Birim2", 0).Value Then
                         birim_deger1 = DataGridView4.Item("Alis_Fiyati1", 0).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim yuvarla As Double = birim_deger1
-                        DataGridKalemler.Item("Birim_fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yuvarla, 2), 2)
+                        DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yuvarla, 2), 2)
                         Dim puann As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value)
                         Dim puandeger As Double = puann * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puann
@@ -95,7 +95,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                         ' gives 2.50.
                         birim_deger1 = (DataGridView4.Item("Alis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim yuvarla As Double = birim_deger1
-                        DataGridKalemler.Item("Birim_fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yuvarla, 2), 2)
+                        DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yuvarla, 2), 2)
                         Dim puann As Double = (DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value) * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
                         Dim puandeger As Double = puann * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puann
@@ -105,7 +105,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                     If fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim2", 0).Value And fiyatbirimi = DataGridView4.Item("Birim3", 0).Value Then
                         birim_deger1 = (DataGridView4.Item("Alis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value)
                         Dim yuvarla As Double = birim_deger1
-                        DataGridKalemler.Item("Birim_fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yuvarla, 2), 2)
+                        DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yuvarla, 2), 2)
                         Dim puann As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
                         Dim puandeger As Double = puann * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puann
@@ -113,7 +113,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                     End If
                     ''fiyat1 verilirse
                     If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
-                        DataGridKalemler.Item("Birim_fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value
+                        DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value
                         Dim puann As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
                         Dim puandeger As Double = puann * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puann

@@ -90,7 +90,7 @@ bas:            For i = 0 To DataGridKalemler.Rows.Count - 2 Step 1
                 Next i
 ' Same pattern for unit price. Discount rows are exempt from all three checks.
 nerde:          For i = 0 To DataGridKalemler.Rows.Count - 2 Step 1
-                    If DataGridKalemler.Item("Birim_fiyat", i).Value = 0 And DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
+                    If DataGridKalemler.Item("Birim_Fiyat", i).Value = 0 And DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
                         uyari = MsgBox("Uyarı : " + Chr(13) + "Birim Fiyat Girilmemis. Devam Edilsin Mi?" + Chr(13) + "Dizin : " + Chr(13) + Application.ExecutablePath & Chr(13) & "Gecerli Modul : Fatura\Verilen Iade Faturası", MsgBoxStyle.Critical + vbMsgBoxHelpButton + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "© Cyletix Yazılım")
                         If uyari = vbYes Then GoTo ek
                         Exit Sub

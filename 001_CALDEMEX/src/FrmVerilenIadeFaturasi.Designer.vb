@@ -992,7 +992,9 @@ Partial Class FrmVerilenIadeFaturasi
         DataGridViewCellStyle10.BackColor = System.Drawing.SystemColors.Info
         Me.DataGridKalemler.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle10
         Me.DataGridKalemler.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridKalemler.AllowUserToAddRows = False
         Me.DataGridKalemler.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Tur, Me.NetTutar, Me.Birim_Puan, Me.Birim_Deger, Me.Barkod_Kodu, Me.Stok_Kodu, Me.Stok_Adi, Me.Miktar, Me.Birim, Me.Birim_Fiyat, Me.Birim_Fiyat2, Me.Kdv_D_H, Me.Dovizli_Birim_Fiyat, Me.Doviz_Turu, Me.Indirim, Me.Kdv, Me.Vergi_Kodu, Me.Vergi_Orani, Me.ReasonCode, Me.Tutar, Me.Doviz_Tutari, Me.Kdv_Tutari, Me.Vergi_Tutari, Me.Siparis_Fis_No, Me.Siparis_Tarihi, Me.Puan, Me.Puan_Degeri, Me.Primary})
+        For Each kolon As String In {"Ozel_Hareket_No", "Teslimat_No", "Cikis_Izleme_No", "Odeme_Sekli", "Depo_Kodu", "Depo_Adi"} : Me.DataGridKalemler.Columns.Add(kolon, kolon) : Next
         Me.DataGridKalemler.ContextMenuStrip = Me.ContextMenuStrip1
         Me.DataGridKalemler.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridKalemler.Location = New System.Drawing.Point(0, 0)
@@ -2466,6 +2468,7 @@ Partial Class FrmVerilenIadeFaturasi
         CType(Me.SplitContainer0, System.ComponentModel.ISupportInitialize).EndInit()
         Me.SplitContainer0.ResumeLayout(False)
         Me.ResumeLayout(False)
+        Me.DataGridKalemler.AllowUserToAddRows = True
 
     End Sub
 

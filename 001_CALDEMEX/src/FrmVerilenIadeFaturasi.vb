@@ -128,7 +128,7 @@ Partial Public Class FrmVerilenIadeFaturasi
     ''' cols is not declared WithEvents, so no Handles clause can attach to it. Events on the list
     ''' it points to must be wired with AddHandler and removed with RemoveHandler.
     ''' </summary>
-    Dim cols As ListBox
+    Dim cols As New ListBox
     ''' <summary>
     ''' This starts as False, so code that checks it first sees the not-yet-set state.
     ''' </summary>
