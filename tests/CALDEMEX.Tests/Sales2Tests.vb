@@ -132,4 +132,60 @@ Public Class Sales2Tests
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
     End Sub
+    <Fact>
+    Public Sub Ana_penceredeki_satis_faturasi_dugmesi_numarali_fatura_acar_ve_veresiye_kaydeder()
+        Hazirla("314")
+        Dim ana As New MDIAna
+        ana.Show()
+        ana.Btnsatisfatura.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
+        Assert.True(f.Visible)
+        Assert.Same(ana, f.MdiParent)
+        Assert.Equal("S0-001", f.txtfaturano.Text)
+        f.txtcarikod.Text = "M001"
+        f.txtcariadi.Text = "MUSTERI A.S."
+        Satirlar(f.DataGridKalemler)
+        f.Satirtoplamlarial()
+        Dim islemNo = f.TxtIslemNo.Text
+        f.SfBtnKaydet.PerformClick()
+        ' On credit: the account is only debited and no cash movement is written.
+        Assert.Equal(94.4, Sayi("SELECT SUM(Borc_Bakiye) - SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo), 2)
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLKASAISL")))
+        ana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Satis_irsaliyesi_irsaliyeler_listesinden_satis_faturasina_donusur()
+        Hazirla("311", "312", "313")
+        TestDb.Deger("UPDATE TBLSRKT SET IrsKalemleriDahil=1")
+        Dim liste As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
+        liste.Show()
+        liste.ComboBox1.Text = "[16] SATIS IRSALIYESI"
+        liste.Ekle()
+        Dim irs = CALDEMEX.My.MyProject.Forms.FrmSatisIrsaliyesi
+        irs.txtcarikod.Text = "M001"
+        irs.txtcariadi.Text = "MUSTERI A.S."
+        Satirlar(irs.DataGridKalemler)
+        irs.Satirtoplamlarial()
+        irs.BtnKaydet.PerformClick()
+        Dim irsIslemNo = irs.TxtIslemNo.Text
+        irs.Close()
+        liste.TabControl1.SelectedIndex = 1
+        liste.YeniLoad()
+        Dim grid = liste.DataGridSatisIrsaliyeler
+        grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("IslemNo").Value) = irsIslemNo).Cells("IslemNo")
+        liste.SatısFaturasıToolStripMenuItem.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
+        Assert.True(f.Visible)
+        Assert.Equal("M001", f.txtcarikod.Text)
+        Assert.Equal("S0-001", f.txtfaturano.Text)
+        Dim kodlar = Enumerable.Range(0, 2).Select(Function(i) CStr(f.DataGridKalemler.Item("Stok_Kodu", i).Value)).OrderBy(Function(k) k)
+        Assert.Equal({"ST1", "ST2"}, kodlar)
+        f.Satirtoplamlarial()
+        Dim islemNo = f.TxtIslemNo.Text
+        f.SfBtnKaydet.PerformClick()
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(irsIslemNo, TestDb.Deger("SELECT Irs_IslemNo FROM TBL_FATIRSHAR WHERE Fat_IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(94.4, Sayi("SELECT Net_Tutar FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo), 2)
+    End Sub
 End Class
