@@ -65,6 +65,14 @@ Public Class FrmKdvTevkifatListesi
             CALDEMEX.FrmVerilenIadeFaturasi.DataGridKalemler.Item("ReasonCode", CALDEMEX.FrmVerilenIadeFaturasi.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1.Item("Kod", DataGridView1.CurrentCell.RowIndex).Value
             CALDEMEX.FrmVerilenIadeFaturasi.DataGridKalemler.Item("Vergi_Orani", CALDEMEX.FrmVerilenIadeFaturasi.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1.Item("Oran", DataGridView1.CurrentCell.RowIndex).Value
         End If
+        If TextBox1.Text = "Satıs Irsaliyesi" Then
+            CALDEMEX.FrmSatisIrsaliyesi.DataGridKalemler.Item("ReasonCode", CALDEMEX.FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1.Item("Kod", DataGridView1.CurrentCell.RowIndex).Value
+            CALDEMEX.FrmSatisIrsaliyesi.DataGridKalemler.Item("Vergi_Orani", CALDEMEX.FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1.Item("Oran", DataGridView1.CurrentCell.RowIndex).Value
+        End If
+        If TextBox1.Text = "Verilen Proforma Fatura" Then
+            CALDEMEX.FrmVerilenProformaFatura.DataGridKalemler.Item("ReasonCode", CALDEMEX.FrmVerilenProformaFatura.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1.Item("Kod", DataGridView1.CurrentCell.RowIndex).Value
+            CALDEMEX.FrmVerilenProformaFatura.DataGridKalemler.Item("Vergi_Orani", CALDEMEX.FrmVerilenProformaFatura.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1.Item("Oran", DataGridView1.CurrentCell.RowIndex).Value
+        End If
         If TextBox1.Text = "Alım Faturası" Then
             CALDEMEX.FrmAlimFaturasi.DataGridKalemler.Item("ReasonCode", CALDEMEX.FrmAlimFaturasi.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1.Item("Kod", DataGridView1.CurrentCell.RowIndex).Value
             CALDEMEX.FrmAlimFaturasi.DataGridKalemler.Item("Vergi_Orani", CALDEMEX.FrmAlimFaturasi.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1.Item("Oran", DataGridView1.CurrentCell.RowIndex).Value

@@ -177,6 +177,12 @@ Public Class FrmMuafiyetler
             If TextBox3.Text = "Verilen Iade Faturası" Then
                 FrmVerilenIadeFaturasi.DataGridKalemler("ReasonCode", FrmVerilenIadeFaturasi.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1("Kod", DataGridView1.CurrentCell.RowIndex).Value
             End If
+            If TextBox3.Text = "Satıs Irsaliyesi" Then
+                FrmSatisIrsaliyesi.DataGridKalemler("ReasonCode", FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1("Kod", DataGridView1.CurrentCell.RowIndex).Value
+            End If
+            If TextBox3.Text = "Verilen Proforma Fatura" Then
+                FrmVerilenProformaFatura.DataGridKalemler("ReasonCode", FrmVerilenProformaFatura.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1("Kod", DataGridView1.CurrentCell.RowIndex).Value
+            End If
 
             If TextBox3.Text = "Alım Faturası" Then
                 FrmAlimFaturasi.DataGridKalemler("ReasonCode", FrmAlimFaturasi.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1("Kod", DataGridView1.CurrentCell.RowIndex).Value

@@ -157,6 +157,46 @@ Public Class FrmVergiListesi
             FrmVerilenIadeFaturasi.Satirtoplamlarial()
         End If
 
+        If TextBox1.Text = "Satıs Irsaliyesi" Then
+
+            FrmSatisIrsaliyesi.DataGridKalemler("Vergi_Kodu", FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1("Vergi_Kodu", DataGridView1.CurrentCell.RowIndex).Value
+            FrmSatisIrsaliyesi.DataGridKalemler("Vergi_Orani", FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1("Vergi_Orani", DataGridView1.CurrentCell.RowIndex).Value
+            FrmSatisIrsaliyesi.DataGridKalemler("ReasonCode", FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = ""
+            If DataGridView1("Istisna_Zorunlulugu", DataGridView1.CurrentCell.RowIndex).Value = True Then
+                Select Case DataGridView1("Vergi_Kodu", DataGridView1.CurrentCell.RowIndex).Value
+                    Case "0071", "0073", "0074", "0075", "0076", "0077"
+                        FrmMuafiyetler.TextBox3.Text = "Satıs Irsaliyesi"
+                        FrmMuafiyetler.TextBox2.Text = "Satır"
+                        FrmMuafiyetler.TextBox1.Text = "OTV"
+                        FrmMuafiyetler.Show()
+                    Case "9015"
+                        FrmKdvTevkifatListesi.TextBox1.Text = "Satıs Irsaliyesi"
+                        FrmKdvTevkifatListesi.Show()
+                End Select
+            End If
+            FrmSatisIrsaliyesi.Satirtoplamlarial()
+        End If
+
+        If TextBox1.Text = "Verilen Proforma Fatura" Then
+
+            FrmVerilenProformaFatura.DataGridKalemler("Vergi_Kodu", FrmVerilenProformaFatura.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1("Vergi_Kodu", DataGridView1.CurrentCell.RowIndex).Value
+            FrmVerilenProformaFatura.DataGridKalemler("Vergi_Orani", FrmVerilenProformaFatura.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1("Vergi_Orani", DataGridView1.CurrentCell.RowIndex).Value
+            FrmVerilenProformaFatura.DataGridKalemler("ReasonCode", FrmVerilenProformaFatura.DataGridKalemler.CurrentCell.RowIndex).Value = ""
+            If DataGridView1("Istisna_Zorunlulugu", DataGridView1.CurrentCell.RowIndex).Value = True Then
+                Select Case DataGridView1("Vergi_Kodu", DataGridView1.CurrentCell.RowIndex).Value
+                    Case "0071", "0073", "0074", "0075", "0076", "0077"
+                        FrmMuafiyetler.TextBox3.Text = "Verilen Proforma Fatura"
+                        FrmMuafiyetler.TextBox2.Text = "Satır"
+                        FrmMuafiyetler.TextBox1.Text = "OTV"
+                        FrmMuafiyetler.Show()
+                    Case "9015"
+                        FrmKdvTevkifatListesi.TextBox1.Text = "Verilen Proforma Fatura"
+                        FrmKdvTevkifatListesi.Show()
+                End Select
+            End If
+            FrmVerilenProformaFatura.Satirtoplamlarial()
+        End If
+
         If TextBox1.Text = "Alım Faturası" Then
 
             FrmAlimFaturasi.DataGridKalemler("Vergi_Kodu", FrmAlimFaturasi.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1("Vergi_Kodu", DataGridView1.CurrentCell.RowIndex).Value

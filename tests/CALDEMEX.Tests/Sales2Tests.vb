@@ -188,4 +188,53 @@ Public Class Sales2Tests
         Assert.Equal(irsIslemNo, TestDb.Deger("SELECT Irs_IslemNo FROM TBL_FATIRSHAR WHERE Fat_IslemNo=@p0 AND F=0", islemNo))
         Assert.Equal(94.4, Sayi("SELECT Net_Tutar FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo), 2)
     End Sub
+    ''' <summary>Picks the row of the list's grid whose column holds this value.</summary>
+    Private Shared Sub Sec(grid As DataGridView, kolon As String, deger As String)
+        grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(kolon).Value) = deger).Cells(kolon)
+    End Sub
+
+    <Fact>
+    Public Sub Proforma_ve_satis_irsaliyesinde_vergi_kodu_listeden_satira_yazilir()
+        Hazirla("311", "312", "315", "316")
+        TestDb.Deger("INSERT INTO TBLVERGILER (Vergi_Kodu, Vergi_Aciklamasi, Vergi_Orani, Istisna_Zorunlulugu) VALUES ('0071', 'OTV 1', 25, 1), ('9015', 'KDV TEVKIFAT', 0, 1)")
+        TestDb.Deger("INSERT INTO TBLMUAFIYET (Aciklama, Kod, Tur) VALUES ('ISTISNA', '101', 'OTV')")
+        ' The lines grids show the columns the user has chosen.
+        TestDb.Deger("UPDATE TBLKLLNC SET FaturaAlanlari=@p0, IrsaliyeAlanlari=@p0", "Tur,Stok_Kodu,Stok_Adi,Miktar,Birim,Birim_Fiyat2,Kdv,Vergi_Kodu,Vergi_Orani,ReasonCode")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[10] VERILEN PROFORMA FATURA"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim p = CALDEMEX.My.MyProject.Forms.FrmVerilenProformaFatura
+        Satirlar(p.DataGridKalemler)
+        ' Entering the empty tax cell of a filled line opens the tax list for this form.
+        p.DataGridKalemler.CurrentCell = p.DataGridKalemler.Item("Vergi_Kodu", 0)
+        Dim vergi = CALDEMEX.My.MyProject.Forms.FrmVergiListesi
+        Assert.Equal("Verilen Proforma Fatura", vergi.TextBox1.Text)
+        Sec(vergi.DataGridView1, "Vergi_Kodu", "0071")
+        vergi.Gonder()
+        Assert.Equal("0071", p.DataGridKalemler.Item("Vergi_Kodu", 0).Value)
+        ' A code that needs an exemption opens the exemption list, whose pick is the line's reason.
+        Dim muaf = CALDEMEX.My.MyProject.Forms.FrmMuafiyetler
+        Assert.True(muaf.Visible)
+        Sec(muaf.DataGridView1, "Kod", "101")
+        muaf.Gonder()
+        Assert.Equal("101", p.DataGridKalemler.Item("ReasonCode", 0).Value)
+
+        Dim irsaliyeler As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
+        irsaliyeler.Show()
+        irsaliyeler.ComboBox1.Text = "[16] SATIS IRSALIYESI"
+        irsaliyeler.Ekle()
+        Dim irs = CALDEMEX.My.MyProject.Forms.FrmSatisIrsaliyesi
+        Satirlar(irs.DataGridKalemler)
+        ' The waybill's tax cell opens the list with this tag (its CellEnter); the pick goes to the current line.
+        Dim satir = irs.DataGridKalemler.CurrentCell.RowIndex
+        vergi = CALDEMEX.My.MyProject.Forms.FrmVergiListesi
+        vergi.TextBox1.Text = "Satıs Irsaliyesi"
+        vergi.Show()
+        Sec(vergi.DataGridView1, "Vergi_Kodu", "9015")
+        vergi.Gonder()
+        Assert.Equal("9015", irs.DataGridKalemler.Item("Vergi_Kodu", satir).Value)
+        ' The withholding code opens the withholding list for the waybill.
+        Assert.Equal("Satıs Irsaliyesi", CALDEMEX.My.MyProject.Forms.FrmKdvTevkifatListesi.TextBox1.Text)
+        Assert.True(CALDEMEX.My.MyProject.Forms.FrmKdvTevkifatListesi.Visible)
+    End Sub
 End Class
