@@ -474,6 +474,8 @@ Partial Class FrmVerilenIadeFaturasi
         '
         'DtIrsaliyeTarihi
         '
+        Me.DtIrsaliyeTarihi.CustomFormat = "dd.MM.yyyy HH:mm:ss"
+        Me.DtIrsaliyeTarihi.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DtIrsaliyeTarihi.Location = New System.Drawing.Point(75, 63)
         Me.DtIrsaliyeTarihi.Name = "DtIrsaliyeTarihi"
         Me.DtIrsaliyeTarihi.Size = New System.Drawing.Size(156, 20)

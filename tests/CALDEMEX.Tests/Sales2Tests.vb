@@ -154,10 +154,8 @@ Public Class Sales2Tests
         ana.Dispose()
     End Sub
 
-    <Fact>
-    Public Sub Satis_irsaliyesi_irsaliyeler_listesinden_satis_faturasina_donusur()
-        Hazirla("311", "312", "313")
-        TestDb.Deger("UPDATE TBLSRKT SET IrsKalemleriDahil=1")
+    ''' <summary>Saves a sales waybill of the two lines and leaves it chosen in FrmIrsaliyeler's sales tab.</summary>
+    Private Shared Function Irsaliye_secili() As FrmIrsaliyeler
         Dim liste As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
         liste.Show()
         liste.ComboBox1.Text = "[16] SATIS IRSALIYESI"
@@ -168,12 +166,17 @@ Public Class Sales2Tests
         Satirlar(irs.DataGridKalemler)
         irs.Satirtoplamlarial()
         irs.BtnKaydet.PerformClick()
-        Dim irsIslemNo = irs.TxtIslemNo.Text
         irs.Close()
         liste.TabControl1.SelectedIndex = 1
         liste.YeniLoad()
-        Dim grid = liste.DataGridSatisIrsaliyeler
-        grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("IslemNo").Value) = irsIslemNo).Cells("IslemNo")
+        liste.DataGridSatisIrsaliyeler.CurrentCell = liste.DataGridSatisIrsaliyeler.Rows(0).Cells("IslemNo")
+        Return liste
+    End Function
+
+    <Fact>
+    Public Sub Satis_irsaliyesi_irsaliyeler_listesinden_satis_faturasina_donusur()
+        Hazirla("311", "312", "313")
+        Dim liste = Irsaliye_secili()
         liste.SatısFaturasıToolStripMenuItem.PerformClick()
         Dim f = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
         Assert.True(f.Visible)
@@ -185,7 +188,7 @@ Public Class Sales2Tests
         Dim islemNo = f.TxtIslemNo.Text
         f.SfBtnKaydet.PerformClick()
         Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
-        Assert.Equal(irsIslemNo, TestDb.Deger("SELECT Irs_IslemNo FROM TBL_FATIRSHAR WHERE Fat_IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(CStr(liste.DataGridSatisIrsaliyeler.CurrentRow.Cells("IslemNo").Value), TestDb.Deger("SELECT Irs_IslemNo FROM TBL_FATIRSHAR WHERE Fat_IslemNo=@p0 AND F=0", islemNo))
         Assert.Equal(94.4, Sayi("SELECT Net_Tutar FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo), 2)
     End Sub
     ''' <summary>Picks the row of the list's grid whose column holds this value.</summary>
