@@ -240,4 +240,31 @@ Public Class Sales2Tests
         Assert.Equal("Satıs Irsaliyesi", CALDEMEX.My.MyProject.Forms.FrmKdvTevkifatListesi.TextBox1.Text)
         Assert.True(CALDEMEX.My.MyProject.Forms.FrmKdvTevkifatListesi.Visible)
     End Sub
+    <Fact>
+    Public Sub Yeniden_kaydedilen_iade_faturasi_onceki_kasa_hareketini_iptal_eder()
+        Hazirla("315", "316")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[06] VERILEN IADE FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenIadeFaturasi
+        f.txtcarikod.Text = "M001"
+        f.txtcariadi.Text = "MUSTERI A.S."
+        f.CBoxKasa.SelectedValue = "K1"
+        Satirlar(f.DataGridKalemler)
+        f.Satirtoplamlarial()
+        Dim islemNo = f.TxtIslemNo.Text
+        f.SfBtnKaydet.PerformClick()
+        f.Close()
+        Yeniden_ac(liste, islemNo)
+        Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenIadeFaturasi
+        Assert.Equal("K1", g.CBoxKasa.SelectedValue)
+        g.DataGridKalemler.Item("Miktar", 0).Value = "4"
+        g.Satirtoplamlarial()
+        g.SfBtnKaydet.PerformClick()
+        ' Only the new copy's movements stay live: one cash movement, one account movement.
+        Assert.Equal(118.0, Sayi("SELECT SUM(Borc) FROM TBLKASAISL WHERE Islem_No=@p0 AND F=0", islemNo), 2)
+        Assert.Equal(94.4, Sayi("SELECT SUM(Borc) FROM TBLKASAISL WHERE Islem_No=@p0 AND F=1", islemNo), 2)
+        Assert.Equal(118.0, Sayi("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", islemNo), 2)
+        Assert.Equal(7.0, Sayi("SELECT SUM(Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo), 2)
+    End Sub
 End Class
