@@ -267,4 +267,44 @@ Public Class Sales2Tests
         Assert.Equal(118.0, Sayi("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", islemNo), 2)
         Assert.Equal(7.0, Sayi("SELECT SUM(Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo), 2)
     End Sub
+    ''' <summary>A new sales invoice of the two lines for the customer, from FrmFaturalar, saved with the queued answers.</summary>
+    Private Shared Function Satis_faturasi_kaydet(ParamArray cevaplar() As DialogResult) As FrmSatisFaturasi
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[02] SATIS FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
+        f.txtcarikod.Text = "M001"
+        f.txtcariadi.Text = "MUSTERI A.S."
+        Satirlar(f.DataGridKalemler)
+        f.Satirtoplamlarial()
+        For Each c In cevaplar
+            TestOrtam.Cevaplar.Enqueue(c)
+        Next
+        f.SfBtnKaydet.PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Satis_faturasi_hesap_limitinde_durur_ebelge_limitinde_sorar()
+        Hazirla("315", "316")
+        ' An open balance of 950 and a limit of 1000: this invoice (94,40) would pass the limit.
+        TestDb.Deger("UPDATE TBLCARI SET Hesap_Limiti=1000")
+        TestDb.Deger("INSERT INTO TBLCARIHAR (Cari_Kod, Borc_Bakiye, Alacak_Bakiye, IslemNo, Sirket_Kodu, F) VALUES ('M001', 950, 0, 'ESKI', @p0, 0)", TestDb.SirketKodu)
+        Dim f = Satis_faturasi_kaydet()
+        Assert.True(f.Visible)
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti Aşılmaktadır"))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
+        f.Close()
+        ' Within the account limit but over the day's e-document limit: the user is asked, and No stops the save.
+        TestDb.Deger("UPDATE TBLCARI SET Hesap_Limiti=0")
+        TestDb.Deger("UPDATE TBLSRKT SET Ebelge_Limit=50")
+        TestOrtam.Mesajlar.Clear()
+        f = Satis_faturasi_kaydet(DialogResult.Yes, DialogResult.No)
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Ebelge Limiti Aşılmaktadır"))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
+        f.Close()
+        ' Yes goes on with the save.
+        f = Satis_faturasi_kaydet(DialogResult.Yes, DialogResult.Yes)
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE F=0")))
+    End Sub
 End Class
