@@ -398,14 +398,14 @@ Partial Public Class Form1
                     " INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ('SIPARIS FISI','BirimFiyatIndirimliKdvHaric', 8005, 0,@Sirket_Kodu)" & _
                     " INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ('SIPARIS FISI','Iskonto Oranı', 8005, 0,@Sirket_Kodu)" & _
                     "  INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ('SIPARIS FISI','Tevkifat Nedeni', 27, 25,@Sirket_Kodu) " & _
-                    "INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama]) VALUES ( 'KG', 'KGM', 'KG') " & _
-                     " INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama]) VALUES ( 'ADET', 'C62', 'ADET') " & _
-                     " INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama]) VALUES ( 'KOLI', 'BX', 'KOLI') " & _
-                     " INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama]) VALUES ('DESTE', '', 'DESTE') " & _
-                     " INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama]) VALUES ('PAKET', '', 'PAKET') " & _
-                     " INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama]) VALUES ('CIFT', 'PR', 'CIFT') " & _
-                     " INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama]) VALUES ('MR', 'MTR', 'METRE') " & _
-                       " INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama]) VALUES ('LT', 'LTR', 'LITRE') " & _
+                    "INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama], [Sirket_Kodu]) VALUES ( 'KG', 'KGM', 'KG', @Sirket_Kodu) " & _
+                     " INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama], [Sirket_Kodu]) VALUES ( 'ADET', 'C62', 'ADET', @Sirket_Kodu) " & _
+                     " INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama], [Sirket_Kodu]) VALUES ( 'KOLI', 'BX', 'KOLI', @Sirket_Kodu) " & _
+                     " INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama], [Sirket_Kodu]) VALUES ('DESTE', '', 'DESTE', @Sirket_Kodu) " & _
+                     " INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama], [Sirket_Kodu]) VALUES ('PAKET', '', 'PAKET', @Sirket_Kodu) " & _
+                     " INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama], [Sirket_Kodu]) VALUES ('CIFT', 'PR', 'CIFT', @Sirket_Kodu) " & _
+                     " INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama], [Sirket_Kodu]) VALUES ('MR', 'MTR', 'METRE', @Sirket_Kodu) " & _
+                       " INSERT [dbo].[TBLSTBIRIM] ([Birim], [Birim_Kodu], [Aciklama], [Sirket_Kodu]) VALUES ('LT', 'LTR', 'LITRE', @Sirket_Kodu) " & _
                        "INSERT INTO [TBLDZYN] ([Dizayn_Adi],[Yazici],[Dizayn_Modul],[Sirket_Kodu]) " & _
                        " VALUES ('Fatura','','Fatura',@Sirket_Kodu)" & _
                        "INSERT INTO [TBLDZYN] ([Dizayn_Adi],[Yazici],[Dizayn_Modul],[Sirket_Kodu]) " & _
