@@ -123,6 +123,8 @@ Public Class StartTests
                  "800", "801", "824", "830", "832", "833", "838", "839", "840")
         ' the voucher counter that ElroVan makes for a company
         TestDb.Deger("INSERT INTO TBLNO (Modul, Sirket_Kodu, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi) VALUES ('CARI FIS NO', @p0, 'CF', 1, '-', 0, 4)", TestDb.SirketKodu)
+        ' a unit, as ElroVan's company save makes them: the stock card needs one
+        TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES ('ADET', 'C62', 'ADET', @p0)", TestDb.SirketKodu)
         ' items that end the session or write backups are left out here
         Dim atla = {"KapatToolStripMenuItem", "YedeklemeIslemiToolStripMenuItem", "CloseAllToolStripMenuItem"}
         Dim yapraklar As New List(Of ToolStripMenuItem)
