@@ -283,6 +283,8 @@ Public Class FormsTests
     Public Sub Stok_listesinden_secilen_stok_hareket_kar_ve_etiket_formlarina_gider()
         Dim ana = AnaPencere("124")
         Stok("S1", "8690000000011") : Depo("D1")
+        ' the columns the user chose for the stock list (it hides the others)
+        TestDb.Deger("UPDATE TBLKLLNC SET StokListesiAlanlari='Barkod,Stok_Kodu,Stok_Adi'")
         ana.StokHareketGirisCıkısToolStripMenuItem.PerformClick()
         Formlar.FrmStokHareketleri.BtnStokSec.PerformClick()
         StokListesindenSec("S1")
