@@ -251,6 +251,25 @@ Class Session
     Public DbName As String, Db As SqliteConnection, Cur As Ctx
     Dim TranCount As Integer, Language As String = "us_english", RowCount As Long, FetchStatus As Long = -1
     Dim Objects As Dictionary(Of String, UserObj)
+    Dim Types As New Dictionary(Of String, Dictionary(Of String, String))(StringComparer.OrdinalIgnoreCase)
+
+    ''' <summary>Column -> type (Typer.Decl) of a table or view, kept until the next schema statement.</summary>
+    Function ColTypes(table As String) As Dictionary(Of String, String)
+        Dim r As Dictionary(Of String, String) = Nothing
+        If Types.TryGetValue(table, r) Then Return r
+        r = New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        Using c = Db.CreateCommand()
+            c.CommandText = "PRAGMA table_info(" & Ddl.Q(table) & ")"
+            Using rd = c.ExecuteReader()
+                While rd.Read()
+                    Dim t = Typer.Decl(rd.GetString(2).Replace("INTEGER", "int"))
+                    If t IsNot Nothing Then r(rd.GetString(1)) = t
+                End While
+            End Using
+        End Using
+        Types(table) = r
+        Return r
+    End Function
 
     Sub New(name As String)
         Open(name)
@@ -269,7 +288,7 @@ Class Session
         Db.Open()
         Functions.Register(Me)
         Exec0("CREATE TABLE IF NOT EXISTS __tsql_objects(name TEXT PRIMARY KEY COLLATE NOCASE, kind TEXT, params TEXT, cols TEXT, body TEXT)")
-        Objects = Nothing : TranCount = 0
+        Objects = Nothing : TranCount = 0 : Types.Clear()
     End Sub
     Sub Dispose() Implements IDisposable.Dispose
         Db.Dispose()
@@ -457,9 +476,9 @@ Class Session
             Case "backup" : Ddl.Backup(Me, s)
             Case "restore"
                 Throw New SqlError(3241, "RESTORE DATABASE is terminating abnormally: this SQL Server stand-in keeps each database as a SQLite file and cannot read a SQL Server backup (.bak).")
-            Case "ddl" : Ddl.Run(Me, s) : Objects = Nothing
+            Case "ddl" : Ddl.Run(Me, s) : Objects = Nothing : Types.Clear()
             Case "create view", "alter view", "create function", "alter function"
-                Ddl.CreateObject(Me, s) : Objects = Nothing
+                Ddl.CreateObject(Me, s) : Objects = Nothing : Types.Clear()
             Case Else
                 Throw New SqlError(102, "Incorrect syntax near '" & s.Toks(0).Text & "'.")
         End Select
@@ -516,6 +535,13 @@ Class Session
                     Dim e = k + 1
                     If ts(e).Is("(") Then e = ts.FindIndex(e, Function(x) x.Is(")")) + 1
                     ts = ts.Take(at).Concat(ts.Skip(e)).ToList()
+                ElseIf Not ts(k + 1).Is("(") Then
+                    ' no column list: every column but the IDENTITY one, as SQL Server fills it
+                    Dim cols = Query("PRAGMA table_info(" & Ddl.Q(ts(k).Text) & ")")
+                    If cols IsNot Nothing AndAlso cols.Rows.Any(Function(c) CStr(c(2)) = "INTEGER" AndAlso CLng(c(5)) > 0) Then
+                        Dim l = cols.Rows.Where(Function(c) Not (CStr(c(2)) = "INTEGER" AndAlso CLng(c(5)) > 0)).Select(Function(c) New List(Of Tok) From {New Tok(TK.Quoted, CStr(c(1)))})
+                        ts = New List(Of Tok)(ts) : ts.Insert(k + 1, New Tok(TK.Punct, ")")) : ts.InsertRange(k + 1, Join(l)) : ts.Insert(k + 1, New Tok(TK.Punct, "("))
+                    End If
                 End If
             ElseIf verb = "DROP" AndAlso ts(at + 1).Is("table") AndAlso ts.Count > at + 2 AndAlso ts(at + 2).Text.StartsWith("#") Then
                 ts = ts.Take(at + 2).Concat({W("IF EXISTS")}).Concat(ts.Skip(at + 2)).ToList()
@@ -562,8 +588,14 @@ Class Session
                     r.Rows.Add(row)
                     has = rd.Read()
                 End While
+                Dim hint As List(Of String) = Nothing
                 For i = 0 To rd.FieldCount - 1
                     Dim n = i
+                    If (decl(i) Is Nothing OrElse {"INTEGER", "REAL", "TEXT", "BLOB"}.Contains(decl(i))) AndAlso r.Rows.All(Function(x) x(n) Is Nothing OrElse TypeOf x(n) Is Long OrElse TypeOf x(n) Is Double) Then
+                        ' an expression: money and decimal as SQL Server types it
+                        If hint Is Nothing Then hint = New Typer(Me).Items(Nest(Lex(sql)), Nothing)
+                        If i < hint.Count AndAlso hint(i) IsNot Nothing AndAlso (hint(i) = "money" OrElse hint(i).StartsWith("decimal")) Then decl(i) = hint(i)
+                    End If
                     r.Cols.Add(Conv.ColFor(rd.GetName(i), decl(i), r.Rows.Select(Function(x) x(n))))
                 Next
                 LastAffected = r.Rows.Count

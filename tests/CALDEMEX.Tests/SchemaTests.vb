@@ -78,6 +78,7 @@ Public Class SchemaTests
         TestOrtam.Basla()
         If File.Exists(Baglantitxt) Then File.Delete(Baglantitxt)
         Using vt As New FrmVtKur
+            vt.Show()
             vt.Radionew.Checked = True
             VtKur(vt, TestDb.Ad)
             Assert.Contains(TestOrtam.Mesajlar, Function(m) m.StartsWith("Vt Olusturalamadı"))
@@ -93,6 +94,7 @@ Public Class SchemaTests
         Dim bak = Path.GetTempFileName()
         File.WriteAllText(bak, "yedek degil")
         Using vt As New FrmVtKur
+            vt.Show()
             vt.Radiorestore.Checked = True
             vt.TxtDatasource.Text = TestDb.Sunucu : vt.txtinitialcatalog.Text = "master"
             vt.txtuserid.Text = TestDb.Kullanici : vt.txtpass.Text = TestDb.Parola

@@ -94,4 +94,31 @@ Public Class SqlServerTests
         Module1.strdeger_al("declare @t money select @t = SUM(Tutar) from TBLDENEME where F=1 select @t AS T", "T", "", toplam)
         Assert.Equal(3D, CDec(toplam))
     End Sub
+
+    ''' <summary>INSERT ... SELECT / VALUES without a column list leave the IDENTITY column to the server (the account-card copy).</summary>
+    <Fact>
+    Public Sub Kolon_listesiz_ekleme_kimlik_kolonunu_sunucuya_birakir()
+        YeniVt()
+        Ekle("A", 1D)
+        Module1.Sorgu_Calistir("INSERT INTO TBLDENEME SELECT Kod + '2', Tutar, Tarih, F FROM TBLDENEME WHERE ID=1")
+        Module1.Sorgu_Calistir("INSERT INTO TBLDENEME VALUES ('C', 3, GETDATE(), 1)")
+        Assert.Equal("A2", TestDb.Deger("SELECT Kod FROM TBLDENEME WHERE ID=2"))
+        Assert.Equal("C", TestDb.Deger("SELECT Kod FROM TBLDENEME WHERE ID=3"))
+    End Sub
+
+    ''' <summary>Sums and arithmetic over money columns are money/decimal, as SQL Server types them; COUNT stays int.</summary>
+    <Fact>
+    Public Sub Para_kolonu_toplami_ve_islemleri_decimal_okunur()
+        YeniVt()
+        Ekle("A", 1.25D) : Ekle("B", 2D)
+        Dim dt As New DataTable
+        Dim da As New SqlDataAdapter("SELECT SUM(Tutar) AS Toplam, ISNULL(MAX(Tutar),0) * 2 AS Iki, SUM(Tutar * 1.18) AS Kdvli, " &
+                                     "(SELECT SUM(Tutar) FROM TBLDENEME) - 1 AS Eksik, COUNT(*) AS Sayi FROM TBLDENEME", Module1.baglanti)
+        da.Fill(dt)
+        For Each kolon In {"Toplam", "Iki", "Kdvli", "Eksik"}
+            Assert.Equal(GetType(Decimal), dt.Columns(kolon).DataType)
+        Next
+        Assert.Equal(New Object() {3.25D, 4D, 3.835D, 2.25D}, New Object() {dt.Rows(0)("Toplam"), dt.Rows(0)("Iki"), dt.Rows(0)("Kdvli"), dt.Rows(0)("Eksik")})
+        Assert.Equal(GetType(Integer), dt.Columns("Sayi").DataType)
+    End Sub
 End Class
