@@ -92,7 +92,8 @@ Class TdsBuf
                 If c.Size = 4 Then Bytes(BitConverter.GetBytes(CSng(v))) Else Bytes(BitConverter.GetBytes(CDbl(v)))
             Case ColKind.Money
                 Dim m = CLng(Math.Round(CDec(v) * 10000D))
-                U8(8) : I32(CInt(m >> 32)) : I32(CInt(m And &HFFFFFFFFL))
+                Dim b = BitConverter.GetBytes(m)
+                U8(8) : Bytes(b.Skip(4).Concat(b.Take(4)).ToArray())
             Case ColKind.Decimal
                 Dim d = Math.Round(CDec(v), Math.Min(c.Scale, 28))
                 Dim m = Decimal.Truncate(Math.Abs(d) * CDec(Math.Pow(10, c.Scale)))

@@ -106,11 +106,11 @@ Public Class SqlServerTests
         Assert.Equal("C", TestDb.Deger("SELECT Kod FROM TBLDENEME WHERE ID=3"))
     End Sub
 
-    ''' <summary>Sums and arithmetic over money columns are money/decimal, as SQL Server types them; COUNT stays int.</summary>
+    ''' <summary>Sums and arithmetic over money columns are money/decimal (negative ones too), as SQL Server types them; COUNT stays int.</summary>
     <Fact>
     Public Sub Para_kolonu_toplami_ve_islemleri_decimal_okunur()
         YeniVt()
-        Ekle("A", 1.25D) : Ekle("B", 2D)
+        Ekle("A", 1.25D) : Ekle("B", -2D)
         Dim dt As New DataTable
         Dim da As New SqlDataAdapter("SELECT SUM(Tutar) AS Toplam, ISNULL(MAX(Tutar),0) * 2 AS Iki, SUM(Tutar * 1.18) AS Kdvli, " &
                                      "(SELECT SUM(Tutar) FROM TBLDENEME) - 1 AS Eksik, COUNT(*) AS Sayi FROM TBLDENEME", Module1.baglanti)
@@ -118,7 +118,7 @@ Public Class SqlServerTests
         For Each kolon In {"Toplam", "Iki", "Kdvli", "Eksik"}
             Assert.Equal(GetType(Decimal), dt.Columns(kolon).DataType)
         Next
-        Assert.Equal(New Object() {3.25D, 4D, 3.835D, 2.25D}, New Object() {dt.Rows(0)("Toplam"), dt.Rows(0)("Iki"), dt.Rows(0)("Kdvli"), dt.Rows(0)("Eksik")})
+        Assert.Equal(New Object() {-0.75D, 2.5D, -0.885D, -1.75D}, New Object() {dt.Rows(0)("Toplam"), dt.Rows(0)("Iki"), dt.Rows(0)("Kdvli"), dt.Rows(0)("Eksik")})
         Assert.Equal(GetType(Integer), dt.Columns("Sayi").DataType)
     End Sub
 End Class
