@@ -47,6 +47,14 @@ Class TdsBuf
 
     ''' <summary>COLMETADATA + ROWs for one result set.</summary>
     Sub Result(r As ResultSet)
+        Dim at = S.Length
+        Try
+            Rows(r)
+        Catch
+            S.SetLength(at) : Throw ' a value that can't be written: the error alone, not half a row
+        End Try
+    End Sub
+    Sub Rows(r As ResultSet)
         U8(&H81) : U16(r.Cols.Count)
         For Each c In r.Cols
             I32(0) : U16(&H9) ' user type, flags: nullable | updateable
