@@ -129,7 +129,7 @@ End Class
 ''' <summary>One client connection: packets, SMP sessions (MARS), login and requests.</summary>
 Class Conn
     ReadOnly Client As TcpClient, Ns As NetworkStream
-    Dim Sess As Session
+    Dim Sess As Session, LoginDb As String, Reset As Boolean
     Dim PacketSize As Integer = 4096
     Dim Chans As New Dictionary(Of Integer, Chan)
     Class Chan
@@ -194,12 +194,14 @@ Class Conn
             If buf.Length < len Then Exit Do
             ch.Pending = New MemoryStream : ch.Pending.Write(buf, len, buf.Length - len)
             ch.Msg.Write(buf, 8, len - 8)
+            If (buf(1) And &H18) <> 0 Then Reset = True ' a pooled connection reused: the session starts anew
             If (buf(1) And 1) = 0 Then
                 If sid >= 0 Then Smp(sid, 2, Nothing)
                 Continue Do
             End If
             Dim msg = ch.Msg.ToArray()
             ch.Msg = New MemoryStream
+            If Reset AndAlso Sess IsNot Nothing Then Sess.Open(LoginDb) : Reset = False
             Dim answer = Handle(buf(0), msg)
             If answer IsNot Nothing Then Send(sid, answer)
         Loop
@@ -254,7 +256,7 @@ Class Conn
                     o.Error(4060, "Cannot open database """ & db & """ requested by the login. The login failed.", 11)
                     o.Done(2, 0, 0)
                 Else
-                    Sess = New Session(db)
+                    Sess = New Session(db) : LoginDb = Sess.DbName
                     o.EnvChange(1, Sess.DbName, "master")
                     Dim c = New TdsBuf : c.U8(7) : c.U8(5) : c.Bytes(TdsBuf.Collation) : c.U8(0)
                     o.U8(&HE3) : o.U16(CInt(c.S.Length)) : o.Bytes(c.S.ToArray())

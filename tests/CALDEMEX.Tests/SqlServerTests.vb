@@ -121,4 +121,16 @@ Public Class SqlServerTests
         Assert.Equal(New Object() {-0.75D, 2.5D, -0.885D, -1.75D}, New Object() {dt.Rows(0)("Toplam"), dt.Rows(0)("Iki"), dt.Rows(0)("Kdvli"), dt.Rows(0)("Eksik")})
         Assert.Equal(GetType(Integer), dt.Columns("Sayi").DataType)
     End Sub
+
+    ''' <summary>Closed and opened again, the shared connection comes from the pool and starts a new session, as on
+    ''' SQL Server: back on its login database, without the #temp tables of the last one.</summary>
+    <Fact>
+    Public Sub Yeniden_acilan_baglanti_yeni_oturumla_baslar()
+        Dim ad = YeniVt()
+        Module1.Sorgu_Calistir("CREATE TABLE #Toplamlar (ID int) USE [master]")
+        Module1.Baglanti_Kapat()
+        Module1.Baglanti_Ac(TestDb.Sunucu, ad, TestDb.Kullanici, TestDb.Parola)
+        Assert.Equal(ad, TestDb.Deger("SELECT DB_NAME()"))
+        Module1.Sorgu_Calistir("CREATE TABLE #Toplamlar (ID int)")
+    End Sub
 End Class
