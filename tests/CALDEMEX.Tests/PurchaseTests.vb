@@ -1,99 +1,376 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
-''' The purchase side: the invoice list FrmFaturalar and the forms it opens, the purchase waybill
-''' and its conversion into a purchase invoice through FrmIrsaliyeler, on the SQL Server stand-in.
+''' The purchase side (issue 9): the invoice list FrmFaturalar opened from MDIAna and the purchase
+''' invoice, received return invoice and received service invoice it opens; the purchase and
+''' received-return waybills listed in FrmIrsaliyeler, and a waybill made into a purchase invoice.
+''' Each document is entered for a supplier picked from FrmCariListe with two lines picked from
+''' the stock list, saved with the form's own button, then listed and reopened from the database.
 ''' </summary>
 Public Class PurchaseTests
 
-    ''' <summary>Grants the permission codes the way the login fills them (FrmGiris.DataGridView2: Kod, Onay).</summary>
-    Private Shared Sub Yetkiler(ParamArray kodlar() As String)
-        Dim g = CALDEMEX.My.MyProject.Forms.FrmGiris.DataGridView2
-        g.DataSource = Nothing
-        If Not g.Columns.Contains("Kod") Then g.Columns.Add("Kod", "Kod")
-        If Not g.Columns.Contains("Onay") Then g.Columns.Add("Onay", "Onay")
-        For Each kod In kodlar
-            Dim i = g.Rows.Add()
-            g.Rows(i).Cells("Kod").Value = kod
-            g.Rows(i).Cells("Onay").Value = True
+    Private Shared ReadOnly Property F As CALDEMEX.My.MyProject.MyForms
+        Get
+            Return CALDEMEX.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>A fresh database with a supplier, two stocks, the number series and these rights; the main window.</summary>
+    Private Shared Function AnaPencere(ParamArray kodlar() As String) As MDIAna
+        For Each eski In Application.OpenForms.Cast(Of Form)().Where(Function(x) TypeOf x Is MDIAna).ToList()
+            eski.Dispose()
         Next
+        TestDb.Ac()
+        TestDb.Yetkiler(kodlar)
+        TestDb.Sayaclar("ALIM FATURA NO", "ISLEM NO")
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, TIG_Kodu, Kilit, Fiyat_Turu, TC_Kimlik_No, Vergi_Kimlik_No, Sirket_Kodu) VALUES ('S001', 'TEDARIKCI A.S.', 'Satıcı', 'T1', 'Pasif', '1-1.Fiyat', '', '1111111111', @p0)", TestDb.SirketKodu)
+        ' invoice and waybill lines post stock movements, waybills post to the account (the company's settings)
+        TestDb.Deger("UPDATE TBLSRKT SET FatKalemleriDahil=1, IrsKalemleriDahil=1, Ch_Irs_Degeri=1")
+        ' the line columns the user shows (saved by the documents' column panel)
+        TestDb.Deger("UPDATE TBLKLLNC SET FaturaAlanlari=@p0, IrsaliyeAlanlari=@p0", "Tur,Stok_Kodu,Stok_Adi,Miktar,Birim,Birim_Fiyat2,Kdv,Tutar")
+        ' purchase prices are entered with VAT included (the company's VAT setting)
+        TestDb.Deger("INSERT INTO TBLKDVPRM (AL_Kdv_D_H, ST_Kdv_D_H, Sirket_Kodu) VALUES ('Dahil', 'Dahil', @p0)", TestDb.SirketKodu)
+        ' the documents open on the company's currencies and warehouses
+        TestDb.Deger("INSERT INTO TBLDOVKUR (Sembol, Sirket_Kodu) VALUES ('TL', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLDPSABIT (Depo_Kodu, Depo_Adi, Sirket_Kodu) VALUES ('D1', 'ANA DEPO', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLKASA (Kasa_Kodu, Kasa_Adi, Sirket_Kodu) VALUES ('K1', 'MERKEZ KASA', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLHZMT (Hizmet_Kodu, Hizmet_Adi, Birim, Kdv_Orani, Aciklama, F, Sirket_Kodu) VALUES ('HZ1', 'NAKLIYE', 'ADET', 20, '', 0, @p0)", TestDb.SirketKodu)
+        For Each s In {"ST1", "ST2"}
+            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_adi, Barkod, Fiyat_Birimi, Birim1, Birim2, Birim3, Alis_Fiyati1, Satis_Fiyati1, Satis_Fiyati2, Satis_Fiyati3, Satis_Fiyati4, Kdv_Oran1, Sirket_Kodu) VALUES (@p0, @p1, '', 'ADET', 'ADET', '', '', 10, 15, 15, 15, 15, 20, @p2)", s, "URUN " & s, TestDb.SirketKodu)
+            ' the stock list shows stocks with movements: an empty opening one, as the stock card writes
+            TestDb.Deger("INSERT INTO TBLSTHARK (Stok_Kodu, Stok_Adi, Tarih, Islem, IslemNo, Giris_Miktari, Cikis_Miktari, Depo_Kodu, Depo_Adi, Sirket_Kodu, F) VALUES (@p0, @p1, @p2, 'Acılıs', 'ACILIS', 0, 0, '', '', @p3, 0)", s, "URUN " & s, Today.AddYears(-1), TestDb.SirketKodu)
+        Next
+        Dim ana As New MDIAna
+        ana.Show()
+        TestOrtam.Basla()
+        Return ana
+    End Function
+
+    Private Shared Function Sayi(sql As String, ParamArray degerler() As Object) As Double
+        Return CDbl(If(TestDb.Deger(sql, degerler), 0))
+    End Function
+
+    ''' <summary>Picks supplier S001 in the account list that the form's supplier button opened.</summary>
+    Private Shared Sub CariSec(dugme As Button)
+        dugme.PerformClick()
+        F.FrmCariListe.TextBox1.Text = "S001"
+        F.FrmCariListe.Gonder()
     End Sub
 
-    ''' <summary>A supplier account and two stock cards.</summary>
-    Private Shared Sub Kayitlar()
-        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, Kilit, Sirket_Kodu) VALUES (@p0, @p1, 'Satıcı', 'Pasif', @p2)", "S001", "TEDARIKCI A.S.", TestDb.SirketKodu)
-        For Each s In {"ST1", "ST2"}
-            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Fiyat_Birimi, Sirket_Kodu) VALUES (@p0, @p1, 'ADET', @p2)", s, "URUN " & s, TestDb.SirketKodu)
+    ''' <summary>
+    ''' Enters two lines (ST1 x 2, ST2 x 3) as a pick from the stock list does (FrmStokListesi.Gonder:
+    ''' the warehouse (set by the caller), the code into the current line, then the form's StokKoduAra; the list itself
+    ''' fails to load under Mono until its column case is mended), then types the quantity.
+    ''' </summary>
+    Private Shared Sub Kalemler(g As DataGridView, stokKoduAra As Action)
+        For i = 0 To 1
+            If g.Rows.Count <= i OrElse g.Rows(i).IsNewRow Then g.Rows.Insert(i, 1)
+            g.CurrentCell = g.Item("Miktar", i)
+            g.Item("Stok_Kodu", i).Value = "ST" & (i + 1)
+            stokKoduAra()
+            g.BeginEdit(True)
+            g.EditingControl.Text = CStr(i + 2)
+            g.EndEdit()
         Next
     End Sub
 
     <Fact>
-    Public Sub Fatura_listesi_acilir_ve_her_alis_turu_ondan_acilir()
-        TestDb.Ac()
-        TestOrtam.Basla()
-        Yetkiler("314", "315", "316")
-        Dim liste As FrmFaturalar = CALDEMEX.My.MyProject.Forms.FrmFaturalar
-        liste.Show()
-        TestOrtam.Bekle(200)
-        ' Shown lists the sales tab (index 1) from TBL_SGFATURA.
-        Assert.Equal(1, liste.ComboBox1.SelectedIndex)
-        Assert.True(liste.DataGridSatisFaturalari.Columns.Contains("Fatura_No"))
-        liste.txtfiltre.Text = "X"
-        Assert.Equal(0, liste.DataGridSatisFaturalari.Rows.Count)
+    Public Sub Fatura_listesi_MDIAnadan_acilir_ve_her_alis_turunu_acar()
+        Dim ana = AnaPencere("314", "315")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        Dim liste = F.FrmFaturalar
+        Assert.True(liste.Visible)
+        Assert.Same(ana, liste.MdiParent)
+        Dim onceki = Application.OpenForms.Cast(Of Form)().ToList()
+        ' the purchase-side types: [01] [03] [04] [05] [08] [13]
+        Dim turler = liste.ComboBox1.Items.Cast(Of String)().Where(Function(t) t.Contains(" ALIM ") OrElse t.Contains(" ALINAN ")).ToList()
+        Assert.Equal(6, turler.Count)
+        For Each tur In turler
+            liste.ComboBox1.Text = tur
+            liste.EkleToolStripMenuItem1.PerformClick()
+        Next
+        ' each type opens its own document form in the main window
+        Dim acilanlar = Application.OpenForms.Cast(Of Form)().Except(onceki).Where(Function(x) x.MdiParent Is ana).Select(Function(x) x.Name).Distinct()
+        Assert.Equal(6, acilanlar.Count())
+        ' the purchase types take the next numbers of the purchase series and their own transaction numbers
+        Dim nolar = {F.FrmAlimFaturasi.txtfaturano.Text, F.FrmAlinanIadeFaturasi.txtfaturano.Text, F.FrmAlinanHizmetFaturasi.TxtFaturaNo.Text}
+        Assert.Equal(3, nolar.Where(Function(n) n <> "").Distinct().Count())
+        Assert.Equal(3, {F.FrmAlimFaturasi.TxtIslemNo.Text, F.FrmAlinanIadeFaturasi.TxtIslemNo.Text, F.FrmAlinanHizmetFaturasi.TxtIslemNo.Text}.Distinct().Count())
+    End Sub
 
+    <Fact>
+    Public Sub Alim_faturasi_iki_kalemle_kaydedilir_listelenir_ve_yeniden_acilir()
+        Dim ana = AnaPencere("314", "315", "316")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        Dim liste = F.FrmFaturalar
         liste.ComboBox1.Text = "[01] ALIM FATURASI"
         liste.EkleToolStripMenuItem1.PerformClick()
+        Dim fat = F.FrmAlimFaturasi
+        Dim islemNo = fat.TxtIslemNo.Text
+        Dim faturaNo = fat.txtfaturano.Text
+        CariSec(fat.Button1)
+        Assert.Equal("TEDARIKCI A.S.", fat.txtcariadi.Text)
+        fat.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(fat.DataGridKalemler, AddressOf fat.StokKoduAra)
+        fat.SfBtnKaydet.PerformClick()
+
+        Assert.Equal(faturaNo, TestDb.Deger("SELECT Fatura_No FROM TBL_AGFATURA WHERE IslemNo=@p0 AND Fatura_Turu='01' AND Cari_Kodu='S001' AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(5.0, Sayi("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(60.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", islemNo))
+
+        fat.Close()
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.Yenile()
+        Assert.Equal(1, liste.DataGridAlimFaturalari.Rows.Count)
+        liste.DataGridAlimFaturalari.CurrentCell = liste.DataGridAlimFaturalari.Rows(0).Cells("Fatura_No")
+        liste.Incelemenuitem.PerformClick()
+        fat = F.FrmAlimFaturasi
+        Assert.Equal(faturaNo, fat.txtfaturano.Text)
+        Assert.Equal("S001", fat.txtcarikod.Text)
+        Assert.Equal("ST2", fat.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+    End Sub
+
+    ''' <summary>The waybill list in the main window (as FrmSatisFaturasi opens it), adding a waybill of this type.</summary>
+    Private Shared Function IrsaliyeListesi(ana As MDIAna, tur As String) As FrmIrsaliyeler
+        Dim liste = F.FrmIrsaliyeler
+        liste.MdiParent = ana
+        liste.Show()
+        liste.ComboBox1.Text = tur
+        liste.EkleMenuItem.PerformClick()
+        Return liste
+    End Function
+
+    <Fact>
+    Public Sub Alinan_iade_faturasi_kasadan_kaydedilir_listelenir_ve_yeniden_acilir()
+        Dim ana = AnaPencere("314", "315", "316")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        Dim liste = F.FrmFaturalar
         liste.ComboBox1.Text = "[03] ALINAN IADE FATURASI"
         liste.EkleToolStripMenuItem1.PerformClick()
-        liste.ComboBox1.Text = "[04] ALINAN HIZMET FATURASI"
-        liste.EkleToolStripMenuItem1.PerformClick()
-        Assert.True(CALDEMEX.My.MyProject.Forms.FrmAlimFaturasi.Visible)
-        Assert.True(CALDEMEX.My.MyProject.Forms.FrmAlinanIadeFaturasi.Visible)
-        Dim hizmet = CALDEMEX.My.MyProject.Forms.FrmAlinanHizmetFaturasi
-        Assert.True(hizmet.Visible)
-        Assert.NotEqual("", hizmet.TxtIslemNo.Text)
-        Assert.True(hizmet.DataGridKalemler.Columns.Contains("Doviz_Turu"))
+        Dim fat = F.FrmAlinanIadeFaturasi
+        Dim islemNo = fat.TxtIslemNo.Text
+        CariSec(fat.Button1)
+        fat.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(fat.DataGridKalemler, AddressOf fat.StokKoduAra)
+        fat.CBoxKasa.SelectedValue = "K1"
+        fat.SfBtnKaydet.PerformClick()
+
+        Assert.Equal("03", TestDb.Deger("SELECT Fatura_Turu FROM TBL_AGFATURA WHERE IslemNo=@p0 AND Cari_Kodu='S001' AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        ' the returned goods come back in; the supplier is credited and paid from the cash box
+        Assert.Equal(5.0, Sayi("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(60.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", islemNo))
+        Assert.Equal(60.0, Sayi("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", islemNo))
+        Assert.Equal(60.0, Sayi("SELECT SUM(Alacak) FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K1' AND F=0", islemNo))
+
+        fat.Close()
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.Yenile()
+        liste.DataGridAlimFaturalari.CurrentCell = liste.DataGridAlimFaturalari.Rows(0).Cells("Fatura_No")
+        liste.Incelemenuitem.PerformClick()
+        Assert.Equal("S001", F.FrmAlinanIadeFaturasi.txtcarikod.Text)
+        Assert.Equal("ST1", F.FrmAlinanIadeFaturasi.DataGridKalemler.Item("Stok_Kodu", 0).Value)
     End Sub
 
     <Fact>
-    Public Sub Alim_irsaliyesi_kaydedilir_listelenir_ve_alim_faturasina_donusur()
-        TestDb.Ac()
-        TestOrtam.Basla()
-        Yetkiler("311", "312", "313")
-        Kayitlar()
-        Dim irs As FrmAlimIrsaliyesi = CALDEMEX.My.MyProject.Forms.FrmAlimIrsaliyesi
-        irs.Show()
-        TestOrtam.Bekle(100)
-        irs.TxtIslemNo.Text = "IRS-1"
-        irs.txtirsaliyeno.Text = "A-0001"
-        irs.TxtCarikod.Text = "S001"
-        irs.Txtcariadi.Text = "TEDARIKCI A.S."
+    Public Sub Alinan_hizmet_faturasi_hizmet_listesinden_kaydedilir_listelenir_ve_yeniden_acilir()
+        Dim ana = AnaPencere("314", "315", "316")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        Dim liste = F.FrmFaturalar
+        liste.ComboBox1.Text = "[04] ALINAN HIZMET FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim fat = F.FrmAlinanHizmetFaturasi
+        Dim islemNo = fat.TxtIslemNo.Text
+        CariSec(fat.Button1)
+        Dim g = fat.DataGridKalemler
         For i = 0 To 1
-            irs.DataGridKalemler.Rows.Insert(i, 1)
-            irs.DataGridKalemler.Item("Tur", i).Value = "Stok"
-            irs.DataGridKalemler.Item("Stok_Kodu", i).Value = "ST" & (i + 1)
-            irs.DataGridKalemler.Item("Stok_Adi", i).Value = "URUN ST" & (i + 1)
-            irs.DataGridKalemler.Item("Miktar", i).Value = "2"
-            irs.DataGridKalemler.Item("Birim", i).Value = "ADET"
-            irs.DataGridKalemler.Item("Birim_Fiyat", i).Value = "10"
-            irs.DataGridKalemler.Item("Kdv", i).Value = "18"
+            If g.Rows.Count <= i OrElse g.Rows(i).IsNewRow Then g.Rows.Insert(i, 1)
+            ' entering an empty line's code cell opens the service list, which sends the service back
+            g.CurrentCell = g.Item("Stok_Kodu", i)
+            Dim hizmetler = F.FrmHizmetListesi
+            Assert.True(hizmetler.Visible)
+            hizmetler.DataGridView1.CurrentCell = hizmetler.DataGridView1.Item("Hizmet_Kodu", 0)
+            hizmetler.Gonder()
+            g.CurrentCell = g.Item("Miktar", i)
+            g.BeginEdit(True)
+            g.EditingControl.Text = CStr(i + 2)
+            g.EndEdit()
+            g.CurrentCell = g.Item("Birim_Fiyat2", i)
+            g.BeginEdit(True)
+            g.EditingControl.Text = "10"
+            g.EndEdit()
         Next
-        irs.BtnKaydet.PerformClick()
-        TestOrtam.Bekle(100)
-        Assert.Equal("A-0001", TestDb.Deger("SELECT Irsaliye_No FROM TBL_AGIRSALIYE WHERE IslemNo='IRS-1' AND F=0"))
-        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_ADIRSALIYE WHERE IslemNo='IRS-1' AND F=0")))
+        fat.BtnKaydet.PerformClick()
 
-        Dim liste As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
-        liste.Show()
-        liste.TabControl1.SelectedIndex = 0
-        liste.ComboBox1.SelectedIndex = 1
+        Assert.Equal("04", TestDb.Deger("SELECT Fatura_Turu FROM TBL_AGFATURA WHERE IslemNo=@p0 AND Cari_Kodu='S001' AND F=0", islemNo))
+        Assert.Equal("NAKLIYE", TestDb.Deger("SELECT MIN(Stok_Adi) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0 HAVING COUNT(*)=2", islemNo))
+        ' typed prices include VAT
+        Assert.Equal(50.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", islemNo))
+
+        fat.Close()
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.Yenile()
+        liste.DataGridAlimFaturalari.CurrentCell = liste.DataGridAlimFaturalari.Rows(0).Cells("Fatura_No")
+        liste.Incelemenuitem.PerformClick()
+        Assert.Equal("S001", F.FrmAlinanHizmetFaturasi.txtcarikod.Text)
+        Assert.Equal("HZ1", F.FrmAlinanHizmetFaturasi.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+    End Sub
+
+    <Fact>
+    Public Sub Alim_irsaliyesi_kaydedilir_listelenir_yeniden_acilir_ve_alim_faturasina_donusur()
+        Dim ana = AnaPencere("311", "312", "313")
+        Dim liste = IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
+        Dim irs = F.FrmAlimIrsaliyesi
+        Assert.True(irs.Visible)
+        Dim islemNo = irs.TxtIslemNo.Text
+        irs.txtirsaliyeno.Text = "A-0001"
+        CariSec(irs.Button1)
+        irs.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(irs.DataGridKalemler, AddressOf irs.StokKoduAra)
+        irs.BtnKaydet.PerformClick()
+
+        Assert.Equal("A-0001", TestDb.Deger("SELECT Irsaliye_No FROM TBL_AGIRSALIYE WHERE IslemNo=@p0 AND Irsaliye_Turu='17' AND Cari_Kodu='S001' AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(5.0, Sayi("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(60.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", islemNo))
+
+        irs.Close()
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
         liste.YeniLoad()
-        Assert.Equal(1, liste.DataGridAlimIrsaliyeler.Rows.Count)
-        liste.DataGridAlimIrsaliyeler.CurrentCell = liste.DataGridAlimIrsaliyeler.Rows(0).Cells("Irsaliye_No")
+        Dim satirlar = liste.DataGridAlimIrsaliyeler
+        Assert.Equal(1, satirlar.Rows.Count)
+        satirlar.CurrentCell = satirlar.Rows(0).Cells("Irsaliye_No")
+        liste.InceleMenuItem.PerformClick()
+        Assert.Equal("A-0001", F.FrmAlimIrsaliyesi.txtirsaliyeno.Text)
+        Assert.Equal("ST2", F.FrmAlimIrsaliyesi.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+        F.FrmAlimIrsaliyesi.Close()
+
+        ' the ticked waybill becomes a purchase invoice of its supplier and lines
+        satirlar.Item("AlIrsSec", 0).Value = True
         liste.SatısFaturasıToolStripMenuItem.PerformClick()
-        Dim fat = CALDEMEX.My.MyProject.Forms.FrmAlimFaturasi
+        Dim fat = F.FrmAlimFaturasi
         Assert.Equal("S001", fat.txtcarikod.Text)
         Assert.Equal("Satıcı", fat.TextBox32.Text)
         Assert.Equal("ST2", fat.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+        fat.txtfaturano.Text = "F-1"
+        fat.SfBtnKaydet.PerformClick()
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA a JOIN TBL_AGFATURA g ON g.IslemNo=a.IslemNo WHERE g.Fatura_No='F-1' AND g.Cari_Kodu='S001' AND a.F=0"))
     End Sub
+
+    <Fact>
+    Public Sub Alinan_iade_irsaliyesi_kaydedilir_listelenir_ve_yeniden_acilir()
+        Dim ana = AnaPencere("311", "312")
+        Dim liste = IrsaliyeListesi(ana, "[22] ALINAN IADE IRSALIYESI")
+        Dim irs = F.FrmAlinanIadeIrsaliyesi
+        Assert.True(irs.Visible)
+        Dim islemNo = irs.TxtIslemNo.Text
+        irs.txtirsaliyeno.Text = "R-0001"
+        CariSec(irs.Button1)
+        irs.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(irs.DataGridKalemler, AddressOf irs.StokKoduAra)
+        irs.BtnKaydet.PerformClick()
+
+        Assert.Equal("R-0001", TestDb.Deger("SELECT Irsaliye_No FROM TBL_AGIRSALIYE WHERE IslemNo=@p0 AND Irsaliye_Turu='22' AND Cari_Kodu='S001' AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
+        ' the goods a customer returns come in, credited to the account at the sale price with VAT
+        Assert.Equal(5.0, Sayi("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(90.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", islemNo))
+
+        irs.Close()
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.YeniLoad()
+        liste.DataGridAlimIrsaliyeler.CurrentCell = liste.DataGridAlimIrsaliyeler.Rows(0).Cells("Irsaliye_No")
+        liste.InceleMenuItem.PerformClick()
+        Assert.Equal("R-0001", F.FrmAlinanIadeIrsaliyesi.txtirsaliyeno.Text)
+        Assert.Equal("ST1", F.FrmAlinanIadeIrsaliyesi.DataGridKalemler.Item("Stok_Kodu", 0).Value)
+    End Sub
+
+    ''' <summary>Opens a new purchase invoice from the list, for supplier S001 with the two lines.</summary>
+    Private Shared Function YeniAlimFaturasi(ana As MDIAna) As FrmAlimFaturasi
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        F.FrmFaturalar.ComboBox1.Text = "[01] ALIM FATURASI"
+        F.FrmFaturalar.EkleToolStripMenuItem1.PerformClick()
+        Dim fat = F.FrmAlimFaturasi
+        CariSec(fat.Button1)
+        fat.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(fat.DataGridKalemler, AddressOf fat.StokKoduAra)
+        Return fat
+    End Function
+
+    <Fact>
+    Public Sub Alim_faturasi_kilitli_cariye_kaydedilmez_ve_ayar_kapaliyken_stoga_islenmez()
+        Dim ana = AnaPencere("314", "315")
+        Dim fat = YeniAlimFaturasi(ana)
+        Dim islemNo = fat.TxtIslemNo.Text
+        TestDb.Deger("UPDATE TBLCARI SET Kilit='Etkin' WHERE Cari_Kod='S001'")
+        fat.SfBtnKaydet.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kilitlenmiştir"))
+        Assert.Equal("", fat.txtcarikod.Text)
+        Assert.Equal(0.0, Sayi("SELECT COUNT(*) FROM TBL_AGFATURA WHERE IslemNo=@p0", islemNo))
+
+        ' unlocked, with the company's "invoice lines to stock" setting off: account yes, stock no
+        TestDb.Deger("UPDATE TBLCARI SET Kilit='Pasif' WHERE Cari_Kod='S001'")
+        TestDb.Deger("UPDATE TBLSRKT SET FatKalemleriDahil=0")
+        CariSec(fat.Button1)
+        fat.SfBtnKaydet.PerformClick()
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(60.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(0.0, Sayi("SELECT COUNT(*) FROM TBLSTHARK WHERE IslemNo=@p0", islemNo))
+    End Sub
+
+    <Fact>
+    Public Sub Yeniden_acilip_kaydedilen_alim_faturasi_eski_kayitlarini_iptal_eder()
+        Dim ana = AnaPencere("314", "315", "316")
+        Dim fat = YeniAlimFaturasi(ana)
+        Dim islemNo = fat.TxtIslemNo.Text
+        fat.SfBtnKaydet.PerformClick()
+        Dim liste = F.FrmFaturalar
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.Yenile()
+        liste.DataGridAlimFaturalari.CurrentCell = liste.DataGridAlimFaturalari.Rows(0).Cells("Fatura_No")
+        liste.Incelemenuitem.PerformClick()
+        fat = F.FrmAlimFaturasi
+        ' the second line goes from 3 to 5 and the invoice is saved again
+        Dim g = fat.DataGridKalemler
+        g.CurrentCell = g.Item("Miktar", 1)
+        g.BeginEdit(True)
+        g.EditingControl.Text = "5"
+        g.EndEdit()
+        fat.SfBtnKaydet.PerformClick()
+
+        Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGFATURA WHERE IslemNo=@p0 AND F=1", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(7.0, Sayi("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(84.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", islemNo))
+        liste.Yenile()
+        Assert.Equal(1, liste.DataGridAlimFaturalari.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Iki_alim_irsaliyesi_tek_faturada_ayni_kalemleri_toplar()
+        Dim ana = AnaPencere("311", "313")
+        Dim liste As FrmIrsaliyeler = Nothing
+        For Each no In {"A-1", "A-2"}
+            liste = IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
+            Dim irs = F.FrmAlimIrsaliyesi
+            irs.txtirsaliyeno.Text = no
+            CariSec(irs.Button1)
+            irs.sbtdepoadi = "D1-ANA DEPO"
+            Kalemler(irs.DataGridKalemler, AddressOf irs.StokKoduAra)
+            irs.BtnKaydet.PerformClick()
+        Next
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.YeniLoad()
+        Dim satirlar = liste.DataGridAlimIrsaliyeler
+        Assert.Equal(2, satirlar.Rows.Count)
+        satirlar.Item("AlIrsSec", 0).Value = True
+        satirlar.Item("AlIrsSec", 1).Value = True
+        satirlar.CurrentCell = satirlar.Rows(0).Cells("Irsaliye_No")
+        liste.SatısFaturasıToolStripMenuItem.PerformClick()
+        Dim g = F.FrmAlimFaturasi.DataGridKalemler
+        Dim miktarlar = Enumerable.Range(0, g.Rows.Count).Where(Function(i) Not g.Rows(i).IsNewRow).
+            ToDictionary(Function(i) CStr(g.Item("Stok_Kodu", i).Value), Function(i) CDbl(g.Item("Miktar", i).Value))
+        Assert.Equal(New Dictionary(Of String, Double) From {{"ST1", 4}, {"ST2", 6}}, miktarlar)
+    End Sub
+
 End Class
