@@ -271,6 +271,21 @@ Class Session
         Return r
     End Function
 
+    ''' <summary>Whether a column of that name is a bit column in some table ('True' compares as 1 there).</summary>
+    Function IsBit(col As String) As Boolean
+        If Not Types.ContainsKey("") Then
+            Dim r As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+            Using c = Db.CreateCommand()
+                c.CommandText = "SELECT p.name FROM sqlite_master m, pragma_table_info(m.name) p WHERE m.type='table' AND p.type='bit'"
+                Using rd = c.ExecuteReader()
+                    While rd.Read() : r(rd.GetString(0)) = "bit" : End While
+                End Using
+            End Using
+            Types("") = r
+        End If
+        Return Types("").ContainsKey(col)
+    End Function
+
     Sub New(name As String)
         Open(name)
     End Sub

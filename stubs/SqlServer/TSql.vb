@@ -329,6 +329,10 @@ Class Rewriter
                 End Select
                 i += 1 : Continue While
             End If
+            If t.Kind = TK.Str AndAlso r.Count >= 2 AndAlso r.Last.Is("=", "<>", "!=") AndAlso (r(r.Count - 2).Kind = TK.Word OrElse r(r.Count - 2).Kind = TK.Quoted) AndAlso
+               (t.Text.Equals("true", StringComparison.OrdinalIgnoreCase) OrElse t.Text.Equals("false", StringComparison.OrdinalIgnoreCase)) AndAlso S.IsBit(r(r.Count - 2).Text) Then
+                r.Add(New Tok(TK.Num, If(t.Text.Length = 4, "1", "0"))) : i += 1 : Continue While ' bit = 'True': SQL Server converts the text to 1
+            End If
             If t.Kind = TK.Str Then
                 r.Add(New Tok(TK.Str, ShortDate(t.Text))) : i += 1 : Continue While
             End If

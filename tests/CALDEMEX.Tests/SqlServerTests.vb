@@ -133,4 +133,14 @@ Public Class SqlServerTests
         Assert.Equal(ad, TestDb.Deger("SELECT DB_NAME()"))
         Module1.Sorgu_Calistir("CREATE TABLE #Toplamlar (ID int)")
     End Sub
+
+    ''' <summary>A bit column set and compared with the text 'True'/'False' (the shift lookup, invoice cancel), as SQL Server converts it.</summary>
+    <Fact>
+    Public Sub Bit_kolonu_True_False_metniyle_yazilir_ve_aranir()
+        YeniVt()
+        Ekle("A", 1D) : Ekle("B", 2D)
+        Module1.Sorgu_Calistir("UPDATE TBLDENEME SET [F] = 'True' WHERE Kod='A'")
+        Assert.Equal("A", TestDb.Deger("SELECT Kod FROM TBLDENEME WHERE F='TRUE' AND F=1"))
+        Assert.Equal("B", TestDb.Deger("SELECT Kod FROM TBLDENEME WHERE F='False'"))
+    End Sub
 End Class
