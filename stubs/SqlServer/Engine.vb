@@ -348,7 +348,7 @@ Class Session
 
     ''' <summary>Runs one request and writes its answer (results, counts, errors) to o.</summary>
     Sub Run(text As String, pars As List(Of KeyValuePair(Of String, Object)), o As TdsBuf)
-        Cur = New Ctx With {.Out = o} : If Environment.GetEnvironmentVariable("SQLTRACE") IsNot Nothing Then Console.Error.WriteLine("stmt: " & text.Replace(vbLf, " ").Replace(vbCr, " "))
+        Cur = New Ctx With {.Out = o}
         If pars IsNot Nothing Then
             For Each p In pars : Cur.Vars(p.Key) = Conv.Param(p.Value) : Next
         End If
