@@ -609,6 +609,7 @@ Class Session
                     If (decl(i) Is Nothing OrElse {"INTEGER", "REAL", "TEXT", "BLOB"}.Contains(decl(i))) AndAlso r.Rows.All(Function(x) x(n) Is Nothing OrElse TypeOf x(n) Is Long OrElse TypeOf x(n) Is Double) Then
                         ' an expression: money and decimal as SQL Server types it
                         If hint Is Nothing Then hint = New Typer(Me).Items(Nest(Lex(sql)), Nothing)
+                        If hint.Count <> rd.FieldCount Then hint.Clear() ' a * among the items: positions are not known
                         If i < hint.Count AndAlso hint(i) IsNot Nothing AndAlso (hint(i) = "money" OrElse hint(i).StartsWith("decimal")) Then decl(i) = hint(i)
                     End If
                     r.Cols.Add(Conv.ColFor(rd.GetName(i), decl(i), r.Rows.Select(Function(x) x(n))))

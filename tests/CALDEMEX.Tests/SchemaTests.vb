@@ -70,6 +70,8 @@ Public Class SchemaTests
         Assert.Equal("1", kod)
         Assert.Equal(False, TestDb.Deger("SELECT Kullanim_Disi FROM TBLKLLNC WHERE Kullanici_Adi='ADMIN'"))
         Assert.Equal(CInt(Now.Year), CInt(TestDb.Deger("SELECT Calisma_Yili FROM TBLSRKT WHERE Sirket_Kodu='01'")))
+        ' Closing FrmVtIslemleri ends the program (End in its FormClosing): disposed, it can't be closed by a later test.
+        islem.Dispose()
     End Sub
 
     <Fact>
@@ -84,6 +86,8 @@ Public Class SchemaTests
             Assert.Contains(TestOrtam.Mesajlar, Function(m) m.StartsWith("Vt Olusturalamadı"))
             Assert.False(File.Exists(Baglantitxt))
         End Using
+        ' FrmVtKur left the shared connection on master: back to the fixture's database for what follows.
+        Module1.Baglanti_Kapat() : Module1.Baglanti_Ac(TestDb.Sunucu, TestDb.Ad, TestDb.Kullanici, TestDb.Parola)
     End Sub
 
     <Fact>
@@ -102,6 +106,8 @@ Public Class SchemaTests
             Assert.Throws(Of SqlException)(Sub() vt.BtnTamam.PerformClick())
             Assert.False(File.Exists(Baglantitxt))
         End Using
+        ' FrmVtKur left the shared connection on master: back to the fixture's database for what follows.
+        Module1.Baglanti_Kapat() : Module1.Baglanti_Ac(TestDb.Sunucu, TestDb.Ad, TestDb.Kullanici, TestDb.Parola)
     End Sub
 
     <Fact>
