@@ -94,4 +94,53 @@ Public Class SqlServerTests
         Module1.strdeger_al("declare @t money select @t = SUM(Tutar) from TBLDENEME where F=1 select @t AS T", "T", "", toplam)
         Assert.Equal(3D, CDec(toplam))
     End Sub
+
+    ''' <summary>INSERT ... SELECT / VALUES without a column list leave the IDENTITY column to the server (the account-card copy).</summary>
+    <Fact>
+    Public Sub Kolon_listesiz_ekleme_kimlik_kolonunu_sunucuya_birakir()
+        YeniVt()
+        Ekle("A", 1D)
+        Module1.Sorgu_Calistir("INSERT INTO TBLDENEME SELECT Kod + '2', Tutar, Tarih, F FROM TBLDENEME WHERE ID=1")
+        Module1.Sorgu_Calistir("INSERT INTO TBLDENEME VALUES ('C', 3, GETDATE(), 1)")
+        Assert.Equal("A2", TestDb.Deger("SELECT Kod FROM TBLDENEME WHERE ID=2"))
+        Assert.Equal("C", TestDb.Deger("SELECT Kod FROM TBLDENEME WHERE ID=3"))
+    End Sub
+
+    ''' <summary>Sums and arithmetic over money columns are money/decimal (negative ones too), as SQL Server types them; COUNT stays int.</summary>
+    <Fact>
+    Public Sub Para_kolonu_toplami_ve_islemleri_decimal_okunur()
+        YeniVt()
+        Ekle("A", 1.25D) : Ekle("B", -2D)
+        Dim dt As New DataTable
+        Dim da As New SqlDataAdapter("SELECT SUM(Tutar) AS Toplam, ISNULL(MAX(Tutar),0) * 2 AS Iki, SUM(Tutar * 1.18) AS Kdvli, " &
+                                     "(SELECT SUM(Tutar) FROM TBLDENEME) - 1 AS Eksik, COUNT(*) AS Sayi FROM TBLDENEME", Module1.baglanti)
+        da.Fill(dt)
+        For Each kolon In {"Toplam", "Iki", "Kdvli", "Eksik"}
+            Assert.Equal(GetType(Decimal), dt.Columns(kolon).DataType)
+        Next
+        Assert.Equal(New Object() {-0.75D, 2.5D, -0.885D, -1.75D}, New Object() {dt.Rows(0)("Toplam"), dt.Rows(0)("Iki"), dt.Rows(0)("Kdvli"), dt.Rows(0)("Eksik")})
+        Assert.Equal(GetType(Integer), dt.Columns("Sayi").DataType)
+    End Sub
+
+    ''' <summary>Closed and opened again, the shared connection comes from the pool and starts a new session, as on
+    ''' SQL Server: back on its login database, without the #temp tables of the last one.</summary>
+    <Fact>
+    Public Sub Yeniden_acilan_baglanti_yeni_oturumla_baslar()
+        Dim ad = YeniVt()
+        Module1.Sorgu_Calistir("CREATE TABLE #Toplamlar (ID int) USE [master]")
+        Module1.Baglanti_Kapat()
+        Module1.Baglanti_Ac(TestDb.Sunucu, ad, TestDb.Kullanici, TestDb.Parola)
+        Assert.Equal(ad, TestDb.Deger("SELECT DB_NAME()"))
+        Module1.Sorgu_Calistir("CREATE TABLE #Toplamlar (ID int)")
+    End Sub
+
+    ''' <summary>A bit column set and compared with the text 'True'/'False' (the shift lookup, invoice cancel), as SQL Server converts it.</summary>
+    <Fact>
+    Public Sub Bit_kolonu_True_False_metniyle_yazilir_ve_aranir()
+        YeniVt()
+        Ekle("A", 1D) : Ekle("B", 2D)
+        Module1.Sorgu_Calistir("UPDATE TBLDENEME SET [F] = 'True' WHERE Kod='A'")
+        Assert.Equal("A", TestDb.Deger("SELECT Kod FROM TBLDENEME WHERE F='TRUE' AND F=1"))
+        Assert.Equal("B", TestDb.Deger("SELECT Kod FROM TBLDENEME WHERE F='False'"))
+    End Sub
 End Class
