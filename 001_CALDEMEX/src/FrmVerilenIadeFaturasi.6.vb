@@ -90,7 +90,7 @@ bas:            For i = 0 To DataGridKalemler.Rows.Count - 2 Step 1
                 Next i
 ' Same pattern for unit price. Discount rows are exempt from all three checks.
 nerde:          For i = 0 To DataGridKalemler.Rows.Count - 2 Step 1
-                    If DataGridKalemler.Item("Birim_fiyat", i).Value = 0 And DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
+                    If DataGridKalemler.Item("Birim_Fiyat", i).Value = 0 And DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
                         uyari = MsgBox("Uyarı : " + Chr(13) + "Birim Fiyat Girilmemis. Devam Edilsin Mi?" + Chr(13) + "Dizin : " + Chr(13) + Application.ExecutablePath & Chr(13) & "Gecerli Modul : Fatura\Verilen Iade Faturası", MsgBoxStyle.Critical + vbMsgBoxHelpButton + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "© Cyletix Yazılım")
                         If uyari = vbYes Then GoTo ek
                         Exit Sub
@@ -103,7 +103,7 @@ ek:             Dim sorgu As String
                 ' in its own transaction. Afterwards, only the rows written below carry F=0 for
                 ' this IslemNo. TBL_IADEFAT names its company column SirketKodu, not Sirket_Kodu.
                 sorgu = "declare @sayi as int" + Chr(13) + "BEGIN TRAN " + Chr(13) + "set @sayi=(select count(IslemNo) from tbl_sgfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " + Chr(13) + "if @sayi>0 begin" + Chr(13) +
-                    " UPDATE TBLCARIHAR    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0    AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SGFATURA  SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SDFATURA  SET F='1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_IADEFAT   SET F='1' WHERE IslemNo=@IslemNo AND SirketKodu=@Sirket_Kodu  UPDATE TBLSTHARK     SET F='1' ,Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo    AND Sirket_Kodu=@Sirket_Kodu" + Chr(13) +
+                    " UPDATE TBLCARIHAR    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0    AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SGFATURA  SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SDFATURA  SET F='1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_IADEFAT   SET F='1' WHERE IslemNo=@IslemNo AND SirketKodu=@Sirket_Kodu  UPDATE TBLSTHARK     SET F='1' ,Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo    AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLKASAISL   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu" + Chr(13) +
                     " END COMMIT TRAN"
                 sorgukomut = New SqlCommand(sorgu, baglanti)
                 sorgukomut.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
