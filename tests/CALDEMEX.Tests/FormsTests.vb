@@ -19,10 +19,7 @@ Public Class FormsTests
             eski.Dispose()
         Next
         TestDb.Ac()
-        For Each kod In kodlar
-            TestDb.Deger("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi, kod)
-        Next
-        Formlar.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
+        TestDb.Yetkiler(kodlar)
         Dim ana As New MDIAna
         ana.Show()
         TestOrtam.Basla()
@@ -172,7 +169,7 @@ Public Class FormsTests
     <Fact>
     Public Sub Vardiya_parametresi_kaydedilir_yeni_vardiya_acilir_ve_kapatilir()
         Dim ana = AnaPencere("830")
-        TestDb.Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES ('VARDIYA', 'V', 0, '-', 0, 4, @p0)", TestDb.SirketKodu)
+        TestDb.NoSerisi("VARDIYA", "V", 0)
         ana.VardiyaIslemleriToolStripMenuItem.PerformClick()
         Dim f = Formlar.FrmVardiyaIslemleri
         f.TxtCalismaSaati.Text = "8"

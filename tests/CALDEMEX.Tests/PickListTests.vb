@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' Pick lists of issue 11: the account list (FrmCariListe) writing into invoices and vouchers,
 ''' the cash box list (FrmKasalar) with its cash box card, and the account voucher list's save
@@ -12,7 +10,7 @@ Public Class PickListTests
     End Function
 
     Private Shared Sub Hesap(kod As String, adi As String, Optional kilit As String = "Pasif")
-        Calistir("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, TIG_Kodu, Kilit, Fiyat_Turu, Ad, Soyad, TC_Kimlik_No, Vergi_Kimlik_No, Sirket_Kodu) VALUES (@p0, @p1, 'Alıcı', 'TIG1', @p2, '1-1.Fiyat', 'Ali', 'Veli', '', '1234567890', @p3)", kod, adi, kilit, TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, TIG_Kodu, Kilit, Fiyat_Turu, Ad, Soyad, TC_Kimlik_No, Vergi_Kimlik_No, Sirket_Kodu) VALUES (@p0, @p1, 'Alıcı', 'TIG1', @p2, '1-1.Fiyat', 'Ali', 'Veli', '', '1234567890', @p3)", kod, adi, kilit, TestDb.SirketKodu)
     End Sub
 
     ''' <summary>Opens the account list the way the callers do, searches and picks.</summary>
@@ -24,27 +22,15 @@ Public Class PickListTests
         F.FrmCariListe.Gonder()
     End Sub
 
-    Private Shared Sub Calistir(sql As String, ParamArray degerler() As Object)
-        Using komut As New SqlCommand(sql, CALDEMEX.Module1.baglanti)
-            For i = 0 To degerler.Length - 1
-                komut.Parameters.AddWithValue("@p" & i, degerler(i))
-            Next
-            komut.ExecuteNonQuery()
-        End Using
-    End Sub
-
     ''' <summary>A fresh company with the permissions and number series these jobs use.</summary>
     Private Shared Sub Baslat()
         TestDb.Ac()
-        For Each kod In {"201", "213", "214", "215"}
-            Calistir("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi, kod)
-        Next
-        F.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
-        Calistir("INSERT INTO TBLDOVKUR (Sembol, Para_Adi, Tur_1, Sirket_Kodu) VALUES ('TL', 'TURK LIRASI', 1, @p0)", TestDb.SirketKodu)
-        For Each seri In {"KASA KODU|K", "KASA ISLEM NO|KI", "CARI FIS NO|CF", "ISLEM NO|I"}
-            Dim p = seri.Split("|"c)
-            Calistir("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, 1, '-', 0, 4, @p2)", p(0), p(1), TestDb.SirketKodu)
-        Next
+        TestDb.Yetkiler("201", "213", "214", "215")
+        TestDb.Deger("INSERT INTO TBLDOVKUR (Sembol, Para_Adi, Tur_1, Sirket_Kodu) VALUES ('TL', 'TURK LIRASI', 1, @p0)", TestDb.SirketKodu)
+        TestDb.NoSerisi("KASA KODU", "K")
+        TestDb.NoSerisi("KASA ISLEM NO", "KI")
+        TestDb.NoSerisi("CARI FIS NO", "CF")
+        TestDb.NoSerisi("ISLEM NO", "I")
         Hesap("C001", "ALICI TICARET")
         Hesap("C002", "SATICI SANAYI")
     End Sub

@@ -122,7 +122,7 @@ Public Class StartTests
                  "200", "201", "206", "207", "235", "300", "314", "318", "320", "321", "500", "501", "504", "506",
                  "800", "801", "824", "830", "832", "833", "838", "839", "840")
         ' the voucher counter that ElroVan makes for a company
-        TestDb.Deger("INSERT INTO TBLNO (Modul, Sirket_Kodu, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi) VALUES ('CARI FIS NO', @p0, 'CF', 1, '-', 0, 4)", TestDb.SirketKodu)
+        TestDb.NoSerisi("CARI FIS NO", "CF")
         ' a unit, as ElroVan's company save makes them: the stock card needs one
         TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES ('ADET', 'C62', 'ADET', @p0)", TestDb.SirketKodu)
         ' items that end the session or write backups are left out here

@@ -32,14 +32,10 @@ Public Class StockTests
     Private Shared Sub Baslat()
         Birak()
         TestDb.Ac()
-        For Each kod In {"130", "131", "132", "134", "135", "136"}
-            TestDb.Deger("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi, kod)
-        Next
-        F.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
-        For Each seri In {"STOK KODU|S", "ISLEM NO|I", "SAYIM FIS NO|SY"}
-            Dim p = seri.Split("|"c)
-            TestDb.Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, 1, '-', 0, 4, @p2)", p(0), p(1), TestDb.SirketKodu)
-        Next
+        TestDb.Yetkiler("130", "131", "132", "134", "135", "136")
+        TestDb.NoSerisi("STOK KODU", "S")
+        TestDb.NoSerisi("ISLEM NO", "I")
+        TestDb.NoSerisi("SAYIM FIS NO", "SY")
         TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES ('ADET', 'C62', '', @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLSTGRUP (Grup_Kodu, Grup_Adi, Aciklama, Sirket_Kodu) VALUES ('G1', 'GIDA', '', @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLDPSABIT (Depo_Kodu, Depo_Adi, Aciklama, Sirket_Kodu) VALUES ('D1', 'MERKEZ', '', @p0)", TestDb.SirketKodu)
@@ -217,7 +213,7 @@ Public Class StockTests
     <Fact>
     Public Sub Raf_ve_urun_etiketi_secili_urun_icin_yazdirilir()
         Baslat()
-        Yetki("152", "153")
+        TestDb.Yetkiler("152", "153")
         Urun("A1", "SUT", 10, "8691111111111")
         Urun("A2", "PEYNIR", 10, "8692222222222")
         Dim kart = F.FrmHizliStokKarti
@@ -459,8 +455,7 @@ Public Class StockTests
     Public Sub Birim_adi_degisince_urunlerin_birimi_de_degisir()
         Baslat()
         Urun("A1", "SUT", 10)
-        TestDb.Deger("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, '105', '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi)
-        F.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
+        TestDb.Yetkiler("105")
         Dim b = F.FrmBirimKarti
         b.Show()
         b.DataGridView1.CurrentCell = b.DataGridView1.Item(1, 0)
@@ -494,23 +489,11 @@ Public Class StockTests
         HataYok()
     End Sub
 
-    ''' <summary>Gives the user these rights and the number series of these modules.</summary>
-    Private Shared Sub Yetki(ParamArray kodlar() As String)
-        For Each kod In kodlar
-            TestDb.Deger("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi, kod)
-        Next
-        F.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
-    End Sub
-
-    Private Shared Sub NoSerisi(modul As String, onek As String)
-        TestDb.Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, 1, '-', 0, 4, @p2)", modul, onek, TestDb.SirketKodu)
-    End Sub
-
     <Fact>
     Public Sub Grup_karti_yeni_grup_kaydeder_ve_kod_degisikligini_urunlere_tasir()
         Baslat()
-        Yetki("107", "108")
-        NoSerisi("STOK GRUP KODU", "G")
+        TestDb.Yetkiler("107", "108")
+        TestDb.NoSerisi("STOK GRUP KODU", "G")
         Urun("A1", "SUT", 0)
         Dim g = F.FrmGrupKarti
         g.Show()
@@ -533,8 +516,8 @@ Public Class StockTests
     <Fact>
     Public Sub Depo_karti_yeni_depo_kaydeder_ve_kod_degisikligini_hareketlere_tasir()
         Baslat()
-        Yetki("112", "113", "115")
-        NoSerisi("DEPO KODU", "D")
+        TestDb.Yetkiler("112", "113", "115")
+        TestDb.NoSerisi("DEPO KODU", "D")
         Urun("A1", "SUT", 5)
         Dim d = F.FrmDepoKarti
         d.Show()
@@ -557,7 +540,7 @@ Public Class StockTests
     <Fact>
     Public Sub Hizmet_listesinden_hizmet_karti_acilir_ve_kaydedilir()
         Baslat()
-        NoSerisi("HIZMET KODU", "H")
+        TestDb.NoSerisi("HIZMET KODU", "H")
         Dim liste = F.FrmHizmetListesi
         liste.Show()
         liste.EkleToolStripMenuItem.PerformClick()

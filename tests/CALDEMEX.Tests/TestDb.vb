@@ -16,6 +16,7 @@ Imports System.Data.SqlClient
 ''' TestDb.Yetkiler(kod, ...)  grants the user these permission codes (TBLYETKI) and loads them as the login does.
 ''' TestDb.Sayaclar(modul, ...) number series (TBLNO) of the company for these modules, as ElroVan's company
 '''                  save makes them (series = the module's initials, first number 1).
+''' TestDb.NoSerisi(modul, seri, kod1)  one TBLNO number series of the company: seri & kod1 & "-" & a 4-place count from 0.
 ''' TestDb.Deger(sql, ParamArray values)  first value of the first row (Nothing when none) of sql run on
 '''                  Module1.baglanti; values are bound to @p0, @p1, ... in order.
 ''' </summary>
@@ -74,6 +75,10 @@ Public Module TestDb
             Dim seri = String.Concat(modulAdi.Split(" "c).Select(Function(k) k.Substring(0, 1)))
             Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, '1', '.', 0, 6, @p2)", modulAdi, seri, SirketKodu)
         Next
+    End Sub
+
+    Public Sub NoSerisi(modul As String, seri As String, Optional kod1 As Integer = 1)
+        Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, @p2, '-', 0, 4, @p3)", modul, seri, kod1, SirketKodu)
     End Sub
 
     Public Function Deger(sql As String, ParamArray degerler() As Object) As Object

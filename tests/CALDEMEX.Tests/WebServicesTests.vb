@@ -38,13 +38,6 @@ Public Class WebServicesTests
                      c.EncryptString128Bit(m(3), "-"), c.EncryptString128Bit(If(sifre, m(4)), "-"), c.EncryptString128Bit(m(1), "-"), c.EncryptString128Bit("dev", "-"))
     End Sub
 
-    Private Shared Sub Yetkiler(ParamArray kodlar As String())
-        For Each k In kodlar
-            TestDb.Deger("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, @p2, '1')", TestDb.KullaniciKodu, TestDb.KullaniciAdi, k)
-        Next
-        CALDEMEX.My.MyProject.Forms.FrmGiris.Yetkileri_Getir(TestDb.KullaniciKodu)
-    End Sub
-
     Private Shared Sub Cari(kod As String, vkn As String)
         TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Vergi_Kimlik_No, Cari_Tipi, TIG_Kodu, Senaryo, Sirket_Kodu) VALUES (@p0, @p1, @p2, 'ALICI', '', 'TICARI FATURA', @p3)",
                      kod, kod & " AŞ", vkn, TestDb.SirketKodu)
@@ -97,7 +90,7 @@ Public Class WebServicesTests
     <Fact>
     Public Sub Satis_faturasinda_cari_efatura_kullanicisiysa_etiketleri_degilse_earsiv_gelir()
         TestDb.Ac()
-        Yetkiler("1100", "1200")
+        TestDb.Yetkiler("1100", "1200")
         EFaturaHesabi(Mukellef("BIZIM FIRMA"))
         Module1.Token_Al()
         Dim musteri = Mukellef("MUSTERI")
@@ -120,7 +113,7 @@ Public Class WebServicesTests
     <Fact>
     Public Sub Doviz_kartinda_gunun_kurlari_alinir_ve_TBLDOVKURa_kaydedilir()
         TestDb.Ac()
-        Yetkiler("820", "823")
+        TestDb.Yetkiler("820", "823")
         File.WriteAllText(Path.Combine(Veri, "today.xml"),
             "<?xml version=""1.0"" encoding=""UTF-8""?><Tarih_Date Tarih=""15.03.2024"" Date=""03/15/2024"">" &
             "<Currency CrossOrder=""0"" Kod=""USD"" CurrencyCode=""USD""><Unit>1</Unit><Isim>ABD DOLARI</Isim><ForexBuying>32.1234</ForexBuying><ForexSelling>32.2</ForexSelling><BanknoteBuying>32.0</BanknoteBuying><BanknoteSelling>32.3</BanknoteSelling></Currency>" &
