@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' The sales invoice (FrmSatisFaturasi) and the given return invoice (FrmVerilenIadeFaturasi):
 ''' opened as the program opens them, entered for a customer with two lines, saved with their
@@ -7,67 +5,16 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class Sales2Tests
 
-    ''' <summary>A fresh database with the number series, a customer, two stock cards, a cash box and the given rights.</summary>
+    ''' <summary>SalesTests' database, and the customer's tax number, a cash box and the company's invoice settings.</summary>
     Private Shared Sub Hazirla(ParamArray yetkiler() As String)
-        ' Default form instances left open by an earlier test would be reused.
-        For Each onceki In Application.OpenForms.Cast(Of Form)().ToList()
-            If onceki IsNot CALDEMEX.My.MyProject.Forms.FrmGiris Then onceki.Close()
-        Next
-        TestDb.Ac()
-        TestOrtam.Basla()
-        For Each seriAdi As String In {"ISLEM NO", "SATIS FATURA NO", "IRSALIYE"}
-            TestDb.Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, 'S', 0, '-', 0, 4, @p1)", seriAdi, TestDb.SirketKodu)
-        Next
-        TestDb.Deger("INSERT INTO TBLDOVKUR (Sembol, Para_Adi, Tur_1, Sirket_Kodu) VALUES ('TL', 'TURK LIRASI', 1, @p0)", TestDb.SirketKodu)
-        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, Kilit, Vergi_Kimlik_No, Sirket_Kodu) VALUES ('M001', 'MUSTERI A.S.', 'Alıcı', 'Pasif', '1234567890', @p0)", TestDb.SirketKodu)
+        SalesTests.Hazirla(yetkiler)
+        TestDb.Deger("UPDATE TBLCARI SET Vergi_Kimlik_No='1234567890' WHERE Cari_Kod='M001'")
         TestDb.Deger("INSERT INTO TBLKASA (Kasa_Kodu, Kasa_Adi, Sirket_Kodu) VALUES ('K1', 'MERKEZ KASA', @p0)", TestDb.SirketKodu)
         TestDb.Deger("UPDATE TBLSRKT SET FatKalemleriDahil=1, Ebelge_Limit=100000")
-        For Each s In {"ST1", "ST2"}
-            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Fiyat_Birimi, Birim1, Birim2, Birim3, Alis_Fiyati1, Sirket_Kodu) VALUES (@p0, @p1, 'ADET', 'ADET', 'KOLI', 'PALET', 5, @p2)", s, "URUN " & s, TestDb.SirketKodu)
-        Next
-        Dim g = CALDEMEX.My.MyProject.Forms.FrmGiris.DataGridView2
-        g.DataSource = Nothing
-        If Not g.Columns.Contains("Kod") Then g.Columns.Add("Kod", "Kod")
-        If Not g.Columns.Contains("Onay") Then g.Columns.Add("Onay", "Onay")
-        g.Rows.Clear()
-        For Each kod In yetkiler
-            Dim i = g.Rows.Add()
-            g.Rows(i).Cells("Kod").Value = kod
-            g.Rows(i).Cells("Onay").Value = True
-        Next
     End Sub
 
-    ''' <summary>Two lines of 2 x 10 (ST1) and 3 x 20 (ST2) at 18 % VAT: net 94,40.</summary>
     Private Shared Sub Satirlar(grid As DataGridView)
-        For i = 0 To 1
-            grid.Rows.Insert(i, 1)
-            grid.Item("Tur", i).Value = "Malzeme"
-            grid.Item("Stok_Kodu", i).Value = "ST" & (i + 1)
-            grid.Item("Stok_Adi", i).Value = "URUN ST" & (i + 1)
-            grid.Item("Miktar", i).Value = CStr(2 + i)
-            grid.Item("Birim", i).Value = "ADET"
-            grid.Item("Birim_Fiyat", i).Value = CStr(10 * (i + 1))
-            grid.Item("Birim_Fiyat2", i).Value = CStr(10 * (i + 1))
-            grid.Item("Kdv", i).Value = "18"
-            grid.Item("Kdv_D_H", i).Value = "Hariç"
-            grid.Item("Tutar", i).Value = "0"
-        Next
-    End Sub
-
-    Private Shared Function ListeAc() As FrmFaturalar
-        Dim l As FrmFaturalar = CALDEMEX.My.MyProject.Forms.FrmFaturalar
-        l.Show()
-        TestOrtam.Bekle(50)
-        Return l
-    End Function
-
-    ''' <summary>Lists the sales-side invoices and opens the one with this IslemNo as FrmFaturalar does.</summary>
-    Private Shared Sub Yeniden_ac(liste As FrmFaturalar, islemNo As String)
-        liste.Yenile()
-        Dim grid = liste.DataGridSatisFaturalari
-        grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("IslemNo").Value) = islemNo).Cells("IslemNo")
-        liste.Incele()
-        TestOrtam.Bekle(50)
+        SalesTests.Satirlar(grid, fiyat2:=True)
     End Sub
 
     Private Shared Function Sayi(sql As String, ParamArray p() As Object) As Double
@@ -77,7 +24,7 @@ Public Class Sales2Tests
     <Fact>
     Public Sub Satis_faturasi_kasaya_kaydedilir_ve_listeden_acilir()
         Hazirla("315", "316")
-        Dim liste = ListeAc()
+        Dim liste = SalesTests.ListeAc()
         liste.ComboBox1.Text = "[02] SATIS FATURASI"
         liste.EkleToolStripMenuItem1.PerformClick()
         Dim f = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
@@ -99,7 +46,7 @@ Public Class Sales2Tests
         Assert.Equal(94.4, Sayi("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo), 2)
         Assert.Equal(94.4, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo), 2)
         Assert.Equal(94.4, Sayi("SELECT SUM(Borc) FROM TBLKASAISL WHERE Kasa_Kodu='K1' AND Islem_No=@p0 AND F=0", islemNo), 2)
-        Yeniden_ac(liste, islemNo)
+        SalesTests.Yeniden_ac(liste, islemNo)
         Dim g = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
@@ -108,7 +55,7 @@ Public Class Sales2Tests
     <Fact>
     Public Sub Verilen_iade_faturasi_kaydedilir_ve_listeden_acilir()
         Hazirla("315", "316")
-        Dim liste = ListeAc()
+        Dim liste = SalesTests.ListeAc()
         liste.ComboBox1.Text = "[06] VERILEN IADE FATURASI"
         liste.EkleToolStripMenuItem1.PerformClick()
         Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenIadeFaturasi
@@ -127,7 +74,7 @@ Public Class Sales2Tests
         Assert.Equal(5.0, Sayi("SELECT SUM(Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo), 2)
         Assert.Equal(94.4, Sayi("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo), 2)
         f.Close()
-        Yeniden_ac(liste, islemNo)
+        SalesTests.Yeniden_ac(liste, islemNo)
         Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenIadeFaturasi
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
@@ -203,7 +150,7 @@ Public Class Sales2Tests
         TestDb.Deger("INSERT INTO TBLMUAFIYET (Aciklama, Kod, Tur) VALUES ('ISTISNA', '101', 'OTV')")
         ' The lines grids show the columns the user has chosen.
         TestDb.Deger("UPDATE TBLKLLNC SET FaturaAlanlari=@p0, IrsaliyeAlanlari=@p0", "Tur,Stok_Kodu,Stok_Adi,Miktar,Birim,Birim_Fiyat2,Kdv,Vergi_Kodu,Vergi_Orani,ReasonCode")
-        Dim liste = ListeAc()
+        Dim liste = SalesTests.ListeAc()
         liste.ComboBox1.Text = "[10] VERILEN PROFORMA FATURA"
         liste.EkleToolStripMenuItem1.PerformClick()
         Dim p = CALDEMEX.My.MyProject.Forms.FrmVerilenProformaFatura
@@ -243,7 +190,7 @@ Public Class Sales2Tests
     <Fact>
     Public Sub Yeniden_kaydedilen_iade_faturasi_onceki_kasa_hareketini_iptal_eder()
         Hazirla("315", "316")
-        Dim liste = ListeAc()
+        Dim liste = SalesTests.ListeAc()
         liste.ComboBox1.Text = "[06] VERILEN IADE FATURASI"
         liste.EkleToolStripMenuItem1.PerformClick()
         Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenIadeFaturasi
@@ -255,7 +202,7 @@ Public Class Sales2Tests
         Dim islemNo = f.TxtIslemNo.Text
         f.SfBtnKaydet.PerformClick()
         f.Close()
-        Yeniden_ac(liste, islemNo)
+        SalesTests.Yeniden_ac(liste, islemNo)
         Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenIadeFaturasi
         Assert.Equal("K1", g.CBoxKasa.SelectedValue)
         g.DataGridKalemler.Item("Miktar", 0).Value = "4"
@@ -269,7 +216,7 @@ Public Class Sales2Tests
     End Sub
     ''' <summary>A new sales invoice of the two lines for the customer, from FrmFaturalar, saved with the queued answers.</summary>
     Private Shared Function Satis_faturasi_kaydet(ParamArray cevaplar() As DialogResult) As FrmSatisFaturasi
-        Dim liste = ListeAc()
+        Dim liste = SalesTests.ListeAc()
         liste.ComboBox1.Text = "[02] SATIS FATURASI"
         liste.EkleToolStripMenuItem1.PerformClick()
         Dim f = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi

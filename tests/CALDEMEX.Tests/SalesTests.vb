@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' The outgoing documents: the service, price-difference, maturity-difference and proforma invoices
 ''' opened from FrmFaturalar, the sales and the given return waybills opened from FrmIrsaliyeler,
@@ -7,8 +5,8 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class SalesTests
 
-    ''' <summary>A fresh database with the number series, a customer and two stock cards.</summary>
-    Private Shared Sub Hazirla(ParamArray yetkiler() As String)
+    ''' <summary>A fresh database with the number series, a customer, two stock cards and these rights (Sales2Tests too).</summary>
+    Friend Shared Sub Hazirla(ParamArray yetkiler() As String)
         ' Default form instances left open by an earlier test would be reused.
         For Each onceki In Application.OpenForms.Cast(Of Form)().ToList()
             If onceki IsNot CALDEMEX.My.MyProject.Forms.FrmGiris Then onceki.Close()
@@ -16,51 +14,43 @@ Public Class SalesTests
         TestDb.Ac()
         TestOrtam.Basla()
         For Each seriAdi As String In {"ISLEM NO", "SATIS FATURA NO", "IRSALIYE"}
-            TestDb.Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, 'S', 0, '-', 0, 4, @p1)", seriAdi, TestDb.SirketKodu)
+            TestDb.NoSerisi(seriAdi, "S", 0)
         Next
         TestDb.Deger("INSERT INTO TBLDOVKUR (Sembol, Para_Adi, Tur_1, Sirket_Kodu) VALUES ('TL', 'TURK LIRASI', 1, @p0)", TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, Kilit, Sirket_Kodu) VALUES ('M001', 'MUSTERI A.S.', 'Alıcı', 'Pasif', @p0)", TestDb.SirketKodu)
         For Each s In {"ST1", "ST2"}
             TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Fiyat_Birimi, Birim1, Birim2, Birim3, Alis_Fiyati1, Sirket_Kodu) VALUES (@p0, @p1, 'ADET', 'ADET', 'KOLI', 'PALET', 5, @p2)", s, "URUN " & s, TestDb.SirketKodu)
         Next
-        Dim g = CALDEMEX.My.MyProject.Forms.FrmGiris.DataGridView2
-        g.DataSource = Nothing
-        If Not g.Columns.Contains("Kod") Then g.Columns.Add("Kod", "Kod")
-        If Not g.Columns.Contains("Onay") Then g.Columns.Add("Onay", "Onay")
-        g.Rows.Clear()
-        For Each kod In yetkiler
-            Dim i = g.Rows.Add()
-            g.Rows(i).Cells("Kod").Value = kod
-            g.Rows(i).Cells("Onay").Value = True
-        Next
+        TestDb.Yetkiler(yetkiler)
     End Sub
 
-    ''' <summary>Two lines of 2 x 10 (ST1) and 3 x 20 (ST2) at 18 % VAT.</summary>
-    Private Shared Sub Satirlar(grid As DataGridView, tur As String)
+    ''' <summary>Two lines of 2 x 10 (ST1) and 3 x 20 (ST2) at 18 % VAT: net 94,40 (fiyat2: the price also in Birim_Fiyat2).</summary>
+    Friend Shared Sub Satirlar(grid As DataGridView, Optional fiyat2 As Boolean = False)
         For i = 0 To 1
             grid.Rows.Insert(i, 1)
-            grid.Item("Tur", i).Value = tur
+            grid.Item("Tur", i).Value = "Malzeme"
             grid.Item("Stok_Kodu", i).Value = "ST" & (i + 1)
             grid.Item("Stok_Adi", i).Value = "URUN ST" & (i + 1)
             grid.Item("Miktar", i).Value = CStr(2 + i)
             grid.Item("Birim", i).Value = "ADET"
             grid.Item("Birim_Fiyat", i).Value = CStr(10 * (i + 1))
+            If fiyat2 Then grid.Item("Birim_Fiyat2", i).Value = CStr(10 * (i + 1))
             grid.Item("Kdv", i).Value = "18"
             grid.Item("Kdv_D_H", i).Value = "Hariç"
             grid.Item("Tutar", i).Value = "0"
         Next
     End Sub
 
-    Private Shared Function ListeAc() As FrmFaturalar
+    Friend Shared Function ListeAc() As FrmFaturalar
         Dim l As FrmFaturalar = CALDEMEX.My.MyProject.Forms.FrmFaturalar
         l.Show()
         TestOrtam.Bekle(50)
         Return l
     End Function
 
-    ''' <summary>Closes the form, lists the sales invoices and opens the saved one as FrmFaturalar does.</summary>
-    Private Shared Sub Yeniden_ac(liste As FrmFaturalar, islemNo As String, f As Form)
-        f.Close()
+    ''' <summary>Closes the form (if given), lists the sales invoices and opens the saved one as FrmFaturalar does.</summary>
+    Friend Shared Sub Yeniden_ac(liste As FrmFaturalar, islemNo As String, Optional f As Form = Nothing)
+        f?.Close()
         liste.Yenile()
         Dim grid = liste.DataGridSatisFaturalari
         Dim satir = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("IslemNo").Value) = islemNo)
@@ -81,7 +71,7 @@ Public Class SalesTests
         Assert.Equal("S0-001", f.txtfaturano.Text)
         f.txtcarikod.Text = "M001"
         f.txtcariadi.Text = "MUSTERI A.S."
-        Satirlar(f.DataGridKalemler, "Malzeme")
+        Satirlar(f.DataGridKalemler)
         f.Satirtoplamlarial()
         f.BtnKaydet.PerformClick()
         TestOrtam.Bekle(100)
@@ -107,7 +97,7 @@ Public Class SalesTests
         Assert.True(f.Visible)
         f.txtcarikod.Text = "M001"
         f.txtcariadi.Text = "MUSTERI A.S."
-        Satirlar(f.DataGridKalemler, "Malzeme")
+        Satirlar(f.DataGridKalemler)
         f.Satirtoplamlarial()
         f.BtnKaydet.PerformClick()
         TestOrtam.Bekle(100)
@@ -164,7 +154,7 @@ Public Class SalesTests
         Assert.True(f.Visible)
         f.txtcarikod.Text = "M001"
         f.txtcariadi.Text = "MUSTERI A.S."
-        Satirlar(f.DataGridKalemler, "Malzeme")
+        Satirlar(f.DataGridKalemler)
         f.Satirtoplamlarial()
         f.Button9.PerformClick()
         TestOrtam.Bekle(100)
@@ -195,7 +185,7 @@ Public Class SalesTests
         Assert.Equal("S0-001", Bul(f, "txtirsaliyeno").Text)
         Bul(f, "txtcarikod").Text = "M001"
         Bul(f, "txtcariadi").Text = "MUSTERI A.S."
-        Satirlar(CType(Bul(f, "DataGridKalemler"), DataGridView), "Malzeme")
+        Satirlar(CType(Bul(f, "DataGridKalemler"), DataGridView))
         If kod = "16" Then CType(f, FrmSatisIrsaliyesi).Satirtoplamlarial() Else CType(f, FrmVerilenIadeIrsaliyesi).Satirtoplamlarial()
         CType(Bul(f, "BtnKaydet"), Button).PerformClick()
         TestOrtam.Bekle(100)
@@ -242,7 +232,7 @@ Public Class SalesTests
         Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
         f.txtcarikod.Text = "M001"
         f.txtcariadi.Text = "MUSTERI A.S."
-        Satirlar(f.DataGridKalemler, "Malzeme")
+        Satirlar(f.DataGridKalemler)
         f.Satirtoplamlarial()
         Return f
     End Function
