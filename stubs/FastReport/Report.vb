@@ -14,7 +14,6 @@ Namespace FastReport
         Public ReadOnly Property PrintSettings As New PrintSettings
         ''' <summary>Values given through SetParameterValue, by parameter name.</summary>
         Public ReadOnly Property Parameters As New Dictionary(Of String, Object)
-        Public Property Prepared As Boolean
 
         Public Sub Load(fileName As String)
             Me.FileName = fileName
@@ -38,7 +37,6 @@ Namespace FastReport
         End Sub
 
         Public Function Prepare() As Boolean
-            Prepared = True
             Return True
         End Function
 

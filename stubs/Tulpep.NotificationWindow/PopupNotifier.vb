@@ -9,8 +9,6 @@ Namespace Tulpep.NotificationWindow
         Public Property ContentText As String = ""
         ''' <summary>How long the window stays open, in milliseconds.</summary>
         Public Property Delay As Integer = 3000
-        ''' <summary>The window shown by the last Popup (Nothing before).</summary>
-        Public ReadOnly Property Pencere As Form
 
         Public Sub Popup()
             Dim f As New Form With {.Text = TitleText, .FormBorderStyle = FormBorderStyle.FixedToolWindow, .ShowInTaskbar = False,
@@ -30,7 +28,6 @@ Namespace Tulpep.NotificationWindow
                                          End Sub
             AddHandler f.FormClosed, Sub() zamanlayici.Dispose()
             AddHandler icerik.Click, Sub() f.Close()
-            _Pencere = f
             f.Show()
             zamanlayici.Start()
         End Sub
