@@ -14,10 +14,7 @@ Public Class FormsTests
 
     ''' <summary>A fresh database and the main window as the login leaves it, with these rights.</summary>
     Private Shared Function AnaPencere(ParamArray kodlar() As String) As MDIAna
-        ' the windows of an earlier test go, with the forms they hold
-        For Each eski In Application.OpenForms.Cast(Of Form)().Where(Function(x) TypeOf x Is MDIAna).ToList()
-            eski.Dispose()
-        Next
+        TestDb.AnaPencereleriKapat()
         TestDb.Ac()
         TestDb.Yetkiler(kodlar)
         Dim ana As New MDIAna

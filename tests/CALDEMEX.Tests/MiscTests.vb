@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-
 ''' <summary>
 ''' The remaining forms of issue 14 ("Others"): cash vouchers, account vouchers, POS parameters,
 ''' currencies, invoice layout, document cancel, tax lists, official info, company IBANs, picture
@@ -11,10 +9,6 @@ Public Class MiscTests
         Return CALDEMEX.My.MyProject.Forms
     End Function
 
-    Private Shared Sub Calistir(sql As String, ParamArray degerler() As Object)
-        TestDb.Deger(sql, degerler)
-    End Sub
-
     ''' <summary>A fresh company with rights, number series, the TL currency, a cash box and two accounts.</summary>
     Private Shared Sub Baslat(ParamArray yetkiler() As String)
         ' voucher windows left open by earlier tests would carry their rows into this one
@@ -24,11 +18,11 @@ Public Class MiscTests
         TestDb.Ac()
         TestDb.Yetkiler(yetkiler)
         TestDb.Sayaclar("CARI FIS NO", "ISLEM NO", "PLASIYER NO")
-        Calistir("INSERT INTO TBLDOVKUR (Sembol, Para_Adi, Tur_1, Sirket_Kodu) VALUES ('TL', 'TURK LIRASI', 1, @p0)", TestDb.SirketKodu)
-        Calistir("INSERT INTO TBLKASA (Kasa_Kodu, Kasa_Adi, Sirket_Kodu) VALUES ('K01', 'MERKEZ KASA', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLDOVKUR (Sembol, Para_Adi, Tur_1, Sirket_Kodu) VALUES ('TL', 'TURK LIRASI', 1, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLKASA (Kasa_Kodu, Kasa_Adi, Sirket_Kodu) VALUES ('K01', 'MERKEZ KASA', @p0)", TestDb.SirketKodu)
         For Each c In {"C001|ALICI TICARET|Alıcı", "C002|SATICI SANAYI|Satıcı"}
             Dim p = c.Split("|"c)
-            Calistir("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, Kilit, Sirket_Kodu) VALUES (@p0, @p1, @p2, 'Pasif', @p3)", p(0), p(1), p(2), TestDb.SirketKodu)
+            TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, Kilit, Sirket_Kodu) VALUES (@p0, @p1, @p2, 'Pasif', @p3)", p(0), p(1), p(2), TestDb.SirketKodu)
         Next
     End Sub
 
@@ -181,8 +175,8 @@ Public Class MiscTests
     Public Sub Fatura_dizayni_ve_sabit_degerleri_kaydedilir()
         Baslat()
         ' the rows a new company gets from the setup program
-        Calistir("INSERT INTO TBLDZYNTXT (Dizayn_Turu, Alan_Adi, X, Y, Sirket_Kodu) VALUES ('FATURA', 'Cari Adı', 10, 20, @p0)", TestDb.SirketKodu)
-        Calistir("INSERT INTO TBLDZYNTXTSABIT (Dizayn_Turu, Deger_Adi, Degeri, String_Deger, Artis_Orani, Sirket_Kodu) VALUES ('FATURA', 'Ust Font Boyut', '10', '', 0, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLDZYNTXT (Dizayn_Turu, Alan_Adi, X, Y, Sirket_Kodu) VALUES ('FATURA', 'Cari Adı', 10, 20, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLDZYNTXTSABIT (Dizayn_Turu, Deger_Adi, Degeri, String_Deger, Artis_Orani, Sirket_Kodu) VALUES ('FATURA', 'Ust Font Boyut', '10', '', 0, @p0)", TestDb.SirketKodu)
         Dim d = F.FrmFaturaDizayn
         d.Show()
         Assert.Equal("FATURA", d.ComboBox1.Text)
@@ -204,22 +198,15 @@ Public Class MiscTests
         Return F.MDIAna
     End Function
 
-    Private Shared Sub Kapat(ana As CALDEMEX.MDIAna)
-        TestOrtam.Basla()
-        TestOrtam.Cevaplar.Enqueue(DialogResult.Yes)
-        TestOrtam.Cevaplar.Enqueue(DialogResult.No)
-        ana.Close()
-    End Sub
-
     <Fact>
     Public Sub Iptal_satis_faturasini_kasasiyla_ve_hizli_satis_fisini_iptal_eder()
         Baslat("318", "840")
-        Calistir("INSERT INTO TBL_SGFATURA (Fatura_Turu, Fatura_No, IslemNo, Tarih, F, Sirket_Kodu) VALUES ('02', 'SF-1', 'I-9', GETDATE(), 0, @p0)", TestDb.SirketKodu)
-        Calistir("INSERT INTO TBL_SDFATURA (Fatura_No, IslemNo, Stok_Kodu, F, Sirket_Kodu) VALUES ('SF-1', 'I-9', 'S1', 0, @p0)", TestDb.SirketKodu)
-        Calistir("INSERT INTO TBLCARIHAR (Cari_Kod, IslemNo, Borc_Bakiye, F, Sirket_Kodu) VALUES ('C001', 'I-9', 100, 0, @p0)", TestDb.SirketKodu)
-        Calistir("INSERT INTO TBLKASAISL (Islem_No, Kasa_Kodu, Borc, F, Sirket_Kodu) VALUES ('I-9', 'K01', 100, 0, @p0)", TestDb.SirketKodu)
-        Calistir("INSERT INTO TBL_HSGFIS (Fis_No, IslemNo, Net_Tutar, Tarih, F, Sirket_Kodu) VALUES ('HS-1', 'I-10', 50, GETDATE(), 0, @p0)", TestDb.SirketKodu)
-        Calistir("INSERT INTO TBLKASAISL (Islem_No, Kasa_Kodu, Borc, F, Sirket_Kodu) VALUES ('I-10', 'K01', 50, 0, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBL_SGFATURA (Fatura_Turu, Fatura_No, IslemNo, Tarih, F, Sirket_Kodu) VALUES ('02', 'SF-1', 'I-9', GETDATE(), 0, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBL_SDFATURA (Fatura_No, IslemNo, Stok_Kodu, F, Sirket_Kodu) VALUES ('SF-1', 'I-9', 'S1', 0, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARIHAR (Cari_Kod, IslemNo, Borc_Bakiye, F, Sirket_Kodu) VALUES ('C001', 'I-9', 100, 0, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLKASAISL (Islem_No, Kasa_Kodu, Borc, F, Sirket_Kodu) VALUES ('I-9', 'K01', 100, 0, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBL_HSGFIS (Fis_No, IslemNo, Net_Tutar, Tarih, F, Sirket_Kodu) VALUES ('HS-1', 'I-10', 50, GETDATE(), 0, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLKASAISL (Islem_No, Kasa_Kodu, Borc, F, Sirket_Kodu) VALUES ('I-10', 'K01', 50, 0, @p0)", TestDb.SirketKodu)
         Dim ana = AnaPencere()
         Try
             ana.FaturaIrsaliyeIptalToolStripMenuItem.PerformClick()
@@ -245,19 +232,19 @@ Public Class MiscTests
             Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBL_HSGFIS WHERE IslemNo='I-10' AND F=0"))
             Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLKASAISL WHERE Islem_No='I-10' AND F=0"))
         Finally
-            Kapat(ana)
+            TestDb.AnaPencereyiKapat(ana)
         End Try
     End Sub
 
     <Fact>
     Public Sub Satis_faturasina_vergi_tevkifat_muafiyet_resmi_bilgi_ve_iban_secilir()
         Baslat()
-        Calistir("INSERT INTO TBLVERGILER (Vergi_Kodu, Vergi_Aciklamasi, Vergi_Orani, Istisna_Zorunlulugu) VALUES ('0015', 'KDV', 18, 0)")
-        Calistir("INSERT INTO TBLVERGILER (Vergi_Kodu, Vergi_Aciklamasi, Vergi_Orani, Istisna_Zorunlulugu) VALUES ('9015', 'KDV TEVKIFAT', 0, 1)")
-        Calistir("INSERT INTO TBLTVKFT (Kod, Aciklama, Oran) VALUES ('602', 'ETUT PROJE', 90)")
-        Calistir("INSERT INTO TBLMUAFIYET (Kod, Aciklama, Tur) VALUES ('301', 'MAL IHRACATI', 'KDV')")
-        Calistir("INSERT INTO TBLRSMBLG (Resmi_Bilgi_Kodu, Resmi_Bilgi_Degeri, Sirket_Kodu) VALUES ('MERSISNO', '0123456789', @p0)", TestDb.SirketKodu)
-        Calistir("INSERT INTO TBLSRKTBNK (Iban, Banka_Adi, Sube_Adi, Para_Birimi, Sirket_Kodu) VALUES ('TR000000000000000000000001', 'ZIRAAT', 'MERKEZ', 'TL', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLVERGILER (Vergi_Kodu, Vergi_Aciklamasi, Vergi_Orani, Istisna_Zorunlulugu) VALUES ('0015', 'KDV', 18, 0)")
+        TestDb.Deger("INSERT INTO TBLVERGILER (Vergi_Kodu, Vergi_Aciklamasi, Vergi_Orani, Istisna_Zorunlulugu) VALUES ('9015', 'KDV TEVKIFAT', 0, 1)")
+        TestDb.Deger("INSERT INTO TBLTVKFT (Kod, Aciklama, Oran) VALUES ('602', 'ETUT PROJE', 90)")
+        TestDb.Deger("INSERT INTO TBLMUAFIYET (Kod, Aciklama, Tur) VALUES ('301', 'MAL IHRACATI', 'KDV')")
+        TestDb.Deger("INSERT INTO TBLRSMBLG (Resmi_Bilgi_Kodu, Resmi_Bilgi_Degeri, Sirket_Kodu) VALUES ('MERSISNO', '0123456789', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLSRKTBNK (Iban, Banka_Adi, Sube_Adi, Para_Birimi, Sirket_Kodu) VALUES ('TR000000000000000000000001', 'ZIRAAT', 'MERKEZ', 'TL', @p0)", TestDb.SirketKodu)
         IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, "Ayarlar"))
         Dim fatura = F.FrmSatisFaturasi
         fatura.Show()
@@ -319,8 +306,8 @@ Public Class MiscTests
             k.BtnKaydet.PerformClick()
             Assert.Equal("AHMET", TestDb.Deger("SELECT Plasiyer_Adi FROM TBLPLSYR WHERE Plasiyer_Kodu='PN1.00001' AND Sirket_Kodu=@p0", TestDb.SirketKodu))
 
-            Calistir("UPDATE TBLCARI SET Plasiyer_Kodu='PN1.00001', Plasiyer_Adi='AHMET' WHERE Cari_Kod='C001'")
-            Calistir("INSERT INTO TBL_SGFATURA (Fatura_No, IslemNo, Plasiyer_Kodu, Plasiyer_Adi, F, Sirket_Kodu) VALUES ('SF-1', 'I-1', 'PN1.00001', 'AHMET', 0, @p0)", TestDb.SirketKodu)
+            TestDb.Deger("UPDATE TBLCARI SET Plasiyer_Kodu='PN1.00001', Plasiyer_Adi='AHMET' WHERE Cari_Kod='C001'")
+            TestDb.Deger("INSERT INTO TBL_SGFATURA (Fatura_No, IslemNo, Plasiyer_Kodu, Plasiyer_Adi, F, Sirket_Kodu) VALUES ('SF-1', 'I-1', 'PN1.00001', 'AHMET', 0, @p0)", TestDb.SirketKodu)
             k.DataGridListe.CurrentCell = k.DataGridListe.Item("Plasiyer_Kodu", 0)
             Isle(k, "DataGridListe_CellClick", k.DataGridListe, New DataGridViewCellEventArgs(0, 0))
             k.TxtPlasiyerKodu.Text = "P2" : k.TxtPlasiyerAdi.Text = "AHMET YILMAZ"
@@ -332,20 +319,20 @@ Public Class MiscTests
             k.BtnSil.PerformClick()
             Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLPLSYR"))
         Finally
-            Kapat(ana)
+            TestDb.AnaPencereyiKapat(ana)
         End Try
     End Sub
 
     <Fact>
     Public Sub Plasiyer_raporu_temsilcinin_faturalarini_ve_primini_gosterir()
         Baslat()
-        Calistir("INSERT INTO TBLPLSYR (Plasiyer_Kodu, Plasiyer_Adi, Sirket_Kodu) VALUES ('P1', 'AHMET', @p0)", TestDb.SirketKodu)
-        Calistir("INSERT INTO TBLPLSYR (Plasiyer_Kodu, Plasiyer_Adi, Sirket_Kodu) VALUES ('P2', 'MEHMET', @p0)", TestDb.SirketKodu)
-        Calistir("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Birim_Puan, Puan_Degeri, Sirket_Kodu) VALUES ('S1', 'KALEM', 2, 1.5, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLPLSYR (Plasiyer_Kodu, Plasiyer_Adi, Sirket_Kodu) VALUES ('P1', 'AHMET', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLPLSYR (Plasiyer_Kodu, Plasiyer_Adi, Sirket_Kodu) VALUES ('P2', 'MEHMET', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Birim_Puan, Puan_Degeri, Sirket_Kodu) VALUES ('S1', 'KALEM', 2, 1.5, @p0)", TestDb.SirketKodu)
         For Each fat In {"SF-1|P1", "SF-2|P2"}
             Dim p = fat.Split("|"c)
-            Calistir("INSERT INTO TBL_SGFATURA (Fatura_No, IslemNo, Tarih, Plasiyer_Kodu, F, Sirket_Kodu) VALUES (@p0, @p0, GETDATE(), @p1, 0, @p2)", p(0), p(1), TestDb.SirketKodu)
-            Calistir("INSERT INTO TBL_SDFATURA (Fatura_No, IslemNo, Stok_Kodu, Miktar, F, Sirket_Kodu) VALUES (@p0, @p0, 'S1', 4, 0, @p1)", p(0), TestDb.SirketKodu)
+            TestDb.Deger("INSERT INTO TBL_SGFATURA (Fatura_No, IslemNo, Tarih, Plasiyer_Kodu, F, Sirket_Kodu) VALUES (@p0, @p0, GETDATE(), @p1, 0, @p2)", p(0), p(1), TestDb.SirketKodu)
+            TestDb.Deger("INSERT INTO TBL_SDFATURA (Fatura_No, IslemNo, Stok_Kodu, Miktar, F, Sirket_Kodu) VALUES (@p0, @p0, 'S1', 4, 0, @p1)", p(0), TestDb.SirketKodu)
         Next
         Dim r = F.FrmPlasiyerRaporu
         r.Show()
@@ -370,7 +357,7 @@ Public Class MiscTests
     <Fact>
     Public Sub Resim_goster_resmi_secilen_boyutta_gosterir()
         Baslat()
-        Calistir("DELETE FROM TBLCARI")
+        TestDb.Deger("DELETE FROM TBLCARI")
         Dim kart = F.FrmCariKart
         kart.Show()
         kart.PicBoxResim.Image = New Drawing.Bitmap(40, 30)
@@ -400,7 +387,7 @@ Public Class MiscTests
             ekle.CboxAnaHesap.SelectedValue = "770"
             ekle.Button1.PerformClick()
             Assert.Equal("770", TestDb.Deger("SELECT AnaHesapKodu FROM TBLKSHESAP WHERE HesapKodu='770.01' AND SirketKodu=@p0", TestDb.SirketKodu))
-            Calistir("INSERT INTO TBLKASAISL (Islem_No, Kasa_Kodu, Alacak, Borc, Hesap_Kodu, F, Sirket_Kodu) VALUES ('I-1', 'K01', 50, 0, '770.01', 0, @p0)", TestDb.SirketKodu)
+            TestDb.Deger("INSERT INTO TBLKASAISL (Islem_No, Kasa_Kodu, Alacak, Borc, Hesap_Kodu, F, Sirket_Kodu) VALUES ('I-1', 'K01', 50, 0, '770.01', 0, @p0)", TestDb.SirketKodu)
             liste.Yenile()
             Assert.Equal(-50D, CDec(liste.DataGridView1.Item("Tutar", 1).Value))
 
@@ -416,7 +403,7 @@ Public Class MiscTests
             liste.SilToolStripMenuItem.PerformClick()
             Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLKSHESAP"))
         Finally
-            Kapat(ana)
+            TestDb.AnaPencereyiKapat(ana)
         End Try
     End Sub
 
@@ -424,7 +411,7 @@ Public Class MiscTests
     Public Sub Tig_kodu_eklenir_kod_degisince_carilere_yayilir_secilir_ve_silinir()
         Baslat("223", "224", "225", "226")
         TestDb.Sayaclar("TIG KODU")
-        Calistir("DELETE FROM TBLCARI")
+        TestDb.Deger("DELETE FROM TBLCARI")
         Dim t = F.FrmTigKarti
         t.TextBox3.Text = "Cari Kart"
         t.Show()
@@ -435,7 +422,7 @@ Public Class MiscTests
         t.BtnKaydet.PerformClick()
         Assert.Equal("TOPTANCILAR", TestDb.Deger("SELECT TIG_Adi FROM TBL_TIG WHERE TIG_Kodu=@p0 AND Sirket_Kodu=@p1", kod, TestDb.SirketKodu))
 
-        Calistir("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, TIG_Kodu, Sirket_Kodu) VALUES ('C009', 'TOPTAN AS', @p0, @p1)", kod, TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, TIG_Kodu, Sirket_Kodu) VALUES ('C009', 'TOPTAN AS', @p0, @p1)", kod, TestDb.SirketKodu)
         t.DataGridTig.CurrentCell = t.DataGridTig.Item("TIG_Kodu", 0)
         t.TxtTigKodu.Text = "TOPTAN"
         t.BtnDuzelt.PerformClick()
@@ -472,11 +459,11 @@ Public Class MiscTests
             p.Close()
 
             ' a parked order of this customer
-            Calistir("INSERT INTO TBLHSBLIST (Fis_No, IslemNo, Cari_Kod, Cari_Adi, F, Sirket_Kodu) VALUES ('HS-5', 'I-5', @p0, 'AYSE KAYA', 0, @p1)", kod, TestDb.SirketKodu)
-            Calistir("INSERT INTO TBL_HSGFIS (Fis_No, IslemNo, Cari_Kodu, Cari_Adi, Tarih, zaman, F, Sirket_Kodu) VALUES ('HS-5', 'I-5', @p0, 'AYSE KAYA', GETDATE(), '12:30:00', 0, @p1)", kod, TestDb.SirketKodu)
+            TestDb.Deger("INSERT INTO TBLHSBLIST (Fis_No, IslemNo, Cari_Kod, Cari_Adi, F, Sirket_Kodu) VALUES ('HS-5', 'I-5', @p0, 'AYSE KAYA', 0, @p1)", kod, TestDb.SirketKodu)
+            TestDb.Deger("INSERT INTO TBL_HSGFIS (Fis_No, IslemNo, Cari_Kodu, Cari_Adi, Tarih, zaman, F, Sirket_Kodu) VALUES ('HS-5', 'I-5', @p0, 'AYSE KAYA', GETDATE(), '12:30:00', 0, @p1)", kod, TestDb.SirketKodu)
             For Each satir In {"PIDE|2|10|20", "AYRAN|3|5|15"}
                 Dim s = satir.Split("|"c)
-                Calistir("INSERT INTO TBL_HSDFIS (Fis_No, IslemNo, Cari_Kodu, Stok_Adi, Miktar, Birim, Birim_Fiyat, Kdv, Kdvli_Tutar, F, Sirket_Kodu) VALUES ('HS-5', 'I-5', @p0, @p1, @p2, 'ADET', @p3, 0, @p4, 0, @p5)", kod, s(0), CInt(s(1)), CInt(s(2)), CInt(s(3)), TestDb.SirketKodu)
+                TestDb.Deger("INSERT INTO TBL_HSDFIS (Fis_No, IslemNo, Cari_Kodu, Stok_Adi, Miktar, Birim, Birim_Fiyat, Kdv, Kdvli_Tutar, F, Sirket_Kodu) VALUES ('HS-5', 'I-5', @p0, @p1, @p2, 'ADET', @p3, 0, @p4, 0, @p5)", kod, s(0), CInt(s(1)), CInt(s(2)), CInt(s(3)), TestDb.SirketKodu)
             Next
             ana.PaketServisToolStripMenuItem.PerformClick()
             p = F.PaketServis_SiparisListesi
@@ -487,14 +474,14 @@ Public Class MiscTests
             Assert.Equal("Durumu : Teslim Edilmedi", p.MetroLabel2.Text)
             Assert.Equal("Tutar: " & FormatNumber(35, 2), p.MetroLabel4.Text)
         Finally
-            Kapat(ana)
+            TestDb.AnaPencereyiKapat(ana)
         End Try
     End Sub
 
     <Fact>
     Public Sub Kasa_virmani_incelemeden_acilip_yeniden_kaydedilince_iki_kasayi_korur()
         Baslat("520")
-        Calistir("INSERT INTO TBLKASA (Kasa_Kodu, Kasa_Adi, Sirket_Kodu) VALUES ('K02', 'SUBE KASA', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLKASA (Kasa_Kodu, Kasa_Adi, Sirket_Kodu) VALUES ('K02', 'SUBE KASA', @p0)", TestDb.SirketKodu)
         Dim islemler = F.FrmKasaIslemleri
         islemler.Show()
         islemler.CBoxKasa.SelectedValue = "K01"
@@ -543,10 +530,10 @@ Public Class MiscTests
     <Fact>
     Public Sub Irsaliye_iptali_cari_ve_stok_hareketini_sirket_ayarina_gore_iptal_eder()
         Baslat("318")
-        Calistir("UPDATE TBLSRKT SET Ch_Irs_Degeri=0, IrsKalemleriDahil=1 WHERE Sirket_Kodu=@p0", TestDb.SirketKodu)
-        Calistir("INSERT INTO TBL_SGIRSALIYE (Irsaliye_Turu, Irsaliye_No, IslemNo, D_Tarih, F, Sirket_Kodu) VALUES ('16', 'SI-1', 'I-20', GETDATE(), 0, @p0)", TestDb.SirketKodu)
-        Calistir("INSERT INTO TBLCARIHAR (Cari_Kod, IslemNo, Borc_Bakiye, F, Sirket_Kodu) VALUES ('C001', 'I-20', 70, 0, @p0)", TestDb.SirketKodu)
-        Calistir("INSERT INTO TBLSTHARK (Stok_Kodu, IslemNo, F, Sirket_Kodu) VALUES ('S1', 'I-20', 0, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("UPDATE TBLSRKT SET Ch_Irs_Degeri=0, IrsKalemleriDahil=1 WHERE Sirket_Kodu=@p0", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBL_SGIRSALIYE (Irsaliye_Turu, Irsaliye_No, IslemNo, D_Tarih, F, Sirket_Kodu) VALUES ('16', 'SI-1', 'I-20', GETDATE(), 0, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARIHAR (Cari_Kod, IslemNo, Borc_Bakiye, F, Sirket_Kodu) VALUES ('C001', 'I-20', 70, 0, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLSTHARK (Stok_Kodu, IslemNo, F, Sirket_Kodu) VALUES ('S1', 'I-20', 0, @p0)", TestDb.SirketKodu)
         Dim iptal = F.FrmIptal
         iptal.Show()
         iptal.RadioIrsaliye.Checked = True

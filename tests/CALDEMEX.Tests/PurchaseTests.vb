@@ -15,9 +15,7 @@ Public Class PurchaseTests
 
     ''' <summary>A fresh database with a supplier, two stocks, the number series and these rights; the main window.</summary>
     Private Shared Function AnaPencere(ParamArray kodlar() As String) As MDIAna
-        For Each eski In Application.OpenForms.Cast(Of Form)().Where(Function(x) TypeOf x Is MDIAna).ToList()
-            eski.Dispose()
-        Next
+        TestDb.AnaPencereleriKapat()
         TestDb.Ac()
         TestDb.Yetkiler(kodlar)
         TestDb.Sayaclar("ALIM FATURA NO", "ISLEM NO")

@@ -43,15 +43,6 @@ Public Class StartTests
         Return ana
     End Function
 
-    ''' <summary>Closes the main window, confirming the exit without a backup.</summary>
-    Private Shared Sub Kapat(ana As MDIAna)
-        If ana.IsDisposed Then Return
-        TestOrtam.Basla()
-        TestOrtam.Cevaplar.Enqueue(DialogResult.Yes)
-        TestOrtam.Cevaplar.Enqueue(DialogResult.No)
-        ana.Close()
-    End Sub
-
     <Fact>
     Public Sub Giris_kullaniciyi_sifreden_bulur_ve_lisans_kontrolunde_durur()
         TestDb.Ac()
@@ -104,7 +95,7 @@ Public Class StartTests
             Assert.Equal(New Drawing.Point(327, 3), ana.BtnHizliSatis.Location)
             Assert.Equal(Format(Now, "HH:mm"), ana.lblsaat.Text)
         Finally
-            Kapat(ana)
+            TestDb.AnaPencereyiKapat(ana)
         End Try
     End Sub
 
@@ -136,7 +127,7 @@ Public Class StartTests
             End Sub
         Dim ilk = AnaPencere()
         topla(ilk.MenuStrip.Items)
-        Kapat(ilk)
+        TestDb.AnaPencereyiKapat(ilk)
         Dim adlar = yapraklar.Select(Function(o) o.Name).Except(atla).ToList()
         Assert.True(adlar.Count > 60)
         Dim hatalar As New List(Of String)
@@ -174,7 +165,7 @@ Public Class StartTests
                     acilan.Dispose()
                 Next
             End Try
-            Kapat(ana)
+            TestDb.AnaPencereyiKapat(ana)
         Next
         RemoveHandler Application.ThreadException, yakala
         Assert.True(hatalar.Count = 0, String.Join(vbLf, hatalar))
@@ -200,7 +191,7 @@ Public Class StartTests
             ana.KapatToolStripMenuItem.PerformClick()
             Assert.Equal(Format(Now, "yyyy-MM-dd"), sifre.DecryptString128Bit(TestDb.Deger("SELECT Col2 FROM TBLCRM"), "+"))
         Finally
-            Kapat(ana)
+            TestDb.AnaPencereyiKapat(ana)
         End Try
     End Sub
 

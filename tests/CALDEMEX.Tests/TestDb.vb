@@ -17,6 +17,8 @@ Imports System.Data.SqlClient
 ''' TestDb.Sayaclar(modul, ...) number series (TBLNO) of the company for these modules, as ElroVan's company
 '''                  save makes them (series = the module's initials, first number 1).
 ''' TestDb.NoSerisi(modul, seri, kod1)  one TBLNO number series of the company: seri & kod1 & "-" & a 4-place count from 0.
+''' TestDb.AnaPencereleriKapat()  disposes the main windows (MDIAna) an earlier test left open, with the forms they hold.
+''' TestDb.AnaPencereyiKapat(ana)  closes a main window as the user does, confirming the exit without a backup.
 ''' TestDb.Deger(sql, ParamArray values)  first value of the first row (Nothing when none) of sql run on
 '''                  Module1.baglanti; values are bound to @p0, @p1, ... in order.
 ''' </summary>
@@ -79,6 +81,20 @@ Public Module TestDb
 
     Public Sub NoSerisi(modul As String, seri As String, Optional kod1 As Integer = 1)
         Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, @p2, '-', 0, 4, @p3)", modul, seri, kod1, SirketKodu)
+    End Sub
+
+    Public Sub AnaPencereleriKapat()
+        For Each eski In Application.OpenForms.Cast(Of Form)().Where(Function(x) TypeOf x Is MDIAna).ToList()
+            eski.Dispose()
+        Next
+    End Sub
+
+    Public Sub AnaPencereyiKapat(ana As MDIAna)
+        If ana.IsDisposed Then Return
+        TestOrtam.Basla()
+        TestOrtam.Cevaplar.Enqueue(DialogResult.Yes)
+        TestOrtam.Cevaplar.Enqueue(DialogResult.No)
+        ana.Close()
     End Sub
 
     Public Function Deger(sql As String, ParamArray degerler() As Object) As Object
