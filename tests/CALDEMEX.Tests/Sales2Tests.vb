@@ -61,10 +61,7 @@ Public Class Sales2Tests
         Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenIadeFaturasi
         Assert.True(f.Visible)
         Assert.Equal("S0-001", f.txtfaturano.Text)
-        f.txtcarikod.Text = "M001"
-        f.txtcariadi.Text = "MUSTERI A.S."
-        Satirlar(f.DataGridKalemler)
-        f.Satirtoplamlarial()
+        SalesTests.Doldur(f, AddressOf f.Satirtoplamlarial, fiyat2:=True)
         Dim islemNo = f.TxtIslemNo.Text
         f.SfBtnKaydet.PerformClick()
         TestOrtam.Bekle(100)
@@ -89,10 +86,7 @@ Public Class Sales2Tests
         Assert.True(f.Visible)
         Assert.Same(ana, f.MdiParent)
         Assert.Equal("S0-001", f.txtfaturano.Text)
-        f.txtcarikod.Text = "M001"
-        f.txtcariadi.Text = "MUSTERI A.S."
-        Satirlar(f.DataGridKalemler)
-        f.Satirtoplamlarial()
+        SalesTests.Doldur(f, AddressOf f.Satirtoplamlarial, fiyat2:=True)
         Dim islemNo = f.TxtIslemNo.Text
         f.SfBtnKaydet.PerformClick()
         ' On credit: the account is only debited and no cash movement is written.
@@ -108,10 +102,7 @@ Public Class Sales2Tests
         liste.ComboBox1.Text = "[16] SATIS IRSALIYESI"
         liste.Ekle()
         Dim irs = CALDEMEX.My.MyProject.Forms.FrmSatisIrsaliyesi
-        irs.txtcarikod.Text = "M001"
-        irs.txtcariadi.Text = "MUSTERI A.S."
-        Satirlar(irs.DataGridKalemler)
-        irs.Satirtoplamlarial()
+        SalesTests.Doldur(irs, AddressOf irs.Satirtoplamlarial, fiyat2:=True)
         irs.BtnKaydet.PerformClick()
         irs.Close()
         liste.TabControl1.SelectedIndex = 1
@@ -220,10 +211,7 @@ Public Class Sales2Tests
         liste.ComboBox1.Text = "[02] SATIS FATURASI"
         liste.EkleToolStripMenuItem1.PerformClick()
         Dim f = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
-        f.txtcarikod.Text = "M001"
-        f.txtcariadi.Text = "MUSTERI A.S."
-        Satirlar(f.DataGridKalemler)
-        f.Satirtoplamlarial()
+        SalesTests.Doldur(f, AddressOf f.Satirtoplamlarial, fiyat2:=True)
         For Each c In cevaplar
             TestOrtam.Cevaplar.Enqueue(c)
         Next

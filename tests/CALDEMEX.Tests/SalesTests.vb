@@ -41,6 +41,14 @@ Public Class SalesTests
         Next
     End Sub
 
+    ''' <summary>Enters the customer and the two lines on a document form and totals them with its satirToplamlari.</summary>
+    Friend Shared Sub Doldur(f As Form, satirToplamlari As Action, Optional fiyat2 As Boolean = False)
+        Bul(f, "txtcarikod").Text = "M001"
+        Bul(f, "txtcariadi").Text = "MUSTERI A.S."
+        Satirlar(CType(Bul(f, "DataGridKalemler"), DataGridView), fiyat2)
+        satirToplamlari()
+    End Sub
+
     Friend Shared Function ListeAc() As FrmFaturalar
         Dim l As FrmFaturalar = CALDEMEX.My.MyProject.Forms.FrmFaturalar
         l.Show()
@@ -69,10 +77,7 @@ Public Class SalesTests
         Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
         Assert.True(f.Visible)
         Assert.Equal("S0-001", f.txtfaturano.Text)
-        f.txtcarikod.Text = "M001"
-        f.txtcariadi.Text = "MUSTERI A.S."
-        Satirlar(f.DataGridKalemler)
-        f.Satirtoplamlarial()
+        Doldur(f, AddressOf f.Satirtoplamlarial)
         f.BtnKaydet.PerformClick()
         TestOrtam.Bekle(100)
         Dim islemNo = f.TxtIslemNo.Text
@@ -95,10 +100,7 @@ Public Class SalesTests
         liste.EkleToolStripMenuItem1.PerformClick()
         Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenFiyatFarkiFaturasi
         Assert.True(f.Visible)
-        f.txtcarikod.Text = "M001"
-        f.txtcariadi.Text = "MUSTERI A.S."
-        Satirlar(f.DataGridKalemler)
-        f.Satirtoplamlarial()
+        Doldur(f, AddressOf f.Satirtoplamlarial)
         f.BtnKaydet.PerformClick()
         TestOrtam.Bekle(100)
         Dim islemNo = f.TxtIslemNo.Text
@@ -152,10 +154,7 @@ Public Class SalesTests
         liste.EkleToolStripMenuItem1.PerformClick()
         Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenProformaFatura
         Assert.True(f.Visible)
-        f.txtcarikod.Text = "M001"
-        f.txtcariadi.Text = "MUSTERI A.S."
-        Satirlar(f.DataGridKalemler)
-        f.Satirtoplamlarial()
+        Doldur(f, AddressOf f.Satirtoplamlarial)
         f.Button9.PerformClick()
         TestOrtam.Bekle(100)
         Dim islemNo = f.TxtIslemNo.Text
@@ -183,10 +182,7 @@ Public Class SalesTests
         Dim f = Acik(kod)
         Assert.True(f.Visible)
         Assert.Equal("S0-001", Bul(f, "txtirsaliyeno").Text)
-        Bul(f, "txtcarikod").Text = "M001"
-        Bul(f, "txtcariadi").Text = "MUSTERI A.S."
-        Satirlar(CType(Bul(f, "DataGridKalemler"), DataGridView))
-        If kod = "16" Then CType(f, FrmSatisIrsaliyesi).Satirtoplamlarial() Else CType(f, FrmVerilenIadeIrsaliyesi).Satirtoplamlarial()
+        If kod = "16" Then Doldur(f, AddressOf CType(f, FrmSatisIrsaliyesi).Satirtoplamlarial) Else Doldur(f, AddressOf CType(f, FrmVerilenIadeIrsaliyesi).Satirtoplamlarial)
         CType(Bul(f, "BtnKaydet"), Button).PerformClick()
         TestOrtam.Bekle(100)
         Dim islemNo = Bul(f, "TxtIslemNo").Text
@@ -211,7 +207,7 @@ Public Class SalesTests
         Return CALDEMEX.My.MyProject.Forms.FrmVerilenIadeIrsaliyesi
     End Function
 
-    Private Shared Function Bul(f As Form, ad As String) As Control
+    Friend Shared Function Bul(f As Form, ad As String) As Control
         Return f.Controls.Find(ad, True).First()
     End Function
 
@@ -230,10 +226,7 @@ Public Class SalesTests
         liste.ComboBox1.Text = "[09] VERILEN HIZMET FATURASI"
         liste.EkleToolStripMenuItem1.PerformClick()
         Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
-        f.txtcarikod.Text = "M001"
-        f.txtcariadi.Text = "MUSTERI A.S."
-        Satirlar(f.DataGridKalemler)
-        f.Satirtoplamlarial()
+        Doldur(f, AddressOf f.Satirtoplamlarial)
         Return f
     End Function
 
