@@ -16,7 +16,7 @@ Imports System.Data.SqlClient
 ''' TestDb.Yetkiler(kod, ...)  grants the user these permission codes (TBLYETKI) and loads them as the login does.
 ''' TestDb.Sayaclar(modul, ...) number series (TBLNO) of the company for these modules, as ElroVan's company
 '''                  save makes them (series = the module's initials, first number 1).
-''' TestDb.NoSerisi(modul, seri, kod1)  one TBLNO number series of the company: seri & kod1 & "-" & a 4-place count from 0.
+''' TestDb.NoSerisi(modul, seri, kod1, ayrac, basamak)  one TBLNO number series of the company (by default seri, 1, "-", 4 places).
 ''' TestDb.AnaPencereleriKapat()  disposes the main windows (MDIAna) an earlier test left open, with the forms they hold.
 ''' TestDb.AnaPencereyiKapat(ana)  closes a main window as the user does, confirming the exit without a backup.
 ''' TestDb.Deger(sql, ParamArray values)  first value of the first row (Nothing when none) of sql run on
@@ -75,12 +75,12 @@ Public Module TestDb
     Public Sub Sayaclar(ParamArray moduller() As String)
         For Each modulAdi As String In moduller
             Dim seri = String.Concat(modulAdi.Split(" "c).Select(Function(k) k.Substring(0, 1)))
-            Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, '1', '.', 0, 6, @p2)", modulAdi, seri, SirketKodu)
+            NoSerisi(modulAdi, seri, 1, ".", 6)
         Next
     End Sub
 
-    Public Sub NoSerisi(modul As String, seri As String, Optional kod1 As Integer = 1)
-        Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, @p2, '-', 0, 4, @p3)", modul, seri, kod1, SirketKodu)
+    Public Sub NoSerisi(modul As String, seri As String, Optional kod1 As Integer = 1, Optional ayrac As String = "-", Optional basamak As Integer = 4)
+        Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, @p2, @p3, 0, @p4, @p5)", modul, seri, kod1, ayrac, basamak, SirketKodu)
     End Sub
 
     Public Sub AnaPencereleriKapat()
