@@ -117,17 +117,25 @@ Public Class PosTests
     End Sub
 
     <Fact>
-    Public Sub Satis_ekrani_vardiya_kontrolunden_sonra_acilir_ve_iki_urun_satar()
+    Public Sub Satis_ekrani_vardiya_kontrolunden_sonra_acilir_ve_barkod_ile_kodla_satar()
         TestDb.Ac()
         TestOrtam.Basla()
-        Yetkiler("801", "803")
+        Yetkiler("801", "803", "805", "809")
         SatisKayitlari()
+        TestDb.Deger("UPDATE TBL_HSSABIT SET UrunAraGoster=1")
         Dim se = SatisEkraniAc()
         Assert.True(se.Visible)
         Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLVARD WHERE Modul='HIZLI SATIS'")))
-        IkiUrunSat(se)
+        se.TxtBarkod.Text = "8690001"
+        Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
+        ' the name search's button carries the stock code
+        se.TabControl1.SelectedTab = se.TabPage3
+        se.TextBox14.Text = "ARM"
+        Olay(se, "TextBox14_KeyDown", se.TextBox14, New KeyEventArgs(Keys.Enter))
+        DirectCast(se.FlowLayoutPanel1.Controls(0), Button).PerformClick()
         Assert.Equal(2, se.DataGridSatis.Rows.Count)
         Assert.Equal("ST2", se.DataGridSatis.Item("StokKodu", 1).Value)
+        Assert.Equal("8690002", se.DataGridSatis.Item("BarkodKodu", 1).Value)
         Assert.Equal("42,00", se.Label11.Text)
     End Sub
 
