@@ -298,8 +298,10 @@ Class Rewriter
                     Case "newid" : ren = "tsql_newid"
                     Case "monthname" : ren = "tsql_monthname"
                 End Select
-                r.Add(If(ren Is Nothing, t, W(ren)))
-                r.Add(New Tok(nx.Kind, nx.Text) With {.Children = Rw(nx.Children), .Close = nx.Close})
+                Dim fc = New List(Of Tok) From {If(ren Is Nothing, t, W(ren)), New Tok(nx.Kind, nx.Text) With {.Children = Rw(nx.Children), .Close = nx.Close}}
+                ' text from a function compares as Turkish_CI_AS too (SQLite would compare it as BINARY)
+                If {"rtrim", "ltrim", "substring", "replace", "isnull", "coalesce", "left", "right"}.Contains(name) Then fc = New List(Of Tok) From {Grp(fc.Append(W("COLLATE TRCI")).ToList())}
+                r.AddRange(fc)
                 i += 2 : Continue While
             End If
             If t.Is("for") AndAlso nx IsNot Nothing AndAlso nx.Is("xml") Then

@@ -43,6 +43,7 @@ Public Class SqlServerTests
         Assert.Equal(2, sayi)
 
         Module1.Sorgu_Calistir("UPDATE TBLDENEME SET Tutar = Tutar + 1, Kod = Kod + '-1' WHERE Kod = 'şişe'")
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLDENEME WHERE RTRIM(Kod) = 'şişe-1'")))
         Dim da As New SqlDataAdapter("SELECT TOP (@n) ID, Kod, Tutar, Tarih, F FROM TBLDENEME WITH(NOLOCK) WHERE Tutar > @Alt ORDER BY ID", Module1.baglanti)
         da.SelectCommand.Parameters.AddWithValue("@n", 5)
         da.SelectCommand.Parameters.Add("@Alt", SqlDbType.Money).Value = 5D
