@@ -34,9 +34,8 @@ Partial Public Class FrmSatisEkrani
                 BtnFisSonlandir.Enabled = True
             End If
 
-            ' The last seven rows are not checked, and with fewer than eight rows the loop does
-            ' not run. Answering Yes (6) stops this check for the remaining rows.
-            For i = 0 To DataGridSatis.Rows.Count - 8
+            ' Answering Yes (6) stops this check for the remaining rows.
+            For i = 0 To DataGridSatis.Rows.Count - 1
                 If DataGridSatis.Item("Birim", i).Value = "" Then
                     onay = MsgBox("Uyarı : " & vbCr & "Bos Birim Vardır. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Hızlı Satıs\Satıs Fisi", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
                     If onay = 6 Then
@@ -47,9 +46,8 @@ Partial Public Class FrmSatisEkrani
                 End If
             Next
 
-            ' Compares the cell to the string "0", so the same row limit and Yes behaviour as
-            ' above apply.
-            For i = 0 To DataGridSatis.Rows.Count - 8
+            ' Compares the cell to the string "0"; the same Yes behaviour as above applies.
+            For i = 0 To DataGridSatis.Rows.Count - 1
                 If DataGridSatis.Item("Miktar", i).Value = "0" Then
                     onay = MsgBox("Uyarı : " & vbCr & "Miktar Girilmemis. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Hızlı Satıs\Satıs Fisi", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
                     If onay = 6 Then
@@ -60,8 +58,8 @@ Partial Public Class FrmSatisEkrani
                 End If
             Next
 
-            For i = 0 To DataGridSatis.Rows.Count - 8
-                ' Same row limit as above; a Yes stops the price check for the remaining rows.
+            For i = 0 To DataGridSatis.Rows.Count - 1
+                ' A Yes stops the price check for the remaining rows.
                 If DataGridSatis.Item("BirimFiyat", i).Value = 0 Then
                     onay = MsgBox("Uyarı : " & vbCr & "Birim Fiyat Girilmemis. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Hızlı Satıs\Satıs Fisi", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
                     If onay = 6 Then
@@ -195,7 +193,7 @@ Partial Public Class FrmSatisEkrani
             ' Single quotes in the branch code are doubled before being put into the SQL text.
             strdeger_al("SELECT Nakit_Kasa_Kodu FROM TBL_HSSABIT WHERE  Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Nakit_Kasa_Kodu", "", KasaKodu)
             strdeger_al("SELECT Nakit_Kasa_Adi FROM TBL_HSSABIT WHERE Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Nakit_Kasa_Adi", "", KasaAdi)
-            DataGridOdemeler.Item("Kasa_kodu", index).Value = KasaKodu
+            DataGridOdemeler.Item("Kasa_Kodu", index).Value = KasaKodu
             DataGridOdemeler.Item("Kasa_Adi", index).Value = KasaAdi
         End If
         ' Any invoice number held from earlier is cleared whenever a payment row is added.
@@ -216,7 +214,7 @@ Partial Public Class FrmSatisEkrani
             DataGridOdemeler.Item("Alacak", index).Value = txtodenecektutar.Text
             strdeger_al("SELECT K_Karti_Kasa_Kodu FROM TBL_HSSABIT WHERE  Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "K_Karti_Kasa_Kodu", "", KasaKodu)
             strdeger_al("SELECT K_Karti_Kasa_Adi FROM TBL_HSSABIT WHERE Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "K_Karti_Kasa_Adi", "", KasaAdi)
-            DataGridOdemeler.Item("Kasa_kodu", index).Value = KasaKodu
+            DataGridOdemeler.Item("Kasa_Kodu", index).Value = KasaKodu
             DataGridOdemeler.Item("Kasa_Adi", index).Value = KasaAdi
         End If
         fatislemno = Nothing
@@ -239,7 +237,7 @@ Partial Public Class FrmSatisEkrani
             ' register being unreachable, and 0 as no bank defined; both return to the sales
             ' screen.
             For i = 0 To DataGridOdemeler.Rows.Count - 1
-                If DataGridOdemeler.Item("Fis_turu", i).Value = "KrediKartı" Then
+                If DataGridOdemeler.Item("Fis_Turu", i).Value = "KrediKartı" Then
                     Degistir = Okc_Inpos.EtkinBankalar()
                     If Degistir Is Nothing Then
                         MsgBox("Satış Işlemi Başlatılamadı. Yazarkasaya Ulaşılamıyor. Lütfen Yetkiliye Başvurunuz")
@@ -264,7 +262,7 @@ Partial Public Class FrmSatisEkrani
                 ' A credit sale needs the invoice panel filled. If it is hidden, the customer
                 ' fields are reset, the ID is prefilled from sabitcarikod and the user is sent to
                 ' the customer panel. Completing the sale must then be started again.
-                If DataGridOdemeler.Item("Fis_turu", i).Value = "Veresiye" Then
+                If DataGridOdemeler.Item("Fis_Turu", i).Value = "Veresiye" Then
                     If GrpboxEafturaBilgileri.Visible = False Then
                         MsgBox("Lütfen Cariyi Seciniz")
                         uprimary_Key.Clear()
@@ -331,13 +329,13 @@ Partial Public Class FrmSatisEkrani
                         ' Example: Kdvli_Tutar 120, NetTutar 90, Kdv 20 gives 90 × 1.2 = 108, so
                         ' 12. This ratio divides that amount by Kdvli_Tutar, and assigning it to
                         ' an Integer rounds it to a whole number.
-                        indirmeyuzde = ((DataGridSatis.Item("Kdvli_Tutar", i).Value - (DataGridSatis.Item("NetTutar", i).Value * ((100 + CDbl(DataGridSatis.Item("Kdv", i).Value)) / 100))) / DataGridSatis.Item("Kdvli_Tutar", i).Value)
-                        indirmetutari = (DataGridSatis.Item("Kdvli_Tutar", i).Value - (DataGridSatis.Item("NetTutar", i).Value * ((100 + CDbl(DataGridSatis.Item("Kdv", i).Value)) / 100)))
+                        indirmeyuzde = ((DataGridSatis.Item("kdvli_tutar", i).Value - (DataGridSatis.Item("NetTutar", i).Value * ((100 + CDbl(DataGridSatis.Item("Kdv", i).Value)) / 100))) / DataGridSatis.Item("kdvli_tutar", i).Value)
+                        indirmetutari = (DataGridSatis.Item("kdvli_tutar", i).Value - (DataGridSatis.Item("NetTutar", i).Value * ((100 + CDbl(DataGridSatis.Item("Kdv", i).Value)) / 100)))
                         Dim okcki%
                         ' Register section for the stock item; -1 is passed as the fallback value.
                         anadeger_al("SELECT OkcKisim FROM TBLSTOK WHERE Stok_Kodu='" & Replace(Convert.ToString(DataGridSatis.Item("StokKodu", i).Value), "'", "''") & "'", "OkcKisim", "-1", okcki)
                         Debug.WriteLine("kalem eklendi")
-                        Dim kalemekl As Boolean = Okc_Inpos.SatisKalemi_Ekle(DataGridSatis.Item("StokAdi", i).Value, DataGridSatis.Item("Kdvli_Fiyat", i).Value, DataGridSatis.Item("Miktar", i).Value, indirmeyuzde, indirmetutari, okcki, DataGridSatis.Item("Birim", i).Value)
+                        Dim kalemekl As Boolean = Okc_Inpos.SatisKalemi_Ekle(DataGridSatis.Item("StokAdi", i).Value, DataGridSatis.Item("kdvli_fiyat", i).Value, DataGridSatis.Item("Miktar", i).Value, indirmeyuzde, indirmetutari, okcki, DataGridSatis.Item("Birim", i).Value)
                         ' If the register rejects any item, the sale returns to the sales screen
                         ' and finishing is disabled.
                         If kalemekl = False Then

@@ -573,7 +573,6 @@ Partial Class FrmSatisEkrani
         Me.DataGridOdemeler.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridOdemeler.Name = "DataGridOdemeler"
         Me.DataGridOdemeler.TabIndex = 22
-        Me.DataGridOdemeler.AllowUserToAddRows = False
         '
         'SplitOdemeler.Panel2
         '
@@ -1587,7 +1586,7 @@ Partial Class FrmSatisEkrani
         '
         'Kdvli_Fiyat
         '
-        Me.Kdvli_Fiyat.Name = "Kdvli_Fiyat"
+        Me.Kdvli_Fiyat.Name = "kdvli_fiyat"
         Me.Kdvli_Fiyat.HeaderText = "Fiyat"
         '
         'Indirim
@@ -1609,7 +1608,7 @@ Partial Class FrmSatisEkrani
         '
         'Kdvli_Tutar
         '
-        Me.Kdvli_Tutar.Name = "Kdvli_Tutar"
+        Me.Kdvli_Tutar.Name = "kdvli_tutar"
         Me.Kdvli_Tutar.HeaderText = "Tutar"
         '
         'NetTutar
@@ -1889,7 +1888,6 @@ Partial Class FrmSatisEkrani
         'TabBekleyenler
         '
         Me.TabBekleyenler.Controls.Add(Me.FlowLayoutPanel3)
-        Me.TabBekleyenler.Controls.Add(Me.DataGridView7)
         Me.TabBekleyenler.Name = "TabBekleyenler"
         Me.TabBekleyenler.TabIndex = 150
         Me.TabBekleyenler.Text = "Bekleyenler"
@@ -1909,6 +1907,7 @@ Partial Class FrmSatisEkrani
         Me.DataGridView7.Size = New System.Drawing.Size(400,150)
         Me.DataGridView7.TabIndex = 152
         Me.DataGridView7.Visible = False
+        Me.DataGridView7.AllowUserToAddRows = False
         '
         'TabUrunAramaListe
         '
@@ -2276,6 +2275,7 @@ Partial Class FrmSatisEkrani
         Me.GroupBox1.Controls.Add(Me.TextBox2)
         Me.GroupBox1.Controls.Add(Me.uprimary_Key)
         Me.GroupBox1.Controls.Add(Me.DataGridView6)
+        Me.GroupBox1.Controls.Add(Me.DataGridView7)
         Me.GroupBox1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.TabIndex = 192
@@ -2338,6 +2338,7 @@ Partial Class FrmSatisEkrani
         Me.DataGridView6.Size = New System.Drawing.Size(40,20)
         Me.DataGridView6.TabIndex = 199
         Me.DataGridView6.Visible = False
+        Me.DataGridView6.AllowUserToAddRows = False
         '
         'SplitContainer3.Panel2
         '
@@ -2519,7 +2520,7 @@ Partial Class FrmSatisEkrani
         'ToolStripLabel5
         '
         Me.ToolStripLabel5.Name = "ToolStripLabel5"
-        Me.ToolStripLabel5.Text = ""
+        Me.ToolStripLabel5.Text = "F1"
         '
         'ContextMenuStrip1
         '

@@ -6,22 +6,10 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class PosTests
 
-    ''' <summary>Grants the permission codes the way the login fills them (FrmGiris.DataGridView2: Kod, Onay).</summary>
+    ''' <summary>TestDb.Yetkiler on a rights grid that another test may have filled by hand (its own Kod/Onay columns).</summary>
     Private Shared Sub Yetkiler(ParamArray kodlar() As String)
-        Dim g = CALDEMEX.My.MyProject.Forms.FrmGiris.DataGridView2
-        g.DataSource = Nothing
-        g.Rows.Clear()
-        If Not g.Columns.Contains("Kod") Then g.Columns.Add("Kod", "Kod")
-        If Not g.Columns.Contains("Onay") Then g.Columns.Add("Onay", "Onay")
-        For Each kod In kodlar
-            Dim i = g.Rows.Add()
-            g.Rows(i).Cells("Kod").Value = kod
-            g.Rows(i).Cells("Onay").Value = True
-        Next
-    End Sub
-
-    Private Shared Sub Sayac(modul As String, seri As String)
-        TestDb.Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES (@p0, @p1, 0, '-', 0, 4, @p2)", modul, seri, TestDb.SirketKodu)
+        With CALDEMEX.My.MyProject.Forms.FrmGiris.DataGridView2 : .DataSource = Nothing : .Columns.Clear() : End With
+        TestDb.Yetkiler(kodlar)
     End Sub
 
     ''' <summary>Raises Click on a control that has no PerformClick (the tab control).</summary>
@@ -52,21 +40,21 @@ Public Class PosTests
         TestDb.Ac()
         TestOrtam.Basla()
         Yetkiler("201", "202", "203", "204", "205")
-        Sayac("CARI KOD", "C")
+        TestDb.Sayaclar("CARI KOD")
         Dim kart = KartAc()
 
         kart.BtnYeni.PerformClick()
-        Assert.Equal("C0-001", kart.TxtCariKodu.Text)
+        Assert.Equal("CK1.00001", kart.TxtCariKodu.Text)
         KartDoldur(kart, "MUSTERI A.S.")
         Assert.Equal("Alıcı", kart.TextBox25.Text)
         kart.BtnKaydet.PerformClick()
         TestOrtam.Bekle(300)
-        Assert.Equal("MUSTERI A.S.", TestDb.Deger("SELECT Cari_Adi FROM TBLCARI WHERE Cari_Kod='C0-001'"))
-        Assert.Equal("Alıcı", TestDb.Deger("SELECT Cari_Tipi FROM TBLCARI WHERE Cari_Kod='C0-001'"))
+        Assert.Equal("MUSTERI A.S.", TestDb.Deger("SELECT Cari_Adi FROM TBLCARI WHERE Cari_Kod='CK1.00001'"))
+        Assert.Equal("Alıcı", TestDb.Deger("SELECT Cari_Tipi FROM TBLCARI WHERE Cari_Kod='CK1.00001'"))
         Assert.Equal(1, kart.DataGridCariListe.Rows.Count)
 
         ' A movement of the account, then a code change: the movement follows the new code.
-        TestDb.Deger("INSERT INTO TBLCARIHAR (Cari_Kod, Cari_Adi, Tarih, Borc_Bakiye, Alacak_Bakiye, F, Sirket_Kodu) VALUES ('C0-001', 'MUSTERI A.S.', @p0, 150, 0, '0', @p1)", Now, TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARIHAR (Cari_Kod, Cari_Adi, Tarih, Borc_Bakiye, Alacak_Bakiye, F, Sirket_Kodu) VALUES ('CK1.00001', 'MUSTERI A.S.', @p0, 150, 0, '0', @p1)", Now, TestDb.SirketKodu)
         kart.TxtCariKodu.Text = "C-YENI"
         kart.BtnDuzelt.PerformClick()
         TestOrtam.Bekle(300)
@@ -82,13 +70,320 @@ Public Class PosTests
         ' Copy from the list's menu: a second account under the next code.
         kart.KopyalaToolStripMenuItem.PerformClick()
         Assert.Equal(2L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLCARI WHERE Cari_Adi='MUSTERI A.S.'")))
-        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLCARI WHERE Cari_Kod='C0-002'")))
+        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLCARI WHERE Cari_Kod='CK1.00002'")))
 
         kart.BtnSil.PerformClick()
         TestOrtam.Bekle(200)
         Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLCARI WHERE Cari_Kod='C-YENI'")))
         Assert.Equal(1, kart.DataGridCariListe.Rows.Count)
         kart.Close()
+    End Sub
+
+    ''' <summary>The POS parameters row (TBL_HSSABIT, no scale or display port), a cash box, the numbers and two products.</summary>
+    Private Shared Sub SatisKayitlari()
+        TestDb.Deger("INSERT INTO TBL_HSSABIT (Cari_Kod, Cari_Adi, Depo_Kodu, Depo_Adi, Nakit_Kasa_Kodu, Nakit_Kasa_Adi, K_Karti_Kasa_Kodu, K_Karti_Kasa_Adi, PortAdi, Baudrate, Parity, Databits, Stopbits, LcdPortAdi, LcdBaudrate, TeraziGoster, SikkullanilanlarGoster, UrunAraGoster, BekletmeListesiGoster, UrunAraListeGoster, UrunBilgisiGoster, NotlarGoster, FisYazdir, Sirket_Kodu) VALUES ('P001', 'PERAKENDE', 'D1', 'MERKEZ DEPO', 'K1', 'NAKIT KASA', 'K2', 'POS KASA', '', '0', '0', '0', '0', '', '0', 0, 0, 0, 1, 0, 0, 0, 0, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cari_Tipi, Kilit, Sirket_Kodu) VALUES ('P001', 'PERAKENDE', 'Alıcı', 'Pasif', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLDOVKUR (Para_Adi, Sembol, Tur_1, Hizli_Satis, Sirket_Kodu) VALUES ('TÜRK LİRASI', 'TL', 1, 'True', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLPRMTR (Parametre_Adi, Parametre_Degeri, Sirket_Kodu) VALUES ('Fatura Olusturma Limiti', '5000', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLVARDPRM (Parametre, Deger, Sirket_Kodu) VALUES ('Çalışma Saati Başlangıcı', '00:00', @p0)", TestDb.SirketKodu)
+        TestDb.Sayaclar("HIZLI SATIS", "ISLEM NO", "VARDIYA", "CARI KOD", "SATIS FATURA NO", "CARI FIS NO")
+        For Each st In {({"ST1", "ELMA", "8690001", "10"}), ({"ST2", "ARMUT", "8690002", "25"})}
+            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES (@p0, @p1, @p2, 'Ticari Mal', 'ADET', 5, @p3, 20, @p4)", st(0), st(1), st(2), CDec(st(3)), TestDb.SirketKodu)
+        Next
+    End Sub
+
+    ''' <summary>MDIAna's "Hızlı Satış": the shift check makes a shift (answered Yes) and shows the POS screen.</summary>
+    Private Shared Function SatisEkraniAc() As FrmSatisEkrani
+        IO.File.Delete(IO.Path.Combine(Application.StartupPath, "Ayarlar", "DtSatis.dat"))
+        CALDEMEX.My.MyProject.Forms.FrmSatisEkrani = Nothing ' an earlier test's screen, still holding its cart
+        Dim ana As New MDIAna
+        GetType(MDIAna).GetMethod("HızlToolStripMenuItem_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ana, {Nothing, EventArgs.Empty})
+        TestOrtam.Bekle(500)
+        Return CALDEMEX.My.MyProject.Forms.FrmSatisEkrani
+    End Function
+
+    ''' <summary>Calls one of the screen's own (private) event handlers.</summary>
+    Private Shared Sub Olay(se As FrmSatisEkrani, ad As String, sender As Object, e As EventArgs)
+        GetType(FrmSatisEkrani).GetMethod(ad, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(se, {sender, e})
+        TestOrtam.Bekle(100)
+    End Sub
+
+    ''' <summary>Scans ELMA and ARMUT by their barcodes (TxtBarkod, Enter).</summary>
+    Private Shared Sub IkiUrunSat(se As FrmSatisEkrani)
+        For Each barkod In {"8690001", "8690002"}
+            se.TxtBarkod.Text = barkod
+            Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Satis_ekrani_vardiya_kontrolunden_sonra_acilir_ve_iki_urun_satar()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        Assert.True(se.Visible)
+        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLVARD WHERE Modul='HIZLI SATIS'")))
+        IkiUrunSat(se)
+        Assert.Equal(2, se.DataGridSatis.Rows.Count)
+        Assert.Equal("ST2", se.DataGridSatis.Item("StokKodu", 1).Value)
+        Assert.Equal("42,00", se.Label11.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Nakit_ve_kartla_odenen_fis_kaydedilir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806", "815")
+        SatisKayitlari()
+        TestDb.Deger("UPDATE TBL_HSSABIT SET BekletmeListesiGoster=0") ' its tab leaves the screen; the stock lookups still work
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.DataGridOdemeler.Item("Alacak", 0).Value = "30"
+        Olay(se, "DataGridOdemeler_CellEndEdit", se.DataGridOdemeler, New DataGridViewCellEventArgs(1, 0))
+        se.BtnOdemeAl_KK.PerformClick()
+        Assert.Equal("0,00", se.txtodenecektutar.Text)
+        se.BtnFisSonlandir.PerformClick()
+        TestOrtam.Bekle(200)
+        Assert.Equal(0, se.DataGridSatis.Rows.Count)
+        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
+        Assert.Equal(2L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSDFIS")))
+        Assert.Equal(-2D, CDec(TestDb.Deger("SELECT SUM(Giris_Miktari - Cikis_Miktari) FROM TBLSTHARK")))
+        Assert.Equal(30D, CDec(TestDb.Deger("SELECT Borc FROM TBLKASAISL WHERE Kasa_Kodu='K1'")))
+        Assert.Equal(12D, CDec(TestDb.Deger("SELECT Borc FROM TBLKASAISL WHERE Kasa_Kodu='K2'")))
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Alacak) FROM TBLNAKIT")))
+    End Sub
+
+    <Fact>
+    Public Sub Fis_bekletilir_ve_geri_cagrilir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "813", "835")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        Dim islemNo = se.toollblislemno.Text
+        se.BtnBeklet.PerformClick()
+        Assert.Equal(0, se.DataGridSatis.Rows.Count)
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT Tutar FROM TBLHSBLIST WHERE F=0 AND IslemNo=@p0", islemNo)))
+        Assert.NotEqual(islemNo, se.toollblislemno.Text)
+
+        se.BtnBListesi.PerformClick()
+        DirectCast(se.FlowLayoutPanel3.Controls(0), Button).PerformClick()
+        TestOrtam.Bekle(100)
+        Assert.Equal(islemNo, se.toollblislemno.Text)
+        Assert.Equal(2, se.DataGridSatis.Rows.Count)
+        Assert.Equal("S", se.DataGridSatis.Item("Tip", 0).Value)
+        Assert.Equal("42,00", se.Label11.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Musteriye_fatura_kesilir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFatura.PerformClick()
+        se.Fat_TxtVKNTCKN.Text = "1234567890"
+        se.Fat_Btn_Sorgula.PerformClick()
+        Assert.Equal("CK1.00001", se.Fat_Txt_CariKod.Text)
+        se.Fat_Txt_CariAdi.Text = "ALICI LTD." : se.Fat_Txt_VergiDairesi.Text = "MERKEZ" : se.Fat_Txt_Adres.Text = "CAD. 1"
+        se.BtnHizliCariKaydet.PerformClick()
+        Assert.Equal("SFN1.00001", se.TxtE_FaturaNo.Text)
+        se.BtnFisSonlandir.PerformClick()
+        TestOrtam.Bekle(200)
+        Assert.Equal("ALICI LTD.", TestDb.Deger("SELECT Cari_Adi FROM TBLCARI WHERE Vergi_Kimlik_No='1234567890'"))
+        Assert.Equal("CK1.00001", TestDb.Deger("SELECT Cari_Kodu FROM TBL_SGFATURA WHERE Fatura_No='SFN1.00001'"))
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT Net_Tutar FROM TBL_SGFATURA WHERE Fatura_No='SFN1.00001'")))
+        Assert.Equal(2L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA")))
+        ' the invoice is owed and its cash payment pays it; the stock leaves once
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='CK1.00001'")))
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='CK1.00001'")))
+        Assert.Equal(-2D, CDec(TestDb.Deger("SELECT SUM(Giris_Miktari - Cikis_Miktari) FROM TBLSTHARK")))
+    End Sub
+
+    ' ---- rules and branches the jobs rest on ----
+
+    <Fact>
+    Public Sub Ayni_barkod_tek_satirda_toplanir_iade_modu_eksi_satir_acar()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "804")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        For Each tus In {Keys.Enter, Keys.Enter, Keys.F8, Keys.Enter}
+            se.TxtBarkod.Text = "8690001"
+            Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(tus))
+        Next
+        ' the second scan joins the first line; after F8 the same product is a return line
+        Assert.Equal(2, se.DataGridSatis.Rows.Count)
+        Assert.Equal(2D, CDec(se.DataGridSatis.Item("Miktar", 0).Value))
+        Assert.Equal("I", se.DataGridSatis.Item("Tip", 1).Value)
+        Assert.Equal(-10D, CDec(se.DataGridSatis.Item("BirimFiyat", 1).Value))
+        Assert.Equal("12,00", se.Label11.Text)
+        Assert.Equal("S", se.TextBox13.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Tartili_etiketin_miktari_barkoddan_okunur()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803")
+        SatisKayitlari()
+        TestDb.Deger("INSERT INTO tblbrkdayr (Barkod_Oneki, Aciklama, Bolen, Sirket_Kodu) VALUES ('27', 'Gramaj', 1000, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES ('ST3', 'PEYNIR', '00123', 'Ticari Mal', 'KG', 50, 100, 0, @p0)", TestDb.SirketKodu)
+        Dim se = SatisEkraniAc()
+        se.TxtBarkod.Text = "2700123012505"
+        Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
+        Assert.Equal("ST3", se.DataGridSatis.Item("StokKodu", 0).Value)
+        Assert.Equal(1.25D, CDec(se.DataGridSatis.Item("Miktar", 0).Value))
+        Assert.Equal("125,00", se.Label11.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Odeme_fiyatsiz_satiri_sorar_eksik_tahsilati_kaydetmez_limitte_fatura_ister()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806")
+        SatisKayitlari()
+        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES ('ST9', 'POSET', '8690009', 'Ticari Mal', 'ADET', 0, 0, 20, @p0)", TestDb.SirketKodu)
+        Dim se = SatisEkraniAc()
+        se.TxtBarkod.Text = "8690009"
+        Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
+        ' a single line with no price is asked about; No keeps the cashier on the sale
+        TestOrtam.Cevaplar.Enqueue(DialogResult.No)
+        se.BtnOdemeAl.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Birim Fiyat Girilmemis"))
+        Assert.False(se.PanelOdeme.Visible)
+
+        se.DataGridSatis.Rows.Clear()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.DataGridOdemeler.Item("Alacak", 0).Value = "30"
+        Olay(se, "DataGridOdemeler_CellEndEdit", se.DataGridOdemeler, New DataGridViewCellEventArgs(1, 0))
+        se.BtnFisSonlandir.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Tahsilat Eksik"))
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
+        Assert.Equal(2, se.DataGridSatis.Rows.Count)
+
+        ' at the invoicing limit the customer panel replaces the payments
+        TestDb.Deger("UPDATE TBLPRMTR SET Parametre_Degeri='40'")
+        se.BtnOdemeKapat.PerformClick()
+        se.BtnOdemeAl.PerformClick()
+        Assert.True(se.GrpBoxMusteriBilgileri.Visible)
+        Assert.False(se.SplitContainer5.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub Geri_cagrilan_fis_satilinca_bekleyen_kaydi_kapanir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806", "813", "815", "835")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        Dim islemNo = se.toollblislemno.Text
+        se.BtnBeklet.PerformClick()
+        se.BtnBListesi.PerformClick()
+        DirectCast(se.FlowLayoutPanel3.Controls(0), Button).PerformClick()
+        ' F5: payment, cash, completion; the parked receipt is voided (Yes), then the sale is saved
+        se.TxtBarkod.Text = "x"
+        Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.F5))
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Bekletilen Fiş"))
+        se.BtnFisSonlandir.PerformClick()
+        TestOrtam.Bekle(200)
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLHSBLIST WHERE F=0")))
+        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS WHERE F=0 AND IslemNo=@p0", islemNo)))
+        Assert.Equal(2L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSDFIS WHERE F=0")))
+        Assert.Equal(-2D, CDec(TestDb.Deger("SELECT SUM(Giris_Miktari - Cikis_Miktari) FROM TBLSTHARK WHERE F=0")))
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Borc) FROM TBLKASAISL WHERE F=0")))
+    End Sub
+
+    <Fact>
+    Public Sub Fis_yazdirma_acikken_satis_fisi_toplamlariyla_basilir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806")
+        SatisKayitlari()
+        TestDb.Deger("UPDATE TBL_HSSABIT SET FisYazdir=1")
+        Dim cikti = IO.Path.Combine(Application.StartupPath, "raporlar", "HızlıSatısFisi.frx.print.txt")
+        IO.File.Delete(cikti)
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFisSonlandir.PerformClick()
+        Dim metin = IO.File.ReadAllText(cikti)
+        Assert.Contains("ARMUT", metin)
+        Assert.Contains("42", metin)
+        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
+    End Sub
+
+    <Fact>
+    Public Sub Yuzde_indirim_satirin_altina_eklenir_ve_kaydedilen_fise_gecer()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806", "841")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.DataGridSatis.CurrentCell = se.DataGridSatis.Item("StokAdi", 0)
+        se.Txtindirim.Text = "%10"
+        se.BtnIndirim.PerformClick()
+        ' ELMA 12 less 10 %, and ARMUT 30
+        Assert.Equal("Indirim", se.DataGridSatis.Item("Tur", 1).Value)
+        Assert.Equal("40,80", se.Label11.Text)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFisSonlandir.PerformClick()
+        Assert.Equal(40.8D, CDec(TestDb.Deger("SELECT Net_Tutar FROM TBL_HSGFIS")))
+        Assert.Equal(1D, CDec(TestDb.Deger("SELECT T_Indirim FROM TBL_HSGFIS"))) ' before VAT
+        Assert.Equal(40.8D, CDec(TestDb.Deger("SELECT Borc FROM TBLKASAISL")))
+    End Sub
+
+    <Fact>
+    Public Sub EArsiv_modulunde_fatura_earsiv_serisinden_numara_alir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806", "1100", "1200")
+        SatisKayitlari()
+        ' the company's integrator account (stubs/WebServices, as tests/run.sh starts it) and its e-archive series
+        Dim adres = "http://127.0.0.1:" & If(Environment.GetEnvironmentVariable("WEBSERVICES_PORT"), "8099")
+        Dim ayarlar As Object = GetType(Module1).Assembly.GetType("CALDEMEX.My.MySettings").GetProperty("Default").GetValue(Nothing)
+        ayarlar("EFaturaServisAdresi") = adres & "/v1.0"
+        Dim vkn = "8" & (Math.Abs(Guid.NewGuid().GetHashCode()) Mod 1000000000).ToString("D9")
+        IO.File.AppendAllText(IO.Path.Combine(If(Environment.GetEnvironmentVariable("WEBSERVICES_DATA"), IO.Path.Combine(IO.Path.GetTempPath(), "webservices")), "mukellefler.txt"),
+                              String.Join(";", {vkn, "urn:mail:" & vkn & "@test", "BIZ", "u" & vkn, "p" & vkn}) & vbLf)
+        Dim c As New Class1
+        TestDb.Deger("INSERT INTO TBLEFAT (Kullanici_Adi, Sifre, Gonderici_Etiket, Dev) VALUES (@p0, @p1, @p2, @p3)",
+                     c.EncryptString128Bit("u" & vkn, "-"), c.EncryptString128Bit("p" & vkn, "-"), c.EncryptString128Bit("urn:mail:" & vkn & "@test", "-"), c.EncryptString128Bit("dev", "-"))
+        Module1.Token_Al()
+        TestDb.Deger("INSERT INTO TBLEARSSERI (Seri, Yil, No, Karakter, Okc, Okcserino, Tarih) VALUES ('EAR', @p0, 6, 13, 1, @p1, @p2)", Now.Year, Okc_Inpos.serialNo, Today.AddDays(-1))
+
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFatura.PerformClick()
+        se.Fat_TxtVKNTCKN.Text = "12345678901"
+        se.Fat_Btn_Sorgula.PerformClick()
+        Assert.Equal("EARSIVFATURA", se.CBoxSenaryo.Text)
+        se.Fat_Txt_CariAdi.Text = "AHMET YILMAZ" : se.Fat_Txt_Ad.Text = "AHMET" : se.Fat_Txt_Soyad.Text = "YILMAZ"
+        se.BtnHizliCariKaydet.PerformClick()
+        Dim no = "EAR" & Now.Year & "000000007"
+        Assert.Equal(no, se.TxtE_FaturaNo.Text)
+        se.BtnFisSonlandir.PerformClick()
+        Assert.Equal("12345678901", TestDb.Deger("SELECT TC_Kimlik_No FROM TBLCARI WHERE Cari_Adi='AHMET YILMAZ'"))
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT Net_Tutar FROM TBL_SGFATURA WHERE Fatura_No=@p0", no)))
+        Assert.Equal(7, CInt(TestDb.Deger("SELECT No FROM TBLEARSSERI")))
     End Sub
 
 End Class
