@@ -29,7 +29,8 @@ for t in CALDEMEX ElroVan; do
   cp "$RUNNER_DIR"/xunit.console.exe* "$RUNNER_DIR"/xunit.runner.*.dll "$BIN"/
   for c in $(grep -l "<Fact" tests/$t.Tests/*.vb | xargs sed -n 's/^Public Class \([A-Za-z0-9_]*\).*/\1/p'); do
     OUT="$WORK/$t.$c.out"
-    (cd "$BIN" && timeout 900 xvfb-run -a mono xunit.console.exe $t.Tests.dll -noappdomain -parallel none -noshadow -class "$t.Tests.$c") 2>&1 | tee "$OUT" || RC=1
+    # the summary line decides: Mono's libgdiplus may crash while the process exits after it
+    (cd "$BIN" && MONO_DEBUG=no-gdb-backtrace xvfb-run -a timeout -k 10 600 mono xunit.console.exe $t.Tests.dll -noappdomain -parallel none -noshadow -class "$t.Tests.$c") 2>&1 | tee "$OUT" || true
     L=$(grep -E "^ *$t.Tests +Total:" "$OUT" | tail -1 || true)
     T=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$L"); F=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$L")
     E=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$L"); S=$(sed -E 's/.*Skipped: ([0-9]+).*/\1/' <<<"$L")
