@@ -8,12 +8,15 @@ cd "$(dirname "$0")"
 PART=${1:-caldemex}
 DATA=$(mkdir -p "${2:-$HOME/.caldemex}" && cd "${2:-$HOME/.caldemex}" && pwd)
 dotnet build CALDEMEX.slnx -nologo -v q
-mkdir -p "$DATA/sql" "$DATA/web"
+mkdir -p "$DATA/sql" "$DATA/web" "$DATA/ftp"
 dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll "$DATA/sql" > "$DATA/sql.log" 2>&1 &
 SQL=$!
 dotnet stubs/WebServices/bin/Debug/net10.0/WebServices.dll "$DATA/web" 8099 > "$DATA/web.log" 2>&1 &
 WEB=$!
-trap 'kill $SQL $WEB 2>/dev/null || true' EXIT
+# the FTP server the backup job uploads to (Debian's python3-pyftpdlib), files in <data folder>/ftp
+/usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p 2121 -w -u caldemex -P yedek -d "$DATA/ftp" > "$DATA/ftp.log" 2>&1 &
+FTP=$!
+trap 'kill $SQL $WEB $FTP 2>/dev/null || true' EXIT
 for i in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.2; done
 case $PART in
   caldemex)

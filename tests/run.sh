@@ -19,6 +19,11 @@ if [ -f stubs/WebServices/bin/Debug/net10.0/WebServices.dll ]; then
   dotnet stubs/WebServices/bin/Debug/net10.0/WebServices.dll "$WEBSERVICES_DATA" "$WEBSERVICES_PORT" > "$WORK/web.log" 2>&1 & PIDS+=($!)
   for i in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/$WEBSERVICES_PORT) 2>/dev/null && break; sleep 0.2; done
 fi
+# the FTP server the backup job uploads to (Debian's python3-pyftpdlib)
+export FTP_DATA="$WORK/ftp" FTP_PORT=2121
+mkdir -p "$FTP_DATA"
+/usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p "$FTP_PORT" -w -u caldemex -P yedek -d "$FTP_DATA" > "$WORK/ftp.log" 2>&1 & PIDS+=($!)
+for i in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/$FTP_PORT) 2>/dev/null && break; sleep 0.2; done
 RUNNER_DIR=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)
 PASS=0; FAIL=0; RC=0
 # each test class runs in a process of its own: the forms' default instances and the one shared

@@ -1,0 +1,69 @@
+Imports System.IO
+
+''' <summary>
+''' The backup job: MDIAna "Yedekleme İşlemi" backs the database up (BACKUP DATABASE) to the company's
+''' backup address under the program's folder, zips the .bak and uploads the zip to the branch's FTP
+''' address, here the local FTP server that tests/run.sh starts (FTP_DATA, FTP_PORT).
+''' </summary>
+Public Class BackupTests
+
+    Private Shared ReadOnly FtpKlasoru As String = Environment.GetEnvironmentVariable("FTP_DATA")
+    Private Shared ReadOnly FtpAdresi As String = "ftp://127.0.0.1:" & Environment.GetEnvironmentVariable("FTP_PORT")
+
+    ''' <summary>A fresh company whose first backup address is the program's folder ("\").</summary>
+    Private Shared Sub Sirket(ftpSirketKodu As String)
+        TestDb.Ac()
+        TestDb.Deger("UPDATE TBLSRKT SET YedekAdresi1 = '\' WHERE Sirket_Kodu = @p0", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLBLTYDKAYR (Ftp_Adres, Kullanici_Adi, Sifre, Sirket_Kodu) VALUES (@p0, 'caldemex', 'yedek', @p1)", FtpAdresi, ftpSirketKodu)
+    End Sub
+
+    ''' <summary>Presses "Yedekleme İşlemi" in the main window, opened behind the login, then closes it without another backup.</summary>
+    Private Shared Sub Yedekle()
+        Dim ana = CALDEMEX.My.MyProject.Forms.MDIAna
+        ana.Show()
+        Try
+            TestOrtam.Basla()
+            ana.YedeklemeIslemiToolStripMenuItem.PerformClick()
+            Assert.Equal({"Yedekleme işlemi başarıyla tamamlanmıştır."}, TestOrtam.Mesajlar)
+        Finally
+            TestOrtam.Basla()
+            TestOrtam.Cevaplar.Enqueue(DialogResult.Yes)
+            TestOrtam.Cevaplar.Enqueue(DialogResult.No)
+            ana.Close()
+        End Try
+    End Sub
+
+    Private Shared Function Dosyalar(klasor As String) As String()
+        Return Directory.GetFiles(klasor, "*" & TestDb.Ad & "*")
+    End Function
+
+    <Fact>
+    Public Sub Yedekleme_veritabanini_yedekler_zipler_ve_ftpye_yukler()
+        Sirket(TestDb.SirketKodu)
+        Yedekle()
+        Dim bak = Directory.GetFiles(Application.StartupPath, TestDb.Ad & "-*.bak").Single()
+        Dim zip = Path.ChangeExtension(bak, ".zip")
+        Try
+            Using z = Ionic.Zip.ZipFile.Read(zip)
+                Assert.Equal(New FileInfo(bak).Length, z(Path.GetFileName(bak)).UncompressedSize)
+            End Using
+            Assert.Equal(File.ReadAllBytes(zip), File.ReadAllBytes(Path.Combine(FtpKlasoru, Path.GetFileName(zip))))
+            ' the empty second address makes no backup (nor one beside the program's folder)
+            Assert.Empty(Dosyalar(Path.GetDirectoryName(Application.StartupPath)))
+        Finally
+            Array.ForEach(Dosyalar(Application.StartupPath), AddressOf File.Delete)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Baska_subenin_ftp_adresine_yedek_yuklenmez()
+        Sirket("02")
+        Yedekle()
+        Try
+            Assert.Equal(2, Dosyalar(Application.StartupPath).Length)
+            Assert.Empty(Dosyalar(FtpKlasoru))
+        Finally
+            Array.ForEach(Dosyalar(Application.StartupPath), AddressOf File.Delete)
+        End Try
+    End Sub
+End Class
