@@ -296,7 +296,7 @@ Partial Public Class FrmAlimFaturasi
                        "                        dbo.TBLSTOK.Stok_Turu, dbo.TBLSTOK.Primary_Key, dbo.TBLSTOK.Sirket_Kodu,dbo.TBLSTOK.Kdv_Oran1," & _
                        "                        dbo.TBLSTOK.Fiyat_Birimi,dbo.TBLSTOK.Grup_Kodu," & _
                        "                        dbo.TBLSTOK.Azami_Miktar, dbo.TBLSTOK.Asgari_Miktar, dbo.TBLSTOK.Alis_Fiyati1," & _
-                       "                        dbo.TBLSTOK.Satis_Fiyati1, dbo.TBLSTOK.Satis_Fiyati2, dbo.TBLSTOK.Satis_Fiyati3, dbo.TBLSTOK.Satis_Fiyati4,  " & _
+                       "                        dbo.TBLSTOK.Satis_Fiyati1, dbo.TBLSTOK.Satis_Fiyati2, dbo.TBLSTOK.Satis_Fiyati3, dbo.TBLSTOK.Satis_Fiyati4  " & _
                        " FROM         TBLSTOK   " & _
                        " WHERE     (Barkod = @Barkod) AND (dbo.TBLSTOK.Sirket_Kodu = @Sirket_Kodu) "
 

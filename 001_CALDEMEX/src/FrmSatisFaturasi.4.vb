@@ -202,7 +202,7 @@ Partial Public Class FrmSatisFaturasi
             nhBarkod = CDbl(TextBox63.Text)
         End If
 
-        Dim sorgus As String = "SELECT " & vbCr & "st.Stok_Turu,st.Barkod,st.Stok_Kodu,st.Stok_Adi,st.Fiyat_Birimi,st.SatisKdv,st.SatisFiyati1,st.SatisFiyati2,st.SatisFiyati3,st.SatisFiyati4 " & vbCr & "FROM TBLSTOK st" & vbCr & "where st.Barkod=@Barkod "
+        Dim sorgus As String = "SELECT " & vbCr & "st.Stok_Turu,st.Barkod,st.Stok_Kodu,st.Stok_Adi,st.Fiyat_Birimi,st.Kdv_Oran1 AS SatisKdv,st.Satis_Fiyati1,st.Satis_Fiyati2,st.Satis_Fiyati3,st.Satis_Fiyati4 " & vbCr & "FROM TBLSTOK st" & vbCr & "where st.Barkod=@Barkod "
 
         Dim cmd As New SqlCommand(sorgus, baglanti)
         cmd.Connection = baglanti
