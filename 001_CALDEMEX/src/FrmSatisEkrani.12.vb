@@ -439,17 +439,17 @@ Partial Public Class FrmSatisEkrani
         DataGridUrunArama.Columns("Barkod").Visible = False
         DataGridUrunArama.Columns("Sirket_Kodu").Visible = False
         DataGridUrunArama.Columns("Stok_Turu").Visible = False
-        DataGridUrunArama.Columns("Miktar").Width = 75
+        DataGridUrunArama.Columns("miktar").Width = 75
         DataGridUrunArama.Columns("Birim").Width = 75
 
         DataGridUrunArama.Columns("Depo_Adi").HeaderText = "Depo Adı"
 
         DataGridUrunArama.Columns("Stok_Adi").HeaderText = "Stok Adı"
         DataGridUrunArama.Columns("Stok_Adi").Width = 250
-        DataGridUrunArama.Columns("Miktar").DefaultCellStyle.Format = "N2"
+        DataGridUrunArama.Columns("miktar").DefaultCellStyle.Format = "N2"
         DataGridUrunArama.Columns("Stok_Adi").DisplayIndex = 0
         DataGridUrunArama.Columns("miktar").DisplayIndex = 1
-        DataGridUrunArama.Columns("birim").DisplayIndex = 2
+        DataGridUrunArama.Columns("Birim").DisplayIndex = 2
         DataGridUrunArama.Refresh()
 
     End Sub

@@ -225,6 +225,12 @@ Class Rewriter
                 Dim g = New Tok(t.Kind, t.Text) With {.Children = Rw(t.Children), .Close = t.Close}
                 r.Add(g) : i += 1 : Continue While
             End If
+            If t.Is("values") AndAlso call_ AndAlso r.Count > 0 AndAlso r.Last.Children IsNot Nothing Then
+                ' INSERT (..., bit column) VALUES (..., 'True'): SQL Server converts the text to 1
+                Dim cols = SplitCommas(r.Last.Children), vals = SplitCommas(nx.Children)
+                nx.Children = Join(vals.Select(Function(v, k) If(v.Count = 1 AndAlso v(0).Kind = TK.Str AndAlso {"true", "false"}.Contains(v(0).Text.ToLowerInvariant()) AndAlso k < cols.Count AndAlso cols(k).Count = 1 AndAlso S.IsBit(cols(k)(0).Text), New List(Of Tok) From {New Tok(TK.Num, If(v(0).Text.Length = 4, "1", "0"))}, v)))
+                r.Add(t) : i += 1 : Continue While
+            End If
             If t.Is("top") AndAlso nx IsNot Nothing Then
                 i += 2
                 If i < items.Count AndAlso items(i).Is("percent") Then

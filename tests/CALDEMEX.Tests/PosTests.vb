@@ -140,6 +140,26 @@ Public Class PosTests
     End Sub
 
     <Fact>
+    Public Sub Stok_listesinde_adla_aranan_urun_cift_tiklaninca_satisa_eklenir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803")
+        SatisKayitlari()
+        TestDb.Deger("UPDATE TBL_HSSABIT SET UrunAraListeGoster=1")
+        ' the opening movement that the stock card writes: the list holds stock kept in a warehouse
+        TestDb.Deger("INSERT INTO TBLSTHARK (Stok_Kodu, Stok_Adi, Tarih, Islem, Birim, Giris_Miktari, Cikis_Miktari, Depo_Kodu, Depo_Adi, F, Sirket_Kodu) VALUES ('ST2', 'ARMUT', @p0, 'Acılıs', 'ADET', 7, 0, 'D1', 'MERKEZ DEPO', 0, @p1)", Now, TestDb.SirketKodu)
+        Dim se = SatisEkraniAc()
+        se.TabControl1.SelectedTab = se.TabUrunAramaListe
+        se.TxtUrunara.Text = "RMU"
+        Assert.Equal(1, se.DataGridUrunArama.Rows.Count)
+        Assert.Equal(7D, CDec(se.DataGridUrunArama.Item("miktar", 0).Value))
+        se.DataGridUrunArama.CurrentCell = se.DataGridUrunArama.Item("Stok_Adi", 0)
+        Olay(se, "DataGridUrunArama_DoubleClick", se.DataGridUrunArama, EventArgs.Empty)
+        Assert.Equal("ST2", se.DataGridSatis.Item("StokKodu", 0).Value)
+        Assert.Equal("30,00", se.Label11.Text)
+    End Sub
+
+    <Fact>
     Public Sub Nakit_ve_kartla_odenen_fis_kaydedilir()
         TestDb.Ac()
         TestOrtam.Basla()
