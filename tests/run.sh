@@ -19,6 +19,11 @@ if [ -f stubs/WebServices/bin/Debug/net10.0/WebServices.dll ]; then
   dotnet stubs/WebServices/bin/Debug/net10.0/WebServices.dll "$WEBSERVICES_DATA" "$WEBSERVICES_PORT" > "$WORK/web.log" 2>&1 & PIDS+=($!)
   for i in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/$WEBSERVICES_PORT) 2>/dev/null && break; sleep 0.2; done
 fi
+# the FTP server the backup job uploads to (Debian's python3-pyftpdlib)
+export FTP_DATA="$WORK/ftp" FTP_PORT=2121
+mkdir -p "$FTP_DATA"
+/usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p "$FTP_PORT" -w -u caldemex -P yedek -d "$FTP_DATA" > "$WORK/ftp.log" 2>&1 & PIDS+=($!)
+for i in $(seq 50); do (exec 3<>/dev/tcp/127.0.0.1/$FTP_PORT) 2>/dev/null && break; sleep 0.2; done
 RUNNER_DIR=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)
 PASS=0; FAIL=0; RC=0
 # each test class runs in a process of its own: the forms' default instances and the one shared
@@ -29,7 +34,8 @@ for t in CALDEMEX ElroVan; do
   cp "$RUNNER_DIR"/xunit.console.exe* "$RUNNER_DIR"/xunit.runner.*.dll "$BIN"/
   for c in $(grep -l "<Fact" tests/$t.Tests/*.vb | xargs sed -n 's/^Public Class \([A-Za-z0-9_]*\).*/\1/p'); do
     OUT="$WORK/$t.$c.out"
-    (cd "$BIN" && timeout 900 xvfb-run -a mono xunit.console.exe $t.Tests.dll -noappdomain -parallel none -noshadow -class "$t.Tests.$c") 2>&1 | tee "$OUT" || RC=1
+    # the summary line decides: Mono's libgdiplus may crash while the process exits after it
+    (cd "$BIN" && MONO_DEBUG=no-gdb-backtrace xvfb-run -a timeout -k 10 600 mono xunit.console.exe $t.Tests.dll -noappdomain -parallel none -noshadow -class "$t.Tests.$c") 2>&1 | tee "$OUT" || true
     L=$(grep -E "^ *$t.Tests +Total:" "$OUT" | tail -1 || true)
     T=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$L"); F=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$L")
     E=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$L"); S=$(sed -E 's/.*Skipped: ([0-9]+).*/\1/' <<<"$L")

@@ -225,6 +225,12 @@ Class Rewriter
                 Dim g = New Tok(t.Kind, t.Text) With {.Children = Rw(t.Children), .Close = t.Close}
                 r.Add(g) : i += 1 : Continue While
             End If
+            If t.Is("values") AndAlso call_ AndAlso r.Count > 0 AndAlso r.Last.Children IsNot Nothing Then
+                ' INSERT (..., bit column) VALUES (..., 'True'): SQL Server converts the text to 1
+                Dim cols = SplitCommas(r.Last.Children), vals = SplitCommas(nx.Children)
+                nx.Children = Join(vals.Select(Function(v, k) If(v.Count = 1 AndAlso v(0).Kind = TK.Str AndAlso {"true", "false"}.Contains(v(0).Text.ToLowerInvariant()) AndAlso k < cols.Count AndAlso cols(k).Count = 1 AndAlso S.IsBit(cols(k)(0).Text), New List(Of Tok) From {New Tok(TK.Num, If(v(0).Text.Length = 4, "1", "0"))}, v)))
+                r.Add(t) : i += 1 : Continue While
+            End If
             If t.Is("top") AndAlso nx IsNot Nothing Then
                 i += 2
                 If i < items.Count AndAlso items(i).Is("percent") Then
@@ -298,8 +304,10 @@ Class Rewriter
                     Case "newid" : ren = "tsql_newid"
                     Case "monthname" : ren = "tsql_monthname"
                 End Select
-                r.Add(If(ren Is Nothing, t, W(ren)))
-                r.Add(New Tok(nx.Kind, nx.Text) With {.Children = Rw(nx.Children), .Close = nx.Close})
+                Dim fc = New List(Of Tok) From {If(ren Is Nothing, t, W(ren)), New Tok(nx.Kind, nx.Text) With {.Children = Rw(nx.Children), .Close = nx.Close}}
+                ' text from a function compares as Turkish_CI_AS too (SQLite would compare it as BINARY)
+                If {"rtrim", "ltrim", "substring", "replace", "isnull", "coalesce", "left", "right"}.Contains(name) Then fc = New List(Of Tok) From {Grp(fc.Append(W("COLLATE TRCI")).ToList())}
+                r.AddRange(fc)
                 i += 2 : Continue While
             End If
             If t.Is("for") AndAlso nx IsNot Nothing AndAlso nx.Is("xml") Then

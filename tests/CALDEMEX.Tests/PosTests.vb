@@ -117,18 +117,46 @@ Public Class PosTests
     End Sub
 
     <Fact>
-    Public Sub Satis_ekrani_vardiya_kontrolunden_sonra_acilir_ve_iki_urun_satar()
+    Public Sub Satis_ekrani_vardiya_kontrolunden_sonra_acilir_ve_barkod_ile_kodla_satar()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "805", "809")
+        SatisKayitlari()
+        TestDb.Deger("UPDATE TBL_HSSABIT SET UrunAraGoster=1")
+        Dim se = SatisEkraniAc()
+        Assert.True(se.Visible)
+        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLVARD WHERE Modul='HIZLI SATIS'")))
+        se.TxtBarkod.Text = "8690001"
+        Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
+        ' the name search's button carries the stock code
+        se.TabControl1.SelectedTab = se.TabPage3
+        se.TextBox14.Text = "ARM"
+        Olay(se, "TextBox14_KeyDown", se.TextBox14, New KeyEventArgs(Keys.Enter))
+        DirectCast(se.FlowLayoutPanel1.Controls(0), Button).PerformClick()
+        Assert.Equal(2, se.DataGridSatis.Rows.Count)
+        Assert.Equal("ST2", se.DataGridSatis.Item("StokKodu", 1).Value)
+        Assert.Equal("8690002", se.DataGridSatis.Item("BarkodKodu", 1).Value)
+        Assert.Equal("42,00", se.Label11.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Stok_listesinde_adla_aranan_urun_cift_tiklaninca_satisa_eklenir()
         TestDb.Ac()
         TestOrtam.Basla()
         Yetkiler("801", "803")
         SatisKayitlari()
+        TestDb.Deger("UPDATE TBL_HSSABIT SET UrunAraListeGoster=1")
+        ' the opening movement that the stock card writes: the list holds stock kept in a warehouse
+        TestDb.Deger("INSERT INTO TBLSTHARK (Stok_Kodu, Stok_Adi, Tarih, Islem, Birim, Giris_Miktari, Cikis_Miktari, Depo_Kodu, Depo_Adi, F, Sirket_Kodu) VALUES ('ST2', 'ARMUT', @p0, 'Acılıs', 'ADET', 7, 0, 'D1', 'MERKEZ DEPO', 0, @p1)", Now, TestDb.SirketKodu)
         Dim se = SatisEkraniAc()
-        Assert.True(se.Visible)
-        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLVARD WHERE Modul='HIZLI SATIS'")))
-        IkiUrunSat(se)
-        Assert.Equal(2, se.DataGridSatis.Rows.Count)
-        Assert.Equal("ST2", se.DataGridSatis.Item("StokKodu", 1).Value)
-        Assert.Equal("42,00", se.Label11.Text)
+        se.TabControl1.SelectedTab = se.TabUrunAramaListe
+        se.TxtUrunara.Text = "RMU"
+        Assert.Equal(1, se.DataGridUrunArama.Rows.Count)
+        Assert.Equal(7D, CDec(se.DataGridUrunArama.Item("miktar", 0).Value))
+        se.DataGridUrunArama.CurrentCell = se.DataGridUrunArama.Item("Stok_Adi", 0)
+        Olay(se, "DataGridUrunArama_DoubleClick", se.DataGridUrunArama, EventArgs.Empty)
+        Assert.Equal("ST2", se.DataGridSatis.Item("StokKodu", 0).Value)
+        Assert.Equal("30,00", se.Label11.Text)
     End Sub
 
     <Fact>
