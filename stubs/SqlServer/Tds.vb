@@ -252,7 +252,10 @@ Class Conn
                 PacketSize = Math.Max(512, Math.Min(32767, BitConverter.ToInt32(m, 8)))
                 Dim db = Encoding.Unicode.GetString(m, BitConverter.ToUInt16(m, 68), BitConverter.ToUInt16(m, 70) * 2)
                 If db = "" Then db = "master"
-                If Not Databases.Exists(db) Then
+                If BitConverter.ToUInt16(m, 42) = 0 Then ' SQL Server refuses a SQL login with no user name
+                    o.Error(18456, "Login failed for user ''.", 14)
+                    o.Done(2, 0, 0)
+                ElseIf Not Databases.Exists(db) Then
                     o.Error(4060, "Cannot open database """ & db & """ requested by the login. The login failed.", 11)
                     o.Done(2, 0, 0)
                 Else

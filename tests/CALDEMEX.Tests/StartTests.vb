@@ -79,6 +79,22 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub Ilk_baslangicta_baglanti_dosyasi_yoksa_veritabani_islemleri_acilir()
+        File.Delete(Path.Combine(Application.StartupPath, "Baglanti.txt"))
+        File.Delete(Path.Combine(Application.StartupPath, "hz.dat"))
+        If Module1.baglanti.State <> ConnectionState.Closed Then Module1.Baglanti_Kapat()
+        TestOrtam.Basla()
+        Using giris As New FrmGiris
+            giris.Show()
+            ' the empty server and user reach the stand-in, which refuses the login as SQL Server does
+            Assert.StartsWith("Sorunla Karşılaşıldı" & vbCr & "Login failed for user ''.", TestOrtam.Mesajlar.Single())
+            Assert.True(Formlar.FrmVtIslemleri.Visible)
+        End Using
+        ' closing FrmVtIslemleri ends the program (End in its FormClosing): disposed instead
+        Formlar.FrmVtIslemleri.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Ana_pencere_yetkisi_olmayan_menuleri_gizler()
         TestDb.Ac()
         Yetkiler("100", "200", "-300", "500", "800", "-1")
