@@ -1,5 +1,5 @@
 ' SQL Server stand-in: schema statements (CREATE/ALTER TABLE, indexes, views, functions), the system
-' procedures and views the programs use, BACKUP DATABASE, and the T-SQL functions registered on
+' procedures and views the programs use, BACKUP and RESTORE DATABASE, and the T-SQL functions registered on
 ' each SQLite connection.
 Imports System.Globalization
 Imports System.IO
@@ -224,6 +224,20 @@ Module Ddl
         Dim dir = Path.GetDirectoryName(Path.GetFullPath(target))
         If Not Directory.Exists(dir) Then Throw New SqlError(3201, "Cannot open backup device '" & target & "'. Operating system error 3(The system cannot find the path specified.).")
         Using src = New SqliteConnection("Data Source=" & FileOf(db) & ";Pooling=False"), dst = New SqliteConnection("Data Source=" & target & ";Pooling=False")
+            src.Open() : dst.Open()
+            src.BackupDatabase(dst)
+        End Using
+    End Sub
+
+    ''' <summary>RESTORE DATABASE x FROM DISK='path': a file that BACKUP wrote (a SQLite database file) becomes database x.</summary>
+    Sub Restore(s As Session, st As Stmt)
+        Dim t = st.Toks
+        Dim db = t(2).Text
+        Dim source = t.First(Function(x) x.Kind = TK.Str).Text.Replace("\"c, "/"c)
+        If Not File.ReadAllBytes(source).Take(16).SequenceEqual(System.Text.Encoding.ASCII.GetBytes("SQLite format 3" & Chr(0))) Then
+            Throw New SqlError(3241, "RESTORE DATABASE is terminating abnormally: this SQL Server stand-in keeps each database as a SQLite file and restores only the backups it wrote, not a SQL Server backup (.bak).")
+        End If
+        Using src = New SqliteConnection("Data Source=" & source & ";Pooling=False"), dst = New SqliteConnection("Data Source=" & FileOf(db) & ";Pooling=False")
             src.Open() : dst.Open()
             src.BackupDatabase(dst)
         End Using

@@ -489,8 +489,7 @@ Class Session
                 If s.Kind = "raiserror" Then Throw New SqlError(50000, s.Toks.FirstOrDefault(Function(x) x.Kind = TK.Str)?.Text)
             Case "exec" : Ddl.Exec(Me, s)
             Case "backup" : Ddl.Backup(Me, s)
-            Case "restore"
-                Throw New SqlError(3241, "RESTORE DATABASE is terminating abnormally: this SQL Server stand-in keeps each database as a SQLite file and cannot read a SQL Server backup (.bak).")
+            Case "restore" : Ddl.Restore(Me, s)
             Case "ddl" : Ddl.Run(Me, s) : Objects = Nothing : Types.Clear()
             Case "create view", "alter view", "create function", "alter function"
                 Ddl.CreateObject(Me, s) : Objects = Nothing : Types.Clear()

@@ -56,6 +56,33 @@ Public Class BackupTests
     End Sub
 
     <Fact>
+    Public Sub Yedek_vt_yukle_ile_baska_adla_geri_yuklenir_ve_baglanilir()
+        Sirket(TestDb.SirketKodu)
+        Yedekle()
+        Dim bak = Directory.GetFiles(Application.StartupPath, TestDb.Ad & "-*.bak").Single()
+        Dim baglantiTxt = Path.Combine(Application.StartupPath, "Baglanti.txt")
+        ' after its message the restore ends the program (End): a folder in the place of Baglanti.txt
+        ' stops the click once the database is restored, before the file is written
+        File.Delete(baglantiTxt) : Directory.CreateDirectory(baglantiTxt)
+        Try
+            Using vt As New FrmVtKur
+                vt.Show()
+                vt.Radiorestore.Checked = True
+                vt.TxtDatasource.Text = TestDb.Sunucu : vt.txtinitialcatalog.Text = "master"
+                vt.txtuserid.Text = TestDb.Kullanici : vt.txtpass.Text = TestDb.Parola
+                vt.txtpath.Text = bak : vt.txtfilename.Text = TestDb.Ad & "Y"
+                Assert.Throws(Of UnauthorizedAccessException)(Sub() vt.BtnTamam.PerformClick())
+            End Using
+            Module1.Baglanti_Kapat()
+            Module1.Baglanti_Ac(TestDb.Sunucu, TestDb.Ad & "Y", TestDb.Kullanici, TestDb.Parola)
+            Assert.Equal(FtpAdresi, TestDb.Deger("SELECT Ftp_Adres FROM TBLBLTYDKAYR WHERE Sirket_Kodu = @p0", TestDb.SirketKodu))
+        Finally
+            Directory.Delete(baglantiTxt)
+            Array.ForEach(Dosyalar(Application.StartupPath), AddressOf File.Delete)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Baska_subenin_ftp_adresine_yedek_yuklenmez()
         Sirket("02")
         Yedekle()
