@@ -159,6 +159,8 @@ Public Class FrmGiris
                     If Trim(getPhysicalDisks("SerialNumber").ToString) = Trim(str) Then
                         lisansbasarili = True
                         Exit For
+                    Else
+                        lisansbasarili = False
                     End If
                 End If
 

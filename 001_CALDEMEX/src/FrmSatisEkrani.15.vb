@@ -34,8 +34,9 @@ Partial Public Class FrmSatisEkrani
                 BtnFisSonlandir.Enabled = True
             End If
 
-            ' Answering Yes (6) stops this check for the remaining rows.
-            For i = 0 To DataGridSatis.Rows.Count - 1
+            ' The last seven rows are not checked, and with fewer than eight rows the loop does
+            ' not run. Answering Yes (6) stops this check for the remaining rows.
+            For i = 0 To DataGridSatis.Rows.Count - 8
                 If DataGridSatis.Item("Birim", i).Value = "" Then
                     onay = MsgBox("Uyarı : " & vbCr & "Bos Birim Vardır. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Hızlı Satıs\Satıs Fisi", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
                     If onay = 6 Then
@@ -46,8 +47,9 @@ Partial Public Class FrmSatisEkrani
                 End If
             Next
 
-            ' Compares the cell to the string "0"; the same Yes behaviour as above applies.
-            For i = 0 To DataGridSatis.Rows.Count - 1
+            ' Compares the cell to the string "0", so the same row limit and Yes behaviour as
+            ' above apply.
+            For i = 0 To DataGridSatis.Rows.Count - 8
                 If DataGridSatis.Item("Miktar", i).Value = "0" Then
                     onay = MsgBox("Uyarı : " & vbCr & "Miktar Girilmemis. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Hızlı Satıs\Satıs Fisi", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
                     If onay = 6 Then
@@ -58,8 +60,8 @@ Partial Public Class FrmSatisEkrani
                 End If
             Next
 
-            For i = 0 To DataGridSatis.Rows.Count - 1
-                ' A Yes stops the price check for the remaining rows.
+            For i = 0 To DataGridSatis.Rows.Count - 8
+                ' Same row limit as above; a Yes stops the price check for the remaining rows.
                 If DataGridSatis.Item("BirimFiyat", i).Value = 0 Then
                     onay = MsgBox("Uyarı : " & vbCr & "Birim Fiyat Girilmemis. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Hızlı Satıs\Satıs Fisi", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
                     If onay = 6 Then

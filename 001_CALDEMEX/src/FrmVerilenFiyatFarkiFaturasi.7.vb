@@ -658,11 +658,11 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             ' account movements it writes replace those voided in TBLCARIHAR above.
             FATURAYI_CARIYE_ISLE()
 
-            ' Disabling the button blocks a second save from the same form.
+            ' Disabling the button blocks a second save from the same form before it closes.
             BtnKaydet.Enabled = False
-            Dizayn_Ac()
+            Close()
 
-            ' These resets run after the design picker has opened.
+            ' Close does not leave the Sub, so these resets still run after the form is closed.
             pcount = 0
             psay = 0
             cons = 0

@@ -740,7 +740,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
             FATURAYI_CARIYE_ISLE()
             Fisi_Kasaya_Isle()
             Me.BtnKaydet.Enabled = False
-            Dizayn_Ac()
+            Me.Close()
 
             ' Reset only after a successful save; every early Exit Sub leaves them unchanged.
             pcount = 0

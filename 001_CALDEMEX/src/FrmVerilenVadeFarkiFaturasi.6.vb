@@ -517,10 +517,10 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         ' Posting to the ledger comes last, after the header and all lines are saved. None of the
         ' commands here share a transaction, so each insert is committed as it completes.
         Call FATURAYI_CARIYE_ISLE()
-        ' The button is disabled so a second click cannot start another save. The design picker
-        ' opens for printing; the preview closes the form.
+        ' The button is disabled so a second click cannot start another save before the form
+        ' closes. Me.Close does not end this method, so the counters below are still reset.
         BtnKaydet.Enabled = False
-        Dizayn_Ac()
+        Me.Close()
         pcount = 0
         psay = 0
         cons = 0

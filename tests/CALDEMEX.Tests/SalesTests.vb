@@ -85,8 +85,8 @@ Public Class SalesTests
         Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
         Assert.Equal(94.4, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo)), 2)
         Assert.Equal(5.0, CDbl(TestDb.Deger("SELECT SUM(Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo)), 2)
-        Assert.True(f.GroupBox13.Visible)
-        Yeniden_ac(liste, islemNo, f)
+        Assert.True(f.IsDisposed) ' the save closes the form
+        Yeniden_ac(liste, islemNo)
         Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
@@ -108,8 +108,8 @@ Public Class SalesTests
         Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
         Assert.Equal(94.4, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo)), 2)
         Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE IslemNo=@p0", islemNo)))
-        Assert.True(f.GroupBox13.Visible)
-        Yeniden_ac(liste, islemNo, f)
+        Assert.True(f.IsDisposed) ' the save closes the form
+        Yeniden_ac(liste, islemNo)
         Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenFiyatFarkiFaturasi
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
@@ -139,8 +139,8 @@ Public Class SalesTests
         Assert.Equal("S0-001", TestDb.Deger("SELECT Fatura_No FROM TBL_SGFATURA WHERE IslemNo=@p0 AND Fatura_Turu='07' AND F=0", islemNo))
         Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
         Assert.Equal(177.0, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo)), 2)
-        Assert.True(f.GroupBox13.Visible)
-        Yeniden_ac(liste, islemNo, f)
+        Assert.True(f.IsDisposed) ' the save closes the form
+        Yeniden_ac(liste, islemNo)
         Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenVadeFarkiFaturasi
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal(100.0, CDbl(g.DataGridKalemler.Item("Tutar", 1).Value), 2)
