@@ -333,6 +333,7 @@ Module Functions
                      End Function)
         F(c, "fulltextserviceproperty", Function(a) 0L)
         F(c, "db_name", Function(a) s.DbName)
+        F(c, "col_length", Function(a) ColLength(s, Nz(a(0)), Nz(a(1))))
         F(c, "isnumeric", Function(a) If(Nz(a(0)) IsNot Nothing AndAlso Conv.ToDouble(a(0)) IsNot Nothing, 1L, 0L))
         F(c, "floor", Function(a) If(Nz(a(0)) Is Nothing, Nothing, CObj(Math.Floor(CDbl(Conv.ToDouble(a(0)))))))
         F(c, "ceiling", Function(a) If(Nz(a(0)) Is Nothing, Nothing, CObj(Math.Ceiling(CDbl(Conv.ToDouble(a(0)))))))
@@ -341,6 +342,35 @@ Module Functions
         F(c, "tsql_fn", Function(a) s.CallFunction(s.UserObject(CStr(a(0))), a.Skip(1).Select(AddressOf Nz).ToArray()))
         F(c, "tsql_tvf", Function(a) s.CallFunction(s.UserObject(CStr(a(0))), a.Skip(1).Select(AddressOf Nz).ToArray()))
     End Sub
+
+    ''' <summary>COL_LENGTH('table', 'column'): NULL when the table has no such column, else its size in bytes; a text
+    ''' column's declared length is not kept here, so it gives -1 (as a (max) column does).</summary>
+    Function ColLength(s As Session, table As Object, col As Object) As Object
+        If table Is Nothing OrElse col Is Nothing Then Return Nothing
+        Dim typ As String
+        Using c = s.Db.CreateCommand()
+            c.CommandText = "SELECT type FROM pragma_table_info($t) WHERE name = $c COLLATE NOCASE"
+            c.Parameters.AddWithValue("$t", CStr(table).Split("."c).Last().Trim("["c, "]"c))
+            c.Parameters.AddWithValue("$c", CStr(col))
+            typ = TryCast(c.ExecuteScalar(), String)
+        End Using
+        If typ Is Nothing Then Return Nothing
+        typ = typ.ToLowerInvariant()
+        Dim m = Regex.Match(typ, "^(?:decimal|numeric)_(\d+)")
+        If m.Success Then
+            Dim p = CInt(m.Groups(1).Value)
+            Return CLng(If(p <= 9, 5, If(p <= 19, 9, If(p <= 28, 13, 17))))
+        End If
+        Select Case typ.Split(" "c)(0)
+            Case "bit", "tinyint" : Return 1L
+            Case "smallint" : Return 2L
+            Case "date" : Return 3L
+            Case "int", "integer", "real", "smalldatetime", "smallmoney" : Return 4L
+            Case "bigint", "datetime", "datetime2", "money", "float" : Return 8L
+            Case "uniqueidentifier" : Return 16L
+            Case Else : Return -1L
+        End Select
+    End Function
 
     Function LikeRegex(p As String) As Regex
         Dim sb As New Text.StringBuilder("^")

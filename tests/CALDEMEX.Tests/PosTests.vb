@@ -282,10 +282,15 @@ Public Class PosTests
         Yetkiler("801", "803", "806")
         SatisKayitlari()
         TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES ('ST9', 'POSET', '8690009', 'Ticari Mal', 'ADET', 0, 0, 20, @p0)", TestDb.SirketKodu)
+        For k = 3 To 7
+            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES (@p0, @p0, @p1, 'Ticari Mal', 'ADET', 5, 10, 20, @p2)", "ST" & k, "869000" & k, TestDb.SirketKodu)
+        Next
         Dim se = SatisEkraniAc()
-        se.TxtBarkod.Text = "8690009"
-        Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
-        ' a single line with no price is asked about; No keeps the cashier on the sale
+        For Each barkod In {"8690009", "8690001", "8690002", "8690003", "8690004", "8690005", "8690006", "8690007"}
+            se.TxtBarkod.Text = barkod
+            Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
+        Next
+        ' a line with no price is asked about when seven lines follow it (the last seven are not checked); No keeps the cashier on the sale
         TestOrtam.Cevaplar.Enqueue(DialogResult.No)
         se.BtnOdemeAl.PerformClick()
         Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Birim Fiyat Girilmemis"))
@@ -369,12 +374,38 @@ Public Class PosTests
         ' ELMA 12 less 10 %, and ARMUT 30
         Assert.Equal("Indirim", se.DataGridSatis.Item("Tur", 1).Value)
         Assert.Equal("40,80", se.Label11.Text)
+        TestOrtam.Mesajlar.Clear()
         se.BtnOdemeAl.PerformClick()
+        Assert.Empty(TestOrtam.Mesajlar) ' the discount line is not asked about
         se.BtnOdemeAl_Nakit.PerformClick()
         se.BtnFisSonlandir.PerformClick()
         Assert.Equal(40.8D, CDec(TestDb.Deger("SELECT Net_Tutar FROM TBL_HSGFIS")))
         Assert.Equal(1D, CDec(TestDb.Deger("SELECT T_Indirim FROM TBL_HSGFIS"))) ' before VAT
         Assert.Equal(40.8D, CDec(TestDb.Deger("SELECT Borc FROM TBLKASAISL")))
+    End Sub
+
+    <Fact>
+    Public Sub Vardiya_satis_raporu_guncellenmis_veritabaninda_vardiyanin_satisini_listeler()
+        TestDb.Ac()
+        Module1.Sorgu_Calistir(CALDEMEX.My.Resources.Updatedb)
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806", "833")
+        SatisKayitlari()
+        TestDb.Deger("INSERT INTO TBLKASA (Kasa_Kodu, Kasa_Adi, Doviz_Turu, Sirket_Kodu) VALUES ('K1', 'NAKIT KASA', 'TL', @p0)", TestDb.SirketKodu)
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFisSonlandir.PerformClick()
+        Dim once = Application.OpenForms.Cast(Of Form)().ToList()
+        GetType(MDIAna).GetMethod("SatışRaporuToolStripMenuItem_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(New MDIAna, {Nothing, EventArgs.Empty})
+        Dim rapor = Application.OpenForms.Cast(Of Form)().First(Function(x) Not once.Contains(x) AndAlso x.Controls.ContainsKey("TxtRapor"))
+        Dim satirlar = rapor.Controls("TxtRapor").Text.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+        Dim i = Array.IndexOf(satirlar, "[Kasa Toplamları]")
+        Assert.Equal(i + 3, satirlar.Length)
+        Assert.Contains(vbTab & "42,0000" & vbTab, satirlar(i + 2))
+        Assert.Contains(vbTab & "NAKIT KASA" & vbTab, satirlar(i + 2))
+        rapor.Close()
     End Sub
 
     <Fact>

@@ -133,6 +133,22 @@ Public Class SchemaTests
     End Sub
 
     <Fact>
+    Public Sub Guncelleme_betigi_her_eski_surumde_calisir_ve_surumu_yazar()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Dim giris = CALDEMEX.My.MyProject.Forms.FrmGiris
+        giris.TextBox6.Text = TestDb.Sifre
+        ' the login's upgrade question is answered Yes; the login then stops at the licence step
+        For Each eski In {"0", "0.0.0.1"}
+            TestDb.Deger("UPDATE TBLVER SET version=@p0", eski)
+            Dim hata = Assert.Throws(Of Reflection.TargetInvocationException)(Sub() GetType(FrmGiris).GetMethod("MetroButton1_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(giris, {Nothing, EventArgs.Empty}))
+            Assert.IsType(Of NotImplementedException)(hata.InnerException)
+            Assert.Equal(Application.ProductVersion, TestDb.Deger("SELECT version FROM TBLVER"))
+        Next
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Güncel Sürüm"))
+    End Sub
+
+    <Fact>
     Public Sub Islem_numarasi_sirketin_sayacinin_bir_fazlasidir()
         TestDb.Ac()
         TestDb.Deger("INSERT INTO TBLNO (Modul, Seri, Kod1, Ayrac, Kod2, Kod2_Basamak_Sayisi, Sirket_Kodu) VALUES ('ISLEM NO', '', 0, '', 41, 6, @p0)", TestDb.SirketKodu)

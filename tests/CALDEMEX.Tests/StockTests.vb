@@ -26,6 +26,7 @@ Public Class StockTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Birak()
+        Module1.Yetki_Okc = False
     End Sub
 
     ''' <summary>A fresh company with a unit, a group, a warehouse, the number series and the rights these jobs use.</summary>
@@ -155,6 +156,27 @@ Public Class StockTests
         Yuklenir(kart)
         Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTOK WHERE Stok_Kodu='S1-001'")))
         Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE Stok_Kodu='S1-001' AND F=0")))
+        kart.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Yazarkasa_kismi_secilen_stok_karti_kismin_numarasiyla_kaydedilir()
+        Baslat()
+        ' the till's sections, entered with SQL (README "Database"); a user with right 2700 picks one on the card
+        TestDb.Deger("INSERT INTO TBLOKCKISIM (KisimId, KisimAd, Kdv) VALUES (7, 'GIDA', 10), (8, 'GENEL', 20)")
+        TestDb.Yetkiler("2700")
+        Yetki_Sorgula("2700", Module1.Yetki_Okc)
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        kart.TxtBarkod.Text = "8690000000028"
+        kart.barkodara()
+        kart.TxtStokAdi.Text = "KALEM"
+        kart.CBoxOkcKisim.SelectedIndex = 1
+        kart.BtnKaydet.PerformClick()
+        Yuklenir(kart)
+        Assert.Equal(8, CInt(TestDb.Deger("SELECT OkcKisim FROM TBLSTOK WHERE Barkod='8690000000028'")))
         kart.Close()
         HataYok()
     End Sub

@@ -213,18 +213,9 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Looks up a localized string similar to alter table tblfirma add 
-        '''AMZ_BASTARIHI datetime ,
-        '''AMZ_BITTARIHI datetime ,
-        '''GEL_BASTARIHI datetime ,
-        '''GEL_BITTARIHI datetime ,
-        '''GIT_BASTARIHI datetime ,
-        '''GIT_BITTARIHI datetime ,
-        '''ULAS_BASTARIHI datetime ,
-        '''ULAS_BITTARIHI datetime 
-        '''ALTER TABLE [dbo].[TBLKASA] ADD
-        '''	[F] bit NULL,
-        '''	[USERNO] [decimal](18, 0) NULL.
+        '''  Looks up a localized string similar to IF COL_LENGTH('tblfirma','AMZ_BASTARIHI') IS NULL ALTER TABLE tblfirma ADD AMZ_BASTARIHI datetime
+        '''IF COL_LENGTH('tblfirma','AMZ_BITTARIHI') IS NULL ALTER TABLE tblfirma ADD AMZ_BITTARIHI datetime
+        '''IF COL_LENGTH('tblfirma','GEL_BASTARIHI') IS NULL ALTER TABLE tblfirma ADD GEL_BASTARIH [rest of string was truncated]&quot;;.
         '''</summary>
         Friend ReadOnly Property Updatedb() As String
             Get
