@@ -146,6 +146,7 @@ Public Class SchemaTests
             Assert.Equal(Application.ProductVersion, TestDb.Deger("SELECT version FROM TBLVER"))
         Next
         Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Güncel Sürüm"))
+        File.Delete(Path.Combine(Application.StartupPath, "hz.dat")) ' written by the login
     End Sub
 
     <Fact>
