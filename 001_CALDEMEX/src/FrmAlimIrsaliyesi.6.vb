@@ -178,7 +178,7 @@ Partial Public Class FrmAlimIrsaliyesi
             Application.ExecutablePath +
             vbCr +
            "Gecerli Modul : " + "Irsaliye\Alım Irsaliye",
-            vbQuestion + vbYesNo + MsgBoxStyle.MsgBoxHelp,
+            vbQuestion + vbYesNo + vbMsgBoxHelpButton,
             "© Örnek Yazılım")
 
         ' The form closes only on Yes. Any other answer leaves the screen and its unsaved edits
@@ -215,7 +215,7 @@ Partial Public Class FrmAlimIrsaliyesi
         Application.ExecutablePath +
         vbCr +
        "Gecerli Modul : " + "Fatura\Alım Irsaliyesi",
-        vbInformation + MsgBoxStyle.MsgBoxHelp,
+        vbInformation + vbMsgBoxHelpButton,
         "© Örnek Yazılım")
                 ' Clearing both fields makes the operator pick the supplier again before
                 ' continuing.
@@ -235,7 +235,7 @@ Partial Public Class FrmAlimIrsaliyesi
             Application.ExecutablePath +
             vbCr +
            "Gecerli Modul : " + "Fatura\Alım Irsaliyesi",
-            vbInformation + MsgBoxStyle.MsgBoxHelp,
+            vbInformation + vbMsgBoxHelpButton,
             "© Örnek Yazılım")
 
             Exit Sub
@@ -435,7 +435,7 @@ Partial Public Class FrmAlimIrsaliyesi
             Application.ExecutablePath +
             vbCr +
            "Gecerli Modul : " + "Irsaliye\Alım Irsaliyesi",
-            vbInformation + MsgBoxStyle.MsgBoxHelp,
+            vbInformation + vbMsgBoxHelpButton,
             "© Örnek Yazılım")
 
             ' After the message the method ends, so no further matches are shown.

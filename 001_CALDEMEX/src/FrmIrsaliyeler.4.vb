@@ -316,7 +316,7 @@ Partial Public Class FrmIrsaliyeler
                vbCr & "Dizin : " &
                vbCr & Application.ExecutablePath &
                vbCr & "Gecerli Modul : Yönetim\Yetkilendirme",
-               vbCritical + vbOKOnly + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
+               vbCritical + vbOKOnly + vbMsgBoxHelpButton, "© Cyletix Yazılım")
         End If
     End Sub
 End Class

@@ -6,8 +6,8 @@ Imports System.Data.SqlClient
 Public Class FrmVtKur
     Private Sub BtnTamam_Click(sender As Object, e As EventArgs) Handles BtnTamam.Click
         ' The catalog box is disabled and holds "master", so CREATE DATABASE and RESTORE run from
-        ' master rather than from the target database. Opened from MDIAna the shared connection is
-        ' still open, so it is closed first.
+        ' master rather than from the target database.
+        ' Opened from MDIAna the shared connection is still open, so it is closed first.
         Baglanti_Kapat()
         Baglanti_Ac(TxtDatasource.Text, txtinitialcatalog.Text, txtuserid.Text, txtpass.Text)
 

@@ -1506,7 +1506,7 @@ Module Module1
         Return Request
     End Function
     Public Function Mim_CheckRequest(vknTckn As String) As ResponseModel.Mim_CustomerCheckResponse()
-        Dim request As RestRequest = SetHeaders("/kep/" + vknTckn)
+        Dim request As RestRequest = SetHeaders("/kep/" + vknTckn, accessToken)
         request.Method = Method.GET
         request.AddHeader("dev-code", developerCode)
 

@@ -21,8 +21,8 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub DataGridView1_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.SelectionChanged
         ' SelectionChanged also fires when the list is emptied. With no rows there is no current
-        ' row to read, so the boxes keep their previous text. Under Mono rebinding raises it before
-        ' CurrentCell is set, which is skipped the same way.
+        ' row to read, so the boxes keep their previous text.
+        ' Under Mono rebinding raises it before CurrentCell is set, which is skipped the same way.
         If DataGridView1.RowCount > 0 AndAlso DataGridView1.CurrentCell IsNot Nothing Then
             ' Cell values are Object and go into Text through implicit conversion. Each column
             ' name must match exactly, or the lookup throws.

@@ -7,7 +7,6 @@ Public Class FrmYazicilar
         For Each printer As String In PrinterSettings.InstalledPrinters
             CBoxYazici.Items.Add(printer)
         Next
-        Goster()
     End Sub
 
 
@@ -109,6 +108,9 @@ Public Class FrmYazicilar
         Me.Close()
 
     End Sub
+    ''' <summary>
+    ''' Called only after a write, so the grid stays empty until the first save, delete or edit.
+    ''' </summary>
     Sub Goster()
         Dim bilgi As New BindingSource
         Dim Komut As SqlCommand

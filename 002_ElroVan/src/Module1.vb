@@ -9,10 +9,10 @@ Module Module1
 
 
     Public Function Baglanti_Ac(ByVal datasource As String, ByVal initialcatalog As String, ByVal userid As String, ByVal password As String)
-        Module1.datasource = datasource
-        Module1.initialcatalog = initialcatalog
-        Module1.userid = userid
-        Module1.password = password
+        datasource = datasource
+        initialcatalog = initialcatalog
+        userid = userid
+        password = password
 
         Dim builder As New SqlConnectionStringBuilder()
         If datasource.Contains("LocalDB") Then 'Eğer sunucu adında LocalDB geçiyorsa VT Mdf den bağlansın...

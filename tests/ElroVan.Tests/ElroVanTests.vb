@@ -214,13 +214,14 @@ Public Class ElroVanTests
     End Sub
 
     <Fact>
-    Public Sub Yazicilar_acilista_listeler_ve_kaydeder()
+    Public Sub Yazicilar_kaydeder_ve_kayittan_sonra_listeler()
         TestOrtam.Basla()
         Ac()
         Deger("INSERT INTO TBLPRNTR (Tur, Yazıcı, Sirket_Kodu) VALUES ('FATURA', 'PDF', @p0)", SirketKodu)
         Dim f As New FrmYazicilar
         f.Show()
-        Assert.Equal(1, f.DataGridView1.RowCount)
+        ' the list is filled only after a write
+        Assert.Equal(0, f.DataGridView1.RowCount)
         f.BtnYeni.PerformClick()
         f.CBoxBelgeTur.Text = "IRSALIYE" : f.CBoxYazici.Text = "PDF"
         f.BtnKaydet.PerformClick()
