@@ -701,7 +701,8 @@ Public Class FrmStokListesi
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         FrmHizliStokKarti.MdiParent = Me.MdiParent
         FrmHizliStokKarti.Show()
-        FrmHizliStokKarti.Hizala_Temizle()
+        ' A card opened just now has no grid columns until its load (Yenile, which clears it) has run.
+        If FrmHizliStokKarti.DataGridStoklar.ColumnCount > 0 Then FrmHizliStokKarti.Hizala_Temizle()
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         FrmCariListe.MdiParent = Me.MdiParent
