@@ -29,6 +29,8 @@ Partial Public Class FrmHizliStokKarti
         Dim binding As New BindingSource()
 
         stoklar = HizliStoklariGetirdepo()
+        ' Bound before the filters are set: binding the table under Mono resets its view's RowFilter.
+        binding.DataSource = stoklar
 
         ' When both filters apply, the name filter below replaces this code filter, since
         ' RowFilter holds one expression.
@@ -40,7 +42,6 @@ Partial Public Class FrmHizliStokKarti
         If TxtStokAdi.TextLength > 0 And BtnKaydet.Enabled = False Then
             stoklar.DefaultView.RowFilter = "Stok_Adi like '%" & TxtStokAdi.Text.Replace("'", "''") & "%'"
         End If
-        binding.DataSource = stoklar
         binding.MoveFirst()
 
         DataGridStoklar.DataSource = binding

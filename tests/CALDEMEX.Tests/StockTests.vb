@@ -160,6 +160,37 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Stok_listesinden_yeni_stok_karti_acilir()
+        Baslat()
+        Urun("A1", "SUT", 10)
+        F.FrmStokListesi.Show()
+        F.FrmStokListesi.ToolStripButton1.PerformClick()
+        Dim kart = F.FrmHizliStokKarti
+        Yuklenir(kart)
+        Assert.True(kart.Visible)
+        Assert.Equal("Stok Adı", kart.DataGridStoklar.Columns("Stok_Adi").HeaderText)
+        Assert.Equal("", kart.TxtStokAdi.Text)
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Stok_karti_ad_aramasi_yazilan_adla_suzer()
+        Baslat()
+        Urun("A1", "SUT", 10)
+        Urun("A2", "FISTIK", 10)
+        Urun("A3", "ANTEP FISTIK", 10)
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        kart.TxtStokAdi.Text = "FISTIK"
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(kart.PBoxStokAdiAra, {EventArgs.Empty})
+        Yuklenir(kart)
+        Dim adlar = kart.DataGridStoklar.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("Stok_Adi").Value)).ToList()
+        Assert.Equal({"ANTEP FISTIK", "FISTIK"}, adlar.OrderBy(Function(x) x).ToArray())
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Kayitli_barkod_karti_getirir_uyari_parametreyle_gelir()
         Baslat()
         Urun("A1", "SUT", 10, "8691111111111")
