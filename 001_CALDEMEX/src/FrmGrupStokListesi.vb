@@ -105,9 +105,10 @@ Public Class FrmGrupStokListesi
                     DataGridStoklar.Item("Stok_Adi", DataGridStoklar.Rows.Count - 1).Value = drb.Item("Stok_Adi").ToString
                     DataGridStoklar.Item("Kdv_Oran1", DataGridStoklar.Rows.Count - 1).Value = drb.Item("Kdv_Oran1").ToString
                     DataGridStoklar.Item("Alis_Fiyati1", DataGridStoklar.Rows.Count - 1).Value = drb.Item("Alis_Fiyati1").ToString
-                    DataGridStoklar.Item("Alis_Fiyati2", DataGridStoklar.Rows.Count - 1).Value = drb.Item("Alis_Fiyati2").ToString
-                    DataGridStoklar.Item("Alis_Fiyati3", DataGridStoklar.Rows.Count - 1).Value = drb.Item("Alis_Fiyati3").ToString
-                    DataGridStoklar.Item("Alis_Fiyati4", DataGridStoklar.Rows.Count - 1).Value = drb.Item("Alis_Fiyati4").ToString
+                    ' The stock card leaves purchase prices 2-4 NULL: they show as 0, so the save can divide them.
+                    DataGridStoklar.Item("Alis_Fiyati2", DataGridStoklar.Rows.Count - 1).Value = If(IsDBNull(drb.Item("Alis_Fiyati2")), 0, drb.Item("Alis_Fiyati2")).ToString
+                    DataGridStoklar.Item("Alis_Fiyati3", DataGridStoklar.Rows.Count - 1).Value = If(IsDBNull(drb.Item("Alis_Fiyati3")), 0, drb.Item("Alis_Fiyati3")).ToString
+                    DataGridStoklar.Item("Alis_Fiyati4", DataGridStoklar.Rows.Count - 1).Value = If(IsDBNull(drb.Item("Alis_Fiyati4")), 0, drb.Item("Alis_Fiyati4")).ToString
                     DataGridStoklar.Item("Satis_Fiyati1", DataGridStoklar.Rows.Count - 1).Value = drb.Item("Satis_Fiyati1").ToString
                     DataGridStoklar.Item("Satis_Fiyati2", DataGridStoklar.Rows.Count - 1).Value = drb.Item("Satis_Fiyati2").ToString
                     DataGridStoklar.Item("Satis_Fiyati3", DataGridStoklar.Rows.Count - 1).Value = drb.Item("Satis_Fiyati3").ToString

@@ -306,6 +306,31 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Grup_listesi_stok_kartinin_kaydettigi_urunu_duzeltir()
+        Baslat()
+        ' the stock card saves the first purchase price only (Alis_Fiyati2..4 stay NULL)
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        kart.TxtBarkod.Text = "8690000000011"
+        kart.barkodara()
+        kart.TxtStokAdi.Text = "ELMA"
+        kart.CboxGrupKodu.Text = "G1"
+        kart.BtnKaydet.PerformClick()
+        Yuklenir(kart)
+        Dim liste = F.FrmGrupStokListesi
+        liste.Show()
+        liste.CboxGrupAdi.SelectedValue = "G1"
+        TestOrtam.Bekle(100)
+        liste.DataGridStoklar.Item("Satis_Fiyati1", 0).Value = "24"
+        liste.Button2.PerformClick()
+        Assert.Equal(20D, CDec(TestDb.Deger("SELECT Satis_Fiyati1 FROM TBLSTOK WHERE Stok_Kodu='S1-001'")))
+        Assert.Equal(0D, CDec(TestDb.Deger("SELECT Alis_Fiyati2 FROM TBLSTOK WHERE Stok_Kodu='S1-001'")))
+        liste.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Excel_urun_aktarimi_ve_fiyat_guncellemesi()
         Baslat()
         Dim dosya = Xlsx(New Object() {"8691", "K1", "CAY", 7, "ADET", 20, 30, 45, "D1", "MERKEZ", "G2"},
