@@ -73,6 +73,8 @@ Partial Public Class FrmSayimGirisi
     End Sub
 
     Sub Kaydet()
+        ' The booked stock of this product, for Fiili_Miktar and Fark, as the scan path reads it.
+        Fiili_Stok_goster()
         Dim ds As New DataSet
         Dim sorgu As String
         Dim bink As New BindingSource

@@ -409,6 +409,28 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Sayim_elle_girilen_her_urunun_fiili_stokunu_kaydeder()
+        Baslat()
+        Urun("A1", "SUT", 10)
+        Urun("A2", "PEYNIR", 4)
+        Dim g = F.FrmSayimGirisi
+        g.Show()
+        For Each u In {"A1|SUT|12", "A2|PEYNIR|3"}
+            Dim p = u.Split("|"c)
+            g.ToolStripButton3.PerformClick()
+            g.TextBox1.Text = "D1" : g.TextBox2.Text = "MERKEZ"
+            g.TextBox4.Text = p(0) : g.TextBox3.Text = p(1)
+            g.ComboBox1.Text = "ADET"
+            g.TextBox5.Text = p(2)
+            g.BindingNavigatorAddNewItem.PerformClick()
+        Next
+        Assert.Equal(10.0, CDbl(TestDb.Deger("SELECT Fiili_Miktar FROM TBLSTSAYIM WHERE Stok_Kodu='A1'")))
+        Assert.Equal(2.0, CDbl(TestDb.Deger("SELECT Fark FROM TBLSTSAYIM WHERE Stok_Kodu='A1'")))
+        Assert.Equal(4.0, CDbl(TestDb.Deger("SELECT Fiili_Miktar FROM TBLSTSAYIM WHERE Stok_Kodu='A2'")))
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Sayilmayan_urunler_sifirlanir()
         Baslat()
         Urun("A1", "SUT", 10)
