@@ -387,11 +387,9 @@ Public Class FrmAlinanVadeFarkiFaturasi
                 & "    ,@Depo_Kodu   ,@Depo_Adi  ,@Puan_Miktar           ,@Puan_Deger          ,@Sirket_Kodu" _
                 & "         ,@Stok_Turu        ,@Indirim_Tutar       ,@Kdvli_Tutar      ,@Cari_Kodu     ,@Cari_Adi" _
                 & "   ,@F,@ID)"
-                ' Only one line is written. Tutar, Kdv and Kdv_Tutari are read from grid row 0. i
-                ' is never assigned, so it is 0, and the tax code, rate and reason also come from
-                ' row 0.
+                ' One line per grid row; the last row is the grid's empty new-row.
+                For i As Integer = 0 To DataGridkalemler.RowCount - 2
                 Dim comutr As SqlCommand = New SqlCommand(scmd, baglanti)
-                Dim i As Integer
                 Dim sID As String
                 If DataGridkalemler.Item("Tur", i).Value <> "Indirim" Then
                     sID = System.Guid.NewGuid().ToString()
@@ -411,11 +409,11 @@ Public Class FrmAlinanVadeFarkiFaturasi
                 comutr.Parameters.Add("@Stok_Adi", SqlDbType.VarChar, 250).Value = "VADE FARKI"
                 comutr.Parameters.Add("@Miktar", SqlDbType.Real).Value = 1
                 comutr.Parameters.Add("@Birim", SqlDbType.VarChar, 50).Value = "ADET"
-                comutr.Parameters.Add("@Birim_Fiyat", SqlDbType.Money).Value = DataGridkalemler.Item("Tutar", 0).Value
+                comutr.Parameters.Add("@Birim_Fiyat", SqlDbType.Money).Value = DataGridkalemler.Item("Tutar", i).Value
                 comutr.Parameters.Add("@Dovizli_Birim_Fiyat", SqlDbType.Money).Value = 0
                 comutr.Parameters.Add("@Doviz_Turu", SqlDbType.VarChar, 50).Value = ""
                 comutr.Parameters.Add("@Indirim", SqlDbType.VarChar, 50).Value = 0
-                comutr.Parameters.Add("@Kdv", SqlDbType.Int).Value = DataGridkalemler.Item("Kdv", 0).Value
+                comutr.Parameters.Add("@Kdv", SqlDbType.Int).Value = DataGridkalemler.Item("Kdv", i).Value
                 'vergikodu
                 If DataGridkalemler.Item("Vergi_Kodu", i).Value = Nothing Then
                     comutr.Parameters.Add("@Vergi_Kodu", SqlDbType.VarChar, 50).Value = ""
@@ -434,9 +432,9 @@ Public Class FrmAlinanVadeFarkiFaturasi
                 Else
                     comutr.Parameters.Add("@ReasonCode", SqlDbType.VarChar, 50).Value = DataGridkalemler.Item("ReasonCode", i).Value
                 End If
-                comutr.Parameters.Add("@Tutar", SqlDbType.Money).Value = DataGridkalemler.Item("Tutar", 0).Value
+                comutr.Parameters.Add("@Tutar", SqlDbType.Money).Value = DataGridkalemler.Item("Tutar", i).Value
                 comutr.Parameters.Add("@Doviz_Tutari", SqlDbType.Money).Value = 0
-                comutr.Parameters.Add("@Kdv_Tutari", SqlDbType.Money).Value = DataGridkalemler.Item("Kdv_Tutari", 0).Value
+                comutr.Parameters.Add("@Kdv_Tutari", SqlDbType.Money).Value = DataGridkalemler.Item("Kdv_Tutari", i).Value
                 ' Vergi_Tutari is stored as 0 whatever the grid shows.
                 comutr.Parameters.Add("@Vergi_Tutari", SqlDbType.Money).Value = 0
                 comutr.Parameters.Add("@Ozel_Hareket_No", SqlDbType.VarChar, 50).Value = ""
@@ -460,6 +458,7 @@ Public Class FrmAlinanVadeFarkiFaturasi
                 comutr.CommandType = CommandType.Text
 
                 comutr.ExecuteNonQuery()
+                Next
 
             Catch er As ArgumentOutOfRangeException
 
@@ -740,8 +739,7 @@ Public Class FrmAlinanVadeFarkiFaturasi
             Else
                 If DataGridkalemler.Item("Tutar", i).Value <> Nothing And DataGridkalemler.Item("Vergi_Orani", i).Value <> Nothing Then
                     ' tkdvtoplam and tevkifattutar are overwritten per row, not summed. The totals
-                    ' below hold the value from the last row that set them, which matches the
-                    ' single line the save writes.
+                    ' below hold the value from the last row that set them.
                     tkdvtoplam = (DataGridkalemler.Item("Tutar", i).Value * DataGridkalemler.Item("Vergi_Orani", i).Value / 100)
                     DataGridkalemler.Item("Vergi_Tutari", i).Value = tkdvtoplam
                 Else

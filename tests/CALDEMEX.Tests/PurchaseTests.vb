@@ -127,6 +127,33 @@ Public Class PurchaseTests
         Assert.Equal("ST2", fat.DataGridKalemler.Item("Stok_Kodu", 1).Value)
     End Sub
 
+    <Fact>
+    Public Sub Alinan_vade_farki_faturasi_her_satiri_kaydeder()
+        Dim ana = AnaPencere("314", "315")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        Dim liste = F.FrmFaturalar
+        liste.ComboBox1.Text = "[08] ALINAN VADE FARKI FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim fat = F.FrmAlinanVadeFarkiFaturasi
+        Dim islemNo = fat.TxtIslemNo.Text
+        CariSec(fat.Button1)
+        Dim g = fat.DataGridkalemler
+        For i = 0 To 1
+            g.Rows.Insert(i, 1)
+            g.Item("Tur", i).Value = "Vade Farkı"
+            g.Item("Tutar", i).Value = CStr(40 + 20 * i)
+            g.Item("Kdv", i).Value = "20"
+            g.Item("Vergi_Orani", i).Value = "0"
+        Next
+        fat.Satirtoplamial()
+        fat.Button9.PerformClick()
+        ' lines of 40 and 60 at 20 % VAT: the header's net is 120, the lines hold both
+        Assert.Equal(120.0, Sayi("SELECT Net_Tutar FROM TBL_AGFATURA WHERE IslemNo=@p0 AND Fatura_Turu='08' AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(100.0, Sayi("SELECT SUM(Tutar) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(20.0, Sayi("SELECT SUM(Kdv_Tutari) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+    End Sub
+
     ''' <summary>The waybill list in the main window (as FrmSatisFaturasi opens it), adding a waybill of this type.</summary>
     Private Shared Function IrsaliyeListesi(ana As MDIAna, tur As String) As FrmIrsaliyeler
         Dim liste = F.FrmIrsaliyeler
