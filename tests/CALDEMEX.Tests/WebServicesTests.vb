@@ -152,8 +152,9 @@ Public Class WebServicesTests
     End Sub
 
     <Fact>
-    Public Sub Gelen_efatura_kutusunda_listelenir_ve_alim_faturasina_aktarilir()
+    Public Sub Gelen_efatura_kutusunda_listelenir_indirilir_ve_alim_faturasina_aktarilir()
         TestDb.Ac()
+        TestDb.Yetkiler("1100", "329")
         TestDb.Deger("UPDATE TBLSRKT SET Calisma_Yili=@p0", Now.Year)
         Dim biz = Mukellef("BIZIM FIRMA"), tedarikci = Mukellef("TEDARIKCI AŞ")
         EFaturaHesabi(biz)
@@ -161,7 +162,6 @@ Public Class WebServicesTests
         Cari("T1", tedarikci(0))
         Dim uuid = Guid.NewGuid().ToString()
         BaskaFirmaGonderir(tedarikci, biz, "TED2024000000007", uuid)
-        File.WriteAllText(Path.Combine(Application.StartupPath, "urunler.txt"), "|")
         TestDb.Deger("INSERT INTO TBLPRMTR (Parametre_Adi, Parametre_Degeri, Sirket_Kodu) VALUES ('Ice Aktarilan Fatura Kontrol Alani', 'GelenUrunAdi', @p0)", TestDb.SirketKodu)
 
         Dim liste As FrmFaturalar = CALDEMEX.My.MyProject.Forms.FrmFaturalar
@@ -172,6 +172,13 @@ Public Class WebServicesTests
         Assert.Equal("TED2024000000007", satir.Cells("Fat_No").Value)
         Assert.Equal(tedarikci(0), satir.Cells("GonVKN").Value)
         g.CurrentCell = satir.Cells("uuid")
+        ' the PDF goes into the Gelen Faturalar folder that comes with the program
+        Dim pdf = Path.Combine(Application.StartupPath, "Gelen Faturalar", "TED2024000000007.pdf")
+        If File.Exists(pdf) Then File.Delete(pdf)
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedTab = liste.TabGelenKutusu
+        liste.FaturaIndirToolStripMenuItem.PerformClick()
+        Assert.StartsWith("%PDF", File.ReadAllText(pdf))
+        ' the import reads the product pairs from the urunler.txt that comes with the program
         liste.MenuItemIceAktar.PerformClick()
 
         Dim gelen As FrmGelenFatura = CALDEMEX.My.MyProject.Forms.FrmGelenFatura
