@@ -45,7 +45,8 @@ Public Class FrmCariListe
         Dim vkntckn As String = r("TC_Kimlik_No").ToString & r("Vergi_Kimlik_No").ToString
         Select Case TextBox6.Text
             Case "Satıs Faturası"
-                Yaz(FrmSatisFaturasi.txtcarikod, kod, FrmSatisFaturasi.txtcariadi, adi, FrmSatisFaturasi.TextBox32, tipi, FrmSatisFaturasi.TextBox4, tig)
+                ' The e-invoice check of a new invoice looks the customer up by the tax number in TxtVdNo.
+                Yaz(FrmSatisFaturasi.txtcarikod, kod, FrmSatisFaturasi.txtcariadi, adi, FrmSatisFaturasi.TextBox32, tipi, FrmSatisFaturasi.TextBox4, tig, FrmSatisFaturasi.TxtVdNo, r("Vergi_Kimlik_No").ToString)
                 FrmSatisFaturasi.Cari_Kontrol_Yap()
             Case "Satış Faturası Sevkiyat"
                 Yaz(FrmSatisFaturasi.TextBox27, kod, FrmSatisFaturasi.TextBox28, adi)

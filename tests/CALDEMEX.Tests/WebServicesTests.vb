@@ -111,6 +111,44 @@ Public Class WebServicesTests
     End Sub
 
     <Fact>
+    Public Sub Listeden_secilen_efatura_carisine_satis_faturasi_efatura_olarak_gonderilir()
+        SalesTests.Hazirla("315", "316", "1100", "1200")
+        Dim biz = Mukellef("BIZIM FIRMA"), musteri = Mukellef("MUSTERI")
+        EFaturaHesabi(biz)
+        Module1.Token_Al()
+        TestDb.Deger("UPDATE TBLSRKT SET Vergi_D_No=@p0", biz(0))
+        TestDb.Deger("UPDATE TBLCARI SET Vergi_Kimlik_No=@p0, Senaryo='TICARI FATURA' WHERE Cari_Kod='M001'", musteri(0))
+        Dim liste = SalesTests.ListeAc()
+        liste.ComboBox1.Text = "[02] SATIS FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
+        ' the customer is picked from the customer list
+        f.Button1.PerformClick()
+        CALDEMEX.My.MyProject.Forms.FrmCariListe.TextBox1.Text = "M001"
+        CALDEMEX.My.MyProject.Forms.FrmCariListe.Gonder()
+        SalesTests.Satirlar(f.DataGridKalemler, fiyat2:=True)
+        f.Satirtoplamlarial()
+        Dim islemNo = f.TxtIslemNo.Text
+        f.SfBtnKaydet.PerformClick()
+        Assert.Equal("TICARIFATURA", TestDb.Deger("SELECT Senaryo FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(musteri(1), TestDb.Deger("SELECT Etiket FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+
+        ' the outbox, in the menu as the licence's e-invoice modules (14/26) show it, sends it
+        Dim ana As New MDIAna
+        ana.Show()
+        ana.FaturaGidenKutusuMenuItem.Visible = True
+        ana.FaturaGidenKutusuMenuItem.PerformClick()
+        CALDEMEX.My.MyProject.Forms.FrmFaturaGidenKutusu.BtnGonder.PerformClick()
+        Dim uuid = TestDb.Deger("SELECT UUID FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo).ToString
+        Assert.Contains("""tur"":""einvoice"",""uuid"":""" & uuid & """", File.ReadAllText(Path.Combine(Veri, "belgeler.json")))
+        ' the customer finds it in its incoming list
+        EFaturaHesabi(musteri)
+        Module1.Token_Al()
+        Assert.Contains(uuid, Module1.Mim_GelenTransfer().items.Select(Function(i) i.uuid))
+        ana.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Doviz_kartinda_gunun_kurlari_alinir_ve_TBLDOVKURa_kaydedilir()
         TestDb.Ac()
         TestDb.Yetkiler("820", "823")
