@@ -182,6 +182,37 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Stok_listesinden_yeni_stok_karti_acilir()
+        Baslat()
+        Urun("A1", "SUT", 10)
+        F.FrmStokListesi.Show()
+        F.FrmStokListesi.ToolStripButton1.PerformClick()
+        Dim kart = F.FrmHizliStokKarti
+        Yuklenir(kart)
+        Assert.True(kart.Visible)
+        Assert.Equal("Stok Adı", kart.DataGridStoklar.Columns("Stok_Adi").HeaderText)
+        Assert.Equal("", kart.TxtStokAdi.Text)
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Stok_karti_ad_aramasi_yazilan_adla_suzer()
+        Baslat()
+        Urun("A1", "SUT", 10)
+        Urun("A2", "FISTIK", 10)
+        Urun("A3", "ANTEP FISTIK", 10)
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        kart.TxtStokAdi.Text = "FISTIK"
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(kart.PBoxStokAdiAra, {EventArgs.Empty})
+        Yuklenir(kart)
+        Dim adlar = kart.DataGridStoklar.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("Stok_Adi").Value)).ToList()
+        Assert.Equal({"ANTEP FISTIK", "FISTIK"}, adlar.OrderBy(Function(x) x).ToArray())
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Kayitli_barkod_karti_getirir_uyari_parametreyle_gelir()
         Baslat()
         Urun("A1", "SUT", 10, "8691111111111")
@@ -297,6 +328,31 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Grup_listesi_stok_kartinin_kaydettigi_urunu_duzeltir()
+        Baslat()
+        ' the stock card saves the first purchase price only (Alis_Fiyati2..4 stay NULL)
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        kart.TxtBarkod.Text = "8690000000011"
+        kart.barkodara()
+        kart.TxtStokAdi.Text = "ELMA"
+        kart.CboxGrupKodu.Text = "G1"
+        kart.BtnKaydet.PerformClick()
+        Yuklenir(kart)
+        Dim liste = F.FrmGrupStokListesi
+        liste.Show()
+        liste.CboxGrupAdi.SelectedValue = "G1"
+        TestOrtam.Bekle(100)
+        liste.DataGridStoklar.Item("Satis_Fiyati1", 0).Value = "24"
+        liste.Button2.PerformClick()
+        Assert.Equal(20D, CDec(TestDb.Deger("SELECT Satis_Fiyati1 FROM TBLSTOK WHERE Stok_Kodu='S1-001'")))
+        Assert.Equal(0D, CDec(TestDb.Deger("SELECT Alis_Fiyati2 FROM TBLSTOK WHERE Stok_Kodu='S1-001'")))
+        liste.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Excel_urun_aktarimi_ve_fiyat_guncellemesi()
         Baslat()
         Dim dosya = Xlsx(New Object() {"8691", "K1", "CAY", 7, "ADET", 20, 30, 45, "D1", "MERKEZ", "G2"},
@@ -371,6 +427,28 @@ Public Class StockTests
         Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE Fis_No=@p0", fis)))
         Assert.Equal("0", TestDb.Deger("SELECT Kontrol FROM TBLSTSAYIM WHERE Fis_No=@p0", fis))
         Assert.Equal(10.0, CDbl(TestDb.Deger("SELECT SUM(Giris_Miktari)-SUM(Cikis_Miktari) FROM TBLSTHARK WHERE Stok_Kodu='A1' AND F=0")))
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Sayim_elle_girilen_her_urunun_fiili_stokunu_kaydeder()
+        Baslat()
+        Urun("A1", "SUT", 10)
+        Urun("A2", "PEYNIR", 4)
+        Dim g = F.FrmSayimGirisi
+        g.Show()
+        For Each u In {"A1|SUT|12", "A2|PEYNIR|3"}
+            Dim p = u.Split("|"c)
+            g.ToolStripButton3.PerformClick()
+            g.TextBox1.Text = "D1" : g.TextBox2.Text = "MERKEZ"
+            g.TextBox4.Text = p(0) : g.TextBox3.Text = p(1)
+            g.ComboBox1.Text = "ADET"
+            g.TextBox5.Text = p(2)
+            g.BindingNavigatorAddNewItem.PerformClick()
+        Next
+        Assert.Equal(10.0, CDbl(TestDb.Deger("SELECT Fiili_Miktar FROM TBLSTSAYIM WHERE Stok_Kodu='A1'")))
+        Assert.Equal(2.0, CDbl(TestDb.Deger("SELECT Fark FROM TBLSTSAYIM WHERE Stok_Kodu='A1'")))
+        Assert.Equal(4.0, CDbl(TestDb.Deger("SELECT Fiili_Miktar FROM TBLSTSAYIM WHERE Stok_Kodu='A2'")))
         HataYok()
     End Sub
 

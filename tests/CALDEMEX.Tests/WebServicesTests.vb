@@ -111,6 +111,44 @@ Public Class WebServicesTests
     End Sub
 
     <Fact>
+    Public Sub Listeden_secilen_efatura_carisine_satis_faturasi_efatura_olarak_gonderilir()
+        SalesTests.Hazirla("315", "316", "1100", "1200")
+        Dim biz = Mukellef("BIZIM FIRMA"), musteri = Mukellef("MUSTERI")
+        EFaturaHesabi(biz)
+        Module1.Token_Al()
+        TestDb.Deger("UPDATE TBLSRKT SET Vergi_D_No=@p0", biz(0))
+        TestDb.Deger("UPDATE TBLCARI SET Vergi_Kimlik_No=@p0, Senaryo='TICARI FATURA' WHERE Cari_Kod='M001'", musteri(0))
+        Dim liste = SalesTests.ListeAc()
+        liste.ComboBox1.Text = "[02] SATIS FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
+        ' the customer is picked from the customer list
+        f.Button1.PerformClick()
+        CALDEMEX.My.MyProject.Forms.FrmCariListe.TextBox1.Text = "M001"
+        CALDEMEX.My.MyProject.Forms.FrmCariListe.Gonder()
+        SalesTests.Satirlar(f.DataGridKalemler, fiyat2:=True)
+        f.Satirtoplamlarial()
+        Dim islemNo = f.TxtIslemNo.Text
+        f.SfBtnKaydet.PerformClick()
+        Assert.Equal("TICARIFATURA", TestDb.Deger("SELECT Senaryo FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(musteri(1), TestDb.Deger("SELECT Etiket FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+
+        ' the outbox, in the menu as the licence's e-invoice modules (14/26) show it, sends it
+        Dim ana As New MDIAna
+        ana.Show()
+        ana.FaturaGidenKutusuMenuItem.Visible = True
+        ana.FaturaGidenKutusuMenuItem.PerformClick()
+        CALDEMEX.My.MyProject.Forms.FrmFaturaGidenKutusu.BtnGonder.PerformClick()
+        Dim uuid = TestDb.Deger("SELECT UUID FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo).ToString
+        Assert.Contains("""tur"":""einvoice"",""uuid"":""" & uuid & """", File.ReadAllText(Path.Combine(Veri, "belgeler.json")))
+        ' the customer finds it in its incoming list
+        EFaturaHesabi(musteri)
+        Module1.Token_Al()
+        Assert.Contains(uuid, Module1.Mim_GelenTransfer().items.Select(Function(i) i.uuid))
+        ana.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub Doviz_kartinda_gunun_kurlari_alinir_ve_TBLDOVKURa_kaydedilir()
         TestDb.Ac()
         TestDb.Yetkiler("820", "823")
@@ -152,8 +190,9 @@ Public Class WebServicesTests
     End Sub
 
     <Fact>
-    Public Sub Gelen_efatura_kutusunda_listelenir_ve_alim_faturasina_aktarilir()
+    Public Sub Gelen_efatura_kutusunda_listelenir_indirilir_ve_alim_faturasina_aktarilir()
         TestDb.Ac()
+        TestDb.Yetkiler("1100", "329")
         TestDb.Deger("UPDATE TBLSRKT SET Calisma_Yili=@p0", Now.Year)
         Dim biz = Mukellef("BIZIM FIRMA"), tedarikci = Mukellef("TEDARIKCI AŞ")
         EFaturaHesabi(biz)
@@ -161,7 +200,6 @@ Public Class WebServicesTests
         Cari("T1", tedarikci(0))
         Dim uuid = Guid.NewGuid().ToString()
         BaskaFirmaGonderir(tedarikci, biz, "TED2024000000007", uuid)
-        File.WriteAllText(Path.Combine(Application.StartupPath, "urunler.txt"), "|")
         TestDb.Deger("INSERT INTO TBLPRMTR (Parametre_Adi, Parametre_Degeri, Sirket_Kodu) VALUES ('Ice Aktarilan Fatura Kontrol Alani', 'GelenUrunAdi', @p0)", TestDb.SirketKodu)
 
         Dim liste As FrmFaturalar = CALDEMEX.My.MyProject.Forms.FrmFaturalar
@@ -172,6 +210,13 @@ Public Class WebServicesTests
         Assert.Equal("TED2024000000007", satir.Cells("Fat_No").Value)
         Assert.Equal(tedarikci(0), satir.Cells("GonVKN").Value)
         g.CurrentCell = satir.Cells("uuid")
+        ' the PDF goes into the Gelen Faturalar folder that comes with the program
+        Dim pdf = Path.Combine(Application.StartupPath, "Gelen Faturalar", "TED2024000000007.pdf")
+        If File.Exists(pdf) Then File.Delete(pdf)
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedTab = liste.TabGelenKutusu
+        liste.FaturaIndirToolStripMenuItem.PerformClick()
+        Assert.StartsWith("%PDF", File.ReadAllText(pdf))
+        ' the import reads the product pairs from the urunler.txt that comes with the program
         liste.MenuItemIceAktar.PerformClick()
 
         Dim gelen As FrmGelenFatura = CALDEMEX.My.MyProject.Forms.FrmGelenFatura
