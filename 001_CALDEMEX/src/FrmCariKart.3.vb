@@ -527,9 +527,10 @@ Partial Public Class FrmCariKart
         DataGridView2.DataSource = binil
         DataGridView2.Refresh()
         CBoxIlce.Items.Clear()
+        CBoxIlceKodu.Items.Clear()
         For i = 0 To binil.Count - 1
             CBoxIlce.Items.Add(DataGridView2("Ilce", i).Value)
-            CBoxIlceKodu.Items.Add(DataGridView2("Ilce_kodu", i).Value)
+            CBoxIlceKodu.Items.Add(DataGridView2("Ilce_Kodu", i).Value)
         Next
     End Sub
 

@@ -79,6 +79,54 @@ Public Class PosTests
         kart.Close()
     End Sub
 
+    <Fact>
+    Public Sub Iki_ilde_iki_cari_kaydedilir_listeden_acilir_ve_her_biri_kendi_bilgileriyle_duzeltilir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("201", "202", "203", "204", "205")
+        TestDb.Sayaclar("CARI KOD")
+        For Each il In {"ANKARA|06|CANKAYA|0601", "ANKARA|06|KECIOREN|0602", "IZMIR|35|KONAK|3501", "IZMIR|35|BORNOVA|3502"}
+            Dim p = il.Split("|"c)
+            TestDb.Deger("INSERT INTO TBLIL (Il, Il_Kodu, Ilce, Ilce_Kodu) VALUES (@p0, @p1, @p2, @p3)", p(0), p(1), p(2), p(3))
+        Next
+        CALDEMEX.My.MyProject.Forms.FrmCariKart = Nothing ' the list's pick writes into the default card
+        Dim kart = CALDEMEX.My.MyProject.Forms.FrmCariKart
+        kart.Show()
+        TestOrtam.Bekle(300)
+        ' code|name|tax no|tax office|phone|province|district|district code|type
+        Dim cariler = {"CK1.00001|ANKARA GIDA|1111111111|CANKAYA VD|03121111111|ANKARA|KECIOREN|0602|Alıcı",
+                       "CK1.00002|IZMIR TEKSTIL|2222222222|KONAK VD|02322222222|IZMIR|BORNOVA|3502|Satıcı"}
+        For Each c In cariler
+            Dim p = c.Split("|"c)
+            kart.BtnYeni.PerformClick()
+            kart.TxtCariAdi.Text = p(1) : kart.TxtVKN.Text = p(2) : kart.TxtVergiDaresi.Text = p(3) : kart.TxtTelefon1.Text = p(4)
+            kart.TxtAdres.Text = "CAD. 1" : kart.CBoxUlkeKodu.Text = "TR" : kart.CBoxUlke.Text = "TÜRKİYE"
+            kart.CBoxIl.SelectedItem = p(5)
+            Assert.Equal({2, 2}, {kart.CBoxIlce.Items.Count, kart.CBoxIlceKodu.Items.Count})
+            kart.CBoxIlce.SelectedItem = p(6)
+            If p(8) = "Alıcı" Then kart.RadioButton1.Checked = True Else kart.RadioButton2.Checked = True
+            kart.BtnKaydet.PerformClick()
+            TestOrtam.Bekle(200)
+        Next
+        For Each c In cariler
+            Dim p = c.Split("|"c)
+            kart.Button2.PerformClick()
+            CALDEMEX.My.MyProject.Forms.FrmCariListe.TextBox1.Text = p(1)
+            CALDEMEX.My.MyProject.Forms.FrmCariListe.Gonder()
+            Assert.Equal({p(0), p(2), p(3), p(4), p(5), p(6), p(7), p(8)},
+                         {kart.TxtCariKodu.Text, kart.TxtVKN.Text, kart.TxtVergiDaresi.Text, kart.TxtTelefon1.Text, kart.CBoxIl.Text, kart.CBoxIlce.Text, kart.CBoxIlceKodu.Text, kart.TextBox25.Text})
+            kart.TextBox8.Text = "0555" & p(2).Substring(0, 7)
+            kart.BtnDuzelt.PerformClick()
+            TestOrtam.Bekle(200)
+        Next
+        For Each c In cariler
+            Dim p = c.Split("|"c)
+            Dim satir = {"Vergi_Kimlik_No", "Vergi_Dairesi", "Telefon1", "Il", "Ilce", "Ilce_Kodu", "Cari_Tipi", "Cep_Telefonu"}.Select(Function(k) CStr(TestDb.Deger("SELECT " & k & " FROM TBLCARI WHERE Cari_Kod=@p0", p(0))))
+            Assert.Equal({p(2), p(3), p(4), p(5), p(6), p(7), p(8), "0555" & p(2).Substring(0, 7)}, satir.ToArray())
+        Next
+        kart.Close()
+    End Sub
+
     ''' <summary>The POS parameters row (TBL_HSSABIT, no scale or display port), a cash box, the numbers and two products.</summary>
     Private Shared Sub SatisKayitlari()
         TestDb.Deger("INSERT INTO TBL_HSSABIT (Cari_Kod, Cari_Adi, Depo_Kodu, Depo_Adi, Nakit_Kasa_Kodu, Nakit_Kasa_Adi, K_Karti_Kasa_Kodu, K_Karti_Kasa_Adi, PortAdi, Baudrate, Parity, Databits, Stopbits, LcdPortAdi, LcdBaudrate, TeraziGoster, SikkullanilanlarGoster, UrunAraGoster, BekletmeListesiGoster, UrunAraListeGoster, UrunBilgisiGoster, NotlarGoster, FisYazdir, Sirket_Kodu) VALUES ('P001', 'PERAKENDE', 'D1', 'MERKEZ DEPO', 'K1', 'NAKIT KASA', 'K2', 'POS KASA', '', '0', '0', '0', '0', '', '0', 0, 0, 0, 1, 0, 0, 0, 0, @p0)", TestDb.SirketKodu)
