@@ -434,7 +434,7 @@ Partial Public Class FrmSatisFaturasi
             DataGridView12.Columns("Fiyat").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             DataGridView12.Columns("Birim").Width = 55
             DataGridView12.Columns("Islem").Width = 100
-            DataGridView12.Columns("Cari_Kodu").Width = 2
+            DataGridView12.Columns("Cari_Kodu").Width = 5
             DataGridView12.Columns("Cari_Adi").Width = 170
             DataGridView12.Columns("Fis_No").HeaderText = "Fiş No"
             DataGridView12.Columns("Cari_Adi").HeaderText = "Cari Adı"

@@ -135,6 +135,33 @@ Public Class Sales2Tests
     End Sub
 
     <Fact>
+    Public Sub Satis_faturasina_stok_listesinden_secilen_urun_satira_yazilir_ve_liste_kapanir()
+        Hazirla("315", "316")
+        ' the stock list holds stock kept in a warehouse: a warehouse and an opening movement
+        TestDb.Deger("INSERT INTO TBLDPSABIT (Depo_Kodu, Depo_Adi, Sirket_Kodu) VALUES ('D1', 'MERKEZ DEPO', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLSTHARK (Stok_Kodu, Stok_Adi, Tarih, Islem, Birim, Giris_Miktari, Cikis_Miktari, Depo_Kodu, Depo_Adi, F, Sirket_Kodu) VALUES ('ST2', 'URUN ST2', @p0, 'Acılıs', 'ADET', 7, 0, 'D1', 'MERKEZ DEPO', 0, @p1)", Now, TestDb.SirketKodu)
+        TestDb.Deger("UPDATE TBLKLLNC SET StokListesiAlanlari='Stok_Kodu,Stok_Adi,Miktar'")
+        TestDb.Deger("UPDATE TBLSTOK SET Kdv_Oran1=18, Satis_Fiyati1=20")
+        Dim liste = SalesTests.ListeAc()
+        liste.ComboBox1.Text = "[02] SATIS FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
+        f.txtcarikod.Text = "M001" : f.txtcariadi.Text = "MUSTERI A.S."
+        ' A double click on the empty stock code cell of a line opens the stock list for the invoice.
+        Dim g = f.DataGridKalemler
+        If g.Rows(0).IsNewRow Then g.Rows.Insert(0, 1)
+        g.Item("Tur", 0).Value = "Malzeme"
+        g.CurrentCell = g.Item("Stok_Kodu", 0)
+        GetType(FrmSatisFaturasi).GetMethod("DataGridkalemler_CellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {g, New DataGridViewCellEventArgs(g.CurrentCell.ColumnIndex, 0)})
+        Dim stoklar = CALDEMEX.My.MyProject.Forms.FrmStokListesi
+        Assert.True(stoklar.Visible)
+        Sec(stoklar.DataGridStoklar, "Stok_Kodu", "ST2")
+        stoklar.Gonder()
+        Assert.Equal("URUN ST2", g.Item("Stok_Adi", 0).Value)
+        Assert.False(stoklar.Visible)
+    End Sub
+
+    <Fact>
     Public Sub Proforma_ve_satis_irsaliyesinde_vergi_kodu_listeden_satira_yazilir()
         Hazirla("311", "312", "315", "316")
         TestDb.Deger("INSERT INTO TBLVERGILER (Vergi_Kodu, Vergi_Aciklamasi, Vergi_Orani, Istisna_Zorunlulugu) VALUES ('0071', 'OTV 1', 25, 1), ('9015', 'KDV TEVKIFAT', 0, 1)")
