@@ -38,6 +38,7 @@ Partial Public Class MDIAna
         Dim dt As New DataTable
         da.Fill(dt)
         ' The design is read from raporlar under the startup folder as Dizayn_Adi plus ".frx".
+        report1 = New FastReport.Report
         report1.Load(Application.StartupPath & "\raporlar\" & Dizayn_Adi & ".frx")
         ' This name must match a data source in the .frx. Otherwise GetDataSource returns Nothing
         ' and the next line throws.
@@ -77,6 +78,7 @@ Partial Public Class MDIAna
         cmd.ExecuteNonQuery()
         Dim dt As New DataTable
         da.Fill(dt)
+        report1 = New FastReport.Report
         report1.Load(Application.StartupPath & "\raporlar\" & Dizayn_Adi & ".frx")
         report1.RegisterData(dt, "UrunBilgileri")
         CType(report1.GetDataSource("UrunBilgileri"), FastReport.Data.DataComponentBase).Enabled = True
@@ -96,6 +98,7 @@ Partial Public Class MDIAna
         cmd.ExecuteNonQuery()
         Dim dt As New DataTable
         da.Fill(dt)
+        report1 = New FastReport.Report
         report1.Load(Application.StartupPath & "\raporlar\" & Dizayn_Adi & ".frx")
         report1.RegisterData(dt, "KritikSeviyeUrunBilgileri")
         CType(report1.GetDataSource("KritikSeviyeUrunBilgileri"), FastReport.Data.DataComponentBase).Enabled = True

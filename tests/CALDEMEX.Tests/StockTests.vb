@@ -596,4 +596,34 @@ Public Class StockTests
         HataYok()
     End Sub
 
+    <Fact>
+    Public Sub Kritik_seviye_tett_skt_ve_terazi_raporlari_ana_pencereden_acilir()
+        Baslat()
+        TestDb.Yetkiler("143", "144", "149")
+        Urun("A1", "SUT", 2)
+        TestDb.Deger("UPDATE TBLSTOK SET Asgari_Miktar=5, Terazi=1, TETT='2000-01-01'")
+        ' each report from a fresh main window, where no other report has run before it
+        For Each r In {({"KritikSvyStok", "KritikSeviyeUrunBilgileri"}), ({"TETTRpr", "TETT_SKT_GecenUrunBilgileri"}), ({"TeraziUrnlr", "UrunBilgileri"})}
+            TestDb.Deger("INSERT INTO TBLDZYN (Dizayn_Adi, Dizayn_Modul, Sirket_Kodu) VALUES (@p0, 'STOK', @p1)", r(0), TestDb.SirketKodu)
+            Dim ana As New MDIAna
+            ana.Show()
+            Try
+                Dim menu = If(r(0) = "KritikSvyStok", ana.KritikSeviyeStokRaporuToolStripMenuItem, If(r(0) = "TETTRpr", ana.TETTSKTGeçenÜrünlerRaporuToolStripMenuItem, ana.TeraziRaporuToolStripMenuItem))
+                menu.PerformClick()
+                ana.ListView1.Items(0).Focused = True
+                Dim once = Application.OpenForms.Cast(Of Form)().ToList()
+                ana.Button15.PerformClick()
+                Dim rapor = Application.OpenForms.Cast(Of Form)().First(Function(x) Not once.Contains(x) AndAlso x.Controls.ContainsKey("TxtRapor"))
+                Dim metin = rapor.Controls("TxtRapor").Text
+                rapor.Close()
+                Assert.Contains(r(0) & ".frx", metin)
+                Assert.Contains("A1" & vbTab & "SUT", metin.Substring(metin.IndexOf("[" & r(1) & "]")))
+            Finally
+                TestDb.AnaPencereleriKapat()
+            End Try
+            TestDb.Deger("DELETE FROM TBLDZYN")
+        Next
+        HataYok()
+    End Sub
+
 End Class
