@@ -117,7 +117,7 @@ Public Class FrmEarsSeri
         If DataGridView1.RowCount > 0 Then
             Dim index As Integer = DataGridView1.CurrentRow.Index
             txtseri.Text = DataGridView1.Item("Seri", index).Value
-            DateTimePicker1.Text = DataGridView1.Item("Tarih", index).Value
+            DateTimePicker1.Value = DataGridView1.Item("Tarih", index).Value
             txtyil.Text = DataGridView1.Item("Yil", index).Value
             txtno.Text = DataGridView1.Item("No", index).Value
             txtkarakter.Text = DataGridView1.Item("Karakter", index).Value

@@ -81,7 +81,7 @@ Public Class FrmSmmSeri
         If DataGridView1.RowCount > 0 Then
             Dim n As Integer = DataGridView1.CurrentRow.Index
             TxtSeri.Text = DataGridView1.Item("Seri", n).Value
-            DtTarih.Text = DataGridView1.Item("Tarih", n).Value
+            DtTarih.Value = DataGridView1.Item("Tarih", n).Value
         End If
     End Sub
 

@@ -171,6 +171,35 @@ Public Class ElroVanTests
     End Sub
 
     <Fact>
+    Public Sub Seri_formlarinda_secilen_satir_kutulara_gelir_ve_duzeltilir()
+        TestOrtam.Basla()
+        Ac()
+        Deger("INSERT INTO TBLEARSSERI (Seri, Tarih, Yil, No, Karakter) VALUES ('EAR', '2025-03-14', 2025, 7, 3)")
+        Deger("INSERT INTO TBLESMMSERI (Seri, Tarih) VALUES ('SMM', '2025-03-14')")
+        Dim tikla = Sub(c As Control) GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+        Dim ears As New FrmEarsSeri
+        ears.Show()
+        tikla(ears.DataGridView1)
+        Assert.Equal({"EAR", "2025", "7", "3"}, {ears.txtseri.Text, ears.txtyil.Text, ears.txtno.Text, ears.txtkarakter.Text})
+        Assert.Equal(New Date(2025, 3, 14), ears.DateTimePicker1.Value.Date)
+        ears.txtno.Text = "8"
+        ears.Button4.PerformClick()
+        Assert.Equal(8, CInt(Deger("SELECT No FROM TBLEARSSERI")))
+        Assert.Equal(New Date(2025, 3, 14), CDate(Deger("SELECT Tarih FROM TBLEARSSERI")))
+        ears.Close()
+
+        Dim smm As New FrmSmmSeri
+        smm.Show()
+        tikla(smm.DataGridView1)
+        Assert.Equal(New Date(2025, 3, 14), smm.DtTarih.Value.Date)
+        smm.TxtSeri.Text = "SMM2"
+        smm.BtnDuzelt.PerformClick()
+        Assert.Equal("SMM2", Deger("SELECT Seri FROM TBLESMMSERI"))
+        Assert.Equal(New Date(2025, 3, 14), CDate(Deger("SELECT Tarih FROM TBLESMMSERI")))
+        smm.Close()
+    End Sub
+
+    <Fact>
     Public Sub Il_ilce_yetkiyle_kaydeder_ve_yetkisiz_silmez()
         TestOrtam.Basla()
         Dim giris = Ac()
