@@ -204,6 +204,7 @@ Public Class FrmIlilce
             Dim cmd1 As New SqlClient.SqlCommand(sorgu1, baglanti)
             Dim da1 As New SqlClient.SqlDataAdapter(cmd1)
             da1.Fill(ds1, "TBLIL8")
+            DataGridView1.DataSource = Nothing
             bin.DataSource = ds1.Tables("TBLIL8")
             DataGridView1.DataSource = bin
             DataGridView1.Refresh()

@@ -229,6 +229,25 @@ Public Class ElroVanTests
     End Sub
 
     <Fact>
+    Public Sub Il_ilce_formu_il_kodunu_gosterir_ve_son_satiri_siler()
+        TestOrtam.Basla()
+        Dim giris = Ac()
+        Deger("INSERT INTO TBLYETKI (Kullanici_Kodu, Kullanici_Adi, Kod, KodV) VALUES (@p0, @p1, '220', '1')", KullaniciKodu, KullaniciAdi)
+        giris.Yetkileri_Getir(KullaniciKodu)
+        Deger("INSERT INTO TBLIL (Il, Il_Kodu, Ilce, Ilce_Kodu) VALUES ('ANKARA', '06', 'CANKAYA', '0601'), ('IZMIR', '35', 'KONAK', '3501')")
+        Dim f As New FrmIlilce
+        f.Show()
+        Assert.Equal({"ANKARA", "06", "CANKAYA"}, {f.cboxil.Text, f.TxtILKodu.Text, f.TxtIlce.Text})
+        For Each kalan In {1, 0}
+            f.DataGridView1.CurrentCell = f.DataGridView1.Item("Il", f.DataGridView1.RowCount - 1)
+            f.BtnSil.PerformClick()
+            Assert.Equal(kalan, CInt(Deger("SELECT COUNT(*) FROM TBLIL")))
+            Assert.Equal(kalan, f.DataGridView1.RowCount)
+        Next
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Parametreler_sirkete_kaydeder()
         TestOrtam.Basla()
         Ac()
