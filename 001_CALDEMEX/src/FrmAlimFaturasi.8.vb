@@ -296,7 +296,7 @@ Partial Public Class FrmAlimFaturasi
                        "                        dbo.TBLSTOK.Stok_Turu, dbo.TBLSTOK.Primary_Key, dbo.TBLSTOK.Sirket_Kodu,dbo.TBLSTOK.Kdv_Oran1," & _
                        "                        dbo.TBLSTOK.Fiyat_Birimi,dbo.TBLSTOK.Grup_Kodu," & _
                        "                        dbo.TBLSTOK.Azami_Miktar, dbo.TBLSTOK.Asgari_Miktar, dbo.TBLSTOK.Alis_Fiyati1," & _
-                       "                        dbo.TBLSTOK.Satis_Fiyati1, dbo.TBLSTOK.Satis_Fiyati2, dbo.TBLSTOK.Satis_Fiyati3, dbo.TBLSTOK.Satis_Fiyati4  " & _
+                       "                        dbo.TBLSTOK.Satis_Fiyati1, dbo.TBLSTOK.Satis_Fiyati2, dbo.TBLSTOK.Satis_Fiyati3, dbo.TBLSTOK.Satis_Fiyati4, dbo.TBLSTOK.Birim_Puan, dbo.TBLSTOK.Puan_Degeri  " & _
                        " FROM         TBLSTOK   " & _
                        " WHERE     (Barkod = @Barkod) AND (dbo.TBLSTOK.Sirket_Kodu = @Sirket_Kodu) "
 
@@ -337,7 +337,7 @@ Partial Public Class FrmAlimFaturasi
                 DataGridKalemler.Rows.Insert(0, 1)
                 DataGridKalemler.CurrentCell = DataGridKalemler.Rows(0).Cells(0)
                 DataGridKalemler.Item("Barkod_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value = urun_ref
-                DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Stok_kodu", 0).Value
+                DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Stok_Kodu", 0).Value
                 DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Stok_Adi", 0).Value
                 DataGridKalemler.Item("Kdv", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Kdv_Oran1", 0).Value
                 DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = okunan_miktar

@@ -144,7 +144,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                 Me.DataGridkalemler.Rows.Insert(0, 1)
                 DataGridkalemler.CurrentCell = DataGridkalemler.Rows(0).Cells(0)
                 DataGridkalemler.Item("Barkod_Kodu", DataGridkalemler.CurrentCell.RowIndex).Value = urunkodu
-                DataGridkalemler.Item("Stok_Kodu", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Stok_kodu", 0).Value
+                DataGridkalemler.Item("Stok_Kodu", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Stok_Kodu", 0).Value
                 DataGridkalemler.Item("Stok_Adi", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Stok_Adi", 0).Value
                 DataGridkalemler.Item("Kdv", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Kdv_Oran1", 0).Value
                 DataGridkalemler.Item("Tur", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Stok_Turu", 0).Value

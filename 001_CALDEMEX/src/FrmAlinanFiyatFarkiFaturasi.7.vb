@@ -421,10 +421,10 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                                 Else
                                     cmd2.Parameters.Add("@vergi_Kodu", SqlDbType.VarChar, 50).Value = DataGridkalemler.Item("Vergi_Kodu", yenile3).Value
                                 End If
-                                If DataGridkalemler.Item("vergi_Orani", yenile3).Value = Nothing Then
+                                If DataGridkalemler.Item("Vergi_Orani", yenile3).Value = Nothing Then
                                     cmd2.Parameters.Add("@vergi_Orani", SqlDbType.VarChar, 50).Value = 0
                                 Else
-                                    cmd2.Parameters.Add("@vergi_Orani", SqlDbType.VarChar, 50).Value = DataGridkalemler.Item("vergi_Orani", yenile3).Value
+                                    cmd2.Parameters.Add("@vergi_Orani", SqlDbType.VarChar, 50).Value = DataGridkalemler.Item("Vergi_Orani", yenile3).Value
                                 End If
                                 If DataGridkalemler.Item("ReasonCode", yenile3).Value = Nothing Then
                                     cmd2.Parameters.Add("@ReasonCode", SqlDbType.VarChar, 50).Value = ""
@@ -440,7 +440,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                                     cmd2.Parameters.Add("@Doviz_Tutari", SqlDbType.Money).Value = DataGridkalemler.Item("Doviz_Tutari", yenile3).Value
                                 End If
                                 cmd2.Parameters.Add("@Kdv_Tutari", SqlDbType.Money).Value = DataGridkalemler.Item("Kdv_Tutari", yenile3).Value
-                                If DataGridkalemler.Item("vergi_Tutari", yenile3).Value = Nothing Then
+                                If DataGridkalemler.Item("Vergi_Tutari", yenile3).Value = Nothing Then
                                     cmd2.Parameters.Add("@vergi_Tutari", SqlDbType.Money).Value = 0
                                 Else
                                     cmd2.Parameters.Add("@vergi_Tutari", SqlDbType.Money).Value = DataGridkalemler.Item("Vergi_Tutari", yenile3).Value

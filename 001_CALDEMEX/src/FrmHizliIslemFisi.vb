@@ -80,10 +80,10 @@ Public Class FrmHizliIslemFisi
             Me.DataGridListe.Item("Cari_Adi", 0).Value = Trim(myDataRow("Cari_Adi").ToString)
             Me.DataGridListe.Item("Aciklama", 0).Value = Trim(myDataRow("Aciklama").ToString)
             Me.DataGridListe.Item("Doviz_Turu", 0).Value = Trim(myDataRow("Doviz").ToString)
-            Me.DataGridListe.Rows(0).Cells("banka").Value = Trim(myDataRow("Banka_Adi").ToString)
-            Me.DataGridListe.Rows(0).Cells("banka_Kodu").Value = Trim(myDataRow("Banka_Kodu").ToString)
-            Me.DataGridListe.Rows(0).Cells("bankahesap").Value = Trim(myDataRow("Banka_Hesap_Adi").ToString)
-            Me.DataGridListe.Rows(0).Cells("banka_hesap_Kodu").Value = Trim(myDataRow("Banka_Hesap_Kodu").ToString)
+            Me.DataGridListe.Rows(0).Cells("Banka").Value = Trim(myDataRow("Banka_Adi").ToString)
+            Me.DataGridListe.Rows(0).Cells("Banka_Kodu").Value = Trim(myDataRow("Banka_Kodu").ToString)
+            Me.DataGridListe.Rows(0).Cells("BankaHesap").Value = Trim(myDataRow("Banka_Hesap_Adi").ToString)
+            Me.DataGridListe.Rows(0).Cells("Banka_Hesap_Kodu").Value = Trim(myDataRow("Banka_Hesap_Kodu").ToString)
             ' CBoxKasa's ValueMember is Kasa_Kodu, so the till is selected by code.
             CBoxKasa.SelectedValue = Trim(myDataRow("Kasa_Kodu").ToString)
 
@@ -148,7 +148,7 @@ Public Class FrmHizliIslemFisi
     ''' not carry old values into the save. FIRMA KREDI KARTI FISI shows and keeps both.
     ''' </summary>
     Sub FisTuruKontrol()
-        If DataGridListe.CurrentCell.ColumnIndex = DataGridListe.Columns("Fis_turu").Index Then
+        If DataGridListe.CurrentCell.ColumnIndex = DataGridListe.Columns("Fis_Turu").Index Then
             If DataGridListe.Item("Fis_Turu", DataGridListe.CurrentCell.RowIndex).Value = "BANKAYA YATIRILAN" Or _
                      DataGridListe.Item("Fis_Turu", DataGridListe.CurrentCell.RowIndex).Value = "BANKADAN CEKILEN" Then
                 DataGridListe.Columns("Banka").Visible = True
@@ -167,8 +167,8 @@ Public Class FrmHizliIslemFisi
                 DataGridListe.Columns("BankaHesap").Visible = False
                 DataGridListe.Columns("Cari_Kodu").Visible = True
                 DataGridListe.Columns("Cari_Adi").Visible = True
-                DataGridListe.Item("banka", DataGridListe.CurrentCell.RowIndex).Value = ""
-                DataGridListe.Item("bankahesap", DataGridListe.CurrentCell.RowIndex).Value = ""
+                DataGridListe.Item("Banka", DataGridListe.CurrentCell.RowIndex).Value = ""
+                DataGridListe.Item("BankaHesap", DataGridListe.CurrentCell.RowIndex).Value = ""
             End If
         End If
     End Sub

@@ -527,6 +527,61 @@ Public Class MiscTests
         fis.Close()
     End Sub
 
+    ''' <summary>Types an amount into a row's Tutar cell as the user does (ending the edit runs the form's CellEndEdit).</summary>
+    Private Shared Sub TutarYaz(g As DataGridView, satir As Integer, tutar As String)
+        g.CurrentCell = g.Item("Tutar", satir)
+        g.BeginEdit(True)
+        g.EditingControl.Text = tutar
+        g.EndEdit()
+    End Sub
+
+    <Fact>
+    Public Sub Hizli_islem_fisinde_tutar_yazilip_kaydedilir()
+        Baslat()
+        Dim fis = F.FrmHizliIslemFisi
+        fis.Show()
+        Dim g = fis.DataGridListe
+        Dim r = g.Rows.Add()
+        g.Item("Fis_Turu", r).Value = "NAKIT TAHSILAT"
+        g.Item("Doviz_Turu", r).Value = "TL"
+        g.Item("Cari_Kodu", r).Value = "C001"
+        g.Item("Cari_Adi", r).Value = "ALICI TICARET"
+        TutarYaz(g, r, "1250")
+        fis.TxtIslemNo.Text = "H-1"
+        fis.BtnKaydet.PerformClick()
+        Assert.Equal(1250D, Sayi("SELECT Alacak FROM TBLNAKIT WHERE IslemNo='H-1' AND Cari_Kodu='C001' AND F=0"))
+        fis.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Kasa_islemlerinden_bankaya_yatirilan_ve_bankadan_cekilen_kaydedilir()
+        Baslat("504", "235")
+        AnaPencere().KasaIslemleriToolStripMenuItem.PerformClick()
+        Dim islemler = F.FrmKasaIslemleri
+        islemler.CBoxKasa.SelectedValue = "K01"
+        For Each tur In {"BANKAYA YATIRILAN", "BANKADAN CEKILEN"}
+            ' the voucher is open with a row begun and its type cell current (Mono's grid makes no
+            ' cell current by itself and reads the cells of its new-entry row as empty)
+            F.MDIAna.ToolStripMenuItem3.PerformClick()
+            F.FrmHizliIslemFisi.DataGridListe.Rows.Add()
+            F.FrmHizliIslemFisi.DataGridListe.CurrentCell = F.FrmHizliIslemFisi.DataGridListe.Item("Fis_Turu", 0)
+            If tur = "BANKAYA YATIRILAN" Then islemler.BankayaYatirilanToolStripMenuItem.PerformClick() Else islemler.BankadanCekilenToolStripMenuItem.PerformClick()
+            Dim fis = F.FrmHizliIslemFisi
+            Dim g = fis.DataGridListe
+            Assert.Equal(tur, g.Item("Fis_Turu", 0).Value)
+            Assert.True(g.Columns("Banka").Visible)
+            g.Item("Doviz_Turu", 0).Value = "TL"
+            g.Item("Banka", 0).Value = "ZIRAAT"
+            g.Item("BankaHesap", 0).Value = "VADESIZ"
+            TutarYaz(g, 0, "700")
+            Dim no = fis.TxtIslemNo.Text
+            fis.BtnKaydet.PerformClick()
+            Assert.Equal(700D, Sayi("SELECT Borc+Alacak FROM TBLNAKIT WHERE IslemNo=@p0 AND Fis_Turu=@p1 AND Banka_Adi='ZIRAAT' AND F=0", no, tur))
+            Assert.Equal(700D, Sayi("SELECT Borc+Alacak FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K01' AND F=0", no))
+            fis.Close()
+        Next
+    End Sub
+
     <Fact>
     Public Sub Irsaliye_iptali_cari_ve_stok_hareketini_sirket_ayarina_gore_iptal_eder()
         Baslat("318")

@@ -127,6 +127,49 @@ Public Class PurchaseTests
         Assert.Equal("ST2", fat.DataGridKalemler.Item("Stok_Kodu", 1).Value)
     End Sub
 
+    <Fact>
+    Public Sub Alinan_fiyat_farki_faturasi_kalemleriyle_kaydedilir()
+        Dim ana = AnaPencere("314", "315")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        F.FrmFaturalar.ComboBox1.Text = "[13] ALINAN FIYAT FARKI FATURASI"
+        F.FrmFaturalar.EkleToolStripMenuItem1.PerformClick()
+        Dim fat = F.FrmAlinanFiyatFarkiFaturasi
+        Dim islemNo = fat.TxtIslemNo.Text
+        CariSec(fat.Button1)
+        fat.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(fat.DataGridkalemler, AddressOf fat.StokKoduAra)
+        fat.BtnKaydet.PerformClick()
+        Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGFATURA WHERE IslemNo=@p0 AND Cari_Kodu='S001' AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+    End Sub
+
+    <Fact>
+    Public Sub Barkod_okutulan_urun_alis_belgelerine_kalem_olarak_eklenir()
+        Dim ana = AnaPencere("311", "314", "315")
+        TestDb.Deger("UPDATE TBLSTOK SET Barkod='8690001', Stok_Turu='Ticari Mal', Birim_Puan=0, Puan_Degeri=0 WHERE Stok_Kodu='ST1'")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        For Each tur In {"[01] ALIM FATURASI", "[03] ALINAN IADE FATURASI", "[05] ALINAN PROFORMA FATURA", "[13] ALINAN FIYAT FARKI FATURASI"}
+            F.FrmFaturalar.ComboBox1.Text = tur
+            F.FrmFaturalar.EkleToolStripMenuItem1.PerformClick()
+        Next
+        IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
+        IrsaliyeListesi(ana, "[22] ALINAN IADE IRSALIYESI")
+        Dim belgeler As New List(Of Tuple(Of Form, TextBox, DataGridView)) From {
+            Tuple.Create(Of Form, TextBox, DataGridView)(F.FrmAlimFaturasi, F.FrmAlimFaturasi.TextBox62, F.FrmAlimFaturasi.DataGridKalemler),
+            Tuple.Create(Of Form, TextBox, DataGridView)(F.FrmAlinanIadeFaturasi, F.FrmAlinanIadeFaturasi.TextBox62, F.FrmAlinanIadeFaturasi.DataGridKalemler),
+            Tuple.Create(Of Form, TextBox, DataGridView)(F.FormAlinanProformaFatura, F.FormAlinanProformaFatura.TextBox62, F.FormAlinanProformaFatura.DataGridKalemler),
+            Tuple.Create(Of Form, TextBox, DataGridView)(F.FrmAlinanFiyatFarkiFaturasi, F.FrmAlinanFiyatFarkiFaturasi.TextBox62, F.FrmAlinanFiyatFarkiFaturasi.DataGridkalemler),
+            Tuple.Create(Of Form, TextBox, DataGridView)(F.FrmAlimIrsaliyesi, F.FrmAlimIrsaliyesi.TextBox62, F.FrmAlimIrsaliyesi.DataGridKalemler),
+            Tuple.Create(Of Form, TextBox, DataGridView)(F.FrmAlinanIadeIrsaliyesi, F.FrmAlinanIadeIrsaliyesi.TextBox62, F.FrmAlinanIadeIrsaliyesi.DataGridKalemler)}
+        For Each b In belgeler
+            ' the barcode box takes the scanned code; the scanner ends it with Enter
+            b.Item2.Text = "8690001"
+            b.Item1.GetType().GetMethod("TextBox62_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b.Item1, {b.Item2, New KeyEventArgs(Keys.Enter)})
+            Assert.Equal("ST1", b.Item3.Item("Stok_Kodu", 0).Value)
+            Assert.Equal("URUN ST1", b.Item3.Item("Stok_Adi", 0).Value)
+        Next
+    End Sub
+
     ''' <summary>The waybill list in the main window (as FrmSatisFaturasi opens it), adding a waybill of this type.</summary>
     Private Shared Function IrsaliyeListesi(ana As MDIAna, tur As String) As FrmIrsaliyeler
         Dim liste = F.FrmIrsaliyeler
