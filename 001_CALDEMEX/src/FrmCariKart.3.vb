@@ -441,7 +441,7 @@ Partial Public Class FrmCariKart
             DataGridView7.Columns.Item("Sirket_Kodu").Visible = False
             DataGridView7.Columns.Item("Cari_Kod").Visible = False
             DataGridView7.Columns.Item("Cari_Adi").Visible = False
-            DataGridView7.Columns.Item("Banka_adi").HeaderText = "Banka Adı"
+            DataGridView7.Columns.Item("Banka_Adi").HeaderText = "Banka Adı"
             DataGridView7.Columns.Item("Sube_Kodu_Adi").HeaderText = "Sube Kodu / Adı"
             DataGridView7.Columns.Item("Iban_No").HeaderText = "Iban No"
             DataGridView7.Columns.Item("Iban_No").Width = 500

@@ -173,7 +173,7 @@ Partial Public Class FrmCariKart
         If dialogresult = vbYes Then
             ' The Sirket_Kodu filter means a key from another branch's row deletes nothing.
             Using komut As New SqlCommand("DELETE FROM  TBLCARIIBAN  WHERE Primary_Key=@Primary_Key AND Sirket_Kodu=@Sirket_Kodu", baglanti)
-                komut.Parameters.AddWithValue("@Primary_Key", DataGridView7.Item("primary_Key", DataGridView7.CurrentCell.RowIndex).Value)
+                komut.Parameters.AddWithValue("@Primary_Key", DataGridView7.Item("Primary_Key", DataGridView7.CurrentCell.RowIndex).Value)
                 komut.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
                 komut.CommandType = CommandType.Text
                 komut.ExecuteNonQuery()

@@ -136,7 +136,7 @@ Partial Public Class FrmIrsaliyeler
                     FrmVerilenIadeFaturasi.DataGridKalemler("Kdv_D_H", SatırıNumarası).Value = "Hariç"
                     FrmVerilenIadeFaturasi.DataGridKalemler("Birim_Fiyat", SatırıNumarası).Value = DataGridView1("Birim_Fiyat", SatırıNumarası).Value
                     FrmVerilenIadeFaturasi.DataGridKalemler("Dovizli_Birim_Fiyat", SatırıNumarası).Value = DataGridView1("Dovizli_Birim_Fiyat", SatırıNumarası).Value
-                    FrmVerilenIadeFaturasi.DataGridKalemler("Doviz_turu", SatırıNumarası).Value = DataGridView1("Doviz_Turu", SatırıNumarası).Value
+                    FrmVerilenIadeFaturasi.DataGridKalemler("Doviz_Turu", SatırıNumarası).Value = DataGridView1("Doviz_Turu", SatırıNumarası).Value
                     FrmVerilenIadeFaturasi.DataGridKalemler("Indirim", SatırıNumarası).Value = DataGridView1("Indirim", SatırıNumarası).Value
                     FrmVerilenIadeFaturasi.DataGridKalemler("Kdv", SatırıNumarası).Value = DataGridView1("Kdv", SatırıNumarası).Value
                     FrmVerilenIadeFaturasi.DataGridKalemler("Vergi_Kodu", SatırıNumarası).Value = DataGridView1("Vergi_Kodu", SatırıNumarası).Value
@@ -151,7 +151,7 @@ Partial Public Class FrmIrsaliyeler
                     FrmVerilenIadeFaturasi.DataGridKalemler("Cikis_Izleme_No", SatırıNumarası).Value = DataGridView1("Cikis_Izleme_No", SatırıNumarası).Value
                     FrmVerilenIadeFaturasi.DataGridKalemler("Siparis_Fis_No", SatırıNumarası).Value = DataGridView1("Siparis_Fis_No", SatırıNumarası).Value
                     FrmVerilenIadeFaturasi.DataGridKalemler("Siparis_Tarihi", SatırıNumarası).Value = DataGridView1("Siparis_Tarihi", SatırıNumarası).Value
-                    FrmVerilenIadeFaturasi.DataGridKalemler("Odeme_sekli", SatırıNumarası).Value = DataGridView1("Odeme_Sekli", SatırıNumarası).Value
+                    FrmVerilenIadeFaturasi.DataGridKalemler("Odeme_Sekli", SatırıNumarası).Value = DataGridView1("Odeme_Sekli", SatırıNumarası).Value
                     FrmVerilenIadeFaturasi.DataGridKalemler("Depo_Kodu", SatırıNumarası).Value = DataGridView1("Depo_Kodu", SatırıNumarası).Value
                     FrmVerilenIadeFaturasi.DataGridKalemler("Depo_Adi", SatırıNumarası).Value = DataGridView1("Depo_Adi", SatırıNumarası).Value
                     ' Points scale with quantity. Birim_Puan 3 and Miktar 4 give Puan 12, and

@@ -79,7 +79,7 @@ Partial Public Class FrmSatisEkrani
                         Urun_Ara.Cells("Miktar").Value = Urun_Ara.Cells("Miktar").Value + bilgi
                         ' On a merged line the tax-inclusive price is rounded to 2 decimals before
                         ' it is multiplied by the quantity.
-                        Urun_Ara.Cells("kdvli_Tutar").Value = Urun_Ara.Cells("Miktar").Value * Math.Round(CDbl(Urun_Ara.Cells("kdvli_Fiyat").Value), 2, MidpointRounding.AwayFromZero)
+                        Urun_Ara.Cells("kdvli_tutar").Value = Urun_Ara.Cells("Miktar").Value * Math.Round(CDbl(Urun_Ara.Cells("kdvli_fiyat").Value), 2, MidpointRounding.AwayFromZero)
                         celleave()
                         TextBox2.Text = 1
                         TxtBarkod.SelectionStart = 0
@@ -91,7 +91,7 @@ Partial Public Class FrmSatisEkrani
                     End If
                     If Trim(Urun_Ara.Cells("BarkodKodu").Value) = Trim(sonurun) And Urun_Ara.Cells("Tip").Value = "I" And TextBox13.Text = "I" And Trim(Urun_Ara.Cells("BirimFiyat").Value) = 0 - agac Then
                         Urun_Ara.Cells("Miktar").Value = Urun_Ara.Cells("Miktar").Value + bilgi
-                        Urun_Ara.Cells("kdvli_Tutar").Value = Urun_Ara.Cells("Miktar").Value * Math.Round(CDbl(Urun_Ara.Cells("kdvli_Fiyat").Value), 2, MidpointRounding.AwayFromZero)
+                        Urun_Ara.Cells("kdvli_tutar").Value = Urun_Ara.Cells("Miktar").Value * Math.Round(CDbl(Urun_Ara.Cells("kdvli_fiyat").Value), 2, MidpointRounding.AwayFromZero)
                         celleave()
                         TextBox2.Text = 1
                         TxtBarkod.SelectionStart = 0

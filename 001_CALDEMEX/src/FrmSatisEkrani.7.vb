@@ -56,7 +56,7 @@ Partial Public Class FrmSatisEkrani
                     writer.WriteLine("")
                     Dim i As Integer
                     For i = 0 To DataGridSatis.RowCount - 1
-                        writer.WriteLine(Me.DataGridSatis.Rows(i).Cells("StokAdi").Value & "             " & Me.DataGridSatis.Rows(i).Cells("Miktar").Value & " x " & FormatNumber(Me.DataGridSatis.Rows(i).Cells("Kdvli_Fiyat").Value, 2) & "=" & Me.DataGridSatis.Rows(i).Cells("Kdvli_Tutar").Value)
+                        writer.WriteLine(Me.DataGridSatis.Rows(i).Cells("StokAdi").Value & "             " & Me.DataGridSatis.Rows(i).Cells("Miktar").Value & " x " & FormatNumber(Me.DataGridSatis.Rows(i).Cells("kdvli_fiyat").Value, 2) & "=" & Me.DataGridSatis.Rows(i).Cells("kdvli_tutar").Value)
                     Next
                     writer.WriteLine("")
                     ' The total comes from toplamnet, which is read here before Satirtoplamlarial
@@ -299,7 +299,7 @@ Partial Public Class FrmSatisEkrani
                         writer.WriteLine("")
                         Dim i As Integer
                         i = Me.DataGridSatis.CurrentRow.Index
-                        writer.WriteLine(Me.DataGridSatis.Rows(i).Cells("StokAdi").Value & "             " & Me.DataGridSatis.Rows(i).Cells("Miktar").Value & " x " & FormatNumber(Me.DataGridSatis.Rows(i).Cells("Kdvli_Fiyat").Value, 2) & "=" & Me.DataGridSatis.Rows(i).Cells("Kdvli_Tutar").Value)
+                        writer.WriteLine(Me.DataGridSatis.Rows(i).Cells("StokAdi").Value & "             " & Me.DataGridSatis.Rows(i).Cells("Miktar").Value & " x " & FormatNumber(Me.DataGridSatis.Rows(i).Cells("kdvli_fiyat").Value, 2) & "=" & Me.DataGridSatis.Rows(i).Cells("kdvli_tutar").Value)
                     End Using
                     ' The row is removed only after its log line has been written and the writer
                     ' closed.

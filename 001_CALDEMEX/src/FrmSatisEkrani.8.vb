@@ -33,7 +33,7 @@ Partial Public Class FrmSatisEkrani
             Else
                 ' For a scale product, Plu_Tipi 1 takes the weight from TxtTeraziMiktar. Any other
                 ' Plu_Tipi uses TextBox2, as a normal scan does.
-                If DataGridView6.Item("Plu_Tipi", 0).Value = 1 Then
+                If DataGridView6.Item("PLU_Tipi", 0).Value = 1 Then
                     DataGridSatis.Item("Miktar", DataGridSatis.Rows.Count - 1).Value = CDbl(TxtTeraziMiktar.Text)
                 Else ' Plu tipi 2 kütle veya hacim ise
                     Dim TERAZI_ISLEMI_YAPILDI As Boolean = True

@@ -424,7 +424,7 @@ Partial Public Class FrmSatisFaturasi
             DataGridSeriLotListesi.Rows.Insert(0, 1)
             DataGridSeriLotListesi.Item("SL_No", 0).Value = drr("No").ToString
             DataGridSeriLotListesi.Item("SL_Aciklama", 0).Value = drr("Aciklama").ToString
-            DataGridSeriLotListesi.Item("SL_tur", 0).Value = drr("Tur").ToString
+            DataGridSeriLotListesi.Item("SL_Tur", 0).Value = drr("Tur").ToString
             DataGridSeriLotListesi.Item("SL_Stok_Kodu", 0).Value = drr("Stok_Kodu").ToString
             DataGridSeriLotListesi.Item("SL_Stok_Adi", 0).Value = drr("Stok_Adi").ToString
             ' The serial or lot row records the customer on the form at the time of the scan.

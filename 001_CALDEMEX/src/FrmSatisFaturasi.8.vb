@@ -274,7 +274,7 @@ Partial Public Class FrmSatisFaturasi
 
         Me.DataGridSeriLotListesi.Item("SL_No", 0).Value = SLNo
         Me.DataGridSeriLotListesi.Item("SL_Aciklama", 0).Value = SLAciklama
-        Me.DataGridSeriLotListesi.Item("SL_tur", 0).Value = Me.DataGridKalemler.Item("Takip", Me.DataGridKalemler.CurrentCell.RowIndex).Value
+        Me.DataGridSeriLotListesi.Item("SL_Tur", 0).Value = Me.DataGridKalemler.Item("Takip", Me.DataGridKalemler.CurrentCell.RowIndex).Value
         Me.DataGridSeriLotListesi.Item("SL_Stok_Kodu", 0).Value = Me.DataGridKalemler.Item("Stok_Kodu", Me.DataGridKalemler.CurrentCell.RowIndex).Value
         Me.DataGridSeriLotListesi.Item("SL_Stok_Adi", 0).Value = Me.DataGridKalemler.Item("Stok_Adi", Me.DataGridKalemler.CurrentCell.RowIndex).Value
         Me.DataGridSeriLotListesi.Item("SL_Cari_Kodu", 0).Value = Me.txtcarikod.Text

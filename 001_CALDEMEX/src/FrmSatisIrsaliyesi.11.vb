@@ -108,7 +108,7 @@ Partial Public Class FrmSatisIrsaliyesi
                     TxtTelefon.Text = DataGridView5.Item("Telefon1", 0).Value
                 End If
 
-                TxtUnvan.Text = DataGridView5.Item("Cari_adi", 0).Value
+                TxtUnvan.Text = DataGridView5.Item("Cari_Adi", 0).Value
                 TxtAdres.Text = DataGridView5.Item("Adres", 0).Value
                 TxtFax.Text = DataGridView5.Item("Fax", 0).Value
                 TxtEPosta.Text = DataGridView5.Item("E_Posta", 0).Value

@@ -221,10 +221,10 @@ Partial Public Class FrmSatisIrsaliyesi
 
             vergi_dairesi = DataGridView1.Item("Vergi_Dairesi", 0).Value
             ' Only the value "False" prints Vergi_Kimlik_No. Any other value prints Tc_Kimlik_No.
-            If DataGridView1.Item("Sahis_sirketi", 0).Value = "False" Then
+            If DataGridView1.Item("Sahis_Sirketi", 0).Value = "False" Then
                 vergi_no = DataGridView1.Item("Vergi_Kimlik_No", 0).Value
             Else
-                vergi_no = DataGridView1.Item("Tc_Kimlik_No", 0).Value
+                vergi_no = DataGridView1.Item("TC_Kimlik_No", 0).Value
             End If
         End If
         sat = vergi_dairesi
@@ -405,7 +405,7 @@ Partial Public Class FrmSatisIrsaliyesi
 
                 e.Graphics.DrawString(sat, AltFont, Brushes.Black, l, slnm + c + KdvYaz, New StringFormat)
 
-                sat = FormatNumber(Math.Round(DataGridView3.Item("Tevfikattoplami", s).Value, 2), 2)
+                sat = FormatNumber(Math.Round(DataGridView3.Item("TevfikatToplami", s).Value, 2), 2)
                 anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, l)
                 anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, c)
 

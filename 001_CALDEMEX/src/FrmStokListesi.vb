@@ -510,21 +510,21 @@ Public Class FrmStokListesi
             ' If the line still has a zero unit price, the price is taken from DataGridView4 by
             ' the price tier in DataGridView7. For example, "2-2.Fiyat" picks Satis_Fiyati2. A
             ' tier text matching none of the four leaves the price at 0.
-            If FrmSatisIrsaliyesi.DataGridKalemler.Item("birim_Fiyat", FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = 0 Then
+            If FrmSatisIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = 0 Then
                 ' A missing row 0 in either grid raises ArgumentOutOfRangeException, which is
                 ' ignored, so the price stays as it was.
                 Try
                     If FrmSatisIrsaliyesi.DataGridView7.Item("Fiyat_Turu", 0).Value = "1-1.Fiyat" Then
-                        FrmSatisIrsaliyesi.DataGridKalemler.Item("birim_Fiyat", FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmSatisIrsaliyesi.DataGridView4.Item("Satis_Fiyati1", 0).Value
+                        FrmSatisIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmSatisIrsaliyesi.DataGridView4.Item("Satis_Fiyati1", 0).Value
                     End If
                     If FrmSatisIrsaliyesi.DataGridView7.Item("Fiyat_Turu", 0).Value = "2-2.Fiyat" Then
-                        FrmSatisIrsaliyesi.DataGridKalemler.Item("birim_Fiyat", FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmSatisIrsaliyesi.DataGridView4.Item("Satis_Fiyati2", 0).Value
+                        FrmSatisIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmSatisIrsaliyesi.DataGridView4.Item("Satis_Fiyati2", 0).Value
                     End If
                     If FrmSatisIrsaliyesi.DataGridView7.Item("Fiyat_Turu", 0).Value = "3-3.Fiyat" Then
-                        FrmSatisIrsaliyesi.DataGridKalemler.Item("birim_Fiyat", FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmSatisIrsaliyesi.DataGridView4.Item("Satis_Fiyati3", 0).Value
+                        FrmSatisIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmSatisIrsaliyesi.DataGridView4.Item("Satis_Fiyati3", 0).Value
                     End If
                     If FrmSatisIrsaliyesi.DataGridView7.Item("Fiyat_Turu", 0).Value = "4-4.Fiyat" Then
-                        FrmSatisIrsaliyesi.DataGridKalemler.Item("birim_Fiyat", FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmSatisIrsaliyesi.DataGridView4.Item("Satis_Fiyati4", 0).Value
+                        FrmSatisIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", FrmSatisIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmSatisIrsaliyesi.DataGridView4.Item("Satis_Fiyati4", 0).Value
                     End If
                 Catch ex As ArgumentOutOfRangeException
 
@@ -540,19 +540,19 @@ Public Class FrmStokListesi
             FrmVerilenIadeIrsaliyesi.StokKoduAra()
 
             ' Same zero-price fallback as the sales waybill above.
-            If FrmVerilenIadeIrsaliyesi.DataGridKalemler.Item("birim_Fiyat", FrmVerilenIadeIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = 0 Then
+            If FrmVerilenIadeIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", FrmVerilenIadeIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = 0 Then
                 Try
                     If FrmVerilenIadeIrsaliyesi.DataGridView7.Item("Fiyat_Turu", 0).Value = "1-1.Fiyat" Then
-                        FrmVerilenIadeIrsaliyesi.DataGridKalemler.Item("birim_Fiyat", FrmVerilenIadeIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmVerilenIadeIrsaliyesi.DataGridView4.Item("Satis_Fiyati1", 0).Value
+                        FrmVerilenIadeIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", FrmVerilenIadeIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmVerilenIadeIrsaliyesi.DataGridView4.Item("Satis_Fiyati1", 0).Value
                     End If
                     If FrmVerilenIadeIrsaliyesi.DataGridView7.Item("Fiyat_Turu", 0).Value = "2-2.Fiyat" Then
-                        FrmVerilenIadeIrsaliyesi.DataGridKalemler.Item("birim_Fiyat", FrmVerilenIadeIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmVerilenIadeIrsaliyesi.DataGridView4.Item("Satis_Fiyati2", 0).Value
+                        FrmVerilenIadeIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", FrmVerilenIadeIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmVerilenIadeIrsaliyesi.DataGridView4.Item("Satis_Fiyati2", 0).Value
                     End If
                     If FrmVerilenIadeIrsaliyesi.DataGridView7.Item("Fiyat_Turu", 0).Value = "3-3.Fiyat" Then
-                        FrmVerilenIadeIrsaliyesi.DataGridKalemler.Item("birim_Fiyat", FrmVerilenIadeIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmVerilenIadeIrsaliyesi.DataGridView4.Item("Satis_Fiyati3", 0).Value
+                        FrmVerilenIadeIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", FrmVerilenIadeIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmVerilenIadeIrsaliyesi.DataGridView4.Item("Satis_Fiyati3", 0).Value
                     End If
                     If FrmVerilenIadeIrsaliyesi.DataGridView7.Item("Fiyat_Turu", 0).Value = "4-4.Fiyat" Then
-                        FrmVerilenIadeIrsaliyesi.DataGridKalemler.Item("birim_Fiyat", FrmVerilenIadeIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmVerilenIadeIrsaliyesi.DataGridView4.Item("Satis_Fiyati4", 0).Value
+                        FrmVerilenIadeIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", FrmVerilenIadeIrsaliyesi.DataGridKalemler.CurrentCell.RowIndex).Value = FrmVerilenIadeIrsaliyesi.DataGridView4.Item("Satis_Fiyati4", 0).Value
                     End If
                 Catch ex As ArgumentOutOfRangeException
                 End Try

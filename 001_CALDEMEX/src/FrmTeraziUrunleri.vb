@@ -88,9 +88,9 @@ Public Class FrmTeraziUrunleri
                     Using komut As New OleDbCommand(sorgu, baglan)
                         komut.Parameters.Add("@ID000", OleDbType.Integer).Value = 0
                         komut.Parameters.Add("@ID001", OleDbType.Integer).Value = 1
-                        komut.Parameters.Add("@ID002", OleDbType.Integer).Value = CInt(DataGridTeraziUrunleri.Item("Plu_No", c).Value)
+                        komut.Parameters.Add("@ID002", OleDbType.Integer).Value = CInt(DataGridTeraziUrunleri.Item("PLU_No", c).Value)
                         komut.Parameters.Add("@ID003", OleDbType.VarChar).Value = ""
-                        Dim Veri As String = CStr(DataGridTeraziUrunleri.Item("Plu_Tipi", c).Value)
+                        Dim Veri As String = CStr(DataGridTeraziUrunleri.Item("PLU_Tipi", c).Value)
 
                         ' Relies on the "(n) text" format built in the Load query. "(1) Ağırlıklı"
                         ' splits into {"", "1", " Ağırlıklı"}, so element 1 is the type number. A

@@ -340,8 +340,8 @@ Public Class FrmTigKarti
     Private Sub DataGridTig_Click(sender As Object, e As System.EventArgs) Handles DataGridTig.Click
         ' When the list is empty, nothing is read, so CurrentCell is not used.
         If bin.Count > 0 Then
-            TxtTigKodu.Text = DataGridTig.Item("Tig_Kodu", DataGridTig.CurrentCell.RowIndex).Value
-            TxtTigAdi.Text = DataGridTig.Item("Tig_Adi", DataGridTig.CurrentCell.RowIndex).Value
+            TxtTigKodu.Text = DataGridTig.Item("TIG_Kodu", DataGridTig.CurrentCell.RowIndex).Value
+            TxtTigAdi.Text = DataGridTig.Item("TIG_Adi", DataGridTig.CurrentCell.RowIndex).Value
         End If
     End Sub
 

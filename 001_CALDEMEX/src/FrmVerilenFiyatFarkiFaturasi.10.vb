@@ -200,10 +200,10 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
         If DataGridView1.RowCount > 0 Then
             Vyazi = DataGridView1.Item("Vergi_Dairesi", 0).Value
-            If DataGridView1.Item("Sahis_sirketi", 0).Value = "False" Then
+            If DataGridView1.Item("Sahis_Sirketi", 0).Value = "False" Then
                 Vnyazi = DataGridView1.Item("Vergi_Kimlik_No", 0).Value
             Else
-                Vnyazi = DataGridView1.Item("Tc_Kimlik_No", 0).Value
+                Vnyazi = DataGridView1.Item("TC_Kimlik_No", 0).Value
             End If
 
         End If
@@ -376,7 +376,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
                 e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + Summary, New StringFormat)
 
-                DizePara1 = Math.Round(DataGridView3.Item("Tevfikattoplami", i21).Value, 2)
+                DizePara1 = Math.Round(DataGridView3.Item("TevfikatToplami", i21).Value, 2)
                 yazi = FormatNumber(DizePara1, 2)
 
                 anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)

@@ -262,7 +262,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 DataGridKalemler.CurrentCell = DataGridKalemler.Rows(0).Cells(0)
                 DataGridKalemler("Barkod_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value = barkodduzenleme
 
-                DataGridKalemler("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Stok_kodu", 0).Value
+                DataGridKalemler("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Stok_Kodu", 0).Value
                 DataGridKalemler("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Stok_Adi", 0).Value
                 DataGridKalemler("Kdv", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Kdv_Oran1", 0).Value
                 DataGridKalemler("Tur", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Stok_Turu", 0).Value

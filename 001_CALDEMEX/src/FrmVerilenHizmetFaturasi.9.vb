@@ -177,10 +177,10 @@ Partial Public Class FrmVerilenHizmetFaturasi
         ''vergi dairesi vergi numarası
         If DataGridView1.RowCount > 0 Then
             dur = DataGridView1.Item("Vergi_Dairesi", 0).Value
-            If DataGridView1.Item("Sahis_sirketi", 0).Value = "False" Then
+            If DataGridView1.Item("Sahis_Sirketi", 0).Value = "False" Then
                 esi = DataGridView1.Item("Vergi_Kimlik_No", 0).Value
             Else
-                esi = DataGridView1.Item("Tc_Kimlik_No", 0).Value
+                esi = DataGridView1.Item("TC_Kimlik_No", 0).Value
             End If
         End If
         'sahis sirketse Tc_Kimlik_No ozel sirketse Vergi_Kimlik_No
@@ -326,7 +326,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + m, New StringFormat)
 
                 'kdv tevkıfat oranı tutarı
-                ddr = FormatNumber(Math.Round(DataGridView3.Item("Tevfikattoplami", digerp).Value, 2), 2)
+                ddr = FormatNumber(Math.Round(DataGridView3.Item("TevfikatToplami", digerp).Value, 2), 2)
                 anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Tutarı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
                 anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Tutarı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
                 e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + m, New StringFormat)

@@ -508,7 +508,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                 End If
 
 
-                TxtUnvan.Text = DataGridView5.Item("Cari_adi", 0).Value
+                TxtUnvan.Text = DataGridView5.Item("Cari_Adi", 0).Value
                 TxtAdres.Text = DataGridView5.Item("Adres", 0).Value
                 TxtFax.Text = DataGridView5.Item("Fax", 0).Value
                 TxtEPosta.Text = DataGridView5.Item("E_Posta", 0).Value

@@ -218,10 +218,10 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         If DataGridView1.RowCount > 0 Then
             VergiDairesi = DataGridView1.Item("Vergi_Dairesi", 0).Value
 
-            If DataGridView1.Item("Sahis_sirketi", 0).Value = "False" Then
+            If DataGridView1.Item("Sahis_Sirketi", 0).Value = "False" Then
                 vergikimlik = DataGridView1.Item("Vergi_Kimlik_No", 0).Value
             Else
-                vergikimlik = DataGridView1.Item("Tc_Kimlik_No", 0).Value
+                vergikimlik = DataGridView1.Item("TC_Kimlik_No", 0).Value
             End If
         End If
 
@@ -399,7 +399,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                 anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
                 e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po1, New StringFormat())
 
-                PrintLines = FormatNumber(Math.Round(DataGridView3.Item("Tevfikattoplami", i2).Value, 2), 2)
+                PrintLines = FormatNumber(Math.Round(DataGridView3.Item("TevfikatToplami", i2).Value, 2), 2)
                 anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
                 anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
                 e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po1, New StringFormat())

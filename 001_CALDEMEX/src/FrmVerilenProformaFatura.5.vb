@@ -205,10 +205,10 @@ Partial Public Class FrmVerilenProformaFatura
         End If
         If DataGridView1.RowCount > 0 Then
             vergidaire = DataGridView1.Item("Vergi_Dairesi", 0).Value
-            If DataGridView1.Item("Sahis_sirketi", 0).Value = "False" Then
+            If DataGridView1.Item("Sahis_Sirketi", 0).Value = "False" Then
                 vergikimlik = DataGridView1.Item("Vergi_Kimlik_No", 0).Value
             Else
-                vergikimlik = DataGridView1.Item("Tc_Kimlik_No", 0).Value
+                vergikimlik = DataGridView1.Item("TC_Kimlik_No", 0).Value
             End If
 
 
@@ -365,7 +365,7 @@ Partial Public Class FrmVerilenProformaFatura
                 e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + say2, New StringFormat)
 
 
-                aciklama = FormatNumber(Math.Round(DataGridView3.Item("Tevfikattoplami", say3).Value, 2), 2)
+                aciklama = FormatNumber(Math.Round(DataGridView3.Item("TevfikatToplami", say3).Value, 2), 2)
 
                 anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
                 anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)

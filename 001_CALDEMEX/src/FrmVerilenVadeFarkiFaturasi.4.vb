@@ -188,10 +188,10 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
 
         If Not DataGridView1.RowCount <= 0 Then
             Kname2 = DataGridView1.Item("Vergi_Dairesi", 0).Value
-            If DataGridView1.Item("Sahis_sirketi", 0).Value = "False" Then
+            If DataGridView1.Item("Sahis_Sirketi", 0).Value = "False" Then
                 Kname3 = DataGridView1.Item("Vergi_Kimlik_No", 0).Value
             Else
-                Kname3 = DataGridView1.Item("Tc_Kimlik_No", 0).Value
+                Kname3 = DataGridView1.Item("TC_Kimlik_No", 0).Value
             End If
         End If
         myText = Kname2
@@ -341,7 +341,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
                 anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
                 e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + m, New StringFormat)
 
-                myText = FormatNumber(Math.Round(DataGridView3.Item("Tevfikattoplami", cycount3).Value, 2), 2)
+                myText = FormatNumber(Math.Round(DataGridView3.Item("TevfikatToplami", cycount3).Value, 2), 2)
                 anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
                 anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
                 e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + m, New StringFormat)

@@ -221,6 +221,34 @@ Public Class SalesTests
         Irsaliye("[23] VERILEN IADE IRSALIYESI", "23")
     End Sub
 
+    <Fact>
+    Public Sub Barkod_okutulan_urun_satis_belgelerine_kalem_olarak_eklenir()
+        Hazirla("311", "312", "315", "316")
+        TestDb.Deger("UPDATE TBLSTOK SET Barkod='8690001', Stok_Turu='Ticari Mal', Kdv_Oran1=18, Satis_Fiyati1=10 WHERE Stok_Kodu='ST1'")
+        ' the line columns the user shows (saved by the documents' column panel)
+        TestDb.Deger("UPDATE TBLKLLNC SET FaturaAlanlari=@p0, IrsaliyeAlanlari=@p0", "Tur,Stok_Kodu,Stok_Adi,Miktar,Birim,Birim_Fiyat2,Kdv,Tutar")
+        Dim liste = ListeAc()
+        For Each tur In {"[06] VERILEN IADE FATURASI", "[10] VERILEN PROFORMA FATURA", "[14] VERILEN FIYAT FARKI FATURASI"}
+            liste.ComboBox1.Text = tur
+            liste.EkleToolStripMenuItem1.PerformClick()
+        Next
+        Dim irsaliyeler As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
+        irsaliyeler.Show()
+        For Each tur In {"[16] SATIS IRSALIYESI", "[23] VERILEN IADE IRSALIYESI"}
+            irsaliyeler.ComboBox1.Text = tur
+            irsaliyeler.Ekle()
+        Next
+        With CALDEMEX.My.MyProject.Forms
+            For Each f As Form In {.FrmVerilenIadeFaturasi, .FrmVerilenProformaFatura, .FrmVerilenFiyatFarkiFaturasi, .FrmSatisIrsaliyesi, .FrmVerilenIadeIrsaliyesi}
+                ' the barcode box takes the scanned code; the scanner ends it with Enter
+                Dim kutu = CType(Bul(f, "TextBox62"), TextBox)
+                kutu.Text = "8690001"
+                f.GetType().GetMethod("TextBox62_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {kutu, New KeyEventArgs(Keys.Enter)})
+                Assert.Equal("ST1", CType(Bul(f, "DataGridKalemler"), DataGridView).Item("Stok_Kodu", 0).Value)
+            Next
+        End With
+    End Sub
+
     ''' <summary>Opens a new service invoice for the customer with two lines, ready to save.</summary>
     Private Shared Function Hizmet_faturasi(liste As FrmFaturalar) As FrmVerilenHizmetFaturasi
         liste.ComboBox1.Text = "[09] VERILEN HIZMET FATURASI"
