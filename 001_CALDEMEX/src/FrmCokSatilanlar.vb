@@ -28,9 +28,9 @@ Public Class FrmCokSatilanlar
 
 
         Dim cmd As SqlCommand = New SqlCommand(sorgu, baglanti)
-        ' Only the date part is sent; the time of day on the pickers is dropped.
+        ' The start is sent as its date alone (midnight); the end as the last second of its day.
         cmd.Parameters.AddWithValue("@Baslangic", Format(DateTimePicker1.Value, "yyyy-MM-dd"))
-        cmd.Parameters.AddWithValue("@Bitis", Format(DateTimePicker2.Value, "yyyy-MM-dd"))
+        cmd.Parameters.AddWithValue("@Bitis", Format(DateTimePicker2.Value, "yyyy-MM-dd 23:59:59"))
         Dim da As New SqlDataAdapter(cmd)
         cmd.ExecuteNonQuery()
         Dim ds_Listele2 As New DataTable
@@ -67,7 +67,7 @@ Public Class FrmCokSatilanlar
 
         Dim cmd As SqlCommand = New SqlCommand(sorgu, baglanti)
         cmd.Parameters.AddWithValue("@Baslangic", Format(DateTimePicker1.Value, "yyyy-MM-dd"))
-        cmd.Parameters.AddWithValue("@Bitis", Format(DateTimePicker2.Value, "yyyy-MM-dd"))
+        cmd.Parameters.AddWithValue("@Bitis", Format(DateTimePicker2.Value, "yyyy-MM-dd 23:59:59"))
         Dim da As New SqlDataAdapter(cmd)
         cmd.ExecuteNonQuery()
         Dim ds_Listele2 As New DataTable

@@ -37,7 +37,7 @@ Partial Public Class FrmSatisEkrani
             Call strdeger_al("Select Parametre_Degeri FROM TBLPRMTR WHERE Parametre_Adi='Temizle Sorulsun' AND Sirket_Kodu='" & sirketkodu & "'", "Parametre_Degeri", "", len)
             Dim mymsg As Integer
             ' The user is asked only when the 'Temizle Sorulsun' parameter reads 1.
-            If len = 1 Then
+            If len = "1" Then
                 mymsg = MsgBox("Uyarı : " & ControlChars.Cr & "TUM URUNLER SILINECEKTIR. DEVAM EDILSIN MI ?" & ControlChars.Cr & "Dizin : " & ControlChars.Cr & Application.ExecutablePath & ControlChars.Cr & "Gecerli Modul : Hızlı Satıs\Hızlı Satıs", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
             Else
                 ' 6 is the Yes answer of MsgBox, so without the prompt the clear goes ahead as if
@@ -283,7 +283,7 @@ Partial Public Class FrmSatisEkrani
         If izin = True Then
             Call strdeger_al("Select Parametre_Degeri FROM TBLPRMTR WHERE Parametre_Adi='Sil Sorulsun' AND Sirket_Kodu='" & sirketkodu & "'", "Parametre_Degeri", "", len)
             Dim mymsg As Integer
-            If len = 1 Then
+            If len = "1" Then
                 mymsg = MsgBox("Uyarı : " & ControlChars.Cr & "SECILI URUN SILINECEKTIR. DEVAM EDILSIN MI ?" & ControlChars.Cr & "Dizin : " & ControlChars.Cr & Application.ExecutablePath & ControlChars.Cr & "Gecerli Modul : Hızlı Satıs\Hızlı Satıs", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
             Else
                 ' 6 is the Yes answer of MsgBox, so without the prompt the delete goes ahead as if

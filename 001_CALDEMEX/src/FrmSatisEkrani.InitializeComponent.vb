@@ -1815,8 +1815,8 @@ Partial Class FrmSatisEkrani
         'TabControl1
         '
         Me.TabControl1.Controls.Add(Me.TabPage1)
-        Me.TabControl1.Controls.Add(Me.TabPage3)
         Me.TabControl1.Controls.Add(Me.TabBekleyenler)
+        Me.TabControl1.Controls.Add(Me.TabPage3)
         Me.TabControl1.Controls.Add(Me.TabUrunAramaListe)
         Me.TabControl1.Controls.Add(Me.TabUrunBilgisi)
         Me.TabControl1.Controls.Add(Me.TabNot)
@@ -1828,7 +1828,7 @@ Partial Class FrmSatisEkrani
         '
         Me.TabPage1.Controls.Add(Me.FLayoutSikKullanilanlar)
         Me.TabPage1.Name = "TabPage1"
-        Me.TabPage1.TabIndex = 143
+        Me.TabPage1.TabIndex = 0
         Me.TabPage1.Text = "Sık Kullanılanlar"
         Me.TabPage1.UseVisualStyleBackColor = True
         '
@@ -1843,7 +1843,7 @@ Partial Class FrmSatisEkrani
         '
         Me.TabPage3.Controls.Add(Me.SplitContainer6)
         Me.TabPage3.Name = "TabPage3"
-        Me.TabPage3.TabIndex = 145
+        Me.TabPage3.TabIndex = 2
         Me.TabPage3.Text = "Ürün Ara"
         Me.TabPage3.UseVisualStyleBackColor = True
         '
@@ -1889,7 +1889,7 @@ Partial Class FrmSatisEkrani
         '
         Me.TabBekleyenler.Controls.Add(Me.FlowLayoutPanel3)
         Me.TabBekleyenler.Name = "TabBekleyenler"
-        Me.TabBekleyenler.TabIndex = 150
+        Me.TabBekleyenler.TabIndex = 1
         Me.TabBekleyenler.Text = "Bekleyenler"
         Me.TabBekleyenler.UseVisualStyleBackColor = True
         '
@@ -1913,7 +1913,7 @@ Partial Class FrmSatisEkrani
         '
         Me.TabUrunAramaListe.Controls.Add(Me.SplitContainer7)
         Me.TabUrunAramaListe.Name = "TabUrunAramaListe"
-        Me.TabUrunAramaListe.TabIndex = 153
+        Me.TabUrunAramaListe.TabIndex = 3
         Me.TabUrunAramaListe.Text = "Stok Listesi"
         Me.TabUrunAramaListe.UseVisualStyleBackColor = True
         '
@@ -1968,7 +1968,7 @@ Partial Class FrmSatisEkrani
         Me.TabUrunBilgisi.Controls.Add(Me.TxtAlisFiyati)
         Me.TabUrunBilgisi.Controls.Add(Me.ComboBox1)
         Me.TabUrunBilgisi.Name = "TabUrunBilgisi"
-        Me.TabUrunBilgisi.TabIndex = 157
+        Me.TabUrunBilgisi.TabIndex = 4
         Me.TabUrunBilgisi.Text = "Ürün Bilgisi"
         Me.TabUrunBilgisi.UseVisualStyleBackColor = True
         '
@@ -2091,7 +2091,7 @@ Partial Class FrmSatisEkrani
         '
         Me.TabNot.Controls.Add(Me.Txtnotlar)
         Me.TabNot.Name = "TabNot"
-        Me.TabNot.TabIndex = 173
+        Me.TabNot.TabIndex = 5
         Me.TabNot.Text = "Notlar"
         Me.TabNot.UseVisualStyleBackColor = True
         '

@@ -316,7 +316,7 @@ PASGEC:
 
         ' Style 103 turns the date into dd/mm/yyyy text, so quantities are summed per day and
         ' product.
-        Dim sorgu3 As String = " SELECT convert(varchar(10),Tarih,103) AS Gun , Stok_Adi , SUM (Miktar) AS SatilanMiktar " & " FROM TBL_HSDFIS WHERE (Vardiya_No = @Vardiya_No) AND Sirket_Kodu=@Sirket_Kodu " & " GROUP BY convert(varchar(10),Tarih,103) , Stok_Adi "
+        Dim sorgu3 As String = " SELECT convert(varchar(10),Tarih,103) AS Gun , Stok_Adi , SUM (Miktar) AS SatilanMiktar " & " FROM TBL_HSDFIS WHERE (Vardiya_No = @Vardiya_No) AND Sirket_Kodu=@Sirket_Kodu AND F=0 " & " GROUP BY convert(varchar(10),Tarih,103) , Stok_Adi "
         Dim command3 As New SqlCommand(sorgu3, baglanti)
         command3.Parameters.AddWithValue("@Vardiya_No", If(vardiyano, ""))
         command3.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)

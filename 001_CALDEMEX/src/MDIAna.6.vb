@@ -37,7 +37,8 @@ Partial Public Class MDIAna
             vbCr + " FROM TBLKASAISL WHERE Fat_IslemNo IS NULL  AND Kasa_Kodu=@kkkasa  AND (Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' ) AND Sirket_Kodu=@subekodu  AND F=0) " +
             vbCr + " set @faturatoplami =(SELECT  SUM(Borc*Kur) As FaturaToplami  " +
             vbCr + " FROM TBLKASAISL WHERE Fat_IslemNo IS NOT NULL   AND (Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' ) AND Sirket_Kodu=@subekodu  AND F=0)  " +
-            vbCr + " set @veresiye =(SELECT  SUM(Borc_Bakiye) As Veresiye FROM TBLCARIHAR WHERE  (Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' ) AND Sirket_Kodu=@subekodu AND F='0') " +
+            vbCr + " set @veresiye =(SELECT  SUM(Borc_Bakiye) As Veresiye FROM TBLCARIHAR WHERE  (Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' ) AND Sirket_Kodu=@subekodu AND F='0' " +
+            vbCr + " AND IslemNo NOT IN (SELECT ISNULL(Fat_IslemNo,'') FROM TBLKASAISL WHERE Sirket_Kodu=@subekodu AND F='0' )) " +
             vbCr + " set @indirim=( Select SUM(round(hsd.Tutar * ((convert(float,100) + convert(float,hhh.kdv)) / 100),2)) As Indirimtp " +
             vbCr + " FROM TBL_HSDFIS hsd " +
             vbCr + " JOIN TBL_HSDFIS hhh ON hhh.ID = hsd.ID And hhh.Tur = 'Ticari Mal' " +
@@ -96,7 +97,7 @@ Partial Public Class MDIAna
         ' Style 103 turns Tarih into a dd/mm/yyyy string, so quantities are summed per calendar
         ' day and per product name.
         sorgumiz3 = " SELECT convert(varchar(10),Tarih,103) AS Gun , Stok_Adi , SUM (Miktar) AS SatilanMiktar " +
-        " FROM TBL_HSDFIS WHERE (Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' ) AND Sirket_Kodu=@subekodu " +
+        " FROM TBL_HSDFIS WHERE (Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' ) AND Sirket_Kodu=@subekodu AND F=0 " +
         " GROUP BY convert(varchar(10),Tarih,103) , Stok_Adi "
 
 

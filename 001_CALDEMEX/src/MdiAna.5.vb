@@ -270,7 +270,7 @@ Partial Public Class MDIAna
         ' SELECT * over both tables repeats shared names such as Stok_Kodu, and the adapter gives
         ' the second copy a numeric suffix.
         Sorgu = "SELECT *,([Birim_Fiyat] + ([Birim_Fiyat]*Kdv) / 100) AS Kdvli_Birim_fiyat,(hsd.Tutar + hsd.Kdv_Tutari) AS NetTutar FROM TBL_HSDFIS hsd INNER JOIN TBLSTOK st ON hsd.Stok_Kodu=st.Stok_Kodu " &
-                " WHERE (Tarih BETWEEN '" & Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000") & "' and '" & Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000") & "' ) AND hsd.Sirket_Kodu=@SirketKodu AND Grup_Kodu=@GrupKodu "
+                " WHERE (Tarih BETWEEN '" & Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000") & "' and '" & Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000") & "' ) AND hsd.Sirket_Kodu=@SirketKodu AND Grup_Kodu=@GrupKodu AND hsd.F=0 "
         Dim cmd As New SqlClient.SqlCommand(Sorgu, Module1.baglanti)
         cmd.Parameters.AddWithValue("@SirketKodu", If(sirketkodu, ""))
         ' With no group selected, Convert.ToString turns Nothing into an empty string.

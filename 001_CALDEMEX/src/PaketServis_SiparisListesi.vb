@@ -38,11 +38,11 @@ Public Class PaketServis_SiparisListesi
             Dim kayitvarmi As Integer
             Dim cariPrimaryKey As Integer
             ' A row matches when any one of the four phone boxes equals its column in the current
-            ' branch. An empty box matches a row whose column is also empty.
-            strdeger_al("Select COUNT(Primary_Key) as Ksayi FROM TBLCARI  with(nolock) WHERE (Telefon1='" & tirnakDuzelt(TextBox7.Text) & "' OR Telefon2='" & tirnakDuzelt(TextBox10.Text) & "' OR Cep_Telefonu='" & tirnakDuzelt(TextBox8.Text) & "' OR Fax='" & tirnakDuzelt(TextBox9.Text) & "') AND Sirket_Kodu='" & tirnakDuzelt(FrmGiris.txtsubekodu.Text) & "'", "Ksayi", 0, kayitvarmi)
+            ' branch. An empty box (NULLIF gives NULL) matches no row.
+            strdeger_al("Select COUNT(Primary_Key) as Ksayi FROM TBLCARI  with(nolock) WHERE (Telefon1=NULLIF('" & tirnakDuzelt(TextBox7.Text) & "','') OR Telefon2=NULLIF('" & tirnakDuzelt(TextBox10.Text) & "','') OR Cep_Telefonu=NULLIF('" & tirnakDuzelt(TextBox8.Text) & "','') OR Fax=NULLIF('" & tirnakDuzelt(TextBox9.Text) & "','')) AND Sirket_Kodu='" & tirnakDuzelt(FrmGiris.txtsubekodu.Text) & "'", "Ksayi", 0, kayitvarmi)
             ' Uses the same WHERE as the count above. -1 is the default passed in for when no row
             ' is found.
-            anadeger_al("Select Primary_Key FROM TBLCARI  with(nolock) WHERE (Telefon1='" & tirnakDuzelt(TextBox7.Text) & "' OR Telefon2='" & tirnakDuzelt(TextBox10.Text) & "' OR Cep_Telefonu='" & tirnakDuzelt(TextBox8.Text) & "' OR Fax='" & tirnakDuzelt(TextBox9.Text) & "') AND Sirket_Kodu='" & tirnakDuzelt(FrmGiris.txtsubekodu.Text) & "'", "Primary_Key", -1, cariPrimaryKey)
+            anadeger_al("Select Primary_Key FROM TBLCARI  with(nolock) WHERE (Telefon1=NULLIF('" & tirnakDuzelt(TextBox7.Text) & "','') OR Telefon2=NULLIF('" & tirnakDuzelt(TextBox10.Text) & "','') OR Cep_Telefonu=NULLIF('" & tirnakDuzelt(TextBox8.Text) & "','') OR Fax=NULLIF('" & tirnakDuzelt(TextBox9.Text) & "','')) AND Sirket_Kodu='" & tirnakDuzelt(FrmGiris.txtsubekodu.Text) & "'", "Primary_Key", -1, cariPrimaryKey)
             ' Zero matches inserts a new card. Otherwise the row with cariPrimaryKey is
             ' overwritten.
             If kayitvarmi = 0 Then ' yeni cari ekleniyor .
@@ -308,7 +308,7 @@ Public Class PaketServis_SiparisListesi
             FrmSatisEkrani.Show()
         End If
         '-----------------------------SATIŞ EKRANI AÇMA - GÖSTERME -KONTROLÜ--------------------------
-        strdeger_al("SELECT Cari_Adi FROM TBLCARI  with(nolock) WHERE (Telefon1='" & tirnakDuzelt(TextBox7.Text) & "' OR Telefon2='" & tirnakDuzelt(TextBox10.Text) & "' OR Cep_Telefonu='" & tirnakDuzelt(TextBox8.Text) & "' OR Fax='" & tirnakDuzelt(TextBox9.Text) & "') AND Sirket_Kodu='" & tirnakDuzelt(FrmGiris.txtsubekodu.Text) & "'", "Cari_Adi", "", cariadi)
+        strdeger_al("SELECT Cari_Adi FROM TBLCARI  with(nolock) WHERE (Telefon1=NULLIF('" & tirnakDuzelt(TextBox7.Text) & "','') OR Telefon2=NULLIF('" & tirnakDuzelt(TextBox10.Text) & "','') OR Cep_Telefonu=NULLIF('" & tirnakDuzelt(TextBox8.Text) & "','') OR Fax=NULLIF('" & tirnakDuzelt(TextBox9.Text) & "','')) AND Sirket_Kodu='" & tirnakDuzelt(FrmGiris.txtsubekodu.Text) & "'", "Cari_Adi", "", cariadi)
         Dim ackapatid As Integer
         ' Counts the customer's open (F='0') list rows, matched by name within the branch.
         strdeger_al("SELECT COUNT(Fis_No) AS Ksay  FROM TBLHSBLIST  with(nolock) WHERE   Cari_Adi='" & tirnakDuzelt(cariadi) & "' AND Sirket_Kodu='" & tirnakDuzelt(FrmGiris.txtsubekodu.Text) & "' AND F='0'", "Ksay", 0, ackapatid)
@@ -394,11 +394,11 @@ Public Class PaketServis_SiparisListesi
         Dim TBLHSHR As New DataTable
         Dim SQAA21 As String
         ' KdvliBirimFiyat adds Kdv percent to Birim_Fiyat, for example 50 + (50 × 18) / 100 = 59.
-        ' Lines are joined on both Fis_No and customer code, and only lines with F='0' are kept.
+        ' Lines are joined on both Fis_No and transaction number, and only lines with F='0' are kept.
         SQAA21 = " SELECT     dbo.TBL_HSDFIS.Kdv, dbo.TBL_HSDFIS.Barkod_Kodu, dbo.TBL_HSDFIS.Stok_Adi, dbo.TBL_HSDFIS.Miktar, dbo.TBL_HSDFIS.Birim, (dbo.TBL_HSDFIS.Birim_Fiyat+((dbo.TBL_HSDFIS.Birim_Fiyat*dbo.TBL_HSDFIS.Kdv)/100 )) as KdvliBirimFiyat, " &
                  "                      dbo.TBL_HSDFIS.Kdvli_Tutar " &
                  " FROM         dbo.TBL_HSDFIS INNER JOIN " &
-                 "                      dbo.TBLHSBLIST ON dbo.TBL_HSDFIS.Fis_No = dbo.TBLHSBLIST.Fis_No AND dbo.TBL_HSDFIS.Cari_Kodu = dbo.TBLHSBLIST.Cari_Kod " &
+                 "                      dbo.TBLHSBLIST ON dbo.TBL_HSDFIS.Fis_No = dbo.TBLHSBLIST.Fis_No AND dbo.TBL_HSDFIS.IslemNo = dbo.TBLHSBLIST.IslemNo " &
                  " WHERE     (dbo.TBL_HSDFIS.F = '0') AND (dbo.TBLHSBLIST.Fis_No = @Fis_No) AND (dbo.TBLHSBLIST.Cari_Adi = @Cari_Adi) AND (dbo.TBLHSBLIST.Sirket_Kodu = @Sirket_Kodu) "
 
         Dim DA44A As New SqlDataAdapter(SQAA21, baglanti)

@@ -414,4 +414,127 @@ Public Class PosTests
         Assert.Equal(7, CInt(TestDb.Deger("SELECT No FROM TBLEARSSERI")))
     End Sub
 
+    <Fact>
+    Public Sub Sorma_parametresi_yokken_satir_silinir_ve_satis_temizlenir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "807", "808")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.DataGridSatis.CurrentCell = se.DataGridSatis.Item("StokAdi", 0)
+        se.BtnSil.PerformClick()
+        Assert.Equal(1, se.DataGridSatis.Rows.Count)
+        Assert.Equal("ST2", se.DataGridSatis.Item("StokKodu", 0).Value)
+        se.BtnTemizle.PerformClick()
+        Assert.Equal(0, se.DataGridSatis.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Bekleyenler_dugmesi_bekleyen_fisler_sekmesini_acar()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "835")
+        SatisKayitlari()
+        TestDb.Deger("UPDATE TBL_HSSABIT SET SikkullanilanlarGoster=1, UrunAraGoster=1, UrunBilgisiGoster=1, NotlarGoster=1")
+        Dim se = SatisEkraniAc()
+        se.BtnBListesi.PerformClick()
+        Assert.Same(se.TabBekleyenler, se.TabControl1.SelectedTab)
+    End Sub
+
+    ''' <summary>The parcel-service window (MDIAna's "Paket Servis").</summary>
+    Private Shared Function PaketServisAc() As PaketServis_SiparisListesi
+        CALDEMEX.My.MyProject.Forms.PaketServis_SiparisListesi = Nothing
+        Dim ps = CALDEMEX.My.MyProject.Forms.PaketServis_SiparisListesi
+        ps.Show()
+        Return ps
+    End Function
+
+    <Fact>
+    Public Sub Paket_serviste_yeni_telefonla_kaydedilen_musteri_var_olani_degistirmez()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        TestDb.Sayaclar("CARI KOD")
+        For Each m In {({"AHMET", "03121112233"}), ({"MEHMET", "05321112233"})}
+            Dim ps = PaketServisAc()
+            ps.TextBox6.Text = m(0) : ps.TextBox7.Text = m(1)
+            ps.Button1.PerformClick()
+            ps.Close()
+        Next
+        Assert.Equal("03121112233", TestDb.Deger("SELECT Telefon1 FROM TBLCARI WHERE Cari_Adi='AHMET'"))
+        Assert.Equal("05321112233", TestDb.Deger("SELECT Telefon1 FROM TBLCARI WHERE Cari_Adi='MEHMET'"))
+    End Sub
+
+    <Fact>
+    Public Sub Paket_serviste_musterinin_bekleyen_siparisi_satirlariyla_gorunur()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "813")
+        SatisKayitlari()
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Telefon1, Telefon2, Cep_Telefonu, Fax, Sirket_Kodu) VALUES ('C1', 'AHMET', '05321112233', '', '', '', @p0)", TestDb.SirketKodu)
+        Dim se = SatisEkraniAc()
+        se.TextBox3.Text = "AHMET" : se.TextBox4.Text = "C1" ' as the parcel service's "Müşteri Seç" writes them
+        IkiUrunSat(se)
+        se.BtnBeklet.PerformClick()
+        Dim ps = PaketServisAc()
+        ps.TextBox7.Text = "05321112233"
+        ps.SiparisiBul(ps.TextBox7.Text)
+        Assert.Equal(2, ps.DataGridView1.Rows.Count)
+        Assert.Equal("Durumu : Teslim Edilmedi", ps.MetroLabel2.Text)
+        ps.Close()
+    End Sub
+
+    ''' <summary>A data source that MDIAna's last report was given (the FastReport stand-in keeps it).</summary>
+    Private Shared Function RaporVerisi(ana As MDIAna, ad As String) As DataTable
+        Dim rapor As Object = GetType(MDIAna).GetField("report1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ana)
+        Return rapor.GetDataSource(ad).Table
+    End Function
+
+    <Fact>
+    Public Sub X_Z_ve_grup_raporlari_iptal_fisini_ve_nakit_odenen_faturayi_saymaz()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("1", "801", "803", "806")
+        SatisKayitlari()
+        TestDb.Deger("INSERT INTO TBLSTGRUP (Grup_Kodu, Grup_Adi, Sirket_Kodu) VALUES ('G1', 'MEYVE', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("UPDATE TBLSTOK SET Grup_Kodu='G1'")
+        Dim se = SatisEkraniAc()
+        ' a cash receipt, cancelled below, and an invoice paid in cash
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFisSonlandir.PerformClick()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFatura.PerformClick()
+        se.Fat_TxtVKNTCKN.Text = "1234567890"
+        se.Fat_Btn_Sorgula.PerformClick()
+        se.Fat_Txt_CariAdi.Text = "ALICI LTD." : se.Fat_Txt_VergiDairesi.Text = "MERKEZ" : se.Fat_Txt_Adres.Text = "CAD. 1"
+        se.BtnHizliCariKaydet.PerformClick()
+        se.BtnFisSonlandir.PerformClick()
+        Dim iptal = CALDEMEX.My.MyProject.Forms.FrmIptal
+        iptal.Show()
+        iptal.RadioHizliSatisFisi.Checked = True
+        iptal.TxtNo.Text = CStr(TestDb.Deger("SELECT MIN(Fis_No) FROM TBL_HSGFIS"))
+        iptal.BtnGoster.PerformClick()
+        iptal.BtnIptalEt.PerformClick()
+        iptal.Close()
+        Assert.Equal(2L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSDFIS WHERE F=1")))
+
+        Dim ana As New MDIAna
+        ana.Show()
+        ana.ZRaporu_Hazırla("show", CStr(TestDb.Deger("SELECT Vardiya_No FROM TBLVARD")))
+        Assert.Equal(1D, CDec(RaporVerisi(ana, "Urun Bilgileri").Select("Stok_Adi='ELMA'")(0)("SatilanMiktar")))
+        ana.XRaporuToolStripMenuItem.PerformClick()
+        ana.BtnOnizlemeGrupBazli.PerformClick()
+        Assert.Equal(1D, CDec(RaporVerisi(ana, "Urun Bilgileri").Select("Stok_Adi='ELMA'")(0)("SatilanMiktar")))
+        Assert.Equal(0D, CDec(RaporVerisi(ana, "Toplamlar").Select("ID=2")(0)("Toplam"))) ' on credit: nothing
+        ana.GrupBazliSatisRaporuToolStripMenuItem.PerformClick()
+        ana.CboxGrup.SelectedValue = "G1"
+        ana.BtnOnizlemeGrupBazli.PerformClick()
+        Assert.Equal(2, RaporVerisi(ana, "Grup Bazlı Satıs Listesi").Rows.Count)
+        TestDb.AnaPencereyiKapat(ana)
+    End Sub
+
 End Class

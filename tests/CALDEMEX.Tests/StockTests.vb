@@ -372,13 +372,11 @@ Public Class StockTests
         Baslat()
         Urun("A1", "SUT", 100)
         Urun("A2", "PEYNIR", 100)
-        Hareket("A1", "SUT", "Satıs Faturası", "F1", 0, 3, Today, 10)
-        Hareket("A2", "PEYNIR", "Satıs Faturası", "F2", 0, 8, Today, 10)
+        Hareket("A1", "SUT", "Satıs Faturası", "F1", 0, 3, Now, 10)
+        Hareket("A2", "PEYNIR", "Satıs Faturası", "F2", 0, 8, Now, 10)
         Hareket("A1", "SUT", "Satıs Faturası", "F3", 0, 2, Today.AddDays(-40), 10)
         Dim r = F.FrmCokSatilanlar
-        r.Show()
-        r.DateTimePicker1.Value = Today.AddDays(-1)
-        r.DateTimePicker2.Value = Today.AddDays(1)
+        r.Show() ' the pickers' default range: today to today
         r.RadioMiktar.Checked = True
         Dim once = Application.OpenForms.Cast(Of Form)().ToList()
         r.BtnOnizleme.PerformClick()
