@@ -451,18 +451,22 @@ Public Class PosTests
     End Function
 
     <Fact>
-    Public Sub Paket_serviste_yeni_telefonla_kaydedilen_musteri_var_olani_degistirmez()
+    Public Sub Paket_serviste_yeni_telefonla_kaydedilen_musteri_var_olani_degistirmez_ve_secilir()
         TestDb.Ac()
         TestOrtam.Basla()
-        TestDb.Sayaclar("CARI KOD")
+        Yetkiler("801", "803")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        Dim ps As PaketServis_SiparisListesi = Nothing
         For Each m In {({"AHMET", "03121112233"}), ({"MEHMET", "05321112233"})}
-            Dim ps = PaketServisAc()
+            ps = PaketServisAc()
             ps.TextBox6.Text = m(0) : ps.TextBox7.Text = m(1)
             ps.Button1.PerformClick()
-            ps.Close()
         Next
         Assert.Equal("03121112233", TestDb.Deger("SELECT Telefon1 FROM TBLCARI WHERE Cari_Adi='AHMET'"))
         Assert.Equal("05321112233", TestDb.Deger("SELECT Telefon1 FROM TBLCARI WHERE Cari_Adi='MEHMET'"))
+        ps.Button2.PerformClick() ' "Müşteri Seç" hands the new customer to the open sales screen
+        Assert.Equal("MEHMET", se.TextBox3.Text)
     End Sub
 
     <Fact>
