@@ -82,7 +82,7 @@ Partial Public Class MDIAna
             vbCr + " LEFT JOIN dbo.TBLSTGRUP " +
             vbCr + "    ON dbo.TBLSTGRUP.Grup_Kodu = (SELECT Grup_Kodu FROM TBLSTOK WHERE Stok_Kodu = hhh.Stok_Kodu)" +
             vbCr + " WHERE (hhh.Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' )   " +
-            vbCr + " AND hhh.Tur = 'Ticari Mal' " +
+            vbCr + " AND hhh.Tur = 'Ticari Mal' AND hhh.F = 0 " +
             vbCr + " GROUP BY dbo.TBLSTGRUP.Grup_Adi"
 
 
@@ -133,7 +133,7 @@ Partial Public Class MDIAna
         "    And (hsd.Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' )   " + vbCr +
         "    AND hsd.F = 0 " + vbCr +
         " WHERE (hhh.Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' )   " + vbCr +
-        " AND hhh.Tur = 'Ticari Mal'  " + vbCr +
+        " AND hhh.Tur = 'Ticari Mal' AND hhh.F = 0  " + vbCr +
         " GROUP BY hhh.kdv "
         Dim Komut4 As New SqlCommand(sorgumiz4, baglanti)
         Dim Da4 As New SqlDataAdapter(Komut4)

@@ -604,14 +604,21 @@ Public Class PosTests
         iptal.BtnIptalEt.PerformClick()
         iptal.Close()
         Assert.Equal(2L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSDFIS WHERE F=1")))
+        ' the group and VAT totals hold the invoice's lines alone
+        Dim matrah = CDec(TestDb.Deger("SELECT SUM(Tutar) FROM TBL_HSDFIS WHERE F=0"))
+        Dim grup = CDec(TestDb.Deger("SELECT ROUND(SUM(Tutar * ((CONVERT(FLOAT,100) + CONVERT(FLOAT,Kdv)) / 100)),2) FROM TBL_HSDFIS WHERE F=0"))
 
         Dim ana As New MDIAna
         ana.Show()
         ana.ZRaporu_Hazırla("show", CStr(TestDb.Deger("SELECT Vardiya_No FROM TBLVARD")))
         Assert.Equal(1D, CDec(RaporVerisi(ana, "Urun Bilgileri").Select("Stok_Adi='ELMA'")(0)("SatilanMiktar")))
+        Assert.Equal(matrah, CDec(RaporVerisi(ana, "Kdv Matrah Bilgileri").Compute("SUM(Matrah)", "")))
+        Assert.Equal(grup, CDec(RaporVerisi(ana, "Grup Bazlı Toplamlar").Rows(0)("Grup_Toplami")))
         ana.XRaporuToolStripMenuItem.PerformClick()
         ana.BtnOnizlemeGrupBazli.PerformClick()
         Assert.Equal(1D, CDec(RaporVerisi(ana, "Urun Bilgileri").Select("Stok_Adi='ELMA'")(0)("SatilanMiktar")))
+        Assert.Equal(matrah, CDec(RaporVerisi(ana, "Kdv Matrah Bilgileri").Compute("SUM(Matrah)", "")))
+        Assert.Equal(grup, CDec(RaporVerisi(ana, "Grup Bazlı Toplamlar").Rows(0)("Grup_Toplami")))
         Assert.Equal(0D, CDec(RaporVerisi(ana, "Toplamlar").Select("ID=2")(0)("Toplam"))) ' on credit: nothing
         ana.GrupBazliSatisRaporuToolStripMenuItem.PerformClick()
         ana.CboxGrup.SelectedValue = "G1"
