@@ -52,7 +52,7 @@ Public Class FrmHizliIslemFisi
         For Each myDataRow As DataRow In MyDataTable.Rows
             Me.DataGridListe.Rows.Insert(0, 1)
             Me.TxtFisNo.Text = myDataRow("Fis_No").ToString
-            Me.DateTimePicker1.Text = myDataRow("Tarih").ToString
+            Me.DateTimePicker1.Value = myDataRow("Tarih")
             ' Trimmed so the stored type matches a combo item's text. A value that is not among
             ' the items makes the grid raise DataError, which this form ignores.
             Me.DataGridListe.Item("Fis_Turu", 0).Value = Trim(myDataRow("Fis_Turu").ToString)

@@ -590,6 +590,7 @@ Public Class FrmKasaIslemleri
         FrmHizliIslemFisi.Show()
         FrmHizliIslemFisi.TxtIslemNo.Text = IslemNoGetir()
         FrmHizliIslemFisi.CBoxKasa.Text = CBoxKasa.Text
+        If FrmHizliIslemFisi.DataGridListe.Rows(0).IsNewRow Then FrmHizliIslemFisi.DataGridListe.CurrentCell = FrmHizliIslemFisi.DataGridListe.Item("Fis_Turu", FrmHizliIslemFisi.DataGridListe.Rows.Add())
         FrmHizliIslemFisi.DataGridListe.Item("Fis_Turu", 0).Value = "BANKAYA YATIRILAN"
         FrmHizliIslemFisi.FisTuruKontrol()
     End Sub
@@ -599,6 +600,7 @@ Public Class FrmKasaIslemleri
         FrmHizliIslemFisi.Show()
         FrmHizliIslemFisi.TxtIslemNo.Text = IslemNoGetir()
         FrmHizliIslemFisi.CBoxKasa.Text = CBoxKasa.Text
+        If FrmHizliIslemFisi.DataGridListe.Rows(0).IsNewRow Then FrmHizliIslemFisi.DataGridListe.CurrentCell = FrmHizliIslemFisi.DataGridListe.Item("Fis_Turu", FrmHizliIslemFisi.DataGridListe.Rows.Add())
         FrmHizliIslemFisi.DataGridListe.Item("Fis_Turu", 0).Value = "BANKADAN CEKILEN"
         FrmHizliIslemFisi.FisTuruKontrol()
     End Sub

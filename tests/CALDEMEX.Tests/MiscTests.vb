@@ -555,31 +555,51 @@ Public Class MiscTests
 
     <Fact>
     Public Sub Kasa_islemlerinden_bankaya_yatirilan_ve_bankadan_cekilen_kaydedilir()
-        Baslat("504", "235")
+        Baslat("504")
         AnaPencere().KasaIslemleriToolStripMenuItem.PerformClick()
         Dim islemler = F.FrmKasaIslemleri
         islemler.CBoxKasa.SelectedValue = "K01"
         For Each tur In {"BANKAYA YATIRILAN", "BANKADAN CEKILEN"}
-            ' the voucher is open with a row begun and its type cell current (Mono's grid makes no
-            ' cell current by itself and reads the cells of its new-entry row as empty)
-            F.MDIAna.ToolStripMenuItem3.PerformClick()
-            F.FrmHizliIslemFisi.DataGridListe.Rows.Add()
-            F.FrmHizliIslemFisi.DataGridListe.CurrentCell = F.FrmHizliIslemFisi.DataGridListe.Item("Fis_Turu", 0)
             If tur = "BANKAYA YATIRILAN" Then islemler.BankayaYatirilanToolStripMenuItem.PerformClick() Else islemler.BankadanCekilenToolStripMenuItem.PerformClick()
             Dim fis = F.FrmHizliIslemFisi
             Dim g = fis.DataGridListe
             Assert.Equal(tur, g.Item("Fis_Turu", 0).Value)
             Assert.True(g.Columns("Banka").Visible)
-            g.Item("Doviz_Turu", 0).Value = "TL"
             g.Item("Banka", 0).Value = "ZIRAAT"
             g.Item("BankaHesap", 0).Value = "VADESIZ"
             TutarYaz(g, 0, "700")
             Dim no = fis.TxtIslemNo.Text
             fis.BtnKaydet.PerformClick()
-            Assert.Equal(700D, Sayi("SELECT Borc+Alacak FROM TBLNAKIT WHERE IslemNo=@p0 AND Fis_Turu=@p1 AND Banka_Adi='ZIRAAT' AND F=0", no, tur))
+            Assert.Equal(700D, Sayi("SELECT Borc+Alacak FROM TBLNAKIT WHERE IslemNo=@p0 AND Fis_Turu=@p1 AND Banka_Adi='ZIRAAT' AND Doviz='TL' AND F=0", no, tur))
             Assert.Equal(700D, Sayi("SELECT Borc+Alacak FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K01' AND F=0", no))
             fis.Close()
         Next
+    End Sub
+
+    <Fact>
+    Public Sub Kasa_islemlerinden_incelenen_banka_fisi_satirlariyla_acilir()
+        Baslat("504")
+        ' dated a day below 10, which the date's text writes with one digit
+        TestDb.Deger("INSERT INTO TBLNAKIT (Tarih, Fis_Turu, IslemNo, Fis_No, Cari_Kodu, Cari_Adi, Aciklama, Doviz, Borc, Alacak, Banka_Kodu, Banka_Adi, Banka_Hesap_Kodu, Banka_Hesap_Adi, Tutar, Kasa_Kodu, Kasa_Adi, F, Sirket_Kodu) " &
+                     "VALUES ('2026-03-04 10:30:00', 'BANKAYA YATIRILAN', 'B-1', 'F-1', '', '', 'YATAN', 'TL', 700, 0, 'ZB', 'ZIRAAT', 'ZH', 'VADESIZ', 700, 'K01', 'MERKEZ KASA', 0, @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLKASAISL (Tarih, Islem_No, Belge_No, Islem_Turu, Borc, Alacak, Tutar, Kasa_Kodu, Kasa_Adi, Hesap_Kodu, F, Sirket_Kodu) " &
+                     "VALUES ('2026-03-04 10:30:00', 'B-1', 'F-1', 'BANKAYA YATIRILAN', 0, 700, 0, 'K01', 'MERKEZ KASA', '', 0, @p0)", TestDb.SirketKodu)
+        AnaPencere().KasaIslemleriToolStripMenuItem.PerformClick()
+        Dim islemler = F.FrmKasaIslemleri
+        islemler.CBoxKasa.SelectedValue = "K01"
+        islemler.Yenile()
+        islemler.DataGridKasaIslemler.CurrentCell = islemler.DataGridKasaIslemler.Item("Islem_No", 0)
+        islemler.IncelToolStripMenuItem.PerformClick()
+        Dim fis = F.FrmHizliIslemFisi
+        Dim g = fis.DataGridListe
+        Assert.Equal("F-1", fis.TxtFisNo.Text)
+        Assert.Equal(New Date(2026, 3, 4, 10, 30, 0), fis.DateTimePicker1.Value)
+        Assert.Equal("BANKAYA YATIRILAN", g.Item("Fis_Turu", 0).Value)
+        Assert.True(g.Columns("Banka").Visible)
+        Assert.Equal("ZIRAAT", g.Item("Banka", 0).Value)
+        Assert.Equal("VADESIZ", g.Item("BankaHesap", 0).Value)
+        Assert.Equal(700.0, g.Item("Tutar", 0).Value)
+        fis.Close()
     End Sub
 
     <Fact>
