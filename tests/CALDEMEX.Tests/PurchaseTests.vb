@@ -173,7 +173,7 @@ Public Class PurchaseTests
     <Fact>
     Public Sub Barkod_okutulan_urun_alis_belgelerine_kalem_olarak_eklenir()
         Dim ana = AnaPencere("311", "314", "315")
-        TestDb.Deger("UPDATE TBLSTOK SET Barkod='8690001', Stok_Turu='Ticari Mal', Birim_Puan=0, Puan_Degeri=0 WHERE Stok_Kodu='ST1'")
+        TestDb.Deger("UPDATE TBLSTOK SET Barkod='8690001', Stok_Turu='Ticari Mal' WHERE Stok_Kodu='ST1'")
         ana.FaturalarToolStripMenuItem1.PerformClick()
         For Each tur In {"[01] ALIM FATURASI", "[03] ALINAN IADE FATURASI", "[05] ALINAN PROFORMA FATURA", "[13] ALINAN FIYAT FARKI FATURASI"}
             F.FrmFaturalar.ComboBox1.Text = tur
