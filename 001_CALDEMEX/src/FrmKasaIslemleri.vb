@@ -88,6 +88,7 @@ Public Class FrmKasaIslemleri
         If durum = True Then
             FrmHizliIslemFisi.MdiParent = Me.MdiParent
             FrmHizliIslemFisi.Show()
+            If FrmHizliIslemFisi.DataGridListe.Rows(0).IsNewRow Then FrmHizliIslemFisi.DataGridListe.CurrentCell = FrmHizliIslemFisi.DataGridListe.Item("Fis_Turu", FrmHizliIslemFisi.DataGridListe.Rows.Add())
             FrmHizliIslemFisi.DataGridListe.Item("Fis_Turu", 0).Value = "NAKIT TAHSILAT"
             FrmHizliIslemFisi.CBoxKasa.Text = CBoxKasa.Text
             FrmHizliIslemFisi.TxtIslemNo.Text = IslemNoGetir()
@@ -102,6 +103,7 @@ Public Class FrmKasaIslemleri
         If durum = True Then
             FrmHizliIslemFisi.MdiParent = Me.MdiParent
             FrmHizliIslemFisi.Show()
+            If FrmHizliIslemFisi.DataGridListe.Rows(0).IsNewRow Then FrmHizliIslemFisi.DataGridListe.CurrentCell = FrmHizliIslemFisi.DataGridListe.Item("Fis_Turu", FrmHizliIslemFisi.DataGridListe.Rows.Add())
             FrmHizliIslemFisi.DataGridListe.Item("Fis_Turu", 0).Value = "NAKIT ODEME"
             FrmHizliIslemFisi.CBoxKasa.Text = CBoxKasa.Text
             FrmHizliIslemFisi.TxtIslemNo.Text = IslemNoGetir()

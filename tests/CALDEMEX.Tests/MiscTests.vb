@@ -65,9 +65,6 @@ Public Class MiscTests
         islemler.CariHesapTahsilarıToolStripMenuItem.PerformClick()
         Dim fis = F.FrmHizliIslemFisi
         Dim g = fis.DataGridListe
-        g.Rows.Add()
-        ' entering the type cell gives the row the first type and the first currency
-        g.CurrentCell = g.Item("Fis_Turu", 0)
         Assert.Equal("NAKIT TAHSILAT", g.Item("Fis_Turu", 0).Value)
         Assert.Equal("TL", g.Item("Doviz_Turu", 0).Value)
         g.Item("Cari_Kodu", 0).Value = "C001"
