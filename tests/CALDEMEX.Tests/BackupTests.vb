@@ -23,6 +23,8 @@ Public Class BackupTests
         ana.Show()
         Try
             TestOrtam.Basla()
+            ' the job rebuilds each file name from the clock's minute: start clear of a minute's end
+            If Now.Second >= 50 Then Threading.Thread.Sleep((61 - Now.Second) * 1000)
             ana.YedeklemeIslemiToolStripMenuItem.PerformClick()
             Assert.Equal({"Yedekleme işlemi başarıyla tamamlanmıştır."}, TestOrtam.Mesajlar)
         Finally
