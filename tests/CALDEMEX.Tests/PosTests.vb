@@ -627,4 +627,38 @@ Public Class PosTests
         TestDb.AnaPencereyiKapat(ana)
     End Sub
 
+
+    <Fact>
+    Public Sub Paket_serviste_ikinci_musteri_secimi_satisi_bekletirken_kur_tablosu_hatasiz_cizilir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "813")
+        SatisKayitlari()
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Telefon1, Telefon2, Cep_Telefonu, Fax, Sirket_Kodu) VALUES ('C1', 'AHMET', '05321112233', '', '', '', @p0)", TestDb.SirketKodu)
+        IO.File.Delete(IO.Path.Combine(Application.StartupPath, "Ayarlar", "DtSatis.dat"))
+        CALDEMEX.My.MyProject.Forms.FrmSatisEkrani = Nothing
+        CALDEMEX.My.MyProject.Forms.PaketServis_SiparisListesi = Nothing
+        Dim hatalar As New List(Of Exception)
+        Dim yakala As Threading.ThreadExceptionEventHandler = Sub(o, e) hatalar.Add(e.Exception)
+        AddHandler Application.ThreadException, yakala
+        Dim ana As New MDIAna
+        ana.Show()
+        ' The parcel service from MDIAna's menu, twice: the first "Müşteri Seç" opens the sales
+        ' screen inside MDIAna; after a sale, the second parks it while the new parcel form has the
+        ' screen shrunk, and the currency grid is painted that narrow.
+        For Each satis In {True, False}
+            GetType(MDIAna).GetMethod("PaketServisToolStripMenuItem_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ana, {Nothing, EventArgs.Empty})
+            TestOrtam.Bekle(200)
+            Dim ps = CALDEMEX.My.MyProject.Forms.PaketServis_SiparisListesi
+            ps.TextBox7.Text = "05321112233"
+            ps.SiparisiBul(ps.TextBox7.Text)
+            ps.Button2.PerformClick()
+            TestOrtam.Bekle(300)
+            If satis Then IkiUrunSat(CALDEMEX.My.MyProject.Forms.FrmSatisEkrani)
+        Next
+        RemoveHandler Application.ThreadException, yakala
+        Assert.Empty(hatalar)
+        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLHSBLIST WHERE Cari_Adi='AHMET' AND F='0'")))
+        TestDb.AnaPencereyiKapat(ana)
+    End Sub
 End Class
