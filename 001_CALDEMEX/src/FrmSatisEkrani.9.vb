@@ -520,10 +520,10 @@ Partial Public Class FrmSatisEkrani
         TextBox16.Text = FormatNumber(0, 2)
         TextBox4.Text = sabitcarikod
         TextBox3.Text = sabitcariadi
-        ' The currency grid loses its rows but keeps its columns until the next total rebuilds
-        ' them: a grid with no columns, narrower than its row header (the sales screen shrunk
-        ' inside MDIAna), throws in its paint.
+        ' The currency grid loses both its rows and its columns, so whatever fills it next has to
+        ' rebuild the columns.
         DataGridKurlar.Rows.Clear()
+        DataGridKurlar.Columns.Clear()
         TxtBarkod.Focus()
         TxtBarkod.SelectionStart = 0
         TxtBarkod.SelectionLength = 100

@@ -2467,6 +2467,7 @@ Partial Class FrmSatisEkrani
         Me.DataGridKurlar.TabIndex = 211
         Me.DataGridKurlar.ReadOnly = True
         Me.DataGridKurlar.AllowUserToAddRows = False
+        Me.DataGridKurlar.RowHeadersVisible = False
         '
         'ToolStrip1
         '

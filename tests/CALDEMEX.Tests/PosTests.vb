@@ -627,7 +627,6 @@ Public Class PosTests
         TestDb.AnaPencereyiKapat(ana)
     End Sub
 
-
     <Fact>
     Public Sub Paket_serviste_ikinci_musteri_secimi_satisi_bekletirken_kur_tablosu_hatasiz_cizilir()
         TestDb.Ac()
@@ -661,4 +660,5 @@ Public Class PosTests
         Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLHSBLIST WHERE Cari_Adi='AHMET' AND F='0'")))
         TestDb.AnaPencereyiKapat(ana)
     End Sub
+
 End Class
