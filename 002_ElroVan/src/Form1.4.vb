@@ -265,11 +265,11 @@ Partial Public Class Form1
                      "INSERT [dbo].[TBLDZYNTXTSABIT] ( [Dizayn_Turu], [Deger_Adi], [Degeri], [String_Deger], [Artis_Orani], [Sirket_Kodu]) VALUES ( 'SIPARIS FISI','Adres Karakter Sınırı', 40, '', 0, @Sirket_Kodu)" & _
                      "INSERT [dbo].[TBLDZYNTXTSABIT] ( [Dizayn_Turu], [Deger_Adi], [Degeri], [String_Deger], [Artis_Orani], [Sirket_Kodu]) VALUES ( 'SIPARIS FISI','Ust Font Stil', 0, 'Normal', 0,@Sirket_Kodu) " & _
                      "INSERT [dbo].[TBLDZYNTXTSABIT] ( [Dizayn_Turu], [Deger_Adi], [Degeri], [String_Deger], [Artis_Orani], [Sirket_Kodu]) VALUES ( 'SIPARIS FISI','Alt Font Stil', 0, 'Normal', 0, @Sirket_Kodu) " & _
-                     "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Cari Adı','50','150',CHAR(9)+@Sirket_Kodu)" & _
-                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Cari Adı 2','30','175',CHAR(9)+@Sirket_Kodu)" & _
-                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Adres','30','195',CHAR(9)+@Sirket_Kodu)" & _
-                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Adres 2','30','215',CHAR(9)+@Sirket_Kodu)" & _
-                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Adres (Il/Ilce)','30','228',CHAR(9)+@Sirket_Kodu)" & _
+                     "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Cari Adı','50','150',@Sirket_Kodu)" & _
+                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Cari Adı 2','30','175',@Sirket_Kodu)" & _
+                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Adres','30','195',@Sirket_Kodu)" & _
+                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Adres 2','30','215',@Sirket_Kodu)" & _
+                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Adres (Il/Ilce)','30','228',@Sirket_Kodu)" & _
                       "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Adres 2 (Il/Ilce)','30','238',@Sirket_Kodu)" & _
                       "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Vergi Dairesi','50','273',@Sirket_Kodu)" & _
                       "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Düzenleme Tarihi','650','230',@Sirket_Kodu)" & _
@@ -279,8 +279,8 @@ Partial Public Class Form1
                       "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Ürün Adı','120','0',@Sirket_Kodu)" & _
                       "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Miktar','420','0',@Sirket_Kodu)" & _
                       "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Birim','470','0',@Sirket_Kodu)" & _
-                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Birim Fiyatı','600','0',CHAR(9)+@Sirket_Kodu)" & _
-                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Tutar','700','0',CHAR(9)+@Sirket_Kodu)" & _
+                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Birim Fiyatı','600','0',@Sirket_Kodu)" & _
+                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Tutar','700','0',@Sirket_Kodu)" & _
                       "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('FATURA','Cizgi','750','20',@Sirket_Kodu)" & _
                       "" & vbTab & "INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ( 'FATURA','Brüt Toplam (Etiket)', 560, 25,@Sirket_Kodu)" & _
                       " INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ( 'FATURA','Brüt Toplam', 700, 25,@Sirket_Kodu)" & _
@@ -309,11 +309,11 @@ Partial Public Class Form1
                       " INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ('FATURA','BirimFiyatIndirimliKdvHaric', 8005, 0,@Sirket_Kodu)" & _
                       " INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ('FATURA','Iskonto Oranı', 8005, 0,@Sirket_Kodu)" & _
                       "  INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ('FATURA','Tevkifat Nedeni', 27, 25,@Sirket_Kodu) " & _
-                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Cari Adı','50','150',CHAR(9)+@Sirket_Kodu)" & _
-                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Cari Adı 2','30','175',CHAR(9)+@Sirket_Kodu)" & _
-                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Adres','30','195',CHAR(9)+@Sirket_Kodu)" & _
-                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Adres 2','30','215',CHAR(9)+@Sirket_Kodu)" & _
-                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Adres (Il/Ilce)','30','228',CHAR(9)+@Sirket_Kodu)" & _
+                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Cari Adı','50','150',@Sirket_Kodu)" & _
+                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Cari Adı 2','30','175',@Sirket_Kodu)" & _
+                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Adres','30','195',@Sirket_Kodu)" & _
+                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Adres 2','30','215',@Sirket_Kodu)" & _
+                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Adres (Il/Ilce)','30','228',@Sirket_Kodu)" & _
                       "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Adres 2 (Il/Ilce)','30','238',@Sirket_Kodu)" & _
                       "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Vergi Dairesi','50','273',@Sirket_Kodu)" & _
                       "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Düzenleme Tarihi','650','230',@Sirket_Kodu)" & _
@@ -323,8 +323,8 @@ Partial Public Class Form1
                    "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Ürün Adı','120','0',@Sirket_Kodu)" & _
                    "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Miktar','420','0',@Sirket_Kodu)" & _
                    "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Birim','470','0',@Sirket_Kodu)" & _
-                   "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Birim Fiyatı','600','0',CHAR(9)+@Sirket_Kodu)" & _
-                   "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Tutar','700','0',CHAR(9)+@Sirket_Kodu)" & _
+                   "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Birim Fiyatı','600','0',@Sirket_Kodu)" & _
+                   "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Tutar','700','0',@Sirket_Kodu)" & _
                    "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('IRSALIYE','Cizgi','750','20',@Sirket_Kodu)" & _
                     "" & vbTab & "INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ( 'IRSALIYE','Brüt Toplam (Etiket)', 560, 25,@Sirket_Kodu)" & _
                     " INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ( 'IRSALIYE','Brüt Toplam', 700, 25,@Sirket_Kodu)" & _
@@ -353,11 +353,11 @@ Partial Public Class Form1
                     " INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ('IRSALIYE','BirimFiyatIndirimliKdvHaric', 8005, 0,@Sirket_Kodu)" & _
                     " INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ('IRSALIYE','Iskonto Oranı', 8005, 0,@Sirket_Kodu)" & _
                     "  INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ('IRSALIYE','Tevkifat Nedeni', 27, 25,@Sirket_Kodu) " & _
-                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Cari Adı','50','150',CHAR(9)+@Sirket_Kodu)" & _
-                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Cari Adı 2','30','175',CHAR(9)+@Sirket_Kodu)" & _
-                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Adres','30','195',CHAR(9)+@Sirket_Kodu)" & _
-                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Adres 2','30','215',CHAR(9)+@Sirket_Kodu)" & _
-                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Adres (Il/Ilce)','30','228',CHAR(9)+@Sirket_Kodu)" & _
+                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Cari Adı','50','150',@Sirket_Kodu)" & _
+                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Cari Adı 2','30','175',@Sirket_Kodu)" & _
+                      "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Adres','30','195',@Sirket_Kodu)" & _
+                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Adres 2','30','215',@Sirket_Kodu)" & _
+                      "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Adres (Il/Ilce)','30','228',@Sirket_Kodu)" & _
                       "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Adres 2 (Il/Ilce)','30','238',@Sirket_Kodu)" & _
                       "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Vergi Dairesi','50','273',@Sirket_Kodu)" & _
                       "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Siparis Fis No','650','200',@Sirket_Kodu)" & _
@@ -368,8 +368,8 @@ Partial Public Class Form1
                    "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Ürün Adı','120','0',@Sirket_Kodu)" & _
                    "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Miktar','420','0',@Sirket_Kodu)" & _
                    "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Birim','470','0',@Sirket_Kodu)" & _
-                   "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Birim Fiyatı','600','0',CHAR(9)+@Sirket_Kodu)" & _
-                   "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Tutar','700','0',CHAR(9)+@Sirket_Kodu)" & _
+                   "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Birim Fiyatı','600','0',@Sirket_Kodu)" & _
+                   "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Tutar','700','0',@Sirket_Kodu)" & _
                    "" & vbTab & "INSERT INTO [TBLDZYNTXT] ([Dizayn_Turu],[Alan_Adi],[X],[Y],[Sirket_Kodu]) VALUES('SIPARIS FISI','Cizgi','750','20',@Sirket_Kodu)" & _
                     "" & vbTab & "INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ( 'SIPARIS FISI','Brüt Toplam (Etiket)', 560, 25,@Sirket_Kodu)" & _
                     " INSERT  INTO [TBLDZYNTXT] ( [Dizayn_Turu], [Alan_Adi], [X], [Y], [Sirket_Kodu]) VALUES ( 'SIPARIS FISI','Brüt Toplam', 700, 25,@Sirket_Kodu)" & _

@@ -78,7 +78,9 @@ Public Class ElroVanTests
         f.BtnKaydet.PerformClick()
         Assert.Equal("IKINCI SIRKET", Deger("SELECT Sirket_Adi FROM TBLSRKT WHERE Sirket_Kodu='02'"))
         Assert.Equal(2, f.DataGridView1.RowCount)
-        Assert.True(CInt(Deger("SELECT COUNT(*) FROM TBLDZYNTXT WHERE Sirket_Kodu='02' AND Dizayn_Turu='FATURA'")) > 0)
+        ' each design lists all its fields under the company's code, as the design form and the printouts read them
+        Dim alanlar = Function(tur As String) CInt(Deger("SELECT COUNT(*) FROM TBLDZYNTXT WHERE Dizayn_Turu=@p0 AND Sirket_Kodu='02'", tur))
+        Assert.Equal({44, 44, 45}, {alanlar("FATURA"), alanlar("IRSALIYE"), alanlar("SIPARIS FISI")})
         Assert.Equal(KullaniciAdi, Deger("SELECT Kullanici_Adi FROM TBLKLLNC WHERE Sirket_Kodu='02'"))
         f.Close()
     End Sub
