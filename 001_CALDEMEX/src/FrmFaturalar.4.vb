@@ -181,7 +181,7 @@ Partial Public Class FrmFaturalar
         If ContextMenuStrip2.SourceControl Is DataGridGelenFaturalar Then
             EkleToolStripMenuItem1.Visible = False : separa1.Visible = False
             Incelemenuitem.Visible = False : separa2.Visible = False
-            YanıtlaToolStripMenuItem.Visible = False : separa3.Visible = False
+            YanıtlaToolStripMenuItem.Visible = efaturamodulaktif : separa3.Visible = efaturamodulaktif
             SilMenuItem.Visible = False : separa9.Visible = False
             IptalEtToolStripMenuItem.Visible = False : separa4.Visible = False
             If efaturamodulaktif = True Then
@@ -225,8 +225,8 @@ Partial Public Class FrmFaturalar
                 Panel_FtCevap.Visible = True
                 ' Label7 is cleared and Labels 8 to 10 take the account name, invoice number and
                 ' UUID of the current inbox row.
-                Label7.Text = "" : Label8.Text = DataGridGelenFaturalar("Cari_Adi", DataGridGelenFaturalar.CurrentCell.RowIndex).Value
-                Label9.Text = DataGridGelenFaturalar("Fatura_No", DataGridGelenFaturalar.CurrentCell.RowIndex).Value
+                Label7.Text = "" : Label8.Text = DataGridGelenFaturalar("Gonderen", DataGridGelenFaturalar.CurrentCell.RowIndex).Value
+                Label9.Text = DataGridGelenFaturalar("Fat_No", DataGridGelenFaturalar.CurrentCell.RowIndex).Value
                 Label10.Text = DataGridGelenFaturalar("uuid", DataGridGelenFaturalar.CurrentCell.RowIndex).Value
             End If
         Else

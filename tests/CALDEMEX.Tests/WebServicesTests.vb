@@ -7,7 +7,7 @@ Imports System.Text.RegularExpressions
 ''' The jobs that go through the outside web services, against stubs/WebServices (started by
 ''' tests/run.sh, which gives its data folder and port in WEBSERVICES_DATA / WEBSERVICES_PORT):
 ''' the e-invoice login, the customer e-invoice check, today's exchange rates, SMS sending and its
-''' report, and the incoming e-invoice inbox with its import into a purchase invoice.
+''' report, and the incoming e-invoice inbox with its reply and its import into a purchase invoice.
 ''' </summary>
 Public Class WebServicesTests
 
@@ -227,6 +227,43 @@ Public Class WebServicesTests
         Assert.Equal("TED2024000000007", alim.txtfaturano.Text)
         Assert.Equal(uuid, alim.txtETTN.Text)
         Assert.Equal("T1", alim.txtcarikod.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Gelen_kutusunda_Yanitla_faturayi_kabul_ve_gerekceyle_red_eder()
+        TestDb.Ac()
+        TestDb.Yetkiler("1100", "323")
+        TestDb.Deger("UPDATE TBLSRKT SET Calisma_Yili=@p0", Now.Year)
+        Dim biz = Mukellef("BIZIM FIRMA"), tedarikci = Mukellef("TEDARIKCI AŞ")
+        EFaturaHesabi(biz)
+        Module1.Token_Al()
+        Dim uuidler = {Guid.NewGuid().ToString(), Guid.NewGuid().ToString()}
+        BaskaFirmaGonderir(tedarikci, biz, "TED2024000000001", uuidler(0))
+        BaskaFirmaGonderir(tedarikci, biz, "TED2024000000002", uuidler(1))
+
+        Dim liste As FrmFaturalar = CALDEMEX.My.MyProject.Forms.FrmFaturalar
+        liste.Show()
+        liste.Kaydedilecekler()
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedTab = liste.TabGelenKutusu
+        Dim g = liste.DataGridGelenFaturalar
+        For i = 0 To 1
+            Dim cevap = {"Kabul", "Red"}(i)
+            g.CurrentCell = g.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("uuid").Value) = uuidler(i)).Cells("uuid")
+            ' the context menu over the inbox (WM_CONTEXTMENU, as the menu key or a right-click sends it)
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {Message.Create(g.Handle, &H7B, g.Handle, New IntPtr(-1))})
+            Assert.True(liste.YanıtlaToolStripMenuItem.Visible)
+            liste.YanıtlaToolStripMenuItem.PerformClick()
+            liste.ContextMenuStrip2.Close()
+            Assert.True(liste.Panel_FtCevap.Visible)
+            Assert.Equal({"TEDARIKCI AŞ", "TED202400000000" & (i + 1), uuidler(i)}, {liste.Label8.Text, liste.Label9.Text, liste.Label10.Text})
+            liste.ComboBox2.Text = cevap
+            liste.TextBox1.Text = If(cevap = "Red", "Eksik teslim", "")
+            liste.Button3.PerformClick()
+        Next
+        ' the stand-in keeps each answer for its invoice
+        Assert.Equal("KABUL", Module1.Mim_EFaturaDurumSorgula(uuidler(0)).reply.status)
+        Dim red = Module1.Mim_EFaturaDurumSorgula(uuidler(1)).reply
+        Assert.Equal({"RED", "Eksik teslim"}, {red.status, red.message})
     End Sub
 
 End Class
