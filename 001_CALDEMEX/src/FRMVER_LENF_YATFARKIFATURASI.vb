@@ -305,6 +305,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 FrmStokListesi.MdiParent = Me.MdiParent
 
                 FrmStokListesi.Refresh()
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmStokListesi.Show()
                 FrmStokListesi.DataGridStoklar.Focus()
             End If

@@ -21,6 +21,7 @@ Partial Public Class FormAlinanProformaFatura
                     .TextBox6.Text = "Alınan Proforma Fatura"
                     .MdiParent = Me.MdiParent
                     .Refresh()
+                    DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                     .Show()
                     .TextBox2.Focus()
                 End With
@@ -133,6 +134,7 @@ Partial Public Class FormAlinanProformaFatura
         If DataGridKalemler("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value <> "" And DataGridKalemler("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value <> "" And DataGridKalemler("Tur", DataGridKalemler.CurrentCell.RowIndex).Value <> "" Then
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns("Vergi_Kodu").Index Then
                 FrmVergiListesi.TextBox1.Text = "Alınan Proforma Fatura"
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmVergiListesi.Show()
             End If
         End If

@@ -343,6 +343,7 @@ Partial Public Class FrmAlimFaturasi
                 FrmStokListesi.TextBox6.Text = "Alım Faturası"
                 FrmStokListesi.MdiParent = Me.MdiParent
                 FrmStokListesi.Refresh()
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmStokListesi.Show()
                 FrmStokListesi.TextBox2.Focus()
 
@@ -454,6 +455,7 @@ Partial Public Class FrmAlimFaturasi
 
                 FrmVergiListesi.TextBox1.Text = "Alım Faturası"
 
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmVergiListesi.Show()
 
 

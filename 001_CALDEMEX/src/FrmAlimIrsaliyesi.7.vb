@@ -167,6 +167,7 @@ Partial Public Class FrmAlimIrsaliyesi
                 FrmStokListesi.TextBox6.Text = "Alım Irsaliyesi"
                 FrmStokListesi.MdiParent = Me.MdiParent
                 FrmStokListesi.Refresh()
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmStokListesi.Show()
                 FrmStokListesi.TextBox2.Focus()
             End If

@@ -193,6 +193,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
         If DataGridkalemler.Item("Stok_Kodu", DataGridkalemler.CurrentCell.RowIndex).Value <> "" And DataGridkalemler.Item("Stok_Adi", DataGridkalemler.CurrentCell.RowIndex).Value <> "" And DataGridkalemler.Item("Tur", DataGridkalemler.CurrentCell.RowIndex).Value <> "" Then
             If DataGridkalemler.CurrentCell.ColumnIndex = DataGridkalemler.Columns("Vergi_Kodu").Index Then
                 FrmVergiListesi.TextBox1.Text = "Alınan Fiyat Farkı Faturası"
+                DataGridkalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmVergiListesi.Show()
             End If
         End If

@@ -73,6 +73,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                 My.Forms.FrmStokListesi.TextBox6.Text = "Alınan Fiyat Farkı Faturası"
                 My.Forms.FrmStokListesi.MdiParent = MdiParent
                 My.Forms.FrmStokListesi.Refresh()
+                DataGridkalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 My.Forms.FrmStokListesi.Show()
                 My.Forms.FrmStokListesi.TextBox2.Focus()
             End If

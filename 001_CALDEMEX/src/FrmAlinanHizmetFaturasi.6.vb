@@ -60,6 +60,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns("Stok_Kodu").Index Then
                 FrmHizmetListesi.TextBox1.Text = "Alınan Hizmet Faturası"
                 FrmHizmetListesi.MdiParent = Me.MdiParent
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmHizmetListesi.Show()
                 FrmHizmetListesi.DataGridView1.Focus()
             End If
@@ -188,6 +189,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns("Vergi_Kodu").Index Then
 
                 FrmVergiListesi.TextBox1.Text = "Alınan Hizmet Faturası"
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmVergiListesi.Show()
             End If
         End If

@@ -181,6 +181,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                 FrmStokListesi.TextBox6.Text = "Alınan Iade Irsaliyesi"
                 FrmStokListesi.MdiParent = Me.MdiParent
                 FrmStokListesi.Refresh()
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmStokListesi.Show()
                 FrmStokListesi.TextBox2.Focus()
             End If
@@ -319,6 +320,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         If DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value <> "" And DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value <> "" And DataGridKalemler.Item("Tur", DataGridKalemler.CurrentCell.RowIndex).Value <> "" Then
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns("Vergi_Kodu").Index Then
                 FrmVergiListesi.TextBox1.Text = "Alınan Iade Irsaliyesi"
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmVergiListesi.Show()
             End If
         End If

@@ -724,6 +724,7 @@ Public Class FrmCariHesapFisi
             FrmCariListe.MdiParent = Me.MdiParent
             FrmCariListe.TextBox6.Text = "Cari Hesap Fisleri"
             FrmCariListe.Temizle()
+            DataGridView3.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
             FrmCariListe.Show()
             FrmCariListe.TextBox1.Focus()
         End If

@@ -192,6 +192,6 @@ Public Class FrmCariListe
     End Sub
 
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
-        If e.RowIndex >= 0 Then Gonder()
+        If e.RowIndex >= 0 Then BeginInvoke(New MethodInvoker(AddressOf Gonder)) ' after the click: Mono's grid goes on using itself after this event, and the pick disposes the form
     End Sub
 End Class

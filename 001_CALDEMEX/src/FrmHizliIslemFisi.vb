@@ -801,6 +801,7 @@ Public Class FrmHizliIslemFisi
                 FrmCariListe.MdiParent = Me.MdiParent
                 FrmCariListe.TextBox6.Text = "Hızlı Islem Fisi"
                 FrmCariListe.Temizle()
+                DataGridListe.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmCariListe.Show()
                 FrmCariListe.TextBox1.Focus()
 

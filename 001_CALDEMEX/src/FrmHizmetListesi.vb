@@ -85,7 +85,7 @@ Public Class FrmHizmetListesi
         End If
     End Sub
     Private Sub DataGridView1_DoubleClick(sender As Object, e As EventArgs) Handles DataGridView1.DoubleClick
-        Gonder()
+        BeginInvoke(New MethodInvoker(AddressOf Gonder)) ' after the click: Mono's grid goes on using itself after this event, and the pick disposes the form
     End Sub
     Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView1.KeyDown
         If (e.KeyCode = Keys.Enter) Then

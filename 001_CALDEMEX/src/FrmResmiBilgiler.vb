@@ -68,7 +68,7 @@ Public Class FrmResmiBilgiler
     End Sub
 
     Private Sub DataGridView1_DoubleClick(sender As Object, e As EventArgs) Handles DataGridView1.DoubleClick
-        gonder()
+        BeginInvoke(New MethodInvoker(AddressOf gonder)) ' after the click: Mono's grid goes on using itself after this event, and the pick disposes the form
     End Sub
 
 End Class

@@ -410,6 +410,7 @@ Partial Public Class FrmSatisFaturasi
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns.Item("Vergi_Kodu").Index Then
                 If DataGridKalemler.Item("Vergi_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value = "" Or DataGridKalemler.Item("Vergi_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
                     FrmVergiListesi.TextBox1.Text = "Satıs Faturası"
+                    DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                     FrmVergiListesi.Show()
                 End If
             End If
@@ -421,6 +422,7 @@ Partial Public Class FrmSatisFaturasi
             If DataGridKalemler.Item("Tur", DataGridKalemler.CurrentCell.RowIndex).Value <> "Indirim" Then
                 If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns.Item("Stok_Kodu").Index Then
                     FrmStokListesi.TextBox6.Text = "Satıs Faturası"
+                    DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                     FrmStokListesi.Show()
                     FrmStokListesi.TextBox2.SelectAll()
                     FrmStokListesi.TextBox2.Focus()

@@ -224,6 +224,7 @@ Partial Public Class FrmSatisIrsaliyesi
                 FrmStokListesi.TextBox6.Text = "Satıs Irsaliyesi"
                 FrmStokListesi.MdiParent = Me.MdiParent
                 FrmStokListesi.Refresh()
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmStokListesi.Show()
 
                 FrmStokListesi.TextBox2.Focus()

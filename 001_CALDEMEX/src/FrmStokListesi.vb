@@ -675,7 +675,7 @@ Public Class FrmStokListesi
         End If
     End Sub
     Private Sub DataGridView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridStoklar.DoubleClick
-        Gonder()
+        BeginInvoke(New MethodInvoker(AddressOf Gonder)) ' after the click: Mono's grid goes on using itself after this event, and the pick disposes the form
     End Sub
     Private Sub DataGridView1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridStoklar.KeyDown
         If e.KeyCode = Keys.Enter Then

@@ -197,7 +197,7 @@ Public Class FrmTigKarti
     End Sub
 
     Private Sub DataGridView2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridTig.DoubleClick
-        Gonder()
+        BeginInvoke(New MethodInvoker(AddressOf Gonder)) ' after the click: Mono's grid goes on using itself after this event, and the pick disposes the form
     End Sub
 
     Private Sub DataGridView2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridTig.KeyDown

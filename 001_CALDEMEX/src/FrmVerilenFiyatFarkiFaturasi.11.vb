@@ -298,6 +298,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns("Vergi_Kodu").Index Then
                 FrmVergiListesi.TextBox1.Text = "Verilen Fiyat Farkı Faturası"
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmVergiListesi.Show()
             End If
         End If

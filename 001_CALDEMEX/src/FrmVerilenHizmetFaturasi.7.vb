@@ -233,6 +233,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 ' Opened as a child of the same MDI parent, with its grid focused for keyboard
                 ' selection. The CellEnter path shows the list without setting MdiParent.
                 FrmHizmetListesi.MdiParent = Me.MdiParent
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmHizmetListesi.Show()
                 FrmHizmetListesi.DataGridView1.Focus()
 

@@ -89,6 +89,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                 FrmStokListesi.TextBox6.Text = "Alım Iade Faturası"
                 FrmStokListesi.MdiParent = Me.MdiParent
                 FrmStokListesi.Refresh()
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmStokListesi.Show()
                 FrmStokListesi.TextBox2.Focus()
             End If

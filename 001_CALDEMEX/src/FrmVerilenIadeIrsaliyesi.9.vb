@@ -195,6 +195,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                 FrmStokListesi.TextBox6.Text = "Verilen Iade Irsaliyesi"
                 FrmStokListesi.MdiParent = Me.MdiParent
                 FrmStokListesi.Refresh()
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmStokListesi.Show()
                 FrmStokListesi.TextBox2.Focus()
             End If

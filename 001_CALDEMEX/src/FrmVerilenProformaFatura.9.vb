@@ -211,6 +211,7 @@ Partial Public Class FrmVerilenProformaFatura
                 FrmStokListesi.TextBox6.Text = "Verilen Proforma Fatura"
                 FrmStokListesi.MdiParent = Me.MdiParent
                 FrmStokListesi.Refresh()
+                DataGridKalemler.EndEdit() ' Mono: the double-click began an edit whose empty text would go over the pick
                 FrmStokListesi.Show()
                 FrmStokListesi.TextBox2.Focus()
 

@@ -22,6 +22,26 @@ Public Class PickListTests
         F.FrmCariListe.Gonder()
     End Sub
 
+    ''' <summary>
+    ''' Double-clicks the cell of the grid's column holding this value as Mono runs a double-click: the
+    ''' pointer over the cell, and the grid's own messages (down, up, double-click, up), then the forms work.
+    ''' </summary>
+    Private Shared Sub CiftTikla(g As DataGridView, kolon As String, deger As String)
+        CiftTikla(g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(kolon).Value) = deger).Cells(kolon))
+    End Sub
+
+    Private Shared Sub CiftTikla(hucre As DataGridViewCell)
+        Dim g = hucre.DataGridView
+        Dim alan = g.GetCellDisplayRectangle(hucre.ColumnIndex, hucre.RowIndex, False)
+        Dim p As New Drawing.Point(alan.X + alan.Width \ 2, alan.Y + alan.Height \ 2)
+        Cursor.Position = g.PointToScreen(p)
+        Dim wndProc = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each m In {&H201, &H202, &H203, &H202}
+            wndProc.Invoke(g, {Message.Create(g.Handle, m, New IntPtr(If(m = &H202, 0, 1)), New IntPtr(p.Y << 16 Or p.X))})
+        Next
+        TestOrtam.Bekle(100)
+    End Sub
+
     ''' <summary>A fresh company with the permissions and number series these jobs use.</summary>
     Private Shared Sub Baslat()
         TestDb.Ac()
@@ -144,6 +164,41 @@ Public Class PickListTests
         Assert.Equal(1, ekstre.DataGridView1.RowCount)
         Assert.Equal(250D, CDec(ekstre.DataGridView1.Item("Borc_Bakiye", 0).Value))
         Assert.Contains("250", ekstre.Label3.Text)
+    End Sub
+
+    ''' <summary>
+    ''' A double-click, as Mono runs it, picks the customer into a sales and a purchase invoice and, from a
+    ''' double-click on the line's stock code, the product from the stock list; each invoice saves its stock row.
+    ''' </summary>
+    <Fact>
+    Public Sub Cift_tiklamayla_secilen_cari_ve_urun_faturaya_yazilir_ve_stoguyla_kaydedilir()
+        SalesTests.Hazirla("315", "316")
+        TestDb.NoSerisi("ALIM FATURA NO", "A", 0)
+        TestDb.Deger("UPDATE TBLSRKT SET FatKalemleriDahil=1")
+        TestDb.Deger("UPDATE TBLSTOK SET Barkod='', Kdv_Oran1=18, Satis_Fiyati1=20")
+        TestDb.Deger("INSERT INTO TBLDPSABIT (Depo_Kodu, Depo_Adi, Sirket_Kodu) VALUES ('D1', 'MERKEZ DEPO', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLSTHARK (Stok_Kodu, Stok_Adi, Tarih, Islem, Birim, Giris_Miktari, Cikis_Miktari, Depo_Kodu, Depo_Adi, F, Sirket_Kodu) VALUES ('ST2', 'URUN ST2', @p0, 'Acılıs', 'ADET', 7, 0, 'D1', 'MERKEZ DEPO', 0, @p1)", Now, TestDb.SirketKodu)
+        Dim liste = SalesTests.ListeAc()
+        For Each tur In {"[02] SATIS FATURASI", "[01] ALIM FATURASI"}
+            liste.ComboBox1.Text = tur
+            liste.EkleToolStripMenuItem1.PerformClick()
+            Dim fat As Form = If(tur.Contains("SATIS"), CType(F.FrmSatisFaturasi, Form), F.FrmAlimFaturasi)
+            Dim islemNo = fat.Controls.Find("TxtIslemNo", True)(0).Text
+            CType(fat.Controls.Find("Button1", True)(0), Button).PerformClick()
+            CiftTikla(F.FrmCariListe.DataGridView1, "Cari_Kod", "M001")
+            Assert.Equal("M001", fat.Controls.Find("txtcarikod", True)(0).Text)
+            Dim g = CType(fat.Controls.Find("DataGridKalemler", True)(0), DataGridView)
+            If g.Rows(0).IsNewRow Then g.Rows.Insert(0, 1)
+            g.Item("Tur", 0).Value = "Malzeme"
+            CiftTikla(g.Item("Stok_Kodu", 0))
+            CiftTikla(F.FrmStokListesi.DataGridStoklar, "Stok_Kodu", "ST2")
+            g.CurrentCell = g.Item("Miktar", 0)
+            g.BeginEdit(True)
+            g.EditingControl.Text = "2"
+            g.EndEdit()
+            CType(fat.Controls.Find("SfBtnKaydet", True)(0), Button).PerformClick()
+            Assert.Equal(2.0, CDbl(TestDb.Deger("SELECT SUM(Giris_Miktari + Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND Stok_Kodu='ST2' AND F=0", islemNo)))
+        Next
     End Sub
 
 End Class
