@@ -49,7 +49,8 @@ Module Ddl
         Return "CREATE " & If(name.StartsWith("#"), "TEMP ", "") & "TABLE " & Q(name) & " (" & vbLf & String.Join("," & vbLf, lines) & vbLf & ")"
     End Function
 
-    ''' <summary>A column definition; the declared SQL Server type stays the SQLite declared type.</summary>
+    ''' <summary>A column definition; the declared SQL Server type stays the SQLite declared type, with " real" after
+    ''' money and decimal so that SQLite keeps their whole values as floating point, not as integers that divide as integers.</summary>
     Function ColumnDef(s As Session, d As List(Of Tok)) As String
         Dim name = d(0).Text
         If d(1).Is("as") Then
@@ -61,6 +62,7 @@ Module Ddl
             If (typ = "decimal" OrElse typ = "numeric") Then typ &= "_" & If(a.Count > 0, a(0), "18") & "_" & If(a.Count > 1, a(1), "0")
             k = 3
         End If
+        If Regex.IsMatch(typ, "^(small)?money$|^(decimal|numeric)") Then typ &= " real"
         Dim ident = d.Any(Function(x) x.Is("identity"))
         Dim r = Q(name) & " " & If(ident, "INTEGER PRIMARY KEY AUTOINCREMENT", typ)
         While k < d.Count

@@ -328,6 +328,23 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Grup_listesi_tam_alis_fiyatini_kdvli_gosterir_ve_degistirmeden_kaydeder()
+        Baslat()
+        Urun("A1", "FISTIK", 0)
+        TestDb.Deger("UPDATE TBLSTOK SET Alis_Fiyati1=1 WHERE Stok_Kodu='A1'")
+        Dim liste = F.FrmGrupStokListesi
+        liste.Show()
+        liste.CboxGrupAdi.SelectedValue = "G1"
+        TestOrtam.Bekle(100)
+        ' purchase price 1 at VAT 10: 1 + 1*10/100 (money arithmetic keeps the fraction)
+        Assert.Equal(1.1D, CDec(liste.DataGridStoklar.Item("Alis_Fiyati1", 0).Value))
+        liste.Button2.PerformClick()
+        Assert.Equal(1D, CDec(TestDb.Deger("SELECT Alis_Fiyati1 FROM TBLSTOK WHERE Stok_Kodu='A1'")))
+        liste.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Grup_listesi_stok_kartinin_kaydettigi_urunu_duzeltir()
         Baslat()
         ' the stock card saves the first purchase price only (Alis_Fiyati2..4 stay NULL)
