@@ -358,6 +358,7 @@ Public Class FrmBirimKarti
             baglantim2.Parameters.AddWithValue("@sirket", FrmGiris.txtsubekodu.Text)
             Dim adp2 As New SqlDataAdapter(baglantim2)
             adp2.Fill(ds2, "TBLSTBIRIM2")
+            binbirim.MoveFirst()
             binbirim.DataSource = ds2.Tables("TBLSTBIRIM2")
             DataGridView1.DataSource = binbirim
             DataGridView1.Refresh()
@@ -393,6 +394,7 @@ Public Class FrmBirimKarti
             baglantim2.Parameters.AddWithValue("@sirket", FrmGiris.txtsubekodu.Text)
             Dim adp2 As New SqlDataAdapter(baglantim2)
             adp2.Fill(ds2, "TBLSTBIRIMzmsil")
+            binzm.MoveFirst()
             binzm.DataSource = ds2.Tables("TBLSTBIRIMzmsil")
             DataGridView3.DataSource = binzm
             DataGridView3.Refresh()

@@ -180,6 +180,7 @@ Public Class FrmCariHesapFisleri
         cmd.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
         Dim da As New SqlDataAdapter(cmd)
         da.Fill(set1, "TBLCiHAR")
+        bin.MoveFirst()
         bin.DataSource = set1.Tables("TBLCiHAR")
         DataGridView1.DataSource = bin
         DataGridView1.Refresh()

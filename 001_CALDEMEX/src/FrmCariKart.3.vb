@@ -432,6 +432,7 @@ Partial Public Class FrmCariKart
             Cari_iban_iCMD.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
             Dim Cari_iban_da As New System.Data.SqlClient.SqlDataAdapter(Cari_iban_iCMD)
             Cari_iban_da.Fill(Cari_iban_ds, "TBLCariiban")
+            biniban.MoveFirst()
             biniban.DataSource = Cari_iban_ds.Tables("TBLCariiban")
             BindingNavigator1.BindingSource = biniban
 

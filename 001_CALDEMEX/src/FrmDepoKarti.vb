@@ -23,6 +23,7 @@ Public Class FrmDepoKarti
 
 
         veri_adaptoru.Fill(ds, "TBLDPSABIT")
+        depobin.MoveFirst()
         depobin.DataSource = ds.Tables("TBLDPSABIT")
         BindingNavigator1.BindingSource = depobin
         DataGridView1.DataSource = depobin

@@ -398,6 +398,7 @@ Public Class FrmDepoListesi
                 sorgu_kayittest.Parameters.AddWithValue("@sirket", FrmGiris.txtsubekodu.Text)
                 Dim sorgu_baglantest As New SqlDataAdapter(sorgu_kayittest)
                 sorgu_baglantest.Fill(dstestti, "depolistesi")
+                bindepo.MoveFirst()
                 bindepo.DataSource = dstestti.Tables("depolistesi")
                 DataGridView1.DataSource = bindepo
                 DataGridView1.Refresh()

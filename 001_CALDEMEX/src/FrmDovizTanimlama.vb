@@ -160,6 +160,7 @@ Public Class FrmDovizTanimlama
         Dim Adaptorsk As New SqlClient.SqlDataAdapter(komutselect)
         Adaptorsk.Fill(bulundusk, "prA")
 
+        DataGridView1.DataSource = Nothing
         bin.DataSource = bulundusk.Tables("prA")
         DataGridView1.DataSource = bin
         If bin.Count <> 0 Then

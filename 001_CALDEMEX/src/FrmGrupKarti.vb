@@ -268,6 +268,7 @@ Public Class FrmGrupKarti
             komut1.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
             Dim da1 As New SqlDataAdapter(komut1)
             da1.Fill(dsd1, "TBLSTBIRIM")
+            bin.MoveFirst()
             bin.DataSource = dsd1.Tables("TBLSTBIRIM")
             BindingNavigator1.BindingSource = bin
             DataGridView1.DataSource = bin

@@ -147,6 +147,7 @@ Public Class FrmHizmetKarti
         Dim da As New SqlDataAdapter(komut)
 
         da.Fill(ds, "primk")
+        bin.MoveFirst()
         bin.DataSource = ds.Tables("primk")
         DataGridHizmetler.DataSource = bin
         DataGridHizmetler.Columns("Hizmet_Adi").Width = 200

@@ -221,6 +221,7 @@ Partial Public Class FrmSayimGirisi
             ' After a delete, the grid is reloaded by warehouse, not by slip number.
             da2.Fill(ds2, "stoke")
 
+            bin.MoveFirst()
             bin.DataSource = ds2.Tables("stoke")
             BindingNavigator1.BindingSource = bin
             DataGridView1.DataSource = bin

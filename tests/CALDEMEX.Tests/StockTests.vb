@@ -567,6 +567,33 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Birim_ve_depo_kartinin_son_satiri_silinir()
+        Baslat()
+        TestDb.Yetkiler("104", "114")
+        TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES ('KG', 'KGM', '', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLDPSABIT (Depo_Kodu, Depo_Adi, Aciklama, Sirket_Kodu) VALUES ('D2', 'SUBE', '', @p0)", TestDb.SirketKodu)
+        Dim b = F.FrmBirimKarti
+        b.Show()
+        Dim d = F.FrmDepoKarti
+        d.Show()
+        ' the last row of each list is deleted until the list is empty; the grids keep their layout
+        For Each kalan In {1, 0}
+            b.DataGridView1.CurrentCell = b.DataGridView1.Item(1, b.DataGridView1.RowCount - 1)
+            b.BindingNavigatorDeleteItem.PerformClick()
+            Assert.Equal(kalan, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTBIRIM")))
+            Assert.Equal(kalan, b.DataGridView1.RowCount)
+            Assert.False(b.DataGridView1.Columns("Primary_Key").Visible)
+            d.DataGridView1.CurrentCell = d.DataGridView1.Item("Depo_Kodu", d.DataGridView1.RowCount - 1)
+            d.Bilgileri_Getir()
+            d.BtnSil.PerformClick()
+            Assert.Equal(kalan, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLDPSABIT")))
+            Assert.Equal(kalan, d.DataGridView1.RowCount)
+        Next
+        b.Close() : d.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Cari_bazda_aylik_satis_raporu()
         Baslat()
         For Each fatura In {"C1|2026-01-10|100", "C1|2026-01-20|50", "C1|2026-03-05|30", "C2|2026-01-11|999"}
