@@ -284,7 +284,10 @@ Partial Public Class FrmHizliStokKarti
 
         ' An empty exemption code blanks the combo instead of selecting an entry.
         If Me.DataGridStoklar.Item("MuafiyetKodu", DataGridStoklar.CurrentCell.RowIndex).Value = "" Then
-            CboxMuafiyetSebebi.Text = ""
+            ' Blanking only its text under Mono kept the previous product's exemption, which an edit saved;
+            ' twice, as the first -1 moves the bound list back to its first entry.
+            CboxMuafiyetSebebi.SelectedIndex = -1
+            CboxMuafiyetSebebi.SelectedIndex = -1
         Else
             CboxMuafiyetSebebi.SelectedValue = Me.DataGridStoklar.Item("MuafiyetKodu", DataGridStoklar.CurrentCell.RowIndex).Value
         End If

@@ -110,7 +110,10 @@ Partial Public Class FrmHizliStokKarti
         CBoxKdv.Text = 20
         CBoxBirim.SelectedIndex = 0
         TxtStMiktar.Text = 0
-        CboxGrupKodu.Text = ""
+        ' Emptied through SelectedIndex (blanking only its text under Mono kept the last group selected, so
+        ' picking it again changed nothing); twice, as the first -1 moves the bound list back to its first group.
+        CboxGrupKodu.SelectedIndex = -1
+        CboxGrupKodu.SelectedIndex = -1
         CboxPluTipi.SelectedIndex = 0
         TxtAlisFiyati.Text = FormatNumber(0, 2)
         TxtSatisFiyati1.Text = FormatNumber(0, 2)
@@ -215,7 +218,7 @@ Partial Public Class FrmHizliStokKarti
             ' Unticking the box resets the scale fields so no PLU data is left on a non-scale
             ' product.
             TxtPLUNo.Text = 0
-            CboxZamanBirimi.Text = ""
+            CboxZamanBirimi.SelectedIndex = -1
             CboxPluTipi.Text = ""
             TxtRisk.Text = 0
 

@@ -182,6 +182,28 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Stok_karti_ayni_grubu_art_arda_kaydeder()
+        Baslat()
+        TestDb.Deger("INSERT INTO TBLSTGRUP (Grup_Kodu, Grup_Adi, Aciklama, Sirket_Kodu) VALUES ('G2', 'ICECEK', '', @p0)", TestDb.SirketKodu)
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        ' new products in a row: two given the group ICECEK from the list, then one given none
+        For Each u In {"8690000000035|SU|G2", "8690000000042|COLA|G2", "8690000000059|AYRAN|"}
+            Dim p = u.Split("|"c)
+            kart.TxtBarkod.Text = p(0)
+            kart.barkodara()
+            kart.TxtStokAdi.Text = p(1)
+            If p(2) <> "" Then kart.CboxGrupKodu.SelectedValue = p(2)
+            kart.BtnKaydet.PerformClick()
+            Yuklenir(kart)
+            Assert.Equal(p(2), TestDb.Deger("SELECT Grup_Kodu FROM TBLSTOK WHERE Barkod=@p0", p(0)))
+        Next
+        kart.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Stok_listesinden_yeni_stok_karti_acilir()
         Baslat()
         Urun("A1", "SUT", 10)
