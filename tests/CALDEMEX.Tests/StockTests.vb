@@ -182,6 +182,28 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Stok_karti_ayni_grubu_art_arda_kaydeder()
+        Baslat()
+        TestDb.Deger("INSERT INTO TBLSTGRUP (Grup_Kodu, Grup_Adi, Aciklama, Sirket_Kodu) VALUES ('G2', 'ICECEK', '', @p0)", TestDb.SirketKodu)
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        ' new products in a row: two given the group ICECEK from the list, then one given none
+        For Each u In {"8690000000035|SU|G2", "8690000000042|COLA|G2", "8690000000059|AYRAN|"}
+            Dim p = u.Split("|"c)
+            kart.TxtBarkod.Text = p(0)
+            kart.barkodara()
+            kart.TxtStokAdi.Text = p(1)
+            If p(2) <> "" Then kart.CboxGrupKodu.SelectedValue = p(2)
+            kart.BtnKaydet.PerformClick()
+            Yuklenir(kart)
+            Assert.Equal(p(2), TestDb.Deger("SELECT Grup_Kodu FROM TBLSTOK WHERE Barkod=@p0", p(0)))
+        Next
+        kart.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Stok_listesinden_yeni_stok_karti_acilir()
         Baslat()
         Urun("A1", "SUT", 10)
@@ -580,6 +602,33 @@ Public Class StockTests
         Assert.Equal("KUTU", TestDb.Deger("SELECT Fiyat_Birimi FROM TBLSTOK WHERE Stok_Kodu='A1'"))
         Assert.Equal("KUTU", TestDb.Deger("SELECT Birim1 FROM TBLSTOK WHERE Stok_Kodu='A1'"))
         b.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Birim_ve_depo_kartinin_son_satiri_silinir()
+        Baslat()
+        TestDb.Yetkiler("104", "114")
+        TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES ('KG', 'KGM', '', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLDPSABIT (Depo_Kodu, Depo_Adi, Aciklama, Sirket_Kodu) VALUES ('D2', 'SUBE', '', @p0)", TestDb.SirketKodu)
+        Dim b = F.FrmBirimKarti
+        b.Show()
+        Dim d = F.FrmDepoKarti
+        d.Show()
+        ' the last row of each list is deleted until the list is empty; the grids keep their layout
+        For Each kalan In {1, 0}
+            b.DataGridView1.CurrentCell = b.DataGridView1.Item(1, b.DataGridView1.RowCount - 1)
+            b.BindingNavigatorDeleteItem.PerformClick()
+            Assert.Equal(kalan, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTBIRIM")))
+            Assert.Equal(kalan, b.DataGridView1.RowCount)
+            Assert.False(b.DataGridView1.Columns("Primary_Key").Visible)
+            d.DataGridView1.CurrentCell = d.DataGridView1.Item("Depo_Kodu", d.DataGridView1.RowCount - 1)
+            d.Bilgileri_Getir()
+            d.BtnSil.PerformClick()
+            Assert.Equal(kalan, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLDPSABIT")))
+            Assert.Equal(kalan, d.DataGridView1.RowCount)
+        Next
+        b.Close() : d.Close()
         HataYok()
     End Sub
 
