@@ -161,11 +161,11 @@ Public Class FrmCariListe
 
     ''' <summary>
     ''' Writes the account into the Cari_Kodu and Cari_Adi cells of the grid's current row; on the
-    ''' new-entry row a row is added first.
+    ''' new-entry row, or with no current cell (Mono's grid may leave none), a row is added first.
     ''' </summary>
     Private Sub SatiraYaz(ByVal grid As DataGridView, ByVal kod As String, ByVal adi As String)
-        Dim satir As Integer = grid.CurrentCell.RowIndex
-        If grid.Rows(satir).IsNewRow Then satir = grid.Rows.Add()
+        Dim satir As Integer = If(grid.CurrentCell Is Nothing, -1, grid.CurrentCell.RowIndex)
+        If satir < 0 OrElse grid.Rows(satir).IsNewRow Then satir = grid.Rows.Add()
         grid.Item("Cari_Kodu", satir).Value = kod
         grid.Item("Cari_Adi", satir).Value = adi
     End Sub

@@ -110,6 +110,43 @@ Public Class MiscTests
         Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLKASAISL WHERE Islem_No=@p0 AND F=0", no))
     End Sub
 
+    ''' <summary>
+    ''' The account list that comes up with a new voucher (its grid's CellEnter) writes the pick on the voucher's
+    ''' first row, by Enter and, as Mono runs it, by a double-click, though Mono's grid has then no current cell.
+    ''' </summary>
+    <Fact>
+    Public Sub Yeni_cari_fisle_acilan_listeden_secilen_hesap_ilk_satira_yazilir_ve_kaydedilir()
+        Baslat("206", "213", "214")
+        Dim ana = AnaPencere()
+        Try
+            ana.CariHesaplarToolStripMenuItem.PerformClick()
+            F.FrmCariHesaplar.BtnFisler.PerformClick()
+            Dim liste = F.FrmCariHesapFisleri
+            For Each tur In {"BORC DEKONTU|C002|Borc|Borc_Bakiye", "NAKIT TAHSILAT|C001|Alacak|Alacak_Bakiye"}
+                Dim p = tur.Split("|"c)
+                liste.ComboBox1.Text = p(0)
+                liste.EkleToolStripMenuItem.PerformClick()
+                Dim fis = F.FrmCariHesapFisi
+                Assert.True(F.FrmCariListe.Visible)
+                If p(1) = "C002" Then
+                    Dim kutu = F.FrmCariListe.TextBox1
+                    kutu.Text = "SATICI"
+                    GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(kutu, {Message.Create(kutu.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero)})
+                Else
+                    PickListTests.CiftTikla(F.FrmCariListe.DataGridView1, "Cari_Kod", p(1))
+                End If
+                Dim g = fis.DataGridView3
+                Assert.Equal(p(1), g.Item("Cari_Kodu", 0).Value)
+                g.Item(p(2), 0).Value = 300
+                Dim no = fis.txtIslemNo.Text
+                fis.Button1.PerformClick()
+                Assert.Equal(300D, Sayi("SELECT " & p(3) & " FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod=@p1 AND F=0", no, p(1)))
+            Next
+        Finally
+            TestDb.AnaPencereyiKapat(ana)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Satis_ekrani_parametreleri_eklenir_duzeltilir_silinir()
         Baslat()

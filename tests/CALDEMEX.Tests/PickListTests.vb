@@ -26,7 +26,7 @@ Public Class PickListTests
     ''' Double-clicks the cell of the grid's column holding this value as Mono runs a double-click: the
     ''' pointer over the cell, and the grid's own messages (down, up, double-click, up), then the forms work.
     ''' </summary>
-    Private Shared Sub CiftTikla(g As DataGridView, kolon As String, deger As String)
+    Friend Shared Sub CiftTikla(g As DataGridView, kolon As String, deger As String)
         CiftTikla(g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(kolon).Value) = deger).Cells(kolon))
     End Sub
 
