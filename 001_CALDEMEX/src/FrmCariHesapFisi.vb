@@ -968,6 +968,14 @@ Public Class FrmCariHesapFisi
     End Sub
 
     ''' <summary>
+    ''' A grid that loses focus leaves its current cell, as .NET raises CellLeave then; Mono's grid only ends the
+    ''' edit, so an amount typed and saved at once kept the empty Tutar and Dovizli_* cells that Kaydet's insert can't take.
+    ''' </summary>
+    Private Sub DataGridView3_Leave(sender As Object, e As EventArgs) Handles DataGridView3.Leave
+        If DataGridView3.CurrentCell IsNot Nothing Then DataGridView3_CellLeave(sender, New DataGridViewCellEventArgs(DataGridView3.CurrentCell.ColumnIndex, DataGridView3.CurrentCell.RowIndex))
+    End Sub
+
+    ''' <summary>
     ''' Having a handler stops the grid's default error dialog for bad cell values.
     ''' </summary>
     Private Sub DataGridView3_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles DataGridView3.DataError

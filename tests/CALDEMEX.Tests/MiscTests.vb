@@ -147,6 +147,36 @@ Public Class MiscTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' An amount typed into a new NAKIT ODEME voucher and Kaydet clicked at once, with no Enter, is saved: focus
+    ''' leaving the grid ends the edit and formats the row as leaving its cell does.
+    ''' </summary>
+    <Fact>
+    Public Sub Nakit_odeme_fisinde_yazilan_tutar_enter_basilmadan_kaydedilir()
+        Baslat("206", "213", "214")
+        Dim ana = AnaPencere()
+        Try
+            ana.CariHesaplarToolStripMenuItem.PerformClick()
+            F.FrmCariHesaplar.BtnFisler.PerformClick()
+            F.FrmCariHesapFisleri.ComboBox1.Text = "NAKIT ODEME"
+            F.FrmCariHesapFisleri.EkleToolStripMenuItem.PerformClick()
+            Dim fis = F.FrmCariHesapFisi
+            PickListTests.CiftTikla(F.FrmCariListe.DataGridView1, "Cari_Kod", "C002")
+            Dim g = fis.DataGridView3
+            g.Focus()
+            g.CurrentCell = g.Item("Borc", 0)
+            g.BeginEdit(True)
+            g.EditingControl.Text = "75,25"
+            fis.Button1.Focus()
+            Dim no = fis.txtIslemNo.Text
+            fis.Button1.PerformClick()
+            Assert.Equal(75.25D, Sayi("SELECT Borc FROM TBLNAKIT WHERE IslemNo=@p0 AND Cari_Kodu='C002' AND F=0", no))
+            Assert.Equal(75.25D, Sayi("SELECT Borc_Bakiye FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='C002' AND F=0", no))
+        Finally
+            TestDb.AnaPencereyiKapat(ana)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Satis_ekrani_parametreleri_eklenir_duzeltilir_silinir()
         Baslat()
