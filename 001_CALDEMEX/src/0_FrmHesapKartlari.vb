@@ -82,6 +82,7 @@ Public Class FrmHesapKartları
                        MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp,
                        "© Cyletix Yazılım")
         If cevap = MsgBoxResult.Yes Then
+            If DataGridView1.CurrentCell Is Nothing Then Exit Sub
             Dim satir As Integer = DataGridView1.CurrentCell.RowIndex
             ' The branch code is part of the match, so an account with the same code in another
             ' branch is kept.
@@ -124,6 +125,8 @@ Public Class FrmHesapKartları
             FrmHesapKartiEkle.CboxAnaHesap.Visible = False
             FrmHesapKartiEkle.CboxAnaHesap.Text = ""
         Else
+            FrmHesapKartiEkle.Label3.Visible = True
+            FrmHesapKartiEkle.CboxAnaHesap.Visible = True
         End If
 
     End Sub
