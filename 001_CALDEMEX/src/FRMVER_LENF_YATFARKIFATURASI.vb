@@ -43,13 +43,14 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
     "   WHILE @@FETCH_STATUS <> -1    " &
     "       begin " &
 " set @iskontoorani=REPLACE(ISNULL((SELECT  Indirim as [data()] FROM TBL_SDFATURA where Tur='Indirim' AND ID=@primary FOR XML PATH('')),''),' ',' ' ) " &
-" set @BirimFiyatIndirimliKdvHaric =(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/@miktar" &
+" set @BirimFiyatIndirimliKdvHaric =ISNULL((@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/NULLIF(@miktar,0),0)" &
 " set @NetBirimFiyat=@BirimFiyatIndirimliKdvHaric+((@BirimFiyatIndirimliKdvHaric*@kdv)/100)" &
 " set @TutarIndirimliKdvHaric=(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))" &
-" set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-((((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100))" &
+" set @NetTutar=@TutarIndirimliKdvHaric+((@TutarIndirimliKdvHaric*@kdv)/100)" &
 " if (@vergikodu='9015') " &
   "   begin " &
   "   set @TevkifatTutari=(((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100 " &
+  "   set @NetTutar=@NetTutar-@TevkifatTutari " &
   "   end" &
 " else" &
 " begin " &
@@ -79,12 +80,13 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         PrintDocument1.PrinterSettings.PrinterName = PrintDialog1.PrinterSettings.PrinterName
         PrintPreviewDialog1.ShowDialog()
         ' Runs only after the preview dialog closes, so the rows written above exist only while
-        ' this invoice is being printed. The delete filters on IslemNo alone.
+        ' this invoice is being printed. The delete filters on IslemNo and company.
         Dim sil As String
-        sil = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@prmIslemNo "
+        sil = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@prmIslemNo AND SirketKodu=@prmSirketKodu "
         Dim silkmt As New SqlCommand(sil, baglanti)
         Dim silad As New SqlDataAdapter(silkmt)
         silkmt.Parameters.AddWithValue("@prmIslemNo", TxtIslemNo.Text)
+        silkmt.Parameters.AddWithValue("@prmSirketKodu", FrmGiris.txtsubekodu.Text)
         silkmt.ExecuteNonQuery()
         FrmFaturalar.Yenile()
     End Sub
@@ -162,6 +164,10 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             DataGridKalemler.Rows(DataGridKalemler.CurrentCell.RowIndex).Cells("Indirim").ReadOnly = True
         End If
 
+        ' This default is applied before the price conversion below, so a row with no Kdv_D_H yet
+        ' is converted according to the default.
+        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
+
         ' A KDV-inclusive price is turned into the exclusive one. Example: Birim_Fiyat2 118 with
         ' Kdv 18 gives 118 / 1.18 = 100.0000.
         If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = "Dahil" Then
@@ -169,10 +175,6 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         Else
             DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = System.Math.Round(CDbl(DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value), 4)
         End If
-
-        ' This default is applied after the price conversion above. On a row with no Kdv_D_H yet,
-        ' this edit therefore copied the price as exclusive.
-        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
         ' Compared with Nothing, an empty or zero cell also matches, so such cells are simply set
         ' to 0 again.
         If DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = 0
