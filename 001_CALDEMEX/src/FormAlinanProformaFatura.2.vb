@@ -24,8 +24,8 @@ Partial Public Class FormAlinanProformaFatura
             cols.Items.Add(DataGridKalemler.Columns(i).Name)
         Next
 
-        ' Strings.Split on an empty string returns one empty element, so with no saved column list
-        ' every grid column ends up hidden.
+        ' Strings.Split on an empty string returns one empty element; with no saved column list
+        ' no grid column is hidden below.
         result = Split(strKolonSecilen, ",")
         For i = 0 To UBound(result)
             SecilenList.Items.Add(result(i))
@@ -34,7 +34,7 @@ Partial Public Class FormAlinanProformaFatura
         For Each item As Object In cols.Items
             ' Items.Contains uses Equals, so names must match exactly, case and spaces included;
             ' Option Compare Text does not apply here.
-            If Not SecilenList.Items.Contains(item) Then
+            If strKolonSecilen <> "" AndAlso Not SecilenList.Items.Contains(item) Then
                 KaldirilanList.Items.Add(item)
                 DataGridKalemler.Columns(item.ToString).Visible = False
             End If
@@ -115,9 +115,9 @@ Partial Public Class FormAlinanProformaFatura
         For i = 0 To bsource.Count - 1
             ComboBox1.Items.Add(DataGridView2.Item("Sembol", i).Value)
         Next i
-        ' Throws if the company has no currency rows, because index 0 does not exist in an empty
-        ' list.
-        ComboBox1.SelectedIndex = 0
+        ' Nothing is selected if the company has no currency rows, because index 0 does not exist
+        ' in an empty list.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
 
     End Sub
 
