@@ -25,8 +25,8 @@ Partial Public Class FormAlinanProformaFatura
         DataGridView4.DataSource = bskr832
         Me.DataGridView4.Refresh()
 
-        ' Any exception here is swallowed. A value written before the failing line stays in the
-        ' row, and later values are not updated.
+        ' Any exception here is shown to the user. A value written before the failing line stays
+        ' in the row, and later values are not updated.
         Try
             Dim birimfiyati As Double = 0
             Dim hesaplanan_puan As Double = 0
@@ -149,14 +149,11 @@ Partial Public Class FormAlinanProformaFatura
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = hesaplanan_puan_degeri
                     End If
 
-                    'BİRİM1 SEÇİLDİ İSE VE FİYAT BİRİMİ DE BİRİM1 İDİ İSE BİRİM1FİYAT OLARAK HESAPLANMALIDIR.
-                    If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And
-                    DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value And
-                    fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
+                    'SEÇİLEN BİRİM FİYAT BİRİMİ İLE AYNI İSE ALIŞ FİYATI OLARAK HESAPLANMALIDIR.
+                    If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value Then
 
-                        ' No conversion is needed. When the chosen unit equals fiyatbirimi and
-                        ' that unit is Birim2 or Birim3, no branch matches and the row keeps its
-                        ' price and points.
+                        ' No conversion is needed when the chosen unit equals fiyatbirimi,
+                        ' whichever of Birim1, Birim2 or Birim3 it is.
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value
                         hesaplanan_puan = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
                         hesaplanan_puan_degeri = hesaplanan_puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
@@ -168,7 +165,7 @@ Partial Public Class FormAlinanProformaFatura
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -256,7 +253,6 @@ Partial Public Class FormAlinanProformaFatura
         For sayici = 0 To DataGridKalemler.RowCount - 1
 
             gecici_toplam_kdv += DataGridKalemler.Item("Kdv_Tutari", sayici).Value
-            toplam_ekvergi += DataGridKalemler.Item("Vergi_Tutari", sayici).Value
             toplam += DataGridKalemler.Item("NetTutar", sayici).Value
             toplam_puan += DataGridKalemler.Item("Puan", sayici).Value
             toplam_puan_degeri += DataGridKalemler.Item("Puan_Degeri", sayici).Value
@@ -280,6 +276,7 @@ Partial Public Class FormAlinanProformaFatura
                 toplam_kdv += hesaplanan_vergi
 
             End If
+            toplam_ekvergi += DataGridKalemler.Item("Vergi_Tutari", sayici).Value
 
 
         Next
