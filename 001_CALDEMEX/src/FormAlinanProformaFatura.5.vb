@@ -216,7 +216,7 @@ Partial Public Class FormAlinanProformaFatura
     Public Sub faturanokontrol()
         Dim sorgu7 As String = Nothing
 
-        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And Not uyarildimi Then
+        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
 
             ' RTRIM on both sides makes trailing spaces in the stored number irrelevant, so the
             ' returned value can be compared with the typed text.
