@@ -4,9 +4,9 @@ Partial Public Class FormAlinanProformaFatura
 
     ''' <summary>
     ''' Saves the header and lines under TxtIslemNo. The order matters: validation prompts run
-    ''' first, then any live copy is retired, then the account lock is checked, then the rows are
-    ''' inserted. Any prompt answered No, or a locked account, stops the save partway through this
-    ''' sequence.
+    ''' first, then the account lock is checked, then any live copy is retired and the rows are
+    ''' inserted in one transaction. Any prompt answered No, or a locked account, stops the save
+    ''' partway through this sequence.
     ''' </summary>
     Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
         If Len(txtfaturano.Text) = 0 Then
@@ -117,9 +117,6 @@ Partial Public Class FormAlinanProformaFatura
             sate.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
             sate.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
             sate.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
-            ' This commits on its own before the lock check. If the account turns out to be
-            ' locked, the earlier copy stays retired and no new copy is written.
-            sate.ExecuteNonQuery()
 
             Dim cari_kilit As String
 
@@ -159,6 +156,13 @@ Partial Public Class FormAlinanProformaFatura
             End If
 
 
+            ' The retire batch runs only after the lock check, in one transaction with the inserts
+            ' below, so a failed save leaves the earlier copy live.
+            Dim kayitIslemi As SqlTransaction = baglanti.BeginTransaction()
+            Try
+            sate.Transaction = kayitIslemi
+            sate.ExecuteNonQuery()
+
             Dim BindCekIslemler As New BindingSource
             Dim CekIslemDt As New DataSet
             Dim addekstre As String
@@ -190,7 +194,7 @@ Partial Public Class FormAlinanProformaFatura
             'Otv_Muafiyet_Kodu
             adddekstre.Parameters.Add("@Otv_Muafiyet_Kodu", SqlDbType.VarChar, 50).Value = ""
             ' The totals are passed as text and converted when the command runs. A blank or
-            ' non-numeric total makes the insert fail after the old copy has already been retired.
+            ' non-numeric total makes the insert fail and the whole save roll back.
             adddekstre.Parameters.Add("@T_Masraf", SqlDbType.Money).Value = TxtToplamMasraf.Text
             adddekstre.Parameters.Add("@T_Indirim", SqlDbType.Money).Value = TxtToplamIndirim.Text
             adddekstre.Parameters.Add("@T_Tutar", SqlDbType.Money).Value = TxtToplam.Text
@@ -274,9 +278,10 @@ Partial Public Class FormAlinanProformaFatura
             adddekstre.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
 
             adddekstre.CommandType = CommandType.Text
-            ' The header and each line run as separate commands outside the retire batch's
-            ' transaction. A failure inside the loop leaves the header with only the lines written
-            ' so far.
+            ' The header and each line run as separate commands inside the same transaction as the
+            ' retire batch. A failure inside the loop rolls back the header, the lines and the
+            ' retire step.
+            adddekstre.Transaction = kayitIslemi
             adddekstre.ExecuteNonQuery()
 
             Dim x As Integer
@@ -296,12 +301,13 @@ Partial Public Class FormAlinanProformaFatura
                     ' A local declared inside the loop without an initializer keeps its value
                     ' between iterations. A discount row therefore reuses the ID of the most
                     ' recent non-discount line written before it, which ties the discount to that
-                    ' item.
+                    ' item. A discount row with no such line before it gets a new ID.
                     Dim Idd As String
                     If DataGridKalemler.Item("Tur", x).Value <> "Indirim" Then
                         Idd = Guid.NewGuid.ToString()
                         YeniCariMuh.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = Idd
                     Else
+                        If Idd Is Nothing Then Idd = Guid.NewGuid.ToString()
                         YeniCariMuh.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = Idd
                     End If
 
@@ -467,9 +473,15 @@ Partial Public Class FormAlinanProformaFatura
                     YeniCariMuh.Parameters.Add("@Cari_Adi", SqlDbType.VarChar, 250).Value = txtcariadi.Text
                     YeniCariMuh.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
                     YeniCariMuh.CommandType = CommandType.Text
+                    YeniCariMuh.Transaction = kayitIslemi
                     YeniCariMuh.ExecuteNonQuery()
                 End If
             Next
+            kayitIslemi.Commit()
+            Catch
+                kayitIslemi.Rollback()
+                Throw
+            End Try
             ' The handler keeps running after Close. The counters are reset and the list refreshed
             ' afterwards.
             Me.Close()
