@@ -206,11 +206,11 @@ Partial Public Class FormAlinanProformaFatura
 
             Dim dizi As Object
 
-            ' The saved setting is a comma-separated list of column names. Each piece becomes one
-            ' entry in the visible list.
+            ' The saved setting is a comma-separated list of column names. Each non-empty piece
+            ' becomes one entry in the visible list.
             dizi = Split(kolonlar, ",", -1, CompareMethod.Text)
             For i As Integer = 0 To UBound(dizi) Step 1
-                SecilenList.Items.Add(dizi(i))
+                If CStr(dizi(i)) <> "" Then SecilenList.Items.Add(dizi(i))
             Next
 
             ' Any grid column whose exact name is not in the saved list is offered as a removed
