@@ -257,14 +257,13 @@ Partial Public Class FrmAlimFaturasi
 
             Try
                 Dim KDV As Integer = CInt(DataGridView4().Item("Kdv_Oran1", 0).Value)
-                ' The literal "0,01" is converted to Double by the current culture, so this
-                ' multiplier is 1 + VAT/100 only where the comma is the decimal separator.
+                ' The multiplier is 1 + VAT/100 in every culture.
                 ' Example: KDV 18 and Satis_Fiyati1 100 give 100 * 118 * 0.01 = 118.00, the
                 ' VAT-inclusive sale price.
-                DataGridKalemler().Item("Sf1", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4().Item("Satis_Fiyati1", 0).Value * ((100 + KDV) * "0,01"), 2), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
-                DataGridKalemler().Item("Sf2", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4().Item("Satis_Fiyati2", 0).Value * ((100 + KDV) * "0,01"), 2), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
-                DataGridKalemler().Item("Sf3", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4().Item("Satis_Fiyati3", 0).Value * ((100 + KDV) * "0,01"), 2), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
-                DataGridKalemler().Item("Sf4", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4().Item("Satis_Fiyati4", 0).Value * ((100 + KDV) * "0,01"), 2), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+                DataGridKalemler().Item("Sf1", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4().Item("Satis_Fiyati1", 0).Value * ((100 + KDV) * 0.01), 2), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+                DataGridKalemler().Item("Sf2", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4().Item("Satis_Fiyati2", 0).Value * ((100 + KDV) * 0.01), 2), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+                DataGridKalemler().Item("Sf3", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4().Item("Satis_Fiyati3", 0).Value * ((100 + KDV) * 0.01), 2), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
+                DataGridKalemler().Item("Sf4", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4().Item("Satis_Fiyati4", 0).Value * ((100 + KDV) * 0.01), 2), 2, TriState.UseDefault, TriState.UseDefault, TriState.UseDefault)
 
                 ' KDV is reused from the sale-price lines above. For "Hariç" it must become 0 so
                 ' no VAT is added to Birim_Fiyat2 or removed from Birim_Fiyat.
@@ -280,7 +279,7 @@ Partial Public Class FrmAlimFaturasi
                     If DataGridKalemler().Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = "Hariç" Then
                         DataGridKalemler().Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4().Item("Alis_Fiyati1", 0).Value
                     Else
-                        DataGridKalemler().Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4().Item("Alis_Fiyati1", 0).Value * ((100 + KDV) * "0,01")
+                        DataGridKalemler().Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4().Item("Alis_Fiyati1", 0).Value * ((100 + KDV) * 0.01)
                     End If
                 End If
 
