@@ -91,7 +91,6 @@ Partial Public Class FrmAlimFaturasi
         For i = 0 To DataGridKalemler.RowCount - 1 Step 1
 
             ktoplam = ktoplam + DataGridKalemler.Item("Kdv_Tutari", i).Value
-            vtoplam = vtoplam + DataGridKalemler.Item("Vergi_Tutari", i).Value
             ntoplam = ntoplam + DataGridKalemler.Item("NetTutar", i).Value
             Puan = Puan + DataGridKalemler.Item("Puan", i).Value
             Puandeg = Puandeg + DataGridKalemler.Item("Puan_Degeri", i).Value
@@ -119,6 +118,8 @@ Partial Public Class FrmAlimFaturasi
 
                 tevkifat = tevkifat + vtplmtevk
             End If
+
+            vtoplam = vtoplam + DataGridKalemler.Item("Vergi_Tutari", i).Value
 
         Next
 
@@ -175,11 +176,14 @@ Partial Public Class FrmAlimFaturasi
                         DataGridView4.DataSource = bs
                         DataGridView4.Refresh()
 
-                        ' Unit price after discounts, taken from the discounted net: 855 over 10
-                        ' units gives 85.5.
-                        brutfiyat = DataGridKalemler.Item("NetTutar", mk).Value / DataGridKalemler.Item("Miktar", mk).Value
-
                         Try
+                            ' Unit price after discounts, taken from the discounted net: 855 over 10
+                            ' units gives 85.5.
+                            If DataGridKalemler.Item("Miktar", mk).Value = 0 Then
+                                Throw New DivideByZeroException()
+                            End If
+                            brutfiyat = DataGridKalemler.Item("NetTutar", mk).Value / DataGridKalemler.Item("Miktar", mk).Value
+
                             ' Quantity and price are set only when the line's unit matches the
                             ' stock card's price unit; a line in any other unit is still inserted,
                             ' with zero quantity and price.
