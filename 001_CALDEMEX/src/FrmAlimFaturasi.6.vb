@@ -4,7 +4,8 @@ Partial Public Class FrmAlimFaturasi
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' The form is cleared before the lookup so that an unknown IslemNo leaves an empty form.
+    ''' The form is cleared before the lookup so that an unknown IslemNo leaves a new form (first
+    ''' depot), keeping the invoice number typed before Enter.
     ''' </summary>
     Public Sub Fatura_Bul_Goster()
         DataGridKalemler.Rows.Clear()
@@ -13,6 +14,12 @@ Partial Public Class FrmAlimFaturasi
         txtcariadi.Text = ""
         DtFaturaTarihi.Value = Now
         DtIrsaliyeTarihi.Value = Now
+        txtsiparisislemno.Text = ""
+        CBoxKasa.SelectedIndex = -1
+        CBoxDepo.SelectedIndex = 0
+        TextBox31.Text = ""
+        TextBox27.Text = ""
+        TextBox28.Text = ""
 
 
         ' Only rows with F='0' are loaded, scoped to the company code entered on FrmGiris.
@@ -29,6 +36,7 @@ Partial Public Class FrmAlimFaturasi
         ' it is still open. SqlClient allows this only when the connection permits multiple active
         ' result sets.
         dr = cmd.ExecuteReader
+        Try
 
         If dr.Read Then
             faturaprimary = dr("Primary_Key").ToString()
@@ -75,6 +83,7 @@ Partial Public Class FrmAlimFaturasi
             cmd2.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
             Dim dr2 As SqlDataReader
             dr2 = cmd2.ExecuteReader
+            Try
             Dim i As Integer = 0
 
             While dr2.Read
@@ -164,7 +173,9 @@ Partial Public Class FrmAlimFaturasi
                 i = i + 1
             End While
 
-            dr2.Close()
+            Finally
+                dr2.Close()
+            End Try
 
             ' Totals are computed only after every line has been loaded.
             Satirtoplamlarial()
@@ -172,7 +183,9 @@ Partial Public Class FrmAlimFaturasi
             ' This is the path taken when no header row matches.
             Label30.Text = "0"
         End If
-        dr.Close()
+        Finally
+            dr.Close()
+        End Try
     End Sub
 
     Private Sub TextBox1_LostFocus(sender As Object, e As EventArgs) Handles txtfaturano.LostFocus
