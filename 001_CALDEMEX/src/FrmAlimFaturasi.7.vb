@@ -3,7 +3,7 @@ Partial Public Class FrmAlimFaturasi
 
     ''' <summary>
     ''' Saves the purchase invoice shown on the form. It checks the lines, asks for confirmation,
-    ''' flags any earlier live copy with the same IslemNo, checks the supplier lock, then writes the
+    ''' checks the supplier lock, flags any earlier live copy with the same IslemNo, then writes the
     ''' header and lines, updates stock prices, and posts to stock, account and cash. Each statement
     ''' runs as its own command on baglanti. Only the flagging batch is wrapped in a transaction.
     ''' </summary>
@@ -19,8 +19,8 @@ Partial Public Class FrmAlimFaturasi
                           "Gecerli Modul : Fatura\Alım Faturası", 4 + 32 + 16384, "© Cyletix Yazılım")
             ' The MsgBox flags are Yes/No, question icon and set-foreground. A return of 6 is Yes.
             If onay = 6 Then
-                ' Answering Yes ends this whole loop, so the rows after it are not checked for a
-                ' missing unit or stock code. Discount ("Indirim") rows are exempt. All loops stop
+                ' Answering Yes moves on to the next row, so the rows after it are still checked for
+                ' a missing unit or stock code. Discount ("Indirim") rows are exempt. All loops stop
                 ' one row short of Rows.Count, so the last grid row is never checked or saved.
                 For i As Integer = 0 To DataGridKalemler.Rows.Count - 2
                     If DataGridKalemler.Item("Birim", i).Value = Nothing And
@@ -29,7 +29,7 @@ Partial Public Class FrmAlimFaturasi
                                        "Dizin : " & vbCr & Application.ExecutablePath & vbCr &
                                        "Gecerli Modul : Fatura\Alım Faturası", 16 + 4 + 32 + 16384, "© Cyletix Yazılım")
                         If uyari = 6 Then
-                            Exit For
+                            Continue For
                         Else
                             Exit Sub
                         End If
@@ -41,7 +41,7 @@ Partial Public Class FrmAlimFaturasi
                         Exit Sub
                     End If
                 Next
-                ' Quantity is compared with the text "0". As with the other checks, Yes ends the
+                ' Quantity is compared with the text "0". As with the unit price check, Yes ends the
                 ' loop for the remaining rows.
                 For i As Integer = 0 To DataGridKalemler.Rows.Count - 2
                     If DataGridKalemler.Item("Miktar", i).Value = "0" And
@@ -73,8 +73,8 @@ Partial Public Class FrmAlimFaturasi
                 ' When a live header exists (F=0), this flags the earlier copy's account, header,
                 ' line, stock and cash rows with F=1 instead of deleting them. Only the header
                 ' count decides whether anything is flagged. The line and cash updates carry no
-                ' F=0 filter. The batch commits on its own, before the lock check and before any
-                ' new row is written.
+                ' F=0 filter. The batch is run after the supplier lock check and commits on its
+                ' own, before any new row is written.
                 Dim sorg As String =
                             "declare @sayi as int" & vbCr &
                             "BEGIN TRAN " & vbCr &
@@ -90,7 +90,6 @@ Partial Public Class FrmAlimFaturasi
                 CMD.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
                 CMD.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
                 CMD.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
-                CMD.ExecuteNonQuery()
 
 
                 ' ExecuteScalar gives Nothing when no supplier row matches and DBNull when Kilit
@@ -112,7 +111,7 @@ Partial Public Class FrmAlimFaturasi
                     If Kilit = "Etkin" Then
                         MsgBox("Uyarı : " & vbCr & "Seçmiş Oldugunuz Cari Kilitlenmiştir.İşlem Yapılamamaktadır" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alım Faturası", 64 + 16384, "© Cyletix Yazılım")
                         ' The supplier fields are cleared so another supplier has to be picked
-                        ' before saving again. The earlier copy flagged above stays flagged.
+                        ' before saving again. The earlier copy is left as it is.
                         txtcarikod.Text = ""
                         txtcariadi.Text = ""
                         Exit Sub
@@ -120,6 +119,7 @@ Partial Public Class FrmAlimFaturasi
                 Else
                     MsgBox("Uyarı : " & vbCr & "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alım Faturası", 64 + 16384, "© Cyletix Yazılım")
                 End If
+                CMD.ExecuteNonQuery()
 
                 Dim bs As New BindingSource
                 Dim ds As New DataSet
@@ -209,11 +209,12 @@ Partial Public Class FrmAlimFaturasi
                         Dim kalcmd As New SqlClient.SqlCommand(kalsorg, baglanti)
                         ' Satir has no initializer, so Visual Basic keeps its value from one pass
                         ' of the loop to the next. A discount row therefore stores the ID of the
-                        ' nearest earlier non-discount line saved in this loop. That links the
+                        ' nearest earlier non-discount line saved in this loop, or a new ID when
+                        ' there is none. That links the
                         ' discount to its line, so a discount must sit below the line it belongs
                         ' to in the grid.
                         Dim Satir As String
-                        If DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
+                        If DataGridKalemler.Item("Tur", i).Value <> "Indirim" OrElse Satir Is Nothing Then
                             Satir = Guid.NewGuid.ToString()
                             kalcmd.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = Satir
                         Else
