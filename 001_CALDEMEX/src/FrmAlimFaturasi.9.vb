@@ -67,7 +67,7 @@ Partial Public Class FrmAlimFaturasi
 
 
             ' Otherwise the entered price is used as the net price, only rounded to 4 decimals.
-            DataGridKalemler("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round(CDbl(DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value), 4)
+            DataGridKalemler("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round(If(Convert.ToString(DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value) = "", 0, CDbl(DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value)), 4)
 
         End If
 
