@@ -9,9 +9,9 @@ Partial Public Class FrmAlimIrsaliyesi
             ' Single quotes are doubled so each value stays inside its SQL string literal. The
             ' match covers only rows with F='0' in the branch typed on FrmGiris.
             strdeger_al("Select RTRIM(Irsaliye_No) AS Irsaliye_No From TBL_AGIRSALIYE where RTRIM(Irsaliye_No)='" & Replace(txtirsaliyeno.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(TxtCarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Irsaliye_No", "-1", kontrolirsaliyeno)
-            ' The stored number is trimmed in SQL but the typed one is not, so trailing spaces in
-            ' the box prevent a match.
-            If txtirsaliyeno.Text = kontrolirsaliyeno Then
+            ' The stored number is trimmed in SQL and the typed one is trimmed here, so trailing
+            ' spaces in the box do not prevent a match.
+            If RTrim(txtirsaliyeno.Text) = kontrolirsaliyeno Then
                 MsgBox(txtirsaliyeno.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 txtirsaliyeno.BackColor = Color.Red
                 txtirsaliyeno.ForeColor = Color.Black
