@@ -6,7 +6,7 @@ Partial Public Class FrmAlimIrsaliyesi
 #Region "Kaydet"
 
     ''' <summary>
-    ''' Saves in this order: finalizes earlier drafts of this IslemNo, checks the customer lock,
+    ''' Saves in this order: checks the customer lock, finalizes earlier drafts of this IslemNo,
     ''' inserts the header, inserts each line, posts according to company settings, refreshes the
     ''' list and closes. Every statement runs on the shared connection baglanti, which must already
     ''' be open. Only the draft batch below runs inside a transaction; the header and line inserts
@@ -26,7 +26,6 @@ Partial Public Class FrmAlimIrsaliyesi
         komut61.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
         komut61.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
         komut61.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
-        komut61.ExecuteNonQuery()
 
         Dim Binddd As New BindingSource
         Dim Ds3 As New DataSet
@@ -53,15 +52,17 @@ Partial Public Class FrmAlimIrsaliyesi
                 yanit1 = MsgBox("Uyarı : " & vbCr & "Seçmiş Oldugunuz Cari Kilitlenmiştir.İşlem Yapılamamaktadır" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Irsaliye\Alım Irsaliyesi", MsgBoxStyle.MsgBoxHelp Or MsgBoxStyle.Information, "© Cyletix Yazılım")
                 TxtCarikod.Text = ""
                 Txtcariadi.Text = ""
-                ' Leaves before any header or line is inserted. The draft finalization above has
-                ' already committed and stays in effect.
+                ' Leaves before the draft finalization runs and before any header or line is
+                ' inserted.
                 Exit Sub
             Else
             End If
         Catch ex As ArgumentOutOfRangeException
             Dim yanit1 As Integer
             yanit1 = MsgBox("Uyarı : " & vbCr & "Hata Oluştu.Lütfen Cari Seçiniz" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Irsaliye\Alım Irsaliyesi", MsgBoxStyle.MsgBoxHelp Or MsgBoxStyle.Information, "© Cyletix Yazılım")
+            Exit Sub
         End Try
+        komut61.ExecuteNonQuery()
 
 #Region "Insert"
         ' SQL pairs the column list and the VALUES list by position, so a column added to one must
@@ -244,9 +245,9 @@ Partial Public Class FrmAlimIrsaliyesi
                 ' non-discount line before it. For example, rows item A, discount, item B,
                 ' discount give the first discount A's ID and the second one B's. Reordering the
                 ' grid changes which line a discount is tied to. Before any non-discount line has
-                ' been saved, UUId is still Nothing.
+                ' been saved, UUId is still Nothing and the discount line gets an ID of its own.
                 Dim UUId As String
-                If DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
+                If DataGridKalemler.Item("Tur", i).Value <> "Indirim" Or UUId Is Nothing Then
                     UUId = Guid.NewGuid.ToString
                     Komut2.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = UUId
                 Else
@@ -291,8 +292,9 @@ Partial Public Class FrmAlimIrsaliyesi
                 End If
 
                 ' The net unit price is the line net total divided by the quantity, so NetTutar
-                ' 250 and Miktar 10 give 25. An empty or zero NetTutar stores 0 without dividing.
-                If DataGridKalemler.Item("NetTutar", i).Value = Nothing Or DataGridKalemler.Item("NetTutar", i).Value = 0 Then
+                ' 250 and Miktar 10 give 25. An empty or zero NetTutar or Miktar stores 0 without
+                ' dividing.
+                If DataGridKalemler.Item("NetTutar", i).Value = Nothing Or DataGridKalemler.Item("NetTutar", i).Value = 0 Or DataGridKalemler.Item("Miktar", i).Value = Nothing Or DataGridKalemler.Item("Miktar", i).Value = 0 Then
                     Komut2.Parameters.Add("@Net_Birim_Fiyat", SqlDbType.Money).Value = 0
                 Else
                     Komut2.Parameters.Add("@Net_Birim_Fiyat", SqlDbType.Money).Value = DataGridKalemler.Item("NetTutar", i).Value / DataGridKalemler.Item("Miktar", i).Value
