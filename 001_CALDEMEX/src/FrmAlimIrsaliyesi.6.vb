@@ -281,7 +281,8 @@ Partial Public Class FrmAlimIrsaliyesi
             TextBox31.Text = oku3("Aciklama").ToString
             TextBox78.Text = oku3("Tasiyici_Unvan").ToString
             TextBox77.Text = oku3("Tasiyici_VKN_TCKN").ToString
-            DateTimePicker5.Value = CType(oku3("Tasima_Tarihi").ToString, Date)
+            If Not IsDBNull(oku3("Tasima_Tarihi")) Then DateTimePicker5.Value = CType(oku3("Tasima_Tarihi").ToString, Date)
+            oku3.Close()
             ' This runs after the header fields are filled. If the account is locked, it clears
             ' the supplier code and name, but the line items and invoices below still load. A
             ' later supplier-filtered movement search then uses an empty code.
@@ -338,6 +339,7 @@ Partial Public Class FrmAlimIrsaliyesi
                 DataGridKalemler.Item("Kdv_D_H", kayitsayi3).Value = oku2("Kdv_D_H").ToString
                 kayitsayi3 = kayitsayi3 + 1
             End While
+            oku2.Close()
             ' Runs once, after all lines are in the grid.
             Satirtoplamlarial()
 
@@ -358,6 +360,7 @@ Partial Public Class FrmAlimIrsaliyesi
             DataGridView6.Columns("Primary_Key").Visible = False
             DataGridView6.Columns("Sirket_Kodu").Visible = False
         Else
+            oku3.Close()
             Label30.Text = "0"
         End If
 
@@ -397,10 +400,10 @@ Partial Public Class FrmAlimIrsaliyesi
         Dim oku1 As SqlDataReader = komut1.ExecuteReader
         Dim rowArea As DataRow()
         While oku1.Read()
-            d = oku1("Irsaliye_No").ToString
-            ' Irsaliye_No may hold several entries joined by ";", and each piece becomes its own
+            d = oku1("Irsaliye_IslemNo").ToString
+            ' Irsaliye_IslemNo may hold several entries joined by ";", and each piece becomes its own
             ' row, e.g. "12;15" gives rows with irsaliye_islemno "12" and "15". Pieces are not
-            ' trimmed, so "12; 15" yields " 15". An empty Irsaliye_No still gives one row with an
+            ' trimmed, so "12; 15" yields " 15". An empty Irsaliye_IslemNo still gives one row with an
             ' empty piece.
             Dim p() = d.Split(";")
             For i = 0 To p.Length - 1
