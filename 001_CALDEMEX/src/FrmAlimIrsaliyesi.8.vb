@@ -80,10 +80,14 @@ Partial Public Class FrmAlimIrsaliyesi
                         ' exist, and the indexer throws ArgumentOutOfRangeException.
                         DataGridView4.DataSource = Link11
                         DataGridView4.Refresh()
-                        ' This is the price per unit as entered on the row. For example, a net
-                        ' total of 480 for quantity 2 gives 240.
-                        BirBirimFiyati = DataGridKalemler("NetTutar", I).Value / DataGridKalemler("Miktar", I).Value
                         Try
+                            Dim miktarDegeri = DataGridKalemler("Miktar", I).Value
+                            If IsDBNull(miktarDegeri) OrElse CStr(miktarDegeri) = "" OrElse CDbl(miktarDegeri) = 0 Then
+                                Throw New System.DivideByZeroException()
+                            End If
+                            ' This is the price per unit as entered on the row. For example, a net
+                            ' total of 480 for quantity 2 gives 240.
+                            BirBirimFiyati = DataGridKalemler("NetTutar", I).Value / DataGridKalemler("Miktar", I).Value
                             ' These checks run in sequence, so if two unit names are equal, the
                             ' later match wins.
                             If DataGridKalemler("Birim", I).Value = DataGridView4("Birim1", 0).Value Then
