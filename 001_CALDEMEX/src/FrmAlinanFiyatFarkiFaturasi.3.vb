@@ -139,9 +139,9 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
 
         Next
 
-        ' This needs at least one currency row for the company, because selecting index 0 in an
-        ' empty ComboBox throws.
-        ComboBox1.SelectedIndex = 0
+        ' Index 0 is selected only when the company has at least one currency row, because
+        ' selecting index 0 in an empty ComboBox throws.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
 
     End Sub
 
