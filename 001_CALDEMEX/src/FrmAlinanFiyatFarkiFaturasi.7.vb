@@ -80,8 +80,8 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                     ' batch flags the related account movements, header, lines, stock movements
                     ' and cash transactions with F=1. The inserts below then add the new version
                     ' with F=0, so saving again under the same IslemNo replaces the live rows
-                    ' instead of adding a second live set. The transaction covers only this batch;
-                    ' the header and line inserts run later as separate commands.
+                    ' instead of adding a second live set. This batch runs after the account lock
+                    ' check, in one transaction with the header and line inserts below.
                     sorgula = "declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=" & _
                     "(select count(IslemNo) from tbl_Agfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 begin" & vbCr & _
                     " UPDATE TBLCARIHAR   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu " & _
@@ -94,7 +94,6 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                     cmd.Parameters.Add("@IslemNo", SqlDbType.VarChar).Value = TxtIslemNo.Text
                     cmd.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar).Value = FrmGiris.txtsubekodu.Text
                     cmd.Parameters.Add("@Kullanici", SqlDbType.VarChar).Value = FrmGiris.TxtKullaniciAdi.Text
-                    cmd.ExecuteNonQuery()
 
                     Dim kililtlu As String
                     ' Single quotes are doubled so both values stay inside their SQL string
@@ -118,6 +117,11 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                             Exit Sub
                         End If
                     End If
+
+                    Dim tran As SqlClient.SqlTransaction = baglanti.BeginTransaction()
+                    Try
+                    cmd.Transaction = tran
+                    cmd.ExecuteNonQuery()
 
                     Dim kaydet As String
 
@@ -308,6 +312,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                     Cmd.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
                     Cmd.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
                     Cmd.CommandType = CommandType.Text
+                    Cmd.Transaction = tran
 
                     Cmd.ExecuteNonQuery()
 
@@ -341,10 +346,11 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                                 cmd2 = New SqlClient.SqlCommand(Kaydet2, baglanti)
                                 Dim sonID As String
                                 ' A discount row reuses sonID from the last non-discount line
-                                ' saved before it in this click. A VB local declared without an
+                                ' saved before it in this click, or gets its own ID when no such
+                                ' line came before it. A VB local declared without an
                                 ' initializer keeps its value across loop passes, so grid row
                                 ' order decides which line a discount shares its ID with.
-                                If DataGridkalemler.Item("Tur", yenile3).Value <> "Indirim" Then
+                                If DataGridkalemler.Item("Tur", yenile3).Value <> "Indirim" OrElse sonID Is Nothing Then
                                     sonID = Guid.NewGuid().ToString()
                                     cmd2.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = sonID
                                 Else
@@ -510,6 +516,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                                 cmd2.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
 
                                 cmd2.CommandType = CommandType.Text
+                                cmd2.Transaction = tran
                                 cmd2.ExecuteNonQuery()
 
                             End If
@@ -518,6 +525,11 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                         End Try
 
                     Next
+                    tran.Commit()
+                    Catch
+                    tran.Rollback()
+                    Throw
+                    End Try
 
                     ' Posting runs only after the header and every line have been written.
                     FATURAYI_CARIYE_ISLE()
