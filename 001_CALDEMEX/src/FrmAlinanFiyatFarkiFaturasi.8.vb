@@ -233,7 +233,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
             ' Kdv and Birim_Fiyat2 as they stand.
             DataGridkalemler.Item("Birim_Fiyat", DataGridkalemler.CurrentCell.RowIndex).Value = Math.Round(DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value / ((100 + DataGridkalemler.Item("Kdv", DataGridkalemler.CurrentCell.RowIndex).Value) / 100), 4)
         Else
-            DataGridkalemler.Item("Birim_Fiyat", DataGridkalemler.CurrentCell.RowIndex).Value = Math.Round(CDbl(DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value), 4)
+            DataGridkalemler.Item("Birim_Fiyat", DataGridkalemler.CurrentCell.RowIndex).Value = Math.Round(If(Convert.ToString(DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value) = "", 0, CDbl(DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value)), 4)
         End If
         ' In VB an empty string also compares equal to Nothing, so blank cells get these defaults
         ' as well as truly empty ones.
