@@ -47,14 +47,14 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                 Select Case DataGridkalemler.Item("Vergi_Kodu", DataGridkalemler.CurrentCell.RowIndex).Value
                     Case "0071", "0073", "0074", "0075", "0076", "0077"
                         MsgBox(DataGridkalemler.Item("Vergi_Kodu", DataGridkalemler.CurrentCell.RowIndex).Value & " Vergi koduna ait Istısna Bilgisi Seçilmelidir.", , "Istısna Zorunlulugu")
-                        My.Forms.FrmMuafiyetler.TextBox3.Text = "Alınan Iade Faturası"
+                        My.Forms.FrmMuafiyetler.TextBox3.Text = "Alınan Fiyat Farkı Faturası"
                         My.Forms.FrmMuafiyetler.TextBox2.Text = "Satır"
                         My.Forms.FrmMuafiyetler.TextBox1.Text = "OTV"
                         My.Forms.FrmMuafiyetler.Show()
 
                     Case "9015"
                         MsgBox(DataGridkalemler.Item("Vergi_Kodu", DataGridkalemler.CurrentCell.RowIndex).Value & " Vergi koduna ait Tevkifat Bilgisi Seçilmelidir.", , "Istısna Zorunlulugu")
-                        My.Forms.FrmKdvTevkifatListesi.TextBox1.Text = "Alınan Iade Faturası"
+                        My.Forms.FrmKdvTevkifatListesi.TextBox1.Text = "Alınan Fiyat Farkı Faturası"
                         My.Forms.FrmKdvTevkifatListesi.Show()
                 End Select
             End If
