@@ -258,7 +258,6 @@ Partial Public Class FrmAlinanHizmetFaturasi
         Dim tevkifatsatirtoplam As Double = 0
         For i = 0 To DataGridKalemler.RowCount - 1
             kdvToplam = kdvToplam + DataGridKalemler.Item("Kdv_Tutari", i).Value
-            vergitoplam = vergitoplam + DataGridKalemler.Item("Vergi_Tutari", i).Value
             netTutartoplam = netTutartoplam + DataGridKalemler.Item("NetTutar", i).Value
             PuanToplam = PuanToplam + DataGridKalemler.Item("Puan", i).Value
             ToplamPuanDegeri = ToplamPuanDegeri + DataGridKalemler.Item("Puan_Degeri", i).Value
@@ -281,6 +280,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
                 End If
                 ToplamTevkifat = ToplamTevkifat + tevkifatsatirtoplam
             End If
+            vergitoplam = vergitoplam + DataGridKalemler.Item("Vergi_Tutari", i).Value
         Next
         Dim netodeme As Double
         ' Withholding lowers only the VAT part. For example, net 1000, extra tax 0, VAT 180 and
