@@ -110,7 +110,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
                 ' reads.
                 SthareketEkle.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
 
-                If DataGridKalemler("Depo_Adi", i).Value = Nothing Then
+                If DataGridKalemler("Depo_Kodu", i).Value = Nothing Then
                     SthareketEkle.Parameters.Add("@Depo_Kodu", SqlDbType.VarChar, 50).Value = ""
                 Else
                     SthareketEkle.Parameters.Add("@Depo_Kodu", SqlDbType.VarChar, 50).Value = DataGridKalemler("Depo_Kodu", i).Value
@@ -307,6 +307,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
         Komut.Parameters.Add("@IslemNo", SqlDbType.VarChar).Value = TxtIslemNo.Text
         Komut.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar).Value = FrmGiris.txtsubekodu.Text
         Dim bul As SqlDataReader = Komut.ExecuteReader
+        Try
 
         If bul.Read Then
 
@@ -348,6 +349,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
             KomutF.Parameters.Add("@IslemNo", SqlDbType.VarChar).Value = TxtIslemNo.Text
             KomutF.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar).Value = FrmGiris.txtsubekodu.Text
             Dim bulF As SqlDataReader = KomutF.ExecuteReader
+            Try
             Dim sayac As Integer = 0
             Do While bulF.Read
                 ' Inserts one row at position sayac, which keeps the loaded lines in read order
@@ -416,14 +418,18 @@ Partial Public Class FrmAlinanHizmetFaturasi
 
                 sayac = sayac + 1
             Loop
+            Finally
             bulF.Close()
+            End Try
 
             ' Runs once after the loop, so it sees every loaded line.
             Satirtoplamlarial()
         Else
             Label30.Text = "0"
         End If
+        Finally
         bul.Close()
+        End Try
     End Sub
 
     Private Sub TextBox1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtFaturaNo.LostFocus
