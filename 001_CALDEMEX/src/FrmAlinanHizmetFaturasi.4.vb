@@ -3,8 +3,8 @@ Partial Public Class FrmAlinanHizmetFaturasi
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Save order: validate, confirm, warn per line, void the earlier version, check the supplier
-    ''' lock, insert the header, insert the lines, then post. A No at any prompt before the voiding
+    ''' Save order: validate, confirm, warn per line, check the supplier lock, void the earlier
+    ''' version, insert the header, insert the lines, then post. A No at any prompt before the voiding
     ''' step writes nothing.
     ''' </summary>
     Private Sub Button9_Click(sender As Object, e As EventArgs) Handles BtnKaydet.Click
@@ -70,8 +70,8 @@ Partial Public Class FrmAlinanHizmetFaturasi
                           " UPDATE TBLKASAISL   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu" & vbCr &
                           " end COMMIT TRAN"
 
-                ' The transaction wraps only these updates. The header and detail inserts below
-                ' run as separate commands on the same connection.
+                ' These updates and the header and detail inserts below run in one transaction
+                ' on the same connection.
                 Dim guncellestok As New SqlClient.SqlCommand(sqlduzelt, baglanti)
                 guncellestok.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
                 ' The company code from the login form scopes every read and write in this
@@ -80,7 +80,6 @@ Partial Public Class FrmAlinanHizmetFaturasi
                 guncellestok.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
                 ' baglanti must already be open, because this handler never opens or closes it.
                 ' ExecuteNonQuery throws on a closed connection.
-                guncellestok.ExecuteNonQuery()
 
 
                 Dim Kilit As String
@@ -105,6 +104,11 @@ Partial Public Class FrmAlinanHizmetFaturasi
                           "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alınan Hizmet Faturası",
                           vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
                 End If
+
+                Dim tran As SqlTransaction = baglanti.BeginTransaction()
+                Try
+                guncellestok.Transaction = tran
+                guncellestok.ExecuteNonQuery()
 
                 Dim bsor As BindingSource = New BindingSource()
                 Dim dsor As DataSet = New DataSet()
@@ -181,6 +185,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
                 ' server's GETDATE(). The two timestamps can differ.
                 cmd.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
                 cmd.CommandType = CommandType.Text
+                cmd.Transaction = tran
                 cmd.ExecuteNonQuery()
 
 
@@ -214,6 +219,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
                                             "   ,@Cari_Adi   ,@F,@ID)"
 
                         Dim kmt As New SqlClient.SqlCommand(sqllsdtyk, baglanti)
+                        kmt.Transaction = tran
 
                         Dim ozelid As String
 
@@ -225,7 +231,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
                             ozelid = System.Guid.NewGuid().ToString()
                             kmt.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = ozelid
                         Else
-                            kmt.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = ozelid
+                            kmt.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = If(ozelid, System.Guid.NewGuid().ToString())
                         End If
                         kmt.Parameters.Add("@Fatura_Turu", SqlDbType.VarChar, 50).Value = "04"
                         kmt.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
@@ -535,6 +541,11 @@ Partial Public Class FrmAlinanHizmetFaturasi
 
                     End If
                 Next
+                Catch
+                    tran.Rollback()
+                    Throw
+                End Try
+                tran.Commit()
 
                 Dim kayitstok As Boolean
                 ' Stock posting depends on the company's FatKalemleriDahil setting. Card and cash
