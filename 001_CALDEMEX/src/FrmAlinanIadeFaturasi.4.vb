@@ -135,8 +135,7 @@ Partial Public Class FrmAlinanIadeFaturasi
             Catch ex As ArgumentOutOfRangeException
             End Try
 
-            ' This is form-wide. It holds the price unit of the most recently inserted item and is
-            ' the base unit BirimHesapla converts from.
+            ' This is form-wide. It holds the price unit of the most recently inserted item.
             fiyatbirimi = DataGridView4.Item("Fiyat_Birimi", 0).Value
 
             DataGridKalemler.Item("Vergi_Orani", DataGridKalemler.CurrentCell.RowIndex).Value = 0
@@ -197,6 +196,7 @@ bitti:
             ' row.
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns("Birim").Index Then
                 If DataGridKalemler.RowCount - 1 > 0 Then
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
                     ' Base Birim1 to Birim2. For example, Birim2_Miktar 12 and price 2.50 give 30.
                     ' And evaluates every comparison; it does not short-circuit.
                     If (fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value) And (DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim2", 0).Value) And (fiyatbirimi = DataGridView4.Item("Birim1", 0).Value) Then
