@@ -99,11 +99,9 @@ Partial Public Class FrmAlinanIadeFaturasi
         For x As Integer = 0 To DataGridKalemler.RowCount - 1
 
 
-            ' Every row is summed, so these cells must hold numbers on every row. The sums read
-            ' Vergi_Tutari before this loop rewrites it further down, so they use the value left
-            ' by the previous pass.
+            ' Every row is summed, so these cells must hold numbers on every row. Vergi_Tutari is
+            ' summed at the end of the row, after this loop rewrites it further down.
             kdvtplm = kdvtplm + DataGridKalemler.Item("Kdv_Tutari", x).Value
-            vrtplm = vrtplm + DataGridKalemler.Item("Vergi_Tutari", x).Value
             nettplm = nettplm + DataGridKalemler.Item("NetTutar", x).Value
 
             Puantutar = Puantutar + DataGridKalemler.Item("Puan", x).Value
@@ -133,6 +131,7 @@ Partial Public Class FrmAlinanIadeFaturasi
                 tvkfttplm = tvkfttplm + tvkfttutar
 
             End If
+            vrtplm = vrtplm + DataGridKalemler.Item("Vergi_Tutari", x).Value
         Next
 
         ' Grand total = net + extra taxes + VAT - deducted part. Example: 1000 + 10 + 180 - 90 =
@@ -154,6 +153,7 @@ Partial Public Class FrmAlinanIadeFaturasi
     ''' </summary>
     Sub STOK_HAREKETLERINE_ISLE()
         Dim miktr As Double
+        Dim birimHatasi As Boolean = False
         For i As Integer = 0 To DataGridKalemler.RowCount - 1
             Try
 
@@ -223,11 +223,10 @@ Partial Public Class FrmAlinanIadeFaturasi
                                 End If
                             Catch ex As DivideByZeroException
                                 Dim kountr As Integer = MsgBox("Uyarı : " & Chr(13) & "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Fatura\Satış Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Nova Bilişim")
-                                Fatura_Bul_Goster()
-                                ' This stops the whole loop after the warning and reloads the
-                                ' invoice. Rows already inserted stay, and later rows get no
-                                ' movement.
-                                Exit For
+                                birimHatasi = True
+                                ' This row gets no movement after the warning; later rows are
+                                ' still recorded and the invoice is reloaded after the loop.
+                                Continue For
                             End Try
 
                         End If
@@ -280,6 +279,9 @@ Partial Public Class FrmAlinanIadeFaturasi
                 Dim kountr As Integer = MsgBox("Uyarı : " & Chr(13) & "Bir Hata Olustu. Urun Hareket Bilgileri Islenemedi." & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Fatura\Satış Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Nova Bilişim")
             End Try
         Next
+        If birimHatasi Then
+            Fatura_Bul_Goster()
+        End If
 
     End Sub
     ''' <summary>
