@@ -30,13 +30,14 @@ Partial Public Class FrmAlinanIadeFaturasi
         End If
 
         Dim i As Integer
+        Dim birimOnay As Boolean = False
         ' The loop stops at Count - 2, so the last grid row is never checked. The insert loop
         ' below uses the same bound, so it is never saved either.
         For i = 0 To DataGridKalemler.Rows.Count - 2
-            If DataGridKalemler.Item("Birim", i).Value = Nothing And DataGridKalemler.Item("Tur", i).Value<>"Indirim" Then
+            If Not birimOnay And DataGridKalemler.Item("Birim", i).Value = Nothing And DataGridKalemler.Item("Tur", i).Value<>"Indirim" Then
                 uyari = MsgBox("Uyarı : " & vbCr & "Bos Birim Vardır. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : " & "Fatura\Alım Faturası", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Orion Soft")
                 If uyari = vbYes Then 
-                    Exit For
+                    birimOnay = True
                 Else
                     Exit Sub
                 End If
@@ -73,31 +74,6 @@ Partial Public Class FrmAlinanIadeFaturasi
             End If
         Next
 
-        Dim stnh As String
-        Dim sqlnh As SqlCommand
-
-
-        ' Voids the earlier saved version of this transaction number before the new one is
-        ' written. Header, account and stock rows are flagged only while they are still live
-        ' (F=0). Line and cash rows are flagged whatever their current F is. Nothing is flagged
-        ' when no live header exists, so a first save does nothing here. The batch commits on its
-        ' own, apart from the inserts that follow.
-        stnh = "declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from tbl_agfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 " & _
-               "begin" & vbCr & " UPDATE TBLCARIHAR   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu " & _
-               " UPDATE TBL_AGFATURA SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu " & _
-               " UPDATE TBL_ADFATURA SET F='1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu " & _
-               " UPDATE TBLSTHARK    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu " & _
-               " UPDATE TBLKASAISL   SET F='1' WHERE Islem_No=@IslemNo AND Sirket_Kodu=@Sirket_Kodu" & vbCr & "end" & _
-               " COMMIT TRAN"
-        sqlnh = New SqlCommand(stnh, baglanti)
-        ' The transaction number is the key that ties the header, lines, account, stock and cash
-        ' records together. Each void statement and each insert below uses this same value.
-        sqlnh.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
-        sqlnh.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
-        sqlnh.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
-        sqlnh.ExecuteNonQuery()
-
-
         Dim kilit As String
         Dim kilitCmd As New SqlCommand("SELECT Kilit FROM TBLCARI WHERE Cari_Kod=@Cari_Kod And Sirket_Kodu=@Sirket_Kodu", baglanti)
         kilitCmd.Parameters.Add("@Cari_Kod", SqlDbType.VarChar, 50).Value = txtcarikod.Text
@@ -123,6 +99,30 @@ Partial Public Class FrmAlinanIadeFaturasi
             ' This is only a warning. Unlike a locked customer, it does not stop the save.
             MsgBox("Uyarı : " & vbCr & "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : " & "Fatura\Alım Faturası", vbOKOnly + vbInformation + MsgBoxStyle.MsgBoxHelp, "© Orion Soft")
         End If
+
+        Dim stnh As String
+        Dim sqlnh As SqlCommand
+
+
+        ' Voids the earlier saved version of this transaction number before the new one is
+        ' written. Header, account and stock rows are flagged only while they are still live
+        ' (F=0). Line and cash rows are flagged whatever their current F is. Nothing is flagged
+        ' when no live header exists, so a first save does nothing here. The batch commits on its
+        ' own, apart from the inserts that follow.
+        stnh = "declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from tbl_agfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 " & _
+               "begin" & vbCr & " UPDATE TBLCARIHAR   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu " & _
+               " UPDATE TBL_AGFATURA SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu " & _
+               " UPDATE TBL_ADFATURA SET F='1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu " & _
+               " UPDATE TBLSTHARK    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu " & _
+               " UPDATE TBLKASAISL   SET F='1' WHERE Islem_No=@IslemNo AND Sirket_Kodu=@Sirket_Kodu" & vbCr & "end" & _
+               " COMMIT TRAN"
+        sqlnh = New SqlCommand(stnh, baglanti)
+        ' The transaction number is the key that ties the header, lines, account, stock and cash
+        ' records together. Each void statement and each insert below uses this same value.
+        sqlnh.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
+        sqlnh.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
+        sqlnh.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
+        sqlnh.ExecuteNonQuery()
 
         Dim bindingSource1 As New BindingSource
 
@@ -315,6 +315,7 @@ Partial Public Class FrmAlinanIadeFaturasi
                     EkbId = Guid.NewGuid.ToString
                     sqlCmd3.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = EkbId
                 Else
+                    If EkbId Is Nothing Then EkbId = Guid.NewGuid.ToString
                     sqlCmd3.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = EkbId
                 End If
                 sqlCmd3.Parameters.Add("@Fatura_Turu", SqlDbType.VarChar, 50).Value = "03"
