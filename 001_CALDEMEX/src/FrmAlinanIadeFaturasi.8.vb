@@ -192,6 +192,7 @@ Partial Public Class FrmAlinanIadeFaturasi
         ' The header reader stays open while Cari_Kontrol_Yap, Deger_Al and the line reader run on
         ' the same baglanti, so the connection must allow multiple active result sets.
         Dim oku As SqlDataReader = YeniKomut.ExecuteReader()
+        Try
 
         If oku.Read Then
             faturaprimary = oku("Primary_Key").ToString
@@ -228,6 +229,7 @@ Partial Public Class FrmAlinanIadeFaturasi
             YeniKomut2.Parameters.AddWithValue("@IslemNo", TxtIslemNo.Text)
             YeniKomut2.Parameters.AddWithValue("@SirketKodu", FrmGiris.txtsubekodu.Text)
             Dim oku2 As SqlDataReader = YeniKomut2.ExecuteReader()
+            Try
 
             Dim Sayici As Integer = 0
             Do While oku2.Read
@@ -292,13 +294,17 @@ Partial Public Class FrmAlinanIadeFaturasi
                 DataGridKalemler.Item("Kdv_D_H", Sayici).Value = oku2("Kdv_D_H").ToString
                 Sayici = Sayici + 1
             Loop
+            Finally
             oku2.Close()
+            End Try
             ' Totals are computed only after every line is in the grid.
             Satirtoplamlarial()
         Else
             Label30.Text = "0"
         End If
+        Finally
         oku.Close()
+        End Try
     End Sub
 
     Private Sub SfBtnKapat_Click(sender As System.Object, e As System.EventArgs) Handles SfBtnKapat.Click
