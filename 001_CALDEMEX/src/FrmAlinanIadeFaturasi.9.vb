@@ -39,16 +39,14 @@ Partial Public Class FrmAlinanIadeFaturasi
         End If
         ' For a tax-included price, Birim_Fiyat2 holds the gross price and Birim_Fiyat becomes the
         ' net price. For example, 118 with Kdv 18 gives 118 / 1.18 = 100.0000.
+        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
+            DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
+        End If
         If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = "Dahil" Then
             DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round((DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + DataGridKalemler.Item("Kdv", DataGridKalemler.CurrentCell.RowIndex).Value) / 100)), 4)
 
         Else
             DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round(CDbl(DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value), 4)
-        End If
-        ' This default is applied after the price split above. A row whose Kdv_D_H is still empty
-        ' is therefore priced as tax-excluded on this pass.
-        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
-            DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
         End If
         ' Comparing an Object with = Nothing also matches an empty string, so both null and blank
         ' cells get the default.
