@@ -188,9 +188,6 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         Toplam_Tevkifat_Kalem = 0
         For Indexs = 0 To DataGridKalemler.RowCount - 1
             Toplam_Kdv_Tutar = Toplam_Kdv_Tutar + DataGridKalemler.Item("Kdv_Tutari", Indexs).Value
-            ' This adds Vergi_Tutari as it stands before the lines below rewrite it for this row
-            ' in the same pass.
-            Toplam_Ekvergiler_Tutar = Toplam_Ekvergiler_Tutar + DataGridKalemler.Item("Vergi_Tutari", Indexs).Value
             Toplam_Net_Toplam = Toplam_Net_Toplam + DataGridKalemler.Item("NetTutar", Indexs).Value
             Toplam_Puan = Toplam_Puan + DataGridKalemler.Item("Puan", Indexs).Value
             Toplam_Puan_Degeri = Toplam_Puan_Degeri + DataGridKalemler.Item("Puan_Degeri", Indexs).Value
@@ -211,6 +208,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                 ' reset per row so that a non-9015 line adds 0.
                 Toplam_Tevkifat_Tutar = Toplam_Tevkifat_Tutar + Toplam_Tevkifat_Kalem
             End If
+            Toplam_Ekvergiler_Tutar = Toplam_Ekvergiler_Tutar + DataGridKalemler.Item("Vergi_Tutari", Indexs).Value
         Next
         ' Grand total is net plus extra taxes plus VAT minus withholding. Example: 85.5 + 0 + 17.1
         ' − 8.55 = 94.05.
