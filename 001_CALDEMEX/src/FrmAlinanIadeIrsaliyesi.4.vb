@@ -11,9 +11,9 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
             ' literals. Only rows for this account, with F='0', under the branch code from the
             ' login form are matched.
             strdeger_al("Select RTRIM(Irsaliye_No) AS Irsaliye_No From TBL_AGIRSALIYE where RTRIM(Irsaliye_No)='" & Replace(txtirsaliyeno.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(TxtCarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Irsaliye_No", "-1", bulunanNo)
-            ' The stored number is trimmed but the typed text is not, so "A12 " does not match
+            ' The stored number and the typed text are both right-trimmed, so "A12 " matches
             ' "A12".
-            If txtirsaliyeno.Text = bulunanNo Then
+            If RTrim(txtirsaliyeno.Text) = bulunanNo Then
                 MsgBox(txtirsaliyeno.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 txtirsaliyeno.BackColor = Color.Red
                 txtirsaliyeno.ForeColor = Color.Black
