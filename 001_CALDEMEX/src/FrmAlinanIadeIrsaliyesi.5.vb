@@ -7,9 +7,9 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Saves the note in a fixed order: approve earlier pending rows for this IslemNo, refuse a
-    ''' locked account, insert the header, insert the line items, then post to account and stock
-    ''' movements if the company flags allow it.
+    ''' Saves the note in a fixed order: refuse a locked or unknown account, approve earlier
+    ''' pending rows for this IslemNo, insert the header, insert the line items, then post to
+    ''' account and stock movements if the company flags allow it.
     ''' </summary>
     Private Sub BtnKaydet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnKaydet.Click
 
@@ -42,10 +42,6 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         cmdirsdurum.Parameters.AddWithValue("@IslemNo", TxtIslemNo.Text)
         cmdirsdurum.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
         cmdirsdurum.Parameters.AddWithValue("@Kullanici", FrmGiris.TxtKullaniciAdi.Text)
-
-        ' This runs before the lock check below, so the pending rows are already approved when a
-        ' locked account makes the method exit.
-        cmdirsdurum.ExecuteNonQuery()
         Dim cc As New BindingSource
         Dim ds7 As New DataSet
         ' The account must match on both code and name. With no match the grid stays empty, and
@@ -82,7 +78,9 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                                  "Dizin : " + Chr(13) + _
                                  Application.ExecutablePath + Chr(13) + _
                                  "Gecerli Modul : Irsaliye\Alım Irsaliyesi", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
+            Exit Sub
         End Try
+        cmdirsdurum.ExecuteNonQuery()
 
         '----------------------Ayırma--------------------------
         SorguStr = "INSERT INTO [TBL_AGIRSALIYE] ([Irsaliye_Turu] ,[IslemNo] ,[Irsaliye_No] ,[D_Tarih] ,[F_Sevk_Tarihi] ,[Zaman] ,[Cari_Kodu] ,[Cari_Adi] ,[Odemeler] ,[Ticari_Islem_G] ,[T_Masraf] ,[T_Indirim] ,[T_Tutar] ,[T_Ek_Vergiler] ,[T_Kdv] ,[T_Tevkifat] ,[Net_Tutar] ,[Plasiyer_Kodu] ,[Plasiyer_Adi]  ,[Senaryo]   ,[UUID]   ,[Irsaliye_Tipi]            ,[Sevk_Cari_Kodu] " & vbCr & _
@@ -160,7 +158,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
 
         ' ID lives outside the loop on purpose. Every non-discount row gets a new GUID, and an
         ' "Indirim" row reuses the GUID of the latest non-discount row above it. That ties the
-        ' discount to that item. A discount row before any item row finds ID still Nothing.
+        ' discount to that item. A discount row before any item row gets a GUID of its own.
         Dim ID As String = Nothing
         For i = 0 To DataGridKalemler.RowCount - 1
             ' VB gives And priority over Or, so a row is saved when it has both Stok_Kodu and
@@ -177,7 +175,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
   " VALUES (@Irsaliye_Turu  ,@IslemNo  ,@Irsaliye_No  ,@D_Tarih  ,@F_Sevk_Tarihi          ,@Tur        ,@Barkod_Kodu       ,@Stok_Kodu      ,@Stok_Adi     ,@Miktar    ,@Birim   ,@Birim_Fiyat   ,@Net_Birim_Fiyat  ,@Kdv_D_H  ,@Dovizli_Birim_Fiyat ,@Doviz_Turu         ,@Indirim        ,@Kdv       ,@Vergi_Kodu      ,@Vergi_Orani      ,@ReasonCode     ,@Tutar    ,@Doviz_Tutari   ,@Kdv_Tutari  ,@Vergi_Tutari ,@Ozel_Hareket_No          ,@Teslimat_No         ,@Cikis_Izleme_No        ,@Siparis_Fis_No       ,@Siparis_Tarihi      ,@Odeme_Sekli   ,@Depo_Kodu  ,@Depo_Adi ,@Puan_Miktar         ,@Puan_Deger        ,@Sirket_Kodu       ,@Stok_Turu      ,@Indirim_Tutar     ,@Kdvli_Tutar    ,@Cari_Kodu   ,@Cari_Adi  ,@F,@ID)"
 
                 Dim sorgu2 As New SqlCommand(SorguStr2, baglanti)
-                If DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
+                If DataGridKalemler.Item("Tur", i).Value <> "Indirim" Or ID Is Nothing Then
                     ID = System.Guid.NewGuid.ToString()
                     sorgu2.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = ID
                 Else
@@ -224,11 +222,12 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                     sorgu2.Parameters.Add("@Birim_Fiyat", SqlDbType.Money).Value = DataGridKalemler.Item("Birim_Fiyat", i).Value
                 End If
                 If DataGridKalemler.Item("NetTutar", i).Value = Nothing Or _
-                DataGridKalemler.Item("NetTutar", i).Value = 0 Then
+                DataGridKalemler.Item("NetTutar", i).Value = 0 Or _
+                DataGridKalemler.Item("Miktar", i).Value = Nothing Then
                     sorgu2.Parameters.Add("@Net_Birim_Fiyat", SqlDbType.Money).Value = 0
                 Else
                     ' The stored net unit price is line net over quantity: NetTutar 150 with
-                    ' Miktar 3 gives 50. A NetTutar of 0 or empty stores 0 with no division.
+                    ' Miktar 3 gives 50. A NetTutar or Miktar of 0 or empty stores 0 with no division.
                     sorgu2.Parameters.Add("@Net_Birim_Fiyat", SqlDbType.Money).Value = DataGridKalemler.Item("NetTutar", i).Value / DataGridKalemler.Item("Miktar", i).Value
                 End If
                 If DataGridKalemler.Item("Kdv_D_H", i).Value = Nothing Then
