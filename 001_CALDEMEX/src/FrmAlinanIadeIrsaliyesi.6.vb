@@ -194,8 +194,8 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
             TextBox31.Text = sorguoku("Aciklama").ToString
             TextBox78.Text = sorguoku("Tasiyici_Unvan").ToString
             TextBox77.Text = sorguoku("Tasiyici_VKN_TCKN").ToString
-            ' A NULL Tasima_Tarihi turns into an empty string here, which CDate cannot convert.
-            DateTimePicker5.Value = CDate(sorguoku("Tasima_Tarihi").ToString)
+            ' A NULL Tasima_Tarihi would turn into an empty string, which CDate cannot convert, so the picker keeps its value.
+            If Not IsDBNull(sorguoku("Tasima_Tarihi")) Then DateTimePicker5.Value = CDate(sorguoku("Tasima_Tarihi").ToString)
             ' A locked supplier has its code and name cleared by this call, but the item rows
             ' below still load.
             Cari_Kontrol_Yap()
@@ -253,6 +253,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                 DataGridKalemler.Item("Kdv_D_H", i).Value = sorguokusp("Kdv_D_H").ToString
                 i = i + 1
             Loop
+            sorguokusp.Close()
             ' Called only after every item row is in the grid.
             Satirtoplamlarial()
             Dim veriseti As New DataSet
@@ -274,6 +275,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
             ' Set only when no header row matches.
             Label30.Text = "0"
         End If
+        sorguoku.Close()
     End Sub
     ''' <summary>
     ''' Reports the invoice linked to this note. It matches TxtIslemNo against the semicolon parts
