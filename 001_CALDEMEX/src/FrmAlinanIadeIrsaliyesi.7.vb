@@ -35,17 +35,15 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         ' A price typed with VAT included ("Dahil") is reduced to the net unit price as gross
         ' / ((100 + Kdv) / 100), rounded to 4 places. For example, 118 at Kdv 18 gives 118 /
         ' 1.18 = 100.0000. Any other setting copies Birim_Fiyat2 unchanged except for
-        ' rounding. This step runs before the empty-cell defaults below, so it reads Kdv and
-        ' Birim_Fiyat2 as they stand.
+        ' rounding. An empty flag first takes kdvstr; the other empty-cell defaults below come
+        ' after this step, so it reads Kdv and Birim_Fiyat2 as they stand.
+        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
+            DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
+        End If
         If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = "Dahil" Then
             DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round(DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + DataGridKalemler.Item("Kdv", DataGridKalemler.CurrentCell.RowIndex).Value) / 100), 4)
         Else
             DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round(CDbl(DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value), 4)
-        End If
-
-        ' An empty VAT-included/excluded flag takes the form-level kdvstr value.
-        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
-            DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
         End If
 
         If DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
