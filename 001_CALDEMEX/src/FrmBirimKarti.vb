@@ -176,6 +176,10 @@ Public Class FrmBirimKarti
     End Sub
     Sub Guncelle()
         Dim uyari As Integer
+        If DataGridView1.CurrentCell Is Nothing Then
+            mesaj = MsgBox("Uyarı : " & vbCr & "Kayıtlı Olmayan Bir Veriyi Güncelleyemezsiniz" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Stok\Birim Kartı", MsgBoxStyle.MsgBoxHelp + MsgBoxStyle.Information, "© Cyletix Yazılım")
+            Exit Sub
+        End If
         uyari = MsgBox("Uyarı : " & vbCr & "Birim Kartı Güncelleme İslemi Yapılacak.Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Stok\Birim Kartı", MsgBoxStyle.YesNo + MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
         If uyari = 6 Then
             Dim ds1 As New DataSet
@@ -218,6 +222,7 @@ Public Class FrmBirimKarti
     End Sub
 
     Sub Zm_Guncelle()
+        If DataGridView3.CurrentCell Is Nothing Then Exit Sub
         Dim ds1 As New DataSet
         Dim cmd1 As String
         cmd1 = "UPDATE [TBLSTOK] SET [Zaman_Birimi] = @yeni WHERE [Sirket_Kodu]=@sirket AND [Zaman_Birimi]=@eski"
@@ -439,10 +444,10 @@ Public Class FrmBirimKarti
     End Sub
 
     Private Sub TextBox3_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox3.KeyDown
-        If e.KeyCode = Keys.F5 Then
+        If e.KeyCode = Keys.F5 AndAlso Zm_Yetkili("103") Then
             Zm_Kaydet()
         End If
-        If e.KeyCode = Keys.F4 Then
+        If e.KeyCode = Keys.F4 AndAlso Zm_Yetkili("105") Then
             Zm_Guncelle()
         End If
     End Sub
@@ -458,10 +463,10 @@ Public Class FrmBirimKarti
     End Sub
 
     Private Sub TextBox4_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox4.KeyDown
-        If e.KeyCode = Keys.F5 Then
+        If e.KeyCode = Keys.F5 AndAlso Zm_Yetkili("103") Then
             Zm_Kaydet()
         End If
-        If e.KeyCode = Keys.F4 Then
+        If e.KeyCode = Keys.F4 AndAlso Zm_Yetkili("105") Then
             Zm_Guncelle()
         End If
     End Sub
@@ -538,6 +543,7 @@ Public Class FrmBirimKarti
     End Sub
 
     Private Sub ToolStripButton7_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click
+        If Not Zm_Yetkili("103") Then Exit Sub
         ToolStripButton6.Enabled = True
         ToolStripButton7.Enabled = False
         Zm_Kaydet()
@@ -545,8 +551,20 @@ Public Class FrmBirimKarti
     End Sub
 
     Private Sub ToolStripButton8_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton8.Click
-        Zm_Sil()
+        If Zm_Yetkili("104") Then
+            Zm_Sil()
+        End If
     End Sub
+
+    Private Function Zm_Yetkili(ByVal kod As String) As Boolean
+        Dim yetki As Boolean
+        Call Yetki_Sorgula(kod, yetki)
+        If yetki = False Then
+            mesaj = MsgBox("Uyarı : " & vbCr & "Yetkiniz Yoktur. Lütfen Yetkiliye Başvurunuz..." & vbCr _
+                         & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Yönetim\Yetkilendirme", MsgBoxStyle.MsgBoxHelp + MsgBoxStyle.Critical, "© Cyletix Yazılım")
+        End If
+        Return yetki
+    End Function
 
     Private Sub ToolStripButton2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         Zm_Ilk_Kayıt()
@@ -627,10 +645,10 @@ Public Class FrmBirimKarti
     End Sub
 
     Private Sub DataGridView3_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView3.KeyDown
-        If e.KeyCode = Keys.F5 Then
+        If e.KeyCode = Keys.F5 AndAlso Zm_Yetkili("103") Then
             Zm_Kaydet()
         End If
-        If e.KeyCode = Keys.F4 Then
+        If e.KeyCode = Keys.F4 AndAlso Zm_Yetkili("105") Then
             Zm_Guncelle()
         End If
     End Sub
