@@ -9,7 +9,7 @@ Public Class FrmCariHesapFisleri
         If ComboBox1.Text = "VERILEN SERBEST MESLEK MAKBUZU" Or ComboBox1.Text = "ALINAN SERBEST MESLEK MAKBUZU" Then
             Numara_Getir("CARI FIS NO", FrmGiris.txtsubekodu.Text, seri, kod1, ayrac, kod2)
             FrmCariHesapFisi.TxtFisNo.Text = seri & kod1 & ayrac & kod2
-            FrmCariHesapFisi.DataGridView3.Location = New System.Drawing.Point(12, FrmCariHesapFisi.DataGridView3.Location.Y - 57)
+            FrmCariHesapFisi.DataGridView3.Location = New System.Drawing.Point(12, 128 - 57)
             FrmCariHesapFisi.DataGridView3.Columns.Item("Kdv_Orani").Visible = False
             FrmCariHesapFisi.DataGridView3.Columns.Item("Kdv_Orani").DefaultCellStyle.NullValue = 0
             FrmCariHesapFisi.DataGridView3.Columns.Item("Kdv_Tutari").Visible = False
@@ -34,7 +34,7 @@ Public Class FrmCariHesapFisleri
             FrmCariHesapFisi.Button3.Visible = False
             FrmCariHesapFisi.Label2.Visible = False
             FrmCariHesapFisi.TextBox2.Visible = False
-            FrmCariHesapFisi.Height = FrmCariHesapFisi.Height - 57
+            FrmCariHesapFisi.ClientSize = New Size(FrmCariHesapFisi.ClientSize.Width, 528 - 57)
             If FrmVerilenVadeFarkiFaturasi.TextBox8.Text <> "Fatura Modulu" Or FrmAlinanVadeFarkiFaturasi.TextBox8.Text <> "Fatura Modulu" Then
                 FrmCariHesapFisi.MdiParent = Me.MdiParent
                 FrmCariHesapFisi.Show()
@@ -50,7 +50,7 @@ Public Class FrmCariHesapFisleri
                 Numara_Getir("CARI FIS NO", FrmGiris.txtsubekodu.Text, seri, kod1, ayrac, kod2)
                 FrmCariHesapFisi.TxtFisNo.Text = seri & kod1 & ayrac & kod2
             End If
-            FrmCariHesapFisi.DataGridView3.Location = New System.Drawing.Point(12, FrmCariHesapFisi.DataGridView3.Location.Y - 57)
+            FrmCariHesapFisi.DataGridView3.Location = New System.Drawing.Point(12, 128 - 57)
             FrmCariHesapFisi.DataGridView3.Columns.Item("Kdv_Orani").Visible = False
             FrmCariHesapFisi.DataGridView3.Columns.Item("Kdv_Orani").DefaultCellStyle.NullValue = 0
             FrmCariHesapFisi.DataGridView3.Columns.Item("Kdv_Tutari").Visible = False
@@ -71,7 +71,7 @@ Public Class FrmCariHesapFisleri
             FrmCariHesapFisi.Label2.Visible = False
             FrmCariHesapFisi.TextBox2.Visible = False
             FrmCariHesapFisi.SplitContainer1.SplitterDistance = 70
-            FrmCariHesapFisi.Height = FrmCariHesapFisi.Height - 57
+            FrmCariHesapFisi.ClientSize = New Size(FrmCariHesapFisi.ClientSize.Width, 528 - 57)
             If FrmVerilenVadeFarkiFaturasi.TextBox8.Text = "Fatura Modulu" Or FrmAlinanVadeFarkiFaturasi.TextBox8.Text = "Fatura Modulu" Then
                 FrmCariHesapFisi.MdiParent = Me.MdiParent
                 FrmCariHesapFisi.Show()
@@ -83,7 +83,7 @@ Public Class FrmCariHesapFisleri
             End If
         End If
         If ComboBox1.Text = "KUR FARKI FISI" Then
-            FrmCariHesapFisi.DataGridView3.Location = New System.Drawing.Point(12, FrmCariHesapFisi.DataGridView3.Location.Y - 57)
+            FrmCariHesapFisi.DataGridView3.Location = New System.Drawing.Point(12, 128 - 57)
             FrmCariHesapFisi.DataGridView3.Columns.Item("Kdv_Orani").Visible = True
             FrmCariHesapFisi.DataGridView3.Columns.Item("Kdv_Orani").DefaultCellStyle.NullValue = 0
             FrmCariHesapFisi.DataGridView3.Columns.Item("Kdv_Tutari").Visible = True
@@ -104,7 +104,7 @@ Public Class FrmCariHesapFisleri
             FrmCariHesapFisi.Label2.Visible = False
             FrmCariHesapFisi.TextBox2.Visible = False
             FrmCariHesapFisi.SplitContainer1.SplitterDistance = 60
-            FrmCariHesapFisi.Height = FrmCariHesapFisi.Height - 57
+            FrmCariHesapFisi.ClientSize = New Size(FrmCariHesapFisi.ClientSize.Width, 528 - 57)
             If FrmVerilenVadeFarkiFaturasi.TextBox8.Text <> "Fatura Modulu" Or FrmAlinanVadeFarkiFaturasi.TextBox8.Text <> "Fatura Modulu" Then
                 FrmCariHesapFisi.MdiParent = Me.MdiParent
                 FrmCariHesapFisi.Show()
@@ -199,6 +199,7 @@ Public Class FrmCariHesapFisleri
     End Sub
 
     Private Sub InceleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InceleToolStripMenuItem.Click
+        If DataGridView1.CurrentCell Is Nothing Then Exit Sub
         Dim Yetki As Boolean
         Yetki_Sorgula("215", Yetki)
         If Yetki = True Then
@@ -228,6 +229,7 @@ Public Class FrmCariHesapFisleri
     End Sub
 
     Private Sub KrediKartıFisiniİptalEtToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles KrediKartıFisiniİptalEtToolStripMenuItem.Click
+        If DataGridView1.CurrentCell Is Nothing Then Exit Sub
         Dim Yetki As Boolean
         Yetki_Sorgula("216", Yetki)
         If Yetki = True Then
@@ -257,6 +259,7 @@ Public Class FrmCariHesapFisleri
     End Sub
 
     Private Sub SilToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SilToolStripMenuItem.Click
+        If DataGridView1.CurrentCell Is Nothing Then Exit Sub
         Dim Karar As Integer = MsgBox("Uyarı : " & vbCr & "Seçili Kayıt Tüm Baglantıları ile Silinecektir. Devam Edilsin Mi ?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Cari\Cari Hesap Fişleri", MsgBoxStyle.Information + vbYesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
         If Karar = vbYes Then
             Dim numara As String = DataGridView1.Item("Fis_No", DataGridView1.CurrentCell.RowIndex).Value
@@ -271,6 +274,7 @@ Public Class FrmCariHesapFisleri
     End Sub
 
     Private Sub HesapEkstreToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HesapEkstreToolStripMenuItem.Click
+        If DataGridView1.CurrentCell Is Nothing Then Exit Sub
         FrmCariHesapHareketleri.MdiParent = Me.MdiParent
         FrmCariHesapHareketleri.Show()
         FrmCariHesapHareketleri.TxtCariKodu.Text = DataGridView1.Item("Cari_Kodu", DataGridView1.CurrentCell.RowIndex).Value
