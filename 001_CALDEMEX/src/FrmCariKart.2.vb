@@ -16,7 +16,7 @@ Partial Public Class FrmCariKart
             ' save, even when only the name changed. Some tables call the column Cari_Kod and
             ' others Cari_Kodu, so a table added here must use its own column name in both SET and
             ' WHERE.
-            Dim islem As String = " BEGIN TRAN " &
+            Dim islem As String = " SET XACT_ABORT ON BEGIN TRAN " &
                     " UPDATE [TBLCARI]" &
                   "   SET [Cari_Kod] = @Cari_Kod" &
                      "  ,[Cari_Adi] = @Cari_Adi " &
@@ -149,11 +149,11 @@ Partial Public Class FrmCariKart
                 ' The image file name is built from the new code, so changing the code saves the
                 ' picture under a new file and leaves any file with the old name in place.
                 SaveImage(Application.StartupPath & "\Dosya\Resim " & TxtCariKodu.Text & ".jpg", PicBoxResim.Image)
-                ' If SaveImage throws, @Resim is never added. The batch still refers to it, so
-                ' ExecuteNonQuery then fails with an undeclared-variable error.
+                ' If SaveImage throws, @Resim is never added and the save stops with the image
+                ' error itself.
                 Kayit.Parameters.Add("@Resim", SqlDbType.VarChar, 500).Value = Application.StartupPath & "\Dosya\Resim " & TxtCariKodu.Text & ".jpg"
             Catch ex As Exception
-
+                Throw
             End Try
 
             Kayit.Parameters.Add("@Aciklama", SqlDbType.VarChar, 500).Value = TextBox24.Text
@@ -250,7 +250,7 @@ Partial Public Class FrmCariKart
 
             Try
                 ' An empty path shows the default picture. A NULL path makes this comparison
-                ' throw, which is caught, so the picture box keeps the previous customer's image.
+                ' throw, which is caught, and the default picture is shown as well.
                 If DataGridCariListe.Item("Resim", DataGridCariListe.CurrentCell.RowIndex).Value = "" Then
                     PicBoxResim.ImageLocation = Application.StartupPath & "\Dosya\Resim.jpg"
                 Else
@@ -258,7 +258,7 @@ Partial Public Class FrmCariKart
                     PicBoxResim.ImageLocation = DataGridCariListe.Item("Resim", DataGridCariListe.CurrentCell.RowIndex).Value
                 End If
             Catch ex As InvalidCastException
-
+                PicBoxResim.ImageLocation = Application.StartupPath & "\Dosya\Resim.jpg"
             End Try
 
             Try
