@@ -52,6 +52,7 @@ Public Class FrmDepoKarti
         TextBox1.Clear()
         TextBox2.Clear()
         TextBox3.Clear()
+        eski_depo_Kodu = Nothing
         ' The Integer -1 is converted to the string "-1" and stands for no loaded record.
         TextBox4.Text = -1
     End Sub
@@ -274,8 +275,7 @@ Public Class FrmDepoKarti
     ''' <summary>
     ''' Fields are taken from the grid's current row, not from depobin, so the grid's current cell
     ''' must follow the binding position. Each assignment runs in order and any exception is
-    ''' swallowed. For example, a DBNull Aciklama fails on the last line after the key and code are
-    ''' already filled.
+    ''' swallowed. A DBNull Aciklama is shown as an empty description box.
     ''' </summary>
     Sub Bilgileri_Getir()
         Try
@@ -285,7 +285,7 @@ Public Class FrmDepoKarti
             eski_depo_Kodu = DataGridView1.Item("Depo_Kodu", DataGridView1.CurrentCell.RowIndex).Value
             TextBox1.Text = DataGridView1.Item("Depo_Kodu", DataGridView1.CurrentCell.RowIndex).Value
             TextBox2.Text = DataGridView1.Item("Depo_Adi", DataGridView1.CurrentCell.RowIndex).Value
-            TextBox3.Text = DataGridView1.Item("Aciklama", DataGridView1.CurrentCell.RowIndex).Value
+            TextBox3.Text = Convert.ToString(DataGridView1.Item("Aciklama", DataGridView1.CurrentCell.RowIndex).Value)
 
         Catch ex As Exception
 
@@ -476,7 +476,7 @@ Public Class FrmDepoKarti
             ' first UPDATE matches on Primary_Key alone; the rest match on the code loaded in
             ' eski_depo_Kodu plus the current branch. Editing TextBox1 does not change
             ' eski_depo_Kodu, which is set only when a row is loaded.
-            Dim sorgu As String = " BEGIN TRAN  UPDATE [TBLDPSABIT] " & vbCr &
+            Dim sorgu As String = " SET XACT_ABORT ON  BEGIN TRAN  UPDATE [TBLDPSABIT] " & vbCr &
 "SET [Depo_Kodu] = @Depo_Kodu " & vbCr &
 "   ,[Depo_Adi] = @Depo_Adi " & vbCr &
 "   ,[Aciklama] = @Aciklama " & vbCr &
@@ -508,9 +508,9 @@ Public Class FrmDepoKarti
             Aciklama_.Value = TextBox3.Text
 
             ' The old code comes from the last row loaded by Bilgileri_Getir. Opening a new record
-            ' with BtnYeni does not reset it.
+            ' with BtnYeni clears it, so no other table is matched until a row is loaded.
             Dim EskiDepoKodu As SqlClient.SqlParameter = komut.Parameters.Add("@EskiDepo_Kodu", SqlDbType.VarChar, 50)
-            EskiDepoKodu.Value = eski_depo_Kodu
+            EskiDepoKodu.Value = If(CObj(eski_depo_Kodu), DBNull.Value)
 
             komut.CommandType = CommandType.Text
             ' SqlCommand does not open baglanti itself, so the connection must already be open.
