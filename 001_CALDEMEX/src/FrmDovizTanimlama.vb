@@ -78,6 +78,7 @@ Public Class FrmDovizTanimlama
         If bin.Count <> 0 Then
             TextBox1.Text = DataGridView1.Item("Sembol", 0).Value
             TextBox2.Text = DataGridView1.Item("Para_Adi", 0).Value
+            primary_sayi = DataGridView1.Item("Primary_Key", 0).Value
         End If
         DataGridView1.Columns("Primary_Key").Visible = False
         DataGridView1.Columns("Para_Adi").Width = 200
