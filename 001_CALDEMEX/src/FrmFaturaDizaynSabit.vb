@@ -40,7 +40,10 @@ Public Class FrmFaturaDizaynSabit
         komut6.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
         Dim da6 As New SqlDataAdapter(komut6)
         ' ExecuteNonQuery needs baglanti already open, whereas Fill opens a closed connection
-        ' itself. With no transaction, a failing insert leaves this design's rows deleted.
+        ' itself. The delete and the inserts share one transaction, so a failing insert keeps the stored rows.
+        Dim islem As SqlTransaction = baglanti.BeginTransaction()
+        Try
+        komut6.Transaction = islem
         komut6.ExecuteNonQuery()
         ' AllowUserToAddRows is False, so every grid row is a loaded row. An empty grid clears the
         ' stored values.
@@ -58,8 +61,14 @@ Public Class FrmFaturaDizaynSabit
             komut2.Parameters.AddWithValue("@Artis_Orani", Convert.ToString(DataGridView1("Artis_Orani", z).Value))
             komut2.Parameters.AddWithValue("@Sirket_Kodu", Convert.ToString(DataGridView1("Sirket_Kodu", z).Value))
             Dim da2 As New SqlDataAdapter(komut2)
+            komut2.Transaction = islem
             komut2.ExecuteNonQuery()
         Next
+            islem.Commit()
+        Catch
+            If islem.Connection IsNot Nothing Then islem.Rollback()
+            Throw
+        End Try
         MsgBox("Bilgi : " & vbCr & "Bilgiler Basarıyla Kaydedilmistir." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Fatura Dizayn", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
         ' Reloading shows the rows as stored, with their new Primary_Key values.
         Yenile()
