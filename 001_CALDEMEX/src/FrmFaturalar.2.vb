@@ -142,9 +142,9 @@ Partial Public Class FrmFaturalar
 
             For i As Integer = 0 To DataGridSatisFaturalari.Rows.Count - 1
                 If efaturamodulaktif = True Then
-                    If DataGridSatisFaturalari.Item("Tip", i).Value = "EA" And DataGridSatisFaturalari.Item("Fatura_Durum_Kodu", i).Value <> "105" And DataGridSatisFaturalari.Item("Fatura_Durum_Kodu", i).Value <> "124" And DataGridSatisFaturalari.Item("UUID", i).Value <> "" Then
+                    If DataGridSatisFaturalari.Item("Tip", i).Value = "EA" And DataGridSatisFaturalari.Item("Fatura_Durum_Kodu", i).Value.ToString <> "105" And DataGridSatisFaturalari.Item("Fatura_Durum_Kodu", i).Value.ToString <> "124" And DataGridSatisFaturalari.Item("UUID", i).Value.ToString <> "" Then
                     End If
-                    If DataGridSatisFaturalari.Item("Tip", i).Value = "EF" And DataGridSatisFaturalari.Item("Fatura_Durum_Kodu", i).Value <> "105" And DataGridSatisFaturalari.Item("Fatura_Durum_Kodu", i).Value <> "124" And DataGridSatisFaturalari.Item("UUID", i).Value <> "" Then
+                    If DataGridSatisFaturalari.Item("Tip", i).Value = "EF" And DataGridSatisFaturalari.Item("Fatura_Durum_Kodu", i).Value.ToString <> "105" And DataGridSatisFaturalari.Item("Fatura_Durum_Kodu", i).Value.ToString <> "124" And DataGridSatisFaturalari.Item("UUID", i).Value.ToString <> "" Then
                     End If
                     ' A NULL status converts to an empty string through ToString, so rows without
                     ' a status code skip the Select and keep the default colour. Codes not listed
