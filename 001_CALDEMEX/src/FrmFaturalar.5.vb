@@ -82,9 +82,9 @@ Partial Public Class FrmFaturalar
         Komut2.Parameters.AddWithValue("@Fatura_Durum_Aciklamasi", If(ftdurumaciklamasi, ""))
         Komut2.Parameters.AddWithValue("@Fatura_Durum_Aciklamasi_Detay", If(ftdurumdetayliaciklamasi, ""))
         Komut2.Parameters.AddWithValue("@Zarf_No", If(ftzarfkod, ""))
-        ' CStr formats the date with the current culture, so the stored text depends on the
-        ' machine's regional settings.
-        Komut2.Parameters.AddWithValue("@Zarf_Tarihi", CStr(ftzarftarih))
+        ' The date is passed as a Date value, so it does not depend on the machine's regional
+        ' settings.
+        Komut2.Parameters.AddWithValue("@Zarf_Tarihi", ftzarftarih)
         ' Stored as the text "True" or "False".
         Komut2.Parameters.AddWithValue("@Iptal", CStr(eArsivOzelDurum))
         Komut2.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
@@ -154,6 +154,7 @@ Partial Public Class FrmFaturalar
             ' Addresses are separated by semicolons. Empty pieces, such as one left by a trailing
             ' ";", are dropped.
             Dim mailler() As String = txtgonderilecekeposta.Text.Split(New String() {";"}, StringSplitOptions.RemoveEmptyEntries)
+            If mailler.Length = 0 Then Exit Sub
 
 
             For Each str As String In mailler
