@@ -150,6 +150,9 @@ Partial Public Class FrmFaturalar
         End If
 
 
+        dr.Close()
+        cmdsira.Dispose()
+
         Dim sol4 As String
         sol4 = "SELECT * FROM TBL_SGFATURA WHERE  IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu AND F=0"
         Dim cmdsira4 As New SqlCommand(sol4, baglanti)
@@ -236,6 +239,8 @@ Partial Public Class FrmFaturalar
                 ykey1 = ykey1 + nums1
                 cari = Nothing
             End While
+            dr2.Close()
+            cmdsira2.Dispose()
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
             anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
             e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y, New StringFormat())
@@ -291,6 +296,9 @@ Partial Public Class FrmFaturalar
 
             End If
 
+
+            dr_.Close()
+            cmdsira_.Dispose()
 
             anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='pix' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Degeri", 0, nums1)
             z = nums1
@@ -365,6 +373,8 @@ Partial Public Class FrmFaturalar
 
 
             satirY = 15
+            dr5.Close()
+            dr5 = cmd5.ExecuteReader
 
             While dr5.Read
 
@@ -391,7 +401,11 @@ Partial Public Class FrmFaturalar
                 satirY = satirY + 15
 
             End While
+            dr5.Close()
+            cmd5.Dispose()
 
+            dr51.Close()
+            dr51 = cmd51.ExecuteReader
             While dr51.Read
 
                 If CDbl(dr51("TevkifatOrani")) > 0 Then
@@ -407,6 +421,9 @@ Partial Public Class FrmFaturalar
                 End If
 
             End While
+
+            dr51.Close()
+            cmd51.Dispose()
 
             cari = "YALNIZ : " & Yazilitutar
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
@@ -432,6 +449,12 @@ Partial Public Class FrmFaturalar
 
         End If
 
+
+        dr4.Close()
+        cmdsira4.Dispose()
+        ana_font.Dispose()
+        sabit_font.Dispose()
+        kalem.Dispose()
 
         If counter < Total_Page Then
             e.HasMorePages = True
