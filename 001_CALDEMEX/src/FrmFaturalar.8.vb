@@ -8,8 +8,7 @@ Partial Public Class FrmFaturalar
         Dim tsorgu As String
 
         ' This batch copies each non-discount line of the invoice into tblftkalem with its
-        ' discounts, VAT and withholding worked out. A line with Miktar 0 stops the batch with a
-        ' divide-by-zero error.
+        ' discounts, VAT and withholding worked out. A line with Miktar 0 gets no unit price.
         tsorgu = " declare @primary as varchar(50) " _
                 & "declare @kdv as tinyint " _
                 & "declare @StokKodu as varchar(50) " _
@@ -40,7 +39,7 @@ Partial Public Class FrmFaturalar
               & "    WHILE @@FETCH_STATUS <> -1       " _
               & "    begin " _
               & " set @iskontoorani=REPLACE(ISNULL((SELECT  Indirim as [data()] FROM TBL_SDFATURA where Tur='Indirim' AND ID=@primary FOR XML PATH('')),''),' ',' ' ) " _
-              & " set @BirimFiyatIndirimliKdvHaric =(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/@miktar" _
+              & " set @BirimFiyatIndirimliKdvHaric =(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/NULLIF(@miktar,0)" _
               & " set @NetBirimFiyat=@BirimFiyatIndirimliKdvHaric+((@BirimFiyatIndirimliKdvHaric*@kdv)/100)" _
               & " set @TutarIndirimliKdvHaric=(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))" _
               & " set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-((((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100))" _
@@ -69,20 +68,22 @@ Partial Public Class FrmFaturalar
         cmd2.Parameters.AddWithValue("@pSirketKodu", FrmGiris.txtsubekodu.Text)
         Dim tdad2 As New SqlDataAdapter(cmd2)
         cmd2.ExecuteNonQuery()
-        PrintDialog1.ShowDialog()
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then
         PrintDocument1.PrinterSettings.PrinterName = PrintDialog1.PrinterSettings.PrinterName
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
         PrintPreviewDialog1.PrintPreviewControl.Zoom = 1
         PrintPreviewDialog1.Document = PrintDocument1
         PrintPreviewDialog1.ShowDialog()
+        End If
 
         Dim tsorgu3 As String
-        ' The rows are removed by IslemNo alone, with no Sirket_Kodu filter, once the preview
-        ' dialog has closed. They last only while the dialogs are open.
-        tsorgu3 = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@pIslemNo "
+        ' The rows are removed by IslemNo and SirketKodu once the dialogs have closed.
+        ' They last only while the dialogs are open.
+        tsorgu3 = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@pIslemNo AND SirketKodu=@pSirketKodu "
 
         Dim cmd3 As New SqlCommand(tsorgu3, baglanti)
         cmd3.Parameters.AddWithValue("@pIslemNo", DataGridSatisFaturalari.Item("IslemNo", DataGridSatisFaturalari.CurrentCell.RowIndex).Value & "")
+        cmd3.Parameters.AddWithValue("@pSirketKodu", FrmGiris.txtsubekodu.Text)
         Dim tdad3 As New SqlDataAdapter(cmd3)
         cmd3.ExecuteNonQuery()
         Exit Sub
@@ -117,6 +118,9 @@ Partial Public Class FrmFaturalar
                     If SonucK = Nothing Then
                         Iptal = "Kabul Edildi"
                         ReasonCode = ""
+                    Else
+                        MsgBox(SonucK, MsgBoxStyle.Critical)
+                        Exit Sub
                     End If
 
                 Case "Red"
@@ -125,12 +129,15 @@ Partial Public Class FrmFaturalar
                     If SonucR = Nothing Then
                         Iptal = "Red Edildi"
                         ReasonCode = TextBox1.Text
+                    Else
+                        MsgBox(SonucR, MsgBoxStyle.Critical)
+                        Exit Sub
                     End If
 
 
             End Select
 
-            ' The answer panel is hidden whatever the service returned.
+            ' The answer panel is hidden once the service has taken the answer.
             Panel_FtCevap.Visible = False
 
         End If
@@ -187,6 +194,8 @@ Partial Public Class FrmFaturalar
             ' again.
             ad = 0
         End If
+        font.Dispose()
+        MyFormat.Dispose()
 
     End Sub
     ''' <summary>
@@ -245,6 +254,9 @@ Partial Public Class FrmFaturalar
                         cmd6.Parameters.AddWithValue("@pIslemNo", islemno & "")
                         cmd6.Parameters.AddWithValue("@pSirketKodu", FrmGiris.txtsubekodu.Text)
                         cmd6.ExecuteNonQuery()
+                        MsgBox(DataGridSatisFaturalari.Item("UUID", DataGridSatisFaturalari.CurrentCell.RowIndex).Value & "Nolu Fatura Başarıyla Silinmiştir.", MsgBoxStyle.OkOnly, "E-Fatura Silme Bilgisi")
+
+                        Yenile()
 
                     End If
 
@@ -264,6 +276,9 @@ Partial Public Class FrmFaturalar
                         cmd7.Parameters.AddWithValue("@pIslemNo", islemno & "")
                         cmd7.Parameters.AddWithValue("@pSirketKodu", FrmGiris.txtsubekodu.Text)
                         cmd7.ExecuteNonQuery()
+                        MsgBox(islemno & "Nolu Fatura Başarıyla Silinmiştir.", MsgBoxStyle.OkOnly, "Fatura Silme Bilgisi")
+
+                        Yenile()
 
                     End If
             End Select
