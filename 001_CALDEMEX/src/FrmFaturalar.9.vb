@@ -17,6 +17,7 @@ Partial Public Class FrmFaturalar
         Dim iz As Integer
         Dim oran As String
         Dim tutar As Double
+        FrmGelenFatura.DataGridKalemler.Rows.Clear()
         For kk = 0 To ft.lines.Count - 1
             ' Each line is inserted at its own index, so the grid keeps the invoice's line order.
             FrmGelenFatura.DataGridKalemler.Rows.Insert(kk, 1)
@@ -36,6 +37,7 @@ Partial Public Class FrmFaturalar
             FrmGelenFatura.DataGridKalemler.Item("GelenBirim", kk).Value = Birim
             FrmGelenFatura.DataGridKalemler.Item("GelenMiktar", kk).Value = ft.lines(kk).quantity
             If ft.lines(kk).allowances IsNot Nothing Then
+                tutar = 0
                 For iz = 0 To ft.lines(kk).allowances.Count - 1
                     ' Multiplier is a fraction: 0.1 is listed as 10.
                     If ft.lines(kk).allowances(iz).multiplier > 0 Then
