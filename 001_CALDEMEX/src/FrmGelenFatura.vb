@@ -12,8 +12,9 @@ Public Class FrmGelenFatura
     ''' </summary>
     Public Function KodOku()
         Dim objReader As System.IO.StreamReader
+        If Not File.Exists(Application.StartupPath & "\urunler.txt") Then Urunlerikaydet("")
         objReader = My.Computer.FileSystem.OpenTextFileReader(Application.StartupPath & "\urunler.txt")
-        Dim UrunListesi As String = objReader.ReadLine
+        Dim UrunListesi As String = If(objReader.ReadLine, "")
 
         Dim veri_urunadi As String = ""
         ' The file starts with a separator, so stripping the outer pipes keeps Split from
@@ -27,7 +28,7 @@ Public Class FrmGelenFatura
 
         For j = 0 To DataGridKalemler.Rows.Count - 1
             veri_urunadi = ""
-            For r = 0 To UrunListesiArr.Length - 1
+            For r = 1 To UrunListesiArr.Length - 1 Step 2
                 If DataGridKalemler(GelenAlanAdi, j).Value IsNot Nothing Then
                     If Trim(UrunListesiArr(r)) = Trim(DataGridKalemler(GelenAlanAdi, j).Value) Then
                         ' The file holds stock code and incoming value in pairs, so the entry just
@@ -52,8 +53,9 @@ Public Class FrmGelenFatura
     End Function
     Public Sub KodKaydet()
         Dim objReader As System.IO.StreamReader
+        If Not File.Exists(Application.StartupPath & "\urunler.txt") Then Urunlerikaydet("")
         objReader = My.Computer.FileSystem.OpenTextFileReader(Application.StartupPath & "\urunler.txt")
-        Dim UrunListesi As String = objReader.ReadLine
+        Dim UrunListesi As String = If(objReader.ReadLine, "")
         Dim veritoplu As String = ""
         UrunListesi = UrunListesi.Trim("|")
         Dim UrunListesiArr() As String = UrunListesi.Split("|")
@@ -63,6 +65,7 @@ Public Class FrmGelenFatura
             ' Rows whose incoming value is already in the file are skipped, so repeated transfers
             ' don't append the same pair again.
             If UrunListesiArr.Contains(CStr(DataGridKalemler(GelenAlanAdi, j).Value)) Then Continue For
+            If CStr(DataGridKalemler("KayitliStokKodu", j).Value) = "" Then Continue For
             ' Code comes before value in each pair; KodOku relies on this order when it reads the
             ' entry before a match.
             veritoplu &= "|" & DataGridKalemler("KayitliStokKodu", j).Value & "|" & DataGridKalemler(GelenAlanAdi, j).Value
@@ -129,6 +132,7 @@ Public Class FrmGelenFatura
             Else
                 MsgBox("Cari Kayıtlı Degil")
             End If
+            RSi.Close()
             For r = 0 To DataGridKalemler.Rows.Count - 1
                 Dim b As Integer
                 b = FrmAlimFaturasi.DataGridKalemler.Rows.Count - 1
@@ -198,6 +202,7 @@ Public Class FrmGelenFatura
             End If
 
 
+            RSi.Close()
             For r = 0 To DataGridKalemler.Rows.Count - 1
                 Dim b As Integer
                 b = FrmAlinanIadeFaturasi.DataGridKalemler.Rows.Count - 1
