@@ -42,7 +42,7 @@ Public Class FrmGiris
             Dim Dizin As String
             Dizin = Application.ExecutablePath
             MsgBox("Uyarı : " & vbCr & "Kobi Yonetimi Kullanma Yetkiniz Yoktur." & vbCr & "Dizin : " & vbCr & Dizin & vbCr & "Gecerli Modul : Yönetim\Giris", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-            Exit Sub
+            End
         End If
     End Sub
     Public Sub Yetkileri_Getir(ByVal KullaniciKodu As String)
@@ -113,9 +113,10 @@ Public Class FrmGiris
         End If
         Dim Eskisurum As String = ""
         strdeger_al("Select version from tblver", "version", "", Eskisurum)
-        Eskisurum = Replace(Eskisurum, ".", "")
-        Dim Yenisurum As String = Replace(Application.ProductVersion, ".", "")
-        If Val(Yenisurum) > Val(Eskisurum) Then
+        Dim EskiVer As Version = Nothing
+        Dim YeniVer As Version = Nothing
+        If Not Version.TryParse(Split(Eskisurum, "+")(0), EskiVer) Then EskiVer = New Version(0, 0)
+        If Version.TryParse(Split(Application.ProductVersion, "+")(0), YeniVer) AndAlso YeniVer > EskiVer Then
             Dim m As Integer = MsgBox("Güncel Sürüm Bulundu.Yüklensin Mi?", vbYesNo, "Güncelleme")
             If m = vbYes Then
                 Call VeritabaniYukselt()
