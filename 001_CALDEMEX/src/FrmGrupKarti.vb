@@ -185,12 +185,14 @@ Public Class FrmGrupKarti
         BindingNavigator1.BindingSource = bin
         DataGridView1.DataSource = bin
         DataGridView1.Refresh()
+        Hizala()
 
         ' This uses the parts left in the fields by the last Numara_Getir. If F5 saves without the
         ' new-record button, they are still empty or hold the previous values.
         Numara_Kaydet(seri, kod1, ayrac, kod2, "STOK GRUP KODU", FrmGiris.txtsubekodu.Text)
     End Sub
     Sub Guncelle()
+        If DataGridView1.CurrentCell Is Nothing Then Exit Sub
 
         ' Stock items are moved to the new code before the group row changes. The grid is reloaded
         ' only at the end, so it still holds the old code here; reloading earlier would lose the
@@ -228,6 +230,7 @@ Public Class FrmGrupKarti
         BindingNavigator1.BindingSource = bin
         DataGridView1.DataSource = bin
         DataGridView1.Refresh()
+        Hizala()
     End Sub
 
     Sub Sil()
@@ -273,6 +276,7 @@ Public Class FrmGrupKarti
             BindingNavigator1.BindingSource = bin
             DataGridView1.DataSource = bin
             DataGridView1.Refresh()
+            Hizala()
         End If
         Ilk_Kayit()
     End Sub
