@@ -415,7 +415,8 @@ Public Class FrmGrupStokListesi
         Yetki_Sorgula("153", yetki)
         If yetki = True Then
             ' The number of copies is taken from the user and passed to UrunEtiketi_Hazırla.
-            Dim kopyasayısı As Integer = InputBox("Barkod Adedi :", "Barkod Sayısı", "1")
+            Dim kopyasayısı As Integer
+            If Not Integer.TryParse(InputBox("Barkod Adedi :", "Barkod Sayısı", "1"), kopyasayısı) Then Exit Sub
             UrunEtiketi_Hazırla("show", kopyasayısı)
         Else
             Dim sonuc_uyari As Integer = MsgBox("Uyarı : " & vbCr & "Yetkiniz Yoktur. Lütfen Yetkiliye Başvurunuz..." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Yönetim\Yetkilendirme", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
