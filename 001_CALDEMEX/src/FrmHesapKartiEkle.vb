@@ -22,25 +22,26 @@ Public Class FrmHesapKartiEkle
             ' code is stored.
             If (CboxAnaHesap.Visible) Then
                 Sorgu_Calistir("INSERT INTO [TBLKSHESAP]  ([HesapKodu],[HesapAdi],[AnaHesap],[AnaHesapKodu],[SirketKodu])     " +
-             "VALUES ('" + TxtHesapKodu.Text.Replace("'", "''") + "',' " + Trim(TxtHesapAdi.Text).Replace("'", "''") + "','0','" & Convert.ToString(CboxAnaHesap.SelectedValue).Replace("'", "''") & "','" & FrmGiris.txtsubekodu.Text.Replace("'", "''") & "') ")
+             "VALUES ('" + TxtHesapKodu.Text.Replace("'", "''") + "','" + Trim(TxtHesapAdi.Text).Replace("'", "''") + "','0','" & Convert.ToString(CboxAnaHesap.SelectedValue).Replace("'", "''") & "','" & FrmGiris.txtsubekodu.Text.Replace("'", "''") & "') ")
             Else
                 ' A main account stores '1' and its own code as AnaHesapKodu.
                 Sorgu_Calistir("INSERT INTO [TBLKSHESAP]  ([HesapKodu],[HesapAdi],[AnaHesap],[AnaHesapKodu],[SirketKodu])     " +
-                               "VALUES ('" + TxtHesapKodu.Text.Replace("'", "''") + "',' " + Trim(TxtHesapAdi.Text).Replace("'", "''") + "','1','" + TxtHesapKodu.Text.Replace("'", "''") + "','" + FrmGiris.txtsubekodu.Text.Replace("'", "''") + "') ")
+                               "VALUES ('" + TxtHesapKodu.Text.Replace("'", "''") + "','" + Trim(TxtHesapAdi.Text).Replace("'", "''") + "','1','" + TxtHesapKodu.Text.Replace("'", "''") + "','" + FrmGiris.txtsubekodu.Text.Replace("'", "''") + "') ")
             End If
 
         Else
             If (CboxAnaHesap.Visible) Then
 
                 Sorgu_Calistir(" UPDATE  [TBLKSHESAP] " & vbCr & _
-                                           "   SET [HesapAdi] = ' " + Trim(TxtHesapAdi.Text).Replace("'", "''") + "' " & vbCr & _
+                                           "   SET [HesapAdi] = '" + Trim(TxtHesapAdi.Text).Replace("'", "''") + "' " & vbCr & _
                                            "      ,[AnaHesap] = '0' " & vbCr & _
                                            "      ,[AnaHesapKodu] = '" + CboxAnaHesap.SelectedValue.ToString.Replace("'", "''") + "' " & vbCr & _
                                            "  WHERE [HesapKodu] = '" + TxtHesapKodu.Text.Replace("'", "''") + "' ")
             Else
                 Sorgu_Calistir(" UPDATE  [TBLKSHESAP] " & vbCr & _
-                                         "   SET [HesapAdi] = ' " + Trim(TxtHesapAdi.Text).Replace("'", "''") + "' " & vbCr & _
+                                         "   SET [HesapAdi] = '" + Trim(TxtHesapAdi.Text).Replace("'", "''") + "' " & vbCr & _
                                          "      ,[AnaHesap] = '1' " & vbCr & _
+                                         "      ,[AnaHesapKodu] = '" + TxtHesapKodu.Text.Replace("'", "''") + "' " & vbCr & _
                                          "  WHERE [HesapKodu] = '" + TxtHesapKodu.Text.Replace("'", "''") + "' ")
 
 
