@@ -206,6 +206,7 @@ Public Class FrmHizliIslemFisi
         Do While DRs.Read
             Doviz_Turu.Items.Add(DRs("Sembol").ToString)
         Loop
+        DRs.Close()
     End Sub
 
     ''' <summary>
@@ -412,12 +413,12 @@ Public Class FrmHizliIslemFisi
                     ' one Borc, while @Tutar keeps the signed value that Fisleri_Getir reads back.
                     ' Example: -250 is stored as Borc 0, Alacak 250, Tutar -250. The types exclude
                     ' one another, so each row gets @Borc and @Alacak once. A transfer row with
-                    ' amount zero matches neither block and adds neither parameter.
+                    ' amount zero takes the second block and is stored as Borc 0, Alacak 0.
                     If CDbl(Me.DataGridListe.Item("Tutar", i).Value) < 0 And Trim(Me.DataGridListe.Item("Fis_Turu", i).Value) = "VIRMAN FISI" Then
                         cmd2.Parameters.Add("@Borc", SqlDbType.Money).Value = 0
                         cmd2.Parameters.Add("@Alacak", SqlDbType.Money).Value = Math.Abs(CDbl(Me.DataGridListe.Item("Tutar", i).Value))
                     End If
-                    If CDbl(Me.DataGridListe.Item("Tutar", i).Value) > 0 And Trim(Me.DataGridListe.Item("Fis_Turu", i).Value) = "VIRMAN FISI" Then
+                    If CDbl(Me.DataGridListe.Item("Tutar", i).Value) >= 0 And Trim(Me.DataGridListe.Item("Fis_Turu", i).Value) = "VIRMAN FISI" Then
                         cmd2.Parameters.Add("@Borc", SqlDbType.Money).Value = Math.Abs(CDbl(Me.DataGridListe.Item("Tutar", i).Value))
                         cmd2.Parameters.Add("@Alacak", SqlDbType.Money).Value = 0
                     End If
@@ -496,7 +497,7 @@ Public Class FrmHizliIslemFisi
                     If Me.DataGridListe.Item("Fis_Turu", i).Value = "VIRMAN FISI" Then
 
                         Dim sql111 As String = "INSERT INTO [TBLCARIHAR] " & _
-                            "([Cari_Kod],[Cari_Adi],[Tarih],[Tip],[IslemNo],[Fis_No],[Aciklama],[Vade_Tarihi],[Borc_Bakiye],[Alacak_Bakiye],[Bakiye],[Plasiyer_Kodu],[Plasiyer_Adi],[TIG_Kodu],[Sirket_Kodu],[F],[Gun],[Adat],[Kullanici],[KayitTarihi]) VALUES (@Cari_Kod,@Cari_Adi,@Tarih,@Tip,@IslemNo,@Fis_No,@Aciklama,@Vade_Tarihi,@Borc_Bakiye,@Alacak_Bakiye,@Bakiye,@Plasiyer_Kodu,@Plasiyer_Adi,@TIG_Kodu,@Sirket_Kodu,@F,@Gun,@Adat,@Kullanici,@KayitTarihi)"
+                            "([Cari_Kod],[Cari_Adi],[Tarih],[Tip],[IslemNo],[Fis_No],[Aciklama],[Doviz_Turu],[Vade_Tarihi],[Borc_Bakiye],[Alacak_Bakiye],[Bakiye],[Plasiyer_Kodu],[Plasiyer_Adi],[TIG_Kodu],[Sirket_Kodu],[F],[Gun],[Adat],[Kullanici],[KayitTarihi]) VALUES (@Cari_Kod,@Cari_Adi,@Tarih,@Tip,@IslemNo,@Fis_No,@Aciklama,@Doviz_Turu,@Vade_Tarihi,@Borc_Bakiye,@Alacak_Bakiye,@Bakiye,@Plasiyer_Kodu,@Plasiyer_Adi,@TIG_Kodu,@Sirket_Kodu,@F,@Gun,@Adat,@Kullanici,@KayitTarihi)"
                         Dim cmd1 As SqlCommand
                         cmd1 = New SqlCommand(sql111, baglanti)
                         cmd1.Parameters.Add("@Cari_Kod", SqlDbType.VarChar, 50).Value = Me.DataGridListe.Item("Cari_Kodu", i).Value
@@ -521,7 +522,7 @@ Public Class FrmHizliIslemFisi
                             cmd1.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = 0
                             cmd1.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = Math.Abs(CDbl(Me.DataGridListe.Item("Tutar", i).Value))
                         End If
-                        If Me.DataGridListe.Item("Tutar", i).Value > 0 Then
+                        If Me.DataGridListe.Item("Tutar", i).Value >= 0 Then
                             cmd1.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = Math.Abs(CDbl(Me.DataGridListe.Item("Tutar", i).Value))
                             cmd1.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
                         End If
@@ -701,6 +702,11 @@ Public Class FrmHizliIslemFisi
                             End If
 
                             If Me.DataGridListe.Item("Fis_Turu", i).Value = "BANKADAN CEKILEN" Then
+                                cmdalt.Parameters.Add("@Borc", SqlDbType.Money).Value = Math.Abs(CDbl(Me.DataGridListe.Item("Tutar", i).Value))
+                                cmdalt.Parameters.Add("@Alacak", SqlDbType.Money).Value = 0
+                            End If
+
+                            If Me.DataGridListe.Item("Fis_Turu", i).Value = "FIRMA KREDI KARTI FISI" Then
                                 cmdalt.Parameters.Add("@Borc", SqlDbType.Money).Value = Math.Abs(CDbl(Me.DataGridListe.Item("Tutar", i).Value))
                                 cmdalt.Parameters.Add("@Alacak", SqlDbType.Money).Value = 0
                             End If
