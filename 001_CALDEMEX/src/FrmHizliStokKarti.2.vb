@@ -208,6 +208,10 @@ Partial Public Class FrmHizliStokKarti
             sqlcmd.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
             sqlcmd.Parameters.Add("@YerliUretim", SqlDbType.Bit).Value = CheckYerliUretim.Checked
             sqlcmd.CommandType = CommandType.Text
+            Dim islemNo As Object = IslemNoGetir()
+            Dim trn As SqlTransaction = baglanti.BeginTransaction()
+            Try
+            sqlcmd.Transaction = trn
             sqlcmd.ExecuteNonQuery()
 
             Dim strinsert As String = " INSERT INTO [TBLSTHARK] " &
@@ -274,16 +278,17 @@ Partial Public Class FrmHizliStokKarti
             insertcommand.Parameters.Add("@Bakiye", SqlDbType.Real).Value = 0
             insertcommand.Parameters.Add("@Aciklama", SqlDbType.VarChar, 250).Value = "Acılıs Fisi"
             insertcommand.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = sirketkodu
-            ' Each insert commits on its own. If this line throws because no warehouse is
-            ' selected, the TBLSTOK row above is already written and the form is not reset.
+            ' The three inserts share one transaction. If this line throws because no warehouse is
+            ' selected, the TBLSTOK row above is rolled back and the form is not reset.
             insertcommand.Parameters.Add("@Depo_Kodu", SqlDbType.VarChar, 50).Value = CBoxDepo.SelectedValue.ToString
             insertcommand.Parameters.Add("@Depo_Adi", SqlDbType.VarChar, 250).Value = CBoxDepo.Text
             insertcommand.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
             insertcommand.Parameters.Add("@Alis_Fiyat", SqlDbType.Money).Value = TxtAlisFiyati.Text
             insertcommand.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
             insertcommand.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
-            insertcommand.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = IslemNoGetir()
+            insertcommand.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = islemNo
             insertcommand.CommandType = CommandType.Text
+            insertcommand.Transaction = trn
             insertcommand.ExecuteNonQuery()
 
 
@@ -306,7 +311,13 @@ Partial Public Class FrmHizliStokKarti
             Dim sqlda As New SqlDataAdapter(krytcommand)
             Dim dta As New DataSet
             Dim bndla As New BindingSource
+            krytcommand.Transaction = trn
             krytcommand.ExecuteNonQuery()
+            trn.Commit()
+            Catch
+                trn.Rollback()
+                Throw
+            End Try
 
             ' These steps run only after all inserts have succeeded. An exception in any earlier
             ' insert leaves the form in its editing state.
