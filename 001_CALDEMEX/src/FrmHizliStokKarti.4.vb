@@ -326,6 +326,7 @@ Partial Public Class FrmHizliStokKarti
     End Sub
 
     Private Sub BtnResimFarklıKaydet_Click(sender As Object, e As EventArgs) Handles BtnResimFarklıKaydet.Click
+        If PicBoxResim.Image Is Nothing Then Exit Sub
         ' The Dosya folder must already exist or the save fails.
         SaveImage(Application.StartupPath & "\Dosya\" & TxtStokKodu.Text & ".jpg", PicBoxResim.Image)
         Process.Start(Application.StartupPath & "\Dosya")
