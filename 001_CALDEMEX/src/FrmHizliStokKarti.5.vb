@@ -42,14 +42,16 @@ Partial Public Class FrmHizliStokKarti
             row("Genislik") = s(3)
             dt.Rows.Add(row)
         Next
-        For Each r As DataRow In dt.Rows
-            Dim result = r("KolonAdi")
-            ' Each saved name must match an existing column. The "True"/"False" text converts
-            ' implicitly to Boolean.
-            DataGridStoklar.Columns(result).Visible = r("Gizli")
-            DataGridStoklar.Columns(result).DisplayIndex = r("Sira")
-            DataGridStoklar.Columns(result).Width = r("Genislik")
-        Next
+        Me.Invoke(CType(Sub()
+                            For Each r As DataRow In dt.Rows
+                                Dim result = r("KolonAdi")
+                                ' Each saved name must match an existing column. The "True"/"False" text converts
+                                ' implicitly to Boolean.
+                                DataGridStoklar.Columns(result).Visible = r("Gizli")
+                                DataGridStoklar.Columns(result).DisplayIndex = r("Sira")
+                                DataGridStoklar.Columns(result).Width = r("Genislik")
+                            Next
+                        End Sub, MethodInvoker))
 
         sw.Stop()
         ' Elapsed load time in milliseconds, shown by Ctrl+T.
@@ -60,6 +62,7 @@ Partial Public Class FrmHizliStokKarti
     ''' Runs on the UI thread after the time-length work has completed.
     ''' </summary>
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e.Error IsNot Nothing Then MsgBox(e.Error.Message)
         ' Loading is done, so the content replaces the placeholder picture.
         SplitContainer1.Visible = True
         PictureBox1.Visible = False
@@ -127,8 +130,9 @@ Partial Public Class FrmHizliStokKarti
         ' Product labels are only printed when permission "153" is granted.
         Yetki_Sorgula("153", yetki)
         If yetki = True Then
-            ' Cancelling the box returns an empty string, which CInt cannot convert.
-            Dim kopya As Integer = CInt(InputBox("Barkod Adedi :", "Barkod Sayısı", "1"))
+            ' Cancelling the box returns an empty string, which is not a number, so nothing is printed.
+            Dim kopya As Integer
+            If Not Integer.TryParse(InputBox("Barkod Adedi :", "Barkod Sayısı", "1"), kopya) Then Exit Sub
             UrunEtiketi_Hazırla("show", kopya)
             TxtBarkod.SelectAll()
             TxtBarkod.Focus()
@@ -138,15 +142,15 @@ Partial Public Class FrmHizliStokKarti
     End Sub
 
     ''' <summary>
-    ''' Prints a shelf label with the price in up to two checked currencies. "show" prints without a
+    ''' Prints a shelf label with the price in each checked currency. "show" prints without a
     ''' dialog, and any other value opens the designer.
     ''' </summary>
     Public Sub DovizliRafEtiketi_Hazırla(goruntu As String)
         Dim i As Int32
-        ' Both arrays hold exactly two entries. A third checked currency indexes past the end, and
-        ' unchecked slots keep a rate of 0.
-        Dim dovizler(1) As Double
-        Dim sembol(1) As String
+        ' Both arrays hold one entry per checked currency. A checked item with empty text keeps a
+        ' rate of 0.
+        Dim dovizler(CheckedListBox1.CheckedItems.Count - 1) As Double
+        Dim sembol(CheckedListBox1.CheckedItems.Count - 1) As String
         Dim i_char As String = ""
         ' Gross price = net × (100 + VAT) / 100, e.g. 10 at VAT 20 gives 12.
         Dim FiyatEuro As Double = TxtSatisFiyati1.Text * ((100 + CBoxKdv.Text) / 100)
@@ -237,7 +241,8 @@ Partial Public Class FrmHizliStokKarti
         End If
     End Sub
     Public Sub UrunEtiketi_Hazırla(goruntu As String, kopyasayisi As Integer)
-        ' Requires a current grid row. With no current cell this line throws.
+        ' Requires a current grid row. With no current cell nothing is printed.
+        If DataGridStoklar.CurrentCell Is Nothing Then Exit Sub
         Dim stokKodu As Object = DataGridStoklar("Stok_Kodu", DataGridStoklar.CurrentCell.RowIndex).Value
         SQLQuery = "SELECT * FROM TBLSTOK   WHERE Stok_Kodu=@StokKodu AND Sirket_Kodu=@SirketKodu"
         Dim BindingSource1 As New BindingSource
