@@ -106,6 +106,9 @@ Public Class FrmHizmetKarti
             s = komut.ExecuteNonQuery()
             ' The reload puts row 0 into the fields, not the row just inserted.
             Yenile("")
+        Else
+            ' Puts the selected row back into the cleared fields before editing is enabled again.
+            BilgileriGetir()
         End If
         ' Runs on No as well, so cancelling also leaves new-record mode.
         BtnDuzelt.Enabled = True
