@@ -40,12 +40,14 @@ Public Class FrmHizmetListesi
         ' it matches neither caption, nothing is filled and this window stays open.
         If TextBox1.Text = "Verilen Hizmet Faturası" Then
 
-            ' Any exception while copying the code or running the lookup is ignored. Focus still
-            ' moves and the window still closes.
+            ' Any exception while copying the code or running the lookup is shown to the user, and
+            ' this window stays open.
             Try
                 FrmVerilenHizmetFaturasi.DataGridKalemler.Item("Stok_Kodu", FrmVerilenHizmetFaturasi.DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView1.Item("Hizmet_Kodu", DataGridView1.CurrentCell.RowIndex).Value
                 FrmVerilenHizmetFaturasi.StokKoduAra()
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
 
             FrmVerilenHizmetFaturasi.DataGridKalemler.Select()
