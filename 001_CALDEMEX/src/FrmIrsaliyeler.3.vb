@@ -310,9 +310,9 @@ Partial Class FrmIrsaliyeler
 
             ' Index 1 is the sales grid and index 0 the purchase grid, the same mapping
             ' TabControl1_Click uses.
-            If TabControl1.SelectedIndex = 1 Then
+            If TabControl1.SelectedIndex = 1 AndAlso DataGridSatisIrsaliyeler.CurrentCell IsNot Nothing Then
                 ' This needs a current cell in the grid; with no rows CurrentCell is Nothing and
-                ' the row lookup fails.
+                ' nothing is opened.
                 If DataGridSatisIrsaliyeler("Irsaliye_Turu", DataGridSatisIrsaliyeler.CurrentCell.RowIndex).Value = "16" Then
 
                     ' FrmSatisIrsaliyesi is the default form instance, so a second call reuses the
@@ -337,7 +337,7 @@ Partial Class FrmIrsaliyeler
                 End If
 
             End If
-            If TabControl1.SelectedIndex = 0 Then
+            If TabControl1.SelectedIndex = 0 AndAlso DataGridAlimIrsaliyeler.CurrentCell IsNot Nothing Then
                 If DataGridAlimIrsaliyeler("Irsaliye_Turu", DataGridAlimIrsaliyeler.CurrentCell.RowIndex).Value = "17" Then
 
                     FrmAlimIrsaliyesi.MdiParent = MdiParent
