@@ -35,6 +35,8 @@ Partial Public Class FrmIrsaliyeler
                 ' 6 is the Yes result of MsgBox. Any other answer leaves the note uncopied.
                 If sor1 = 6 Then
 
+                    If DataGridSatisIrsaliyeler.CurrentCell Is Nothing Then Exit Sub
+
                     Dim no1, no2, no3, no4, ISLEMNO As String
 
                     'NUMARA GETIR
@@ -46,7 +48,7 @@ Partial Public Class FrmIrsaliyeler
                     Call Numara_Kaydet(no1, no2, no3, no4, "IRSALIYE", FrmGiris.txtsubekodu.Text)
 
                     ' This needs a current cell. With none selected, CurrentCell is Nothing and
-                    ' this line throws.
+                    ' the copy stops before a number is taken.
                     Dim Index = DataGridSatisIrsaliyeler.CurrentCell.RowIndex
                     ' The primary key picks only the header. Lines are matched by Irsaliye_No, so
                     ' every F='0' line in the branch with that number is copied.
@@ -117,6 +119,8 @@ Partial Public Class FrmIrsaliyeler
 
                 If sor1 = 6 Then
 
+                    If DataGridAlimIrsaliyeler.CurrentCell Is Nothing Then Exit Sub
+
                     Dim Index = DataGridAlimIrsaliyeler.CurrentCell.RowIndex
                     Dim PID As Integer = DataGridAlimIrsaliyeler.Item("Primary_Key", Index).Value
                     Dim sIrs As String = DataGridAlimIrsaliyeler.Item("Irsaliye_No", Index).Value
@@ -138,13 +142,13 @@ Partial Public Class FrmIrsaliyeler
                                            " set @irskalemdahil=(select IrsKalemleriDahil from tblsrkt where Sirket_Kodu=@subekodu) " & vbCr & _
                                            " if @irskalemdahil=1 begin" & vbCr & _
                                             " INSERT INTO TBLSTHARK ([Stok_Kodu],[Stok_Adi],[Tarih],[Fis_No],[Islem],[Cari_Kodu],[Cari_Adi],[Fiyat],[Birim],[Giris_Miktari],[Cikis_Miktari],[Bakiye],[Aciklama],[Sirket_Kodu],[Depo_Kodu],[Depo_Adi],[F],[Alis_Fiyat],[Kullanici],[KayitTarihi],[IslemNo]) " & vbCr & _
-                                            " SELECT [Stok_Kodu],[Stok_Adi],[Tarih],@eskiirsno,[Islem],[Cari_Kodu],[Cari_Adi],[Fiyat],[Birim],[Giris_Miktari],[Cikis_Miktari],[Bakiye],[Aciklama],[Sirket_Kodu],[Depo_Kodu],[Depo_Adi],[F],[Alis_Fiyat],@kullanici,GETDATE(),@islemno " & vbCr & _
+                                            " SELECT [Stok_Kodu],[Stok_Adi],[Tarih],@eskiirsno+'-1',[Islem],[Cari_Kodu],[Cari_Adi],[Fiyat],[Birim],[Giris_Miktari],[Cikis_Miktari],[Bakiye],[Aciklama],[Sirket_Kodu],[Depo_Kodu],[Depo_Adi],[F],[Alis_Fiyat],@kullanici,GETDATE(),@islemno " & vbCr & _
                                             " FROM TBLSTHARK WHERE IslemNo=@eskiislemno AND Sirket_Kodu=@subekodu" & vbCr & _
                                            " end " & vbCr & _
                                             " set @chirsdeger=(select Ch_Irs_Degeri from tblsrkt where Sirket_Kodu=@subekodu) " & vbCr & _
                                          " if @chirsdeger=1 begin" & vbCr & _
                                             " INSERT INTO TBLCARIHAR ([Cari_Kod],[Cari_Adi],[Tarih],[Tip],[IslemNo],[Fis_No],[Aciklama],[Borc_Bakiye],[Alacak_Bakiye],[Bakiye],[Doviz_Turu],[Vade_Tarihi],[Plasiyer_Kodu],[Plasiyer_Adi],[Gun],[Adat],[TIG_Kodu],[Vardiya_No],[Sirket_Kodu],[F],[Kullanici],[KayitTarihi]) " & vbCr & _
-                                            " SELECT [Cari_Kod],[Cari_Adi],[Tarih],[Tip],@islemno,@eskiirsno,[Aciklama],[Borc_Bakiye],[Alacak_Bakiye],[Bakiye],[Doviz_Turu],[Vade_Tarihi],[Plasiyer_Kodu],[Plasiyer_Adi],[Gun],[Adat],[TIG_Kodu],[Vardiya_No],[Sirket_Kodu],[F],@kullanici,GETDATE() " & vbCr & _
+                                            " SELECT [Cari_Kod],[Cari_Adi],[Tarih],[Tip],@islemno,@eskiirsno+'-1',[Aciklama],[Borc_Bakiye],[Alacak_Bakiye],[Bakiye],[Doviz_Turu],[Vade_Tarihi],[Plasiyer_Kodu],[Plasiyer_Adi],[Gun],[Adat],[TIG_Kodu],[Vardiya_No],[Sirket_Kodu],[F],@kullanici,GETDATE() " & vbCr & _
                                             " FROM TBLCARIHAR WHERE IslemNo=@eskiislemno AND Sirket_Kodu=@subekodu" & vbCr & _
                                            " end " & vbCr & _
                                            " COMMIT TRAN ")
