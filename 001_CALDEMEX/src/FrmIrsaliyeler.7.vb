@@ -66,8 +66,15 @@ Partial Public Class FrmIrsaliyeler
                 IrsaliyeIndirMenuItem.Visible = False
                 IrsaliyeIndirSeparator.Visible = False
             Else
-                ' With the module active, the electronic note items are not set here. They
-                ' keep their visibility from the previous opening.
+                ' With the module active, the electronic note items are shown for this grid.
+                MatbuIrsaliyeOluşturMenuItem.Visible = True
+                MatbuirsaliyeolusturSeparator.Visible = True
+                DurumGuncelleMenuItem.Visible = True
+                DurumGuncelleSeparator.Visible = True
+                IrsaliyeNoAlMenuItem.Visible = True
+                IrsaliyeNoAlSeparator.Visible = True
+                IrsaliyeIndirMenuItem.Visible = True
+                IrsaliyeIndirSeparator.Visible = True
                 DetaylarıGetirMenuItem.Visible = False
                 DetaylariGetirSeparator.Visible = False
             End If
@@ -248,10 +255,15 @@ Partial Public Class FrmIrsaliyeler
         ekle.Parameters.Add("@Soyad", SqlDbType.VarChar, 50).Value = ""
         If vergidairesi = Nothing Then ekle.Parameters.Add("@Vergi_Dairesi", SqlDbType.VarChar, 50).Value = "" Else ekle.Parameters.Add("@Vergi_Dairesi", SqlDbType.VarChar, 50).Value = vergidairesi
         ' GonderenVKN and GonderenIslAdi get no empty-string fallback, so they must be set
-        ' before this runs. With a size of 10, a longer value is cut to 10 characters when
-        ' sent.
-        ekle.Parameters.Add("@Vergi_Kimlik_No", SqlDbType.VarChar, 10).Value = GonderenVKN
-        ekle.Parameters.Add("@TC_Kimlik_No", SqlDbType.VarChar, 11).Value = ""
+        ' before this runs. An eleven-digit value is an individual's identifier and goes to
+        ' TC_Kimlik_No.
+        If Len(GonderenVKN) = 11 Then
+            ekle.Parameters.Add("@Vergi_Kimlik_No", SqlDbType.VarChar, 10).Value = ""
+            ekle.Parameters.Add("@TC_Kimlik_No", SqlDbType.VarChar, 11).Value = GonderenVKN
+        Else
+            ekle.Parameters.Add("@Vergi_Kimlik_No", SqlDbType.VarChar, 10).Value = GonderenVKN
+            ekle.Parameters.Add("@TC_Kimlik_No", SqlDbType.VarChar, 11).Value = ""
+        End If
         If telefon = Nothing Then ekle.Parameters.Add("@Telefon1", SqlDbType.VarChar, 50).Value = "" Else ekle.Parameters.Add("@Telefon1", SqlDbType.VarChar, 50).Value = telefon
         ekle.Parameters.Add("@Telefon1_Dahili", SqlDbType.VarChar, 50).Value = ""
 
@@ -334,11 +346,11 @@ Partial Public Class FrmIrsaliyeler
             ' Doubling single quotes keeps the typed text inside the filter's string literal,
             ' so "O'Neil" becomes 'O''Neil'. The four columns are joined before matching, so a
             ' match can span two of them.
-            binirs.Filter = " (Irsaliye_No+Cari_Kodu+Cari_Adi+IslemNo) LIKE '%" & Replace(txtfiltre.Text, "'", "''") & "%'"
+            binirs.Filter = " (Irsaliye_No+Cari_Kodu+Cari_Adi+IslemNo) LIKE '%" & Replace(Replace(Replace(txtfiltre.Text, "'", "''"), "*", "[*]"), "%", "[%]") & "%'"
         End If
         If TabControl1.SelectedIndex = 0 Then
             binirsal.RemoveFilter()
-            binirsal.Filter = " (Irsaliye_No+Cari_Kodu+Cari_Adi+IslemNo) LIKE '%" & Replace(txtfiltre.Text, "'", "''") & "%'"
+            binirsal.Filter = " (Irsaliye_No+Cari_Kodu+Cari_Adi+IslemNo) LIKE '%" & Replace(Replace(Replace(txtfiltre.Text, "'", "''"), "*", "[*]"), "%", "[%]") & "%'"
         End If
     End Sub
 
