@@ -20,18 +20,19 @@ Public Class FrmKasaFisi
         ' Before any new row is written, every live row (F=0) of this voucher number in the
         ' current company is flagged F='1' and stamped with the user and server time. A re-save
         ' therefore replaces the earlier version instead of adding to it. This must run before the
-        ' INSERTs: run after them, it would flag the rows just written. The BEGIN/COMMIT pair
-        ' wraps only this UPDATE; the INSERTs below are separate statements.
-        Dim F As New SqlCommand("BEGIN TRAN " & vbCr & " UPDATE TBLKASAISL   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@Islem_No AND F=0 AND Sirket_Kodu=@Sirket_Kodu" & vbCr & " COMMIT TRAN", baglanti)
+        ' INSERTs: run after them, it would flag the rows just written. The transaction begun
+        ' here stays open across the INSERTs below and is committed only once new live rows exist.
+        Dim F As New SqlCommand("BEGIN TRAN " & vbCr & " UPDATE TBLKASAISL   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@Islem_No AND F=0 AND Sirket_Kodu=@Sirket_Kodu", baglanti)
         F.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
         F.Parameters.Add("@Islem_No", SqlDbType.VarChar, 50).Value = txtIslemNo.Text
         ' Every read and write in this form is scoped to the company code taken from the login
         ' form.
         F.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
         F.ExecuteNonQuery()
+        Try
         ' The branch is picked by exact match on the form caption, including its Turkish letters
-        ' and spacing. A caption that matches none of the branches leaves only the UPDATE above in
-        ' effect, so no new row is written for the voucher.
+        ' and spacing. A caption that matches none of the branches writes no new row, and the
+        ' UPDATE above is then rolled back.
         If Text = "Gelir" Then
 
             ' Income records the amount on the Borc side of the source desk.
@@ -289,6 +290,13 @@ Public Class FrmKasaFisi
             CMD.CommandType = CommandType.Text
             CMD.ExecuteNonQuery()
         End If
+            F.CommandText = "IF EXISTS (SELECT 1 FROM TBLKASAISL WHERE Islem_No=@Islem_No AND F=0 AND Sirket_Kodu=@Sirket_Kodu) COMMIT TRAN ELSE ROLLBACK TRAN"
+            F.ExecuteNonQuery()
+        Catch
+            Dim geriAl As New SqlCommand("IF @@TRANCOUNT > 0 ROLLBACK TRAN", baglanti)
+            geriAl.ExecuteNonQuery()
+            Throw
+        End Try
         ' The list form is refreshed after this form closes, so it shows the rows just written.
         Me.Close()
         FrmKasaIslemleri.Yenile()
@@ -461,6 +469,7 @@ Public Class FrmKasaFisi
 
         End If
 
+        drm.Close()
 
     End Sub
 
