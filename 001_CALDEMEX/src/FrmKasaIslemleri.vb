@@ -64,7 +64,7 @@ Public Class FrmKasaIslemleri
                         DataGridKasaIslemler.Item("Tutar", i).Value = DataGridKasaIslemler.Item("Borc", i).Value
                     End If
                     If DataGridKasaIslemler.Item("Alacak", i).Value > 0 Then
-                        DataGridKasaIslemler.Item("Tutar", i).Value = DataGridKasaIslemler.Item("Alacak", i).Value
+                        DataGridKasaIslemler.Item("Tutar", i).Value = -DataGridKasaIslemler.Item("Alacak", i).Value
                     End If
                 End If
             Next
@@ -343,6 +343,7 @@ Public Class FrmKasaIslemleri
     Private Sub IncelToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IncelToolStripMenuItem.Click
         Dim Durum As Boolean
         Dim islem As Object
+        If DataGridKasaIslemler.CurrentCell Is Nothing Then Exit Sub
         islem = DataGridKasaIslemler.Item("Islem_Turu", DataGridKasaIslemler.CurrentCell.RowIndex).Value
         Durum = (islem = "Gelir" OrElse islem = "Gider" OrElse islem = "Acılıs (Borc)" OrElse islem = "Acılıs (Alacak)" OrElse
                  islem = "Virman (Alacak)" OrElse islem = "Virman (Borc)" OrElse islem = "Kur Farkı (Borc)" OrElse islem = "Kur Farkı (Alacak)")
@@ -572,6 +573,7 @@ Public Class FrmKasaIslemleri
         Dim sonuc As Integer
         sonuc = MsgBox("Uyarı : " & vbCr & "Seçili Kayıt Tüm Baglantıları ile Silinecektir. Devam Edilsin Mi ?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Kasa\Kasa İşlemleri", vbYesNo + vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
         If sonuc = 6 Then
+            If DataGridKasaIslemler.CurrentCell Is Nothing Then Exit Sub
             Dim secilenfis As String = DataGridKasaIslemler.Item("Islem_No", DataGridKasaIslemler.CurrentCell.RowIndex).Value
             Dim deletekomutu As String = "BEGIN TRAN" & vbCr &
         "UPDATE TBLKASAISL SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@IslemNo AND F=0 AND Sirket_Kodu=@SirketKodu " &
