@@ -15,9 +15,11 @@ Public Class FrmPlasiyerKarti
     Dim kod2 As String
     ''' <summary>
     ''' Holds the code the row had when it was clicked. The edit uses it to find dependent rows by
-    ''' the old code after TxtPlasiyerKodu has been changed. Only the grid's CellClick sets it.
+    ''' the old code after TxtPlasiyerKodu has been changed. Only the grid's CellClick sets it;
+    ''' Goster clears it. eskipk holds the primary key of the same clicked row.
     ''' </summary>
     Dim eskiplskod As String
+    Dim eskipk As Object
     ''' <summary>
     ''' Reloads the grid from TBLPLSYR for the current branch, and runs after every insert, delete
     ''' and edit. The column names used below must exist in the table, or the indexer gives Nothing
@@ -25,6 +27,8 @@ Public Class FrmPlasiyerKarti
     ''' </summary>
     Public Sub Goster()
 
+        eskipk = Nothing
+        eskiplskod = Nothing
         Dim bindingsource As New BindingSource()
         Dim data As New DataSet()
         Dim sql As String = "SELECT * FROM TBLPLSYR WHERE Sirket_Kodu=@SirketKodu"
@@ -135,6 +139,7 @@ Public Class FrmPlasiyerKarti
 
             Dim command As New SqlCommand(sql, baglanti)
             ' Needs a current row. With an empty grid, CurrentRow is Nothing.
+            If DataGridListe.CurrentRow Is Nothing Then Exit Sub
             command.Parameters.AddWithValue("@PrimaryKey", DataGridListe.Item("Primary_Key", DataGridListe.CurrentRow.Index).Value)
             Dim adapter As New SqlDataAdapter(command)
 
@@ -147,6 +152,7 @@ Public Class FrmPlasiyerKarti
     Private Sub BtnDuzelt_Click(sender As Object, e As EventArgs) Handles BtnDuzelt.Click
         Dim dialog As Integer
 
+        If eskipk Is Nothing Then Exit Sub
         dialog = MsgBox("Secili Kayıt Duzeltilecektir.Devam Edilsin Mi?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question, "Cyletix Yazılım")
 
         If dialog = DialogResult.Yes Then
@@ -157,7 +163,7 @@ Public Class FrmPlasiyerKarti
             ' One batch in one transaction: the rep row plus every dependent table. Dependent rows
             ' are matched on the old code and the branch. All tables except TBLCARI also require
             ' F=0, so rows with any other F keep the old code and name.
-            Dim sql As String = " BEGIN TRAN " &
+            Dim sql As String = " SET XACT_ABORT ON BEGIN TRAN " &
                                 vbCr &
                                 " UPDATE [TBLPLSYR] SET [Plasiyer_Kodu] = @PlasiyerKodu,[Plasiyer_Adi] = @PlasiyerAdi  WHERE Primary_Key=@PrimaryKey " &
                                 vbCr &
@@ -237,9 +243,8 @@ Public Class FrmPlasiyerKarti
             Dim command As New SqlCommand(sql, baglanti)
             command.Parameters.AddWithValue("@PlasiyerKodu", TxtPlasiyerKodu.Text)
             command.Parameters.AddWithValue("@PlasiyerAdi", TxtPlasiyerAdi.Text)
-            ' The primary key comes from the current row, but the old code comes from the last
-            ' clicked row. They agree only if the row being edited was clicked first.
-            command.Parameters.AddWithValue("@PrimaryKey", DataGridListe.Item("Primary_Key", DataGridListe.CurrentRow.Index).Value)
+            ' The primary key and the old code both come from the last clicked row.
+            command.Parameters.AddWithValue("@PrimaryKey", eskipk)
             command.Parameters.AddWithValue("@EskiKod", If(eskiplskod, String.Empty))
             command.Parameters.AddWithValue("@SirketKodu", FrmGiris.txtsubekodu.Text)
             Dim adapter As New SqlDataAdapter(command)
@@ -261,6 +266,7 @@ Public Class FrmPlasiyerKarti
             TxtPlasiyerAdi.Text = DataGridListe.Item("Plasiyer_Adi", selectedrowindex).Value
 
             eskiplskod = DataGridListe.Item("Plasiyer_Kodu", selectedrowindex).Value
+            eskipk = DataGridListe.Item("Primary_Key", selectedrowindex).Value
         End If
     End Sub
 
