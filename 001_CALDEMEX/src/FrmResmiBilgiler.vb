@@ -35,6 +35,7 @@ Public Class FrmResmiBilgiler
     ''' opened this list.
     ''' </summary>
     Public Sub gonder()
+        If DataGridView1.CurrentCell Is Nothing Then Return
         ' The hidden TextBox1 must be set by the opener to one of these exact strings. Any other
         ' text copies nothing, but the form still closes.
         If TextBox1.Text = "Satıs Faturası" Then
