@@ -206,7 +206,13 @@ Partial Public Class FrmSatisEkrani
         DataGridView7.DataSource = Baglayici
         DataGridView7.Refresh()
         ' Clearing first keeps repeated listings from duplicating buttons.
-        FlowLayoutPanel3.Controls.Clear()
+        While FlowLayoutPanel3.Controls.Count > 0
+            Dim eskibuton As Control = FlowLayoutPanel3.Controls(0)
+            Dim eskifont As Font = eskibuton.Font
+            Dim kendifontu As Boolean = eskifont IsNot FlowLayoutPanel3.Font
+            eskibuton.Dispose()
+            If kendifontu Then eskifont.Dispose()
+        End While
 
         Dim index2 As Integer
         For index2 = 0 To DataGridView7.RowCount - 1 Step +1
@@ -307,10 +313,11 @@ Partial Public Class FrmSatisEkrani
             ' are all recomputed from it. For example, with kdvli_fiyat 118, Kdv 18 and Miktar 2:
             ' Tutar = 118 / 1,18 * 2 = 200, BirimFiyat = 100, KdvTutari1 = 36 and kdvli_tutar =
             ' 236.
+            If TextBox6.Text.Trim() = "" Then Exit Sub
             DataGridSatis.Item("Miktar", DataGridSatis.CurrentCell.RowIndex).Value = TextBox6.Text
             DataGridSatis.Item("Tutar", DataGridSatis.CurrentCell.RowIndex).Value = Math.Round(Convert.ToDecimal(DataGridSatis.Item("kdvli_fiyat", DataGridSatis.CurrentCell.RowIndex).Value / ((100 + DataGridSatis.Item("Kdv", DataGridSatis.CurrentCell.RowIndex).Value) / 100) * DataGridSatis.Item("Miktar", DataGridSatis.CurrentCell.RowIndex).Value), 4, MidpointRounding.AwayFromZero)
 
-            DataGridSatis.Item("BirimFiyat", DataGridSatis.CurrentCell.RowIndex).Value = Math.Round(Convert.ToDecimal(DataGridSatis.Item("Tutar", DataGridSatis.CurrentCell.RowIndex).Value) / DataGridSatis.Item("Miktar", DataGridSatis.CurrentCell.RowIndex).Value, 4, MidpointRounding.AwayFromZero)
+            If CDbl(DataGridSatis.Item("Miktar", DataGridSatis.CurrentCell.RowIndex).Value) <> 0 Then DataGridSatis.Item("BirimFiyat", DataGridSatis.CurrentCell.RowIndex).Value = Math.Round(Convert.ToDecimal(DataGridSatis.Item("Tutar", DataGridSatis.CurrentCell.RowIndex).Value) / DataGridSatis.Item("Miktar", DataGridSatis.CurrentCell.RowIndex).Value, 4, MidpointRounding.AwayFromZero)
             DataGridSatis.Item("KdvTutari1", DataGridSatis.CurrentCell.RowIndex).Value = Math.Round(Convert.ToDecimal((DataGridSatis.Item("kdvli_fiyat", DataGridSatis.CurrentCell.RowIndex).Value - DataGridSatis.Item("BirimFiyat", DataGridSatis.CurrentCell.RowIndex).Value) * (DataGridSatis.Item("Miktar", DataGridSatis.CurrentCell.RowIndex).Value)), 4, MidpointRounding.AwayFromZero)
             DataGridSatis.Item("kdvli_tutar", DataGridSatis.CurrentCell.RowIndex).Value = Math.Round(Convert.ToDecimal(DataGridSatis.Item("kdvli_fiyat", DataGridSatis.CurrentCell.RowIndex).Value * (DataGridSatis.Item("Miktar", DataGridSatis.CurrentCell.RowIndex).Value)), 4, MidpointRounding.AwayFromZero)
 
@@ -325,10 +332,11 @@ Partial Public Class FrmSatisEkrani
         If Label6.Text = "Fiyat Satıs Sonrası" Then
             ' Here the new gross price is written first, and the same formulas as in the quantity
             ' mode follow.
+            If TextBox6.Text.Trim() = "" Then Exit Sub
             DataGridSatis.Item("kdvli_fiyat", DataGridSatis.CurrentCell.RowIndex).Value = TextBox6.Text
             DataGridSatis.Item("Tutar", DataGridSatis.CurrentCell.RowIndex).Value = Math.Round(Convert.ToDecimal(DataGridSatis.Item("kdvli_fiyat", DataGridSatis.CurrentCell.RowIndex).Value / ((100 + DataGridSatis.Item("Kdv", DataGridSatis.CurrentCell.RowIndex).Value) / 100) * DataGridSatis.Item("Miktar", DataGridSatis.CurrentCell.RowIndex).Value), 4, MidpointRounding.AwayFromZero)
 
-            DataGridSatis.Item("BirimFiyat", DataGridSatis.CurrentCell.RowIndex).Value = Math.Round(Convert.ToDecimal(DataGridSatis.Item("Tutar", DataGridSatis.CurrentCell.RowIndex).Value) / DataGridSatis.Item("Miktar", DataGridSatis.CurrentCell.RowIndex).Value, 4, MidpointRounding.AwayFromZero)
+            If CDbl(DataGridSatis.Item("Miktar", DataGridSatis.CurrentCell.RowIndex).Value) <> 0 Then DataGridSatis.Item("BirimFiyat", DataGridSatis.CurrentCell.RowIndex).Value = Math.Round(Convert.ToDecimal(DataGridSatis.Item("Tutar", DataGridSatis.CurrentCell.RowIndex).Value) / DataGridSatis.Item("Miktar", DataGridSatis.CurrentCell.RowIndex).Value, 4, MidpointRounding.AwayFromZero)
             DataGridSatis.Item("KdvTutari1", DataGridSatis.CurrentCell.RowIndex).Value = Math.Round(Convert.ToDecimal((DataGridSatis.Item("kdvli_fiyat", DataGridSatis.CurrentCell.RowIndex).Value - DataGridSatis.Item("BirimFiyat", DataGridSatis.CurrentCell.RowIndex).Value) * (DataGridSatis.Item("Miktar", DataGridSatis.CurrentCell.RowIndex).Value)), 4, MidpointRounding.AwayFromZero)
             DataGridSatis.Item("kdvli_tutar", DataGridSatis.CurrentCell.RowIndex).Value = Math.Round(Convert.ToDecimal(DataGridSatis.Item("kdvli_fiyat", DataGridSatis.CurrentCell.RowIndex).Value * (DataGridSatis.Item("Miktar", DataGridSatis.CurrentCell.RowIndex).Value)), 4, MidpointRounding.AwayFromZero)
 
