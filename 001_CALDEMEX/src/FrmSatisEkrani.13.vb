@@ -222,7 +222,7 @@ Partial Public Class FrmSatisEkrani
             DataGridView7.DataSource = DTstoks
             DataGridView7.Refresh()
 
-            FlowLayoutPanel1.Controls.Clear()
+            UrunButonlariniTemizle()
             Dim sayac1 As Integer
 
             For sayac1 = 0 To DataGridView7.RowCount - 1
@@ -248,6 +248,18 @@ Partial Public Class FrmSatisEkrani
         End If
     End Sub
 
+    Private Sub UrunButonlariniTemizle()
+        Dim eskiler As Control() = FlowLayoutPanel1.Controls.Cast(Of Control)().ToArray()
+        FlowLayoutPanel1.Controls.Clear()
+        For Each eski As Control In eskiler
+            Dim yazitipi As System.Drawing.Font = eski.Font
+            eski.Dispose()
+            If yazitipi IsNot FlowLayoutPanel1.Font Then
+                yazitipi.Dispose()
+            End If
+        Next
+    End Sub
+
     ''' <summary>
     ''' This handler repeats the PBoxStokAdiAra_Click search but runs only on Enter. Changes to the
     ''' query or the button layout must be made in both places.
@@ -266,7 +278,7 @@ Partial Public Class FrmSatisEkrani
                 DataGridView7.DataSource = DTstoks
                 DataGridView7.Refresh()
 
-                FlowLayoutPanel1.Controls.Clear()
+                UrunButonlariniTemizle()
                 Dim sayac1 As Integer
 
                 For sayac1 = 0 To DataGridView7.RowCount - 1
