@@ -275,14 +275,17 @@ Partial Public Class FrmSatisEkrani
         cmd.Parameters.Add("@Soyad", SqlDbType.VarChar, 50).Value = Fat_Txt_Soyad.Text
         cmd.Parameters.Add("@Vergi_Dairesi", SqlDbType.VarChar, 50).Value = Fat_Txt_VergiDairesi.Text
         ' Only a 10-digit number is stored as a tax number. In that case the personal-ID column
-        ' gets 0. A length other than 10 or 11 adds neither parameter, so ExecuteNonQuery throws
-        ' because the parameters are missing.
+        ' gets 0. A length other than 10 or 11 stores 0 in both columns.
         If Fat_TxtVKNTCKN.TextLength = 10 Then
             cmd.Parameters.Add("@Vergi_Kimlik_No", SqlDbType.VarChar, 10).Value = Fat_TxtVKNTCKN.Text
             cmd.Parameters.Add("@TC_Kimlik_No", SqlDbType.VarChar, 11).Value = 0
         End If
         If Fat_TxtVKNTCKN.TextLength = 11 Then
             cmd.Parameters.Add("@TC_Kimlik_No", SqlDbType.VarChar, 11).Value = Fat_TxtVKNTCKN.Text
+            cmd.Parameters.Add("@Vergi_Kimlik_No", SqlDbType.VarChar, 10).Value = 0
+        End If
+        If Fat_TxtVKNTCKN.TextLength <> 10 And Fat_TxtVKNTCKN.TextLength <> 11 Then
+            cmd.Parameters.Add("@TC_Kimlik_No", SqlDbType.VarChar, 11).Value = 0
             cmd.Parameters.Add("@Vergi_Kimlik_No", SqlDbType.VarChar, 10).Value = 0
         End If
         cmd.Parameters.Add("@Telefon1", SqlDbType.VarChar, 50).Value = " "
