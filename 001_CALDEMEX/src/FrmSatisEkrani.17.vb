@@ -13,7 +13,9 @@ Partial Public Class FrmSatisEkrani
 
         ' One batch updates the account row by key, then rewrites code and name in each related
         ' table where they match @EskiCari_Kod within the user's branch, and commits at the end.
-        SqlQrty = " BEGIN TRAN " &
+        ' An error rolls the whole batch back.
+        SqlQrty = " SET XACT_ABORT ON BEGIN TRAN " &
+            " SELECT @EskiCari_Kod = [Cari_Kod] FROM [TBLCARI] WHERE Primary_Key = @Primary_Key " &
             " UPDATE [TBLCARI]" &
              "   SET [Cari_Kod] = @Cari_Kod" &
              "  ,[Cari_Adi] = @Cari_Adi" &
@@ -138,14 +140,16 @@ Partial Public Class FrmSatisEkrani
 
         SqlCmend.Parameters.Add("@Vergi_Dairesi", SqlDbType.VarChar, 50).Value = Fat_Txt_VergiDairesi.Text 'vergi dairesi yada  tckimlik no
         ' Length picks the identity type: 10 characters go to Vergi_Kimlik_No and 11 to
-        ' TC_Kimlik_No, with the other column blanked. Each branch adds both parameters, and the
-        ' two branches never both run.
+        ' TC_Kimlik_No, with the other column blanked. Any other length blanks both. Each branch
+        ' adds both parameters, and only one branch runs.
         If Fat_TxtVKNTCKN.TextLength = 10 Then 'vergino ya da tckimlik
             SqlCmend.Parameters.Add("@Vergi_Kimlik_No", SqlDbType.VarChar, 10).Value = Fat_TxtVKNTCKN.Text  'vergi no
             SqlCmend.Parameters.Add("@TC_Kimlik_No", SqlDbType.VarChar, 11).Value = ""  'tc kimlik no
-        End If
-        If Fat_TxtVKNTCKN.TextLength = 11 Then 'vergino ya da tckimlik
+        ElseIf Fat_TxtVKNTCKN.TextLength = 11 Then 'vergino ya da tckimlik
             SqlCmend.Parameters.Add("@TC_Kimlik_No", SqlDbType.VarChar, 11).Value = Fat_TxtVKNTCKN.Text  'tc kimlik no
+            SqlCmend.Parameters.Add("@Vergi_Kimlik_No", SqlDbType.VarChar, 10).Value = ""  'vergi no
+        Else
+            SqlCmend.Parameters.Add("@TC_Kimlik_No", SqlDbType.VarChar, 11).Value = ""  'tc kimlik no
             SqlCmend.Parameters.Add("@Vergi_Kimlik_No", SqlDbType.VarChar, 10).Value = ""  'vergi no
         End If
 
@@ -193,8 +197,8 @@ Partial Public Class FrmSatisEkrani
         ' The key text is converted to Int when the command runs. Empty or non-numeric text makes
         ' ExecuteNonQuery fail, and nothing is updated.
         SqlCmend.Parameters.Add("@Primary_Key", SqlDbType.Int).Value = uprimary_Key.Text
-        ' Both this value and @Cari_Kod come from Fat_Txt_CariKod, so the related-table updates
-        ' match rows already holding the code typed on screen.
+        ' This starts as Fat_Txt_CariKod, and the batch replaces it with the code stored under
+        ' @Primary_Key before the account row is updated.
         SqlCmend.Parameters.Add("@EskiCari_Kod", SqlDbType.VarChar, 50).Value = Fat_Txt_CariKod.Text
         SqlCmend.CommandType = CommandType.Text
         ' The statement runs synchronously on the UI thread. No rows-affected check is made, so an
