@@ -386,6 +386,7 @@ Partial Public Class FrmSatisEkrani
                     End If
                 Else
                     MsgBox("Yazarkasa da Eksik Ödeme")
+                    Exit Sub
                 End If
             Else
                 If GrpboxEafturaBilgileri.Visible = False Then
@@ -400,7 +401,7 @@ Partial Public Class FrmSatisEkrani
                     End If
                 End If
             End If
-            ' Reached after a successful close and also after the short-payment message. The Exit
+            ' Reached only after a successful close. The Exit
             ' Sub paths skip this reset so the entry can be retried.
             GrpboxEafturaBilgileri.Visible = False
             veresiyemi = False
@@ -421,9 +422,9 @@ Partial Public Class FrmSatisEkrani
     End Sub
     Public Sub CariSorgula()
 
-        ' Only lengths 10 (tax number) and 11 (ID number) select a query. Longer input passes this
-        ' check but leaves Sorgu empty.
-        If Fat_TxtVKNTCKN.Text.Length >= 10 Then
+        ' Only lengths 10 (tax number) and 11 (ID number) select a query. Any other length is
+        ' rejected here.
+        If Fat_TxtVKNTCKN.Text.Length = 10 OrElse Fat_TxtVKNTCKN.Text.Length = 11 Then
             uprimary_Key.Clear()
             Fat_Txt_VergiDairesi.Clear()
             Fat_Txt_CariKod.Clear()
@@ -467,7 +468,9 @@ Partial Public Class FrmSatisEkrani
                 Fat_Txt_Il.Text = dataread("Il").ToString
                 Fat_Txt_Ilce.Text = dataread("Ilce").ToString
                 Fat_Txt_PostaKodu.Text = dataread("Posta_Kodu").ToString
+                dataread.Close()
             Else
+                dataread.Close()
                 MsgBox("Cari Bulunamadı")
                 Numara_Getir("CARI KOD", FrmGiris.txtsubekodu.Text, seri, kod1, ayrac, kod2)
                 Fat_Txt_CariKod.Text = seri & kod1 & ayrac & kod2
