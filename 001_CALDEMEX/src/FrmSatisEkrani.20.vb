@@ -22,9 +22,9 @@ Partial Public Class FrmSatisEkrani
                                         CDbl(DataGridOdemeler.Item("Alacak", DataGridOdemeler.CurrentRow.Index).Value), icerikTaskToken), icerikTaskToken)
 
             Catch ex As OperationCanceledException
-
+                Return
             End Try
-            ' Runs after both completion and cancellation, because the catch above swallows the
+            ' Runs only after completion, because the catch above returns on
             ' cancellation.
             Dim btn As DataGridViewImageCell = DataGridOdemeler.Rows(e.RowIndex).Cells("BtnColumn")
             btn.Value = My.Resources.tick
