@@ -115,7 +115,7 @@ Partial Public Class FrmSatisEkrani
             End If
 
         End If
-        If e.KeyCode = Keys.Add Then
+        If e.KeyCode = Keys.Add AndAlso DataGridSatis.CurrentCell IsNot Nothing Then
             Dim sayi1 As Double
             ' Needs a current cell in the grid. The plus and minus keys always act on the row
             ' holding it.
@@ -156,7 +156,7 @@ Partial Public Class FrmSatisEkrani
             Satirtoplamlarial()
 
         End If
-        If e.KeyCode = Keys.Subtract Then
+        If e.KeyCode = Keys.Subtract AndAlso DataGridSatis.CurrentCell IsNot Nothing Then
             Dim sayi1 As Double
             sayi1 = DataGridSatis.Item("Miktar", DataGridSatis.CurrentCell.RowIndex).Value
             TxtBarkod.Clear()
