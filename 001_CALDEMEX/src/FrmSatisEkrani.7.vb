@@ -173,8 +173,10 @@ Partial Public Class FrmSatisEkrani
                 Call Satirtoplamlarial()
                 Me.DataGridSatis.FirstDisplayedScrollingRowIndex = Me.DataGridSatis.RowCount - 1
             Loop
+            dr10.Close()
 
         Else
+            dr10.Close()
             ' Nothing matched. A parked receipt can be taken off the waiting list by setting its F
             ' to '1'.
             If bekleyenfis = True Then
