@@ -152,7 +152,7 @@ Partial Public Class FrmSatisEkrani
                     hmiktar = 0
                     brfiyat = 0
                     eskialisfiyati = 0
-                    Dim alisfiyati As Double
+                    Dim alisfiyati As Double = 0
 
                     Try
                         If DataGridSatis.Item("StokKodu", i).Value <> "" Then
