@@ -68,7 +68,7 @@ Partial Public Class FrmSatisFaturasi
                 Me.DataGridKalemler.Item("Dovizli_Birim_Fiyat", sayac).Value = DataGridView10.Item("Dovizli_Birim_Fiyat", sayac).Value
                 Me.DataGridKalemler.Item("Doviz_Turu", sayac).Value = DataGridView10.Item("Doviz_Turu", sayac).Value
                 ' An empty or missing discount becomes 0 instead of being copied through.
-                If DataGridView10.Item("Indirim", sayac).Value = "" Or DataGridView10.Item("Indirim", sayac).Value = Nothing Then
+                If IsDBNull(DataGridView10.Item("Indirim", sayac).Value) OrElse DataGridView10.Item("Indirim", sayac).Value = "" OrElse DataGridView10.Item("Indirim", sayac).Value = Nothing Then
                     Me.DataGridKalemler.Item("Indirim", sayac).Value = 0
                 Else
                     Me.DataGridKalemler.Item("Indirim", sayac).Value = DataGridView10.Item("Indirim", sayac).Value
@@ -76,7 +76,7 @@ Partial Public Class FrmSatisFaturasi
                 Me.DataGridKalemler.Item("Kdv", sayac).Value = DataGridView10.Item("Kdv", sayac).Value
                 Me.DataGridKalemler.Item("Vergi_Kodu", sayac).Value = DataGridView10.Item("Vergi_Kodu", sayac).Value
                 ' An empty or missing tax rate is stored as 0, the same way as the discount.
-                If DataGridView10.Item("Vergi_Orani", sayac).Value = "" Or DataGridView10.Item("Vergi_Orani", sayac).Value = Nothing Then
+                If IsDBNull(DataGridView10.Item("Vergi_Orani", sayac).Value) OrElse DataGridView10.Item("Vergi_Orani", sayac).Value = "" OrElse DataGridView10.Item("Vergi_Orani", sayac).Value = Nothing Then
                     Me.DataGridKalemler.Item("Vergi_Orani", sayac).Value = 0
                 Else
                     Me.DataGridKalemler.Item("Vergi_Orani", sayac).Value = DataGridView10.Item("Vergi_Orani", sayac).Value
