@@ -242,6 +242,7 @@ Partial Public Class FrmSatisFaturasi
                     DataGridKalemler("Puan", satirno).Value = stokpuani * drr("Miktar")
                     DataGridKalemler("Puan_Degeri", satirno).Value = stokdegeri * drr("Miktar")
                 End While
+                drr.Close()
                 Satirtoplamlarial()
 
                 Checkirsaliyeyerinegecer.Checked = False
@@ -437,6 +438,7 @@ Partial Public Class FrmSatisFaturasi
             DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = 1
 
         End If
+        drr.Close()
     End Sub
 
     Private Sub DataGridKalemler_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridKalemler.KeyDown
