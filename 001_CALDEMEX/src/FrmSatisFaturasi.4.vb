@@ -159,6 +159,7 @@ Partial Public Class FrmSatisFaturasi
             Me.DataGridKalemler.Item("Vergi_Orani", Me.DataGridKalemler.CurrentCell.RowIndex).Value = 0
             Me.DataGridKalemler.Item("Vergi_Tutari", Me.DataGridKalemler.CurrentCell.RowIndex).Value = 0
         End If
+        sqldr.Close()
     End Sub
 
     Public Sub barkodkoduara(barkod As String)
@@ -223,6 +224,8 @@ Partial Public Class FrmSatisFaturasi
                     Me.TextBox62.SelectionStart = 0
                     Me.TextBox62.SelectionLength = 100
                     Me.TextBox62.Focus()
+                    dr.Close()
+                    Satirtoplamlarial()
                     Exit Sub
                 End If
             Next
@@ -269,6 +272,7 @@ Partial Public Class FrmSatisFaturasi
             Me.TextBox62.SelectionLength = 100
             Me.TextBox62.Focus()
         End If
+        dr.Close()
         Satirtoplamlarial()
     End Sub
 
