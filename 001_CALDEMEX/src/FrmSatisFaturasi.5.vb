@@ -78,10 +78,6 @@ Partial Public Class FrmSatisFaturasi
 
         Tevkifat_toplami = 0
         For Vergi = 0 To DataGridKalemler.RowCount - 1
-            ' VAT also applies to the extra tax amount. Vergi_Tutari is read here before this loop
-            ' recalculates it further down, so this sum uses the value from the previous call.
-            Kdv_toplami = Kdv_toplami + (DataGridKalemler.Item("Kdv_Tutari", Vergi).Value + DataGridKalemler.Item("Vergi_Tutari", Vergi).Value * DataGridKalemler.Item("Kdv", Vergi).Value / 100)
-            Vergi_toplami = Vergi_toplami + DataGridKalemler.Item("Vergi_Tutari", Vergi).Value
             NetToplam = NetToplam + DataGridKalemler.Item("NetTutar", Vergi).Value
             If DataGridKalemler.Item("Tur", Vergi).Value <> "Indirim" Then
                 ' Tax code 9015 is treated as withholding on VAT, not as an extra tax. For
@@ -100,6 +96,10 @@ Partial Public Class FrmSatisFaturasi
                 End If
                 Tevkifat_genel_toplami = Tevkifat_genel_toplami + Tevkifat_toplami
             End If
+            ' VAT also applies to the extra tax amount. Vergi_Tutari is read after this row's
+            ' recalculation above.
+            Kdv_toplami = Kdv_toplami + (DataGridKalemler.Item("Kdv_Tutari", Vergi).Value + DataGridKalemler.Item("Vergi_Tutari", Vergi).Value * DataGridKalemler.Item("Kdv", Vergi).Value / 100)
+            Vergi_toplami = Vergi_toplami + DataGridKalemler.Item("Vergi_Tutari", Vergi).Value
         Next
 
         ' Net total plus extra taxes plus VAT, minus withholding, each rounded to 2 decimals
@@ -140,6 +140,7 @@ Partial Public Class FrmSatisFaturasi
                     hmiktar = 0
                     brfiyat = 0
                     Kdvsiz_fiyat = 0
+                    Alis_Fiyati = 0
                     Try
                         If DataGridKalemler.Item("Stok_Kodu", kayitno).Value <> "" Then
                             Dim bs3 As New BindingSource
@@ -157,10 +158,11 @@ Partial Public Class FrmSatisFaturasi
                             DataGridView4.DataSource = bs3
                             DataGridView4.Refresh()
 
-                            ' The posted price is the net price per unit after discounts. For
-                            ' example, a net amount of 855 for a quantity of 10 gives 85.5.
-                            Satir_Birim_Fiyati = DataGridKalemler.Item("NetTutar", kayitno).Value / DataGridKalemler.Item("Miktar", kayitno).Value
                             Try
+                                ' The posted price is the net price per unit after discounts. For
+                                ' example, a net amount of 855 for a quantity of 10 gives 85.5.
+                                If DataGridKalemler.Item("Miktar", kayitno).Value = 0 Then Throw New DivideByZeroException()
+                                Satir_Birim_Fiyati = DataGridKalemler.Item("NetTutar", kayitno).Value / DataGridKalemler.Item("Miktar", kayitno).Value
                                 ' Quantity and price are only taken when the line's unit equals
                                 ' the stock card's price unit.
                                 If DataGridKalemler.Item("Birim", kayitno).Value = DataGridView4.Item("Fiyat_Birimi", 0).Value Then
