@@ -6,12 +6,14 @@ Partial Public Class FrmSatisFaturasi
     ''' <summary>
     ''' Posts the invoice in two stages. First it closes ledger rows (F from 0 to 1) for the linked
     ''' service slips, delivery notes and orders, each gated by its own company flag. Then it
-    ''' inserts one open ledger row for the invoice. No transaction wraps these commands, so each
-    ''' one commits on its own, and an exception part way leaves the earlier updates in place.
+    ''' inserts one open ledger row for the invoice. One transaction wraps these commands, so an
+    ''' exception part way rolls back the earlier updates.
     ''' </summary>
     Public Sub FATURAYI_CARIYE_ISLE()
 
         Dim CariTuru As String
+        Dim CariIslem As SqlTransaction = baglanti.BeginTransaction()
+        Try
 
         If TxtServisFisNo.Text <> "" Then
 
@@ -32,10 +34,11 @@ Partial Public Class FrmSatisFaturasi
                 ' KayitTarihi on rows already closed.
                 Dim strSQLSS As String = " declare @izin bit " _
                                    & " select @izin=(select Ch_OtoServ_Degeri from TBLSRKT where Sirket_Kodu=@Sirket_Kodu) " _
-                              & " UPDATE TBLCARIHAR SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Fis_No=@Fis_No AND F=0  AND Sirket_Kodu=@Sirket_Kodu AND @izin=1 "
+                              & " UPDATE TBLCARIHAR SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Fis_No=@Fis_No AND F=0  AND Sirket_Kodu=@Sirket_Kodu AND Cari_Kod=@Cari_Kod AND @izin=1 "
 
-                Dim SQLCommandSS As New SqlClient.SqlCommand(strSQLSS, baglanti)
+                Dim SQLCommandSS As New SqlClient.SqlCommand(strSQLSS, baglanti, CariIslem)
                 SQLCommandSS.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
+                SQLCommandSS.Parameters.AddWithValue("@Cari_Kod", txtcarikod.Text)
                 SQLCommandSS.Parameters.AddWithValue("@Kullanici", FrmGiris.TxtKullaniciAdi.Text)
                 SQLCommandSS.Parameters.AddWithValue("@Fis_No", FisNo)
                 SQLCommandSS.ExecuteNonQuery()
@@ -50,9 +53,10 @@ Partial Public Class FrmSatisFaturasi
                 ' Same closing step for delivery notes, gated by Ch_Irs_Degeri. Each grid row's
                 ' Irsaliye_No is used as the Fis_No, and Convert.ToString turns an empty cell into
                 ' "".
-                Dim strSQLird As String = "  declare @izin bit  select @izin=(select Ch_Irs_Degeri from TBLSRKT where Sirket_Kodu=@Sirket_Kodu)  UPDATE TBLCARIHAR SET F='1'  ,Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Fis_No=@Fis_No AND F=0  AND Sirket_Kodu=@Sirket_Kodu AND @izin=1"
-                Dim SQLCommandird As New SqlClient.SqlCommand(strSQLird, baglanti)
+                Dim strSQLird As String = "  declare @izin bit  select @izin=(select Ch_Irs_Degeri from TBLSRKT where Sirket_Kodu=@Sirket_Kodu)  UPDATE TBLCARIHAR SET F='1'  ,Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Fis_No=@Fis_No AND F=0  AND Sirket_Kodu=@Sirket_Kodu AND Cari_Kod=@Cari_Kod AND @izin=1"
+                Dim SQLCommandird As New SqlClient.SqlCommand(strSQLird, baglanti, CariIslem)
                 SQLCommandird.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
+                SQLCommandird.Parameters.AddWithValue("@Cari_Kod", txtcarikod.Text)
                 SQLCommandird.Parameters.AddWithValue("@Kullanici", FrmGiris.TxtKullaniciAdi.Text)
                 SQLCommandird.Parameters.AddWithValue("@Fis_No", Convert.ToString(DataGridIrsaliyeler.Item("Irsaliye_No", ird1).Value))
                 SQLCommandird.ExecuteNonQuery()
@@ -80,9 +84,10 @@ Partial Public Class FrmSatisFaturasi
                                           & " select @izin=(select Ch_Sip_Degeri from TBLSRKT where Sirket_Kodu=@Sirket_Kodu) " _
                                            & " UPDATE TBLCARIHAR SET F='1' " _
                                             & " ,Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Fis_No=@Fis_No AND F=0 " _
-                                            & " AND Sirket_Kodu=@Sirket_Kodu AND @izin=1 "
-                Dim SQLCommandSIP As New SqlClient.SqlCommand(strSQLsip, baglanti)
+                                            & " AND Sirket_Kodu=@Sirket_Kodu AND Cari_Kod=@Cari_Kod AND @izin=1 "
+                Dim SQLCommandSIP As New SqlClient.SqlCommand(strSQLsip, baglanti, CariIslem)
                 SQLCommandSIP.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
+                SQLCommandSIP.Parameters.AddWithValue("@Cari_Kod", txtcarikod.Text)
                 SQLCommandSIP.Parameters.AddWithValue("@Kullanici", FrmGiris.TxtKullaniciAdi.Text)
                 SQLCommandSIP.Parameters.AddWithValue("@Fis_No", FisNoaraz)
                 SQLCommandSIP.ExecuteNonQuery()
@@ -91,7 +96,7 @@ Partial Public Class FrmSatisFaturasi
         End If
         ' The customer type chooses how the amounts are posted below. A missing customer or a NULL
         ' type gives "".
-        Dim SQLCommandCT As New SqlClient.SqlCommand("SELECT Cari_Tipi FROM TBLCARI WHERE Cari_kod=@Cari_kod ", baglanti)
+        Dim SQLCommandCT As New SqlClient.SqlCommand("SELECT Cari_Tipi FROM TBLCARI WHERE Cari_kod=@Cari_kod ", baglanti, CariIslem)
         SQLCommandCT.Parameters.AddWithValue("@Cari_kod", txtcarikod.Text)
         Dim CariTuruSonuc As Object = SQLCommandCT.ExecuteScalar()
         If CariTuruSonuc Is Nothing OrElse IsDBNull(CariTuruSonuc) Then
@@ -111,7 +116,7 @@ Partial Public Class FrmSatisFaturasi
                                         & " (@Cari_Kod,@Cari_Adi,@Tarih,@Tip,@IslemNo,@Fis_No,@Aciklama," _
                                          & "@Doviz_Turu,@Vade_Tarihi,@Borc_Bakiye,@Alacak_Bakiye,@Bakiye," _
                                          & "@Plasiyer_Kodu,@Plasiyer_Adi,@TIG_Kodu,@Sirket_Kodu,@F,@Gun,@Adat,@Kullanici,@KayitTarihi)"
-        Dim SQLCommandCH As New SqlClient.SqlCommand(strSQLCH, baglanti)
+        Dim SQLCommandCH As New SqlClient.SqlCommand(strSQLCH, baglanti, CariIslem)
         SQLCommandCH.Parameters.Add("@Cari_Kod", SqlDbType.VarChar, 50).Value = txtcarikod.Text
         SQLCommandCH.Parameters.Add("@Cari_Adi", SqlDbType.VarChar, 250).Value = txtcariadi.Text
         SQLCommandCH.Parameters.Add("@Tarih", SqlDbType.DateTime).Value = DtFaturaTarihi.Value
@@ -174,6 +179,11 @@ Partial Public Class FrmSatisFaturasi
         SQLCommandCH.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
         SQLCommandCH.CommandType = CommandType.Text
         SQLCommandCH.ExecuteNonQuery()
+        CariIslem.Commit()
+        Catch
+            CariIslem.Rollback()
+            Throw
+        End Try
 
 
     End Sub
