@@ -219,9 +219,8 @@ Partial Public Class FrmSatisFaturasi
 
                 For Each Row As Object In DataGridSeriLotListesi.Rows
 
-                    ' The filter is a substring match. Stock code "AB" also shows rows for "AB1"
-                    ' and "XAB".
-                    If Row.Cells("SL_Stok_Kodu").Value.ToString.Contains(DataGridKalemler("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value) Then
+                    ' The filter is an exact match on the stock code.
+                    If Row.Cells("SL_Stok_Kodu").Value.ToString = (DataGridKalemler("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value & "") Then
                         Row.Visible = True
 
                     Else
@@ -250,7 +249,7 @@ Partial Public Class FrmSatisFaturasi
 
                 For Each Row As Object In DataGridSeriLotListesi.Rows
 
-                    If Row.Cells("SL_Stok_Kodu").Value.ToString.Contains(DataGridKalemler("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value) Then
+                    If Row.Cells("SL_Stok_Kodu").Value.ToString = (DataGridKalemler("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value & "") Then
                         Row.Visible = True
 
                     Else
