@@ -526,6 +526,7 @@ Partial Public Class FrmSatisFaturasi
 
                 i = i + 1
             End While
+            dr2.Close()
             ' Totals are recomputed once, after every line is in the grid.
             Satirtoplamlarial()
         Else
@@ -534,6 +535,7 @@ Partial Public Class FrmSatisFaturasi
             Label30.Text = "0"
 
         End If
+        dr.Close()
 
     End Sub
 
