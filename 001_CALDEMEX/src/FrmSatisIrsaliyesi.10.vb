@@ -215,6 +215,7 @@ Partial Public Class FrmSatisIrsaliyesi
             CboxPlasiyer.Text = dr0.Item("Plasiyer_Adi").ToString
             txtteklifno.Text = dr0.Item("Teklif_No").ToString
             txtteklifislemno.Text = teklifislemno
+            dr0.Close()
 
             Cari_Kontrol_Yap()
 
@@ -301,6 +302,7 @@ Partial Public Class FrmSatisIrsaliyesi
 
                 sayac = sayac + 1
             End While
+            dr1.Close()
 
 
 
@@ -308,6 +310,7 @@ Partial Public Class FrmSatisIrsaliyesi
             ' Totals are recalculated only when the quotation was found.
             Satirtoplamlarial()
         Else
+            dr0.Close()
 
 
             Label30.Text = "0"
