@@ -222,10 +222,9 @@ Partial Public Class FrmSatisIrsaliyesi
 
     Sub TasiyiciBilgileriSorgula(ByVal vkntckn As String)
 
-        ' The IN list holds a single value, the two columns joined, so a row matches only when
-        ' TC_Kimlik_No and Vergi_Kimlik_No together equal the given number, which means the other
-        ' column has to be empty.
-        Using CMD = New SqlClient.SqlCommand("Select * From TBLCARI WHERE (@VknTckn IN (TC_Kimlik_No + Vergi_Kimlik_No) ) AND Sirket_Kodu=@Sirket_Kodu", baglanti)
+        ' A row matches when TC_Kimlik_No or Vergi_Kimlik_No equals the given number, or both
+        ' joined do (as FrmCariListe sends it). An empty column matches nothing alone.
+        Using CMD = New SqlClient.SqlCommand("Select * From TBLCARI WHERE (@VknTckn IN (TC_Kimlik_No + Vergi_Kimlik_No, NULLIF(TC_Kimlik_No, ''), NULLIF(Vergi_Kimlik_No, '')) ) AND Sirket_Kodu=@Sirket_Kodu", baglanti)
 
             CMD.Parameters.AddWithValue("@VknTckn", vkntckn)
             CMD.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
@@ -425,6 +424,10 @@ Partial Public Class FrmSatisIrsaliyesi
                                     brfiyat = (donusum2a / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value
 
                                     alis_faiyati1 = (DataGridView4.Item("Alis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value
+                                End If
+
+                                If Double.IsInfinity(donusum2a) OrElse Double.IsNaN(donusum2a) OrElse Double.IsInfinity(alis_faiyati1) OrElse Double.IsNaN(alis_faiyati1) Then
+                                    Throw New DivideByZeroException()
                                 End If
 
                             Catch ex As DivideByZeroException
