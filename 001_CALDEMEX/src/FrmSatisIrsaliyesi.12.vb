@@ -39,11 +39,11 @@ Partial Public Class FrmSatisIrsaliyesi
         If SecilenList.Items.Count > 0 Then
             Dim u As Integer
             For u = 0 To SecilenList.Items.Count - 1
-                ' Each name is put in front of the previous ones, so the saved order is the
-                ' reverse of the list. For example, A, B, C builds "C,B,A,".
-                SecilenAlanlar = SecilenList.Items(u).ToString & "," & SecilenAlanlar
+                ' Each name is put after the previous ones, so the saved order is the
+                ' order of the list. For example, A, B, C builds "A,B,C,".
+                SecilenAlanlar = SecilenAlanlar & SecilenList.Items(u).ToString & ","
             Next
-            ' Drops the trailing comma, so "C,B,A," becomes "C,B,A".
+            ' Drops the trailing comma, so "A,B,C," becomes "A,B,C".
             SecilenAlanlar = SecilenAlanlar.Remove(Len(SecilenAlanlar) - 1, 1)
         Else
             SecilenAlanlar = ""
