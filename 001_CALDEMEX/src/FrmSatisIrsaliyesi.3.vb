@@ -49,12 +49,12 @@ Partial Public Class FrmSatisIrsaliyesi
                 End If
 
                 ' Gross price = sale price × (100 + rate) × 0.01, e.g. 100 at 18% gives 118.
-                ' CDbl("0,01") is 0.01 only under a culture whose decimal separator is a comma. If
+                ' The factor 0.01 is the same under every culture. If
                 ' fiyatturu matches none of the four, Birim_Fiyat2 is left as it was.
-                If fiyatturu = "1-1.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + kdvoranip) * CDbl("0,01"))
-                If fiyatturu = "2-2.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + kdvoranip) * CDbl("0,01"))
-                If fiyatturu = "3-3.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + kdvoranip) * CDbl("0,01"))
-                If fiyatturu = "4-4.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + kdvoranip) * CDbl("0,01"))
+                If fiyatturu = "1-1.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + kdvoranip) * 0.01)
+                If fiyatturu = "2-2.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + kdvoranip) * 0.01)
+                If fiyatturu = "3-3.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + kdvoranip) * 0.01)
+                If fiyatturu = "4-4.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + kdvoranip) * 0.01)
 
                 ' Net price back from gross: 118 / 1.18 = 100.
                 DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + kdvoranip) / 100)
@@ -159,10 +159,10 @@ Partial Public Class FrmSatisIrsaliyesi
                         kdvoranip = DataGridView4.Item("Kdv_Oran1", 0).Value
                     End If
 
-                    If fiyatturu = "1-1.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + kdvoranip) * CDbl("0,01"))
-                    If fiyatturu = "2-2.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + kdvoranip) * CDbl("0,01"))
-                    If fiyatturu = "3-3.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + kdvoranip) * CDbl("0,01"))
-                    If fiyatturu = "4-4.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + kdvoranip) * CDbl("0,01"))
+                    If fiyatturu = "1-1.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + kdvoranip) * 0.01)
+                    If fiyatturu = "2-2.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + kdvoranip) * 0.01)
+                    If fiyatturu = "3-3.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + kdvoranip) * 0.01)
+                    If fiyatturu = "4-4.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + kdvoranip) * 0.01)
 
                     DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + kdvoranip) / 100)
                 Catch ex As ArgumentOutOfRangeException
