@@ -41,10 +41,10 @@ Partial Public Class FrmSatisIrsaliyesi
                         ' quantity. Example: Satis_Fiyati1 5 and Birim2_Miktar 12 give 60.
                         a = DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = a
-                        ' Points are scaled by the same factor as the price and by the line
-                        ' quantity, and the result overwrites the Puan cell it was read from.
+                        ' Points are scaled by the same factor as the price, and the result
+                        ' overwrites the Puan cell it was read from.
                         ' Point value is points times Birim_Deger.
-                        Dim puan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim puan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri
@@ -54,7 +54,7 @@ Partial Public Class FrmSatisIrsaliyesi
                         ' 10, 5 * 12 * 10 = 600.
                         a = DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = a
-                        Dim puan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value) * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim puan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value)
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri
@@ -64,7 +64,7 @@ Partial Public Class FrmSatisIrsaliyesi
                         ' FormatNumber puts a rounded text value in the cell here, while the
                         ' branches moving up from Birim1 store a Double.
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yenifiyat, 2), 2)
-                        Dim puan As Double = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / Me.DataGridView4.Item("Birim2_Miktar", 0).Value) * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim puan As Double = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / Me.DataGridView4.Item("Birim2_Miktar", 0).Value)
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri
@@ -72,7 +72,7 @@ Partial Public Class FrmSatisIrsaliyesi
                     If fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = Me.DataGridView4.Item("Birim3", 0).Value And fiyatbirimi = DataGridView4.Item("Birim2", 0).Value Then
                         Dim yenifiyat As Double = DataGridView4.Item("Satis_Fiyati1", 0).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yenifiyat, 2), 2)
-                        Dim puan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value)
+                        Dim puan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri
@@ -80,7 +80,7 @@ Partial Public Class FrmSatisIrsaliyesi
                     If fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = Me.DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim3", 0).Value Then
                         Dim yenifiyat As Double = (DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yenifiyat, 2), 2)
-                        Dim puan As Double = ((DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value) * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim puan As Double = ((DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value)
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri
@@ -88,16 +88,16 @@ Partial Public Class FrmSatisIrsaliyesi
                     If fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = Me.DataGridView4.Item("Birim2", 0).Value And fiyatbirimi = DataGridView4.Item("Birim3", 0).Value Then
                         Dim yenifiyat As Double = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yenifiyat, 2), 2)
-                        Dim puan As Double = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim puan As Double = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value)
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri
                     End If
                     ' Unit unchanged and equal to Birim1: the price is reset to the stock record's
-                    ' base price and points are only multiplied by quantity.
+                    ' base price and points are kept as they are.
                     If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = Me.DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
-                        Dim puan As Double = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value)
+                        Dim puan As Double = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value)
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri
@@ -214,15 +214,12 @@ Partial Public Class FrmSatisIrsaliyesi
 
         For sat = 0 To DataGridKalemler.RowCount - 1
             toplam_KDV = toplam_KDV + DataGridKalemler.Item("Kdv_Tutari", sat).Value
-            ' Vergi_Tutari is summed here before the branch below rewrites it for this row, so
-            ' this total holds the values left by the previous run of this method.
-            toplam_vergi = toplam_vergi + DataGridKalemler.Item("Vergi_Tutari", sat).Value
             toplam_tutar = toplam_tutar + DataGridKalemler.Item("NetTutar", sat).Value
             puan = puan + DataGridKalemler.Item("Puan", sat).Value
             puandegeri = puandegeri + DataGridKalemler.Item("Puan_Degeri", sat).Value
 
             ' Discount rows get no extra tax or withholding here; their stored Vergi_Tutari is
-            ' still summed above.
+            ' still summed below.
             If DataGridKalemler.Item("Tur", sat).Value <> "Indirim" Then
 
                 ' Code 9015 marks withholding: Vergi_Orani is taken as a percent of the row's VAT,
@@ -245,6 +242,8 @@ Partial Public Class FrmSatisIrsaliyesi
                 End If
                 TevkifatToplam = TevkifatToplam + vergi
             End If
+            ' Vergi_Tutari is summed after the branch above has set it for this row.
+            toplam_vergi = toplam_vergi + DataGridKalemler.Item("Vergi_Tutari", sat).Value
         Next
 
 
