@@ -463,9 +463,10 @@ Partial Public Class FrmSatisIrsaliyesi
         Next
 
         'TEVKİFAT NEDENİ
+        Dim NedenYaz As Integer = 0
         For i = 0 To DataGridView3.RowCount - 1
-            ' Each printed reason is placed by KdvYaz, yet it adds 30 to sayfaNo (15 before and 15
-            ' after). That only moves the amount-in-words line further down.
+            ' Each printed reason is placed by KdvYaz + NedenYaz, yet it adds 30 to sayfaNo (15 before
+            ' and 15 after). That only moves the amount-in-words line further down.
             If DataGridView3.Item("TevkifatOrani", i).Value > 0 Then
                 sayfaNo = sayfaNo + 15
                 ' The reason code's apostrophes are doubled before it goes into the literal. The
@@ -475,7 +476,8 @@ Partial Public Class FrmSatisIrsaliyesi
                 sat = DataGridView3.Item("ReasonCode", i).Value & " : " & Microsoft.VisualBasic.Left(SartAlt, 90)
                 anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, l)
                 anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, c)
-                e.Graphics.DrawString(sat, AltFont, Brushes.Black, l, slnm + c + KdvYaz, New StringFormat)
+                e.Graphics.DrawString(sat, AltFont, Brushes.Black, l, slnm + c + KdvYaz + NedenYaz, New StringFormat)
+                NedenYaz = NedenYaz + 15
                 sayfaNo = sayfaNo + 15
             End If
         Next
@@ -515,13 +517,17 @@ Partial Public Class FrmSatisIrsaliyesi
         e.Graphics.DrawString(sat, AltFont, Brushes.Black, l, slnm + c + KdvYaz, New StringFormat)
 
         'sayfa arası
-        If maxy < sayfaSayisi Then
+        If DataGridView2.RowCount > 0 AndAlso maxy < sayfaSayisi Then
             e.HasMorePages = True
             pcount += 1
             cons += bykdk
         Else
             e.HasMorePages = False
         End If
+
+        MainFont.Dispose()
+        AltFont.Dispose()
+        pen.Dispose()
 
     End Sub
 
