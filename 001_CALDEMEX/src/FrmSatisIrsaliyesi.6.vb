@@ -45,9 +45,10 @@ Partial Public Class FrmSatisIrsaliyesi
         ' The preview is modal, so the temporary rows are deleted only after it is closed.
         PrintPreviewDialog1.ShowDialog()
         Dim satir2 As String
-        satir2 = "DELETE  FROM TBLIRSKALEM WHERE IslemNo=@pIslemNo "
+        satir2 = "DELETE  FROM TBLIRSKALEM WHERE IslemNo=@pIslemNo AND SirketKodu=@pSirketKodu "
         Dim mykomut2 As New SqlCommand(satir2, baglanti)
         mykomut2.Parameters.AddWithValue("@pIslemNo", TxtIslemNo.Text)
+        mykomut2.Parameters.AddWithValue("@pSirketKodu", FrmGiris.txtsubekodu.Text)
         Dim adp2 As New SqlDataAdapter(mykomut2)
         mykomut2.ExecuteNonQuery()
         FrmIrsaliyeler.YeniLoad()
@@ -96,6 +97,7 @@ Partial Public Class FrmSatisIrsaliyesi
             ab = 0
 
         End If
+        pfont.Dispose()
     End Sub
     Private Sub TextBox1_GotFocus(sender As Object, e As EventArgs) Handles txtirsaliyeno.GotFocus
         txtirsaliyeno.BackColor = Color.LightYellow
