@@ -5,7 +5,7 @@ Partial Public Class FrmSatisIrsaliyesi
 
     ''' <summary>
     ''' Saves the waybill in this order. It validates the carrier and asks for confirmation, then
-    ''' closes the earlier open set of the same IslemNo. It checks the customer lock and inserts the
+    ''' checks the customer lock. It closes the earlier open set of the same IslemNo and inserts the
     ''' header and item lines. Depending on company flags it posts to the customer account and
     ''' stock. Finally it stamps the waybill number on linked quotes and service records.
     ''' </summary>
@@ -75,7 +75,6 @@ Partial Public Class FrmSatisIrsaliyesi
             tbl_irsaliye_update.Parameters.Add("@IslemNo", SqlDbType.VarChar).Value = TxtIslemNo.Text
             tbl_irsaliye_update.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar).Value = FrmGiris.txtsubekodu.Text
             tbl_irsaliye_update.Parameters.Add("@Kullanici", SqlDbType.VarChar).Value = FrmGiris.TxtKullaniciAdi.Text
-            tbl_irsaliye_update.ExecuteNonQuery()
 
 
             Dim ısstockmove As New BindingSource
@@ -115,7 +114,9 @@ Partial Public Class FrmSatisIrsaliyesi
                                   "Hata Oluştu.Lütfen Cari Seçiniz" & vbCr &
                                   "Dizin : " & vbCr & Application.ExecutablePath & vbCr &
                                   "Gecerli Modul : Irsaliye\Satış Irsaliyesi", 16448, "© Cyletix Yazılım")
+                Exit Sub
             End Try
+            tbl_irsaliye_update.ExecuteNonQuery()
 
             Dim ekle_sgirsaliye As String
             ekle_sgirsaliye = ("INSERT INTO [TBL_SGIRSALIYE] " &
@@ -607,9 +608,9 @@ Partial Public Class FrmSatisIrsaliyesi
             ' the company.
             Dim updateteklif As String = "  UPDATE TBL_SGTEKLIF SET " & _
 "Irsaliye_No=@Irsaliye_No " & _
-"WHERE Teklif_No=@Teklif_No AND Sirket_Kodu=@Sirket_Kodu  " & _
+"WHERE Teklif_No=@Teklif_No AND @Teklif_No<>'' AND Sirket_Kodu=@Sirket_Kodu  " & _
 "UPDATE TBL_SDTEKLIF SET Irsaliye_No=@Irsaliye_No " & _
-"WHERE Teklif_No=@Teklif_No AND Sirket_Kodu=@Sirket_Kodu"
+"WHERE Teklif_No=@Teklif_No AND @Teklif_No<>'' AND Sirket_Kodu=@Sirket_Kodu"
 
             Dim tbl_teklif_update As SqlCommand = New SqlCommand(updateteklif, baglanti)
             tbl_teklif_update.Parameters.Add("@Irsaliye_No", SqlDbType.VarChar).Value = txtirsaliyeno.Text
@@ -621,7 +622,7 @@ Partial Public Class FrmSatisIrsaliyesi
             da_teklif_update = New SqlDataAdapter(tbl_teklif_update)
             tbl_teklif_update.ExecuteNonQuery()
 
-            Dim updateservis As String = " UPDATE TBLSRV SET Irsaliye_No=@Irsaliye_No WHERE Fis_No=@Fis_No AND Sirket_Kodu=@Sirket_Kodu "
+            Dim updateservis As String = " UPDATE TBLSRV SET Irsaliye_No=@Irsaliye_No WHERE Fis_No=@Fis_No AND @Fis_No<>'' AND Sirket_Kodu=@Sirket_Kodu "
             Dim tbl_servis_update As SqlCommand = New SqlCommand(updateservis, baglanti)
             tbl_servis_update.Parameters.Add("@Irsaliye_No", SqlDbType.VarChar).Value = txtirsaliyeno.Text
             ' A missing service slip number is sent as an empty string, for the same reason as the
