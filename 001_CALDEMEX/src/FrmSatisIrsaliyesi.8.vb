@@ -265,6 +265,7 @@ Partial Public Class FrmSatisIrsaliyesi
             DtTasimaTarihi.Value = dr1("Tasima_Tarihi").ToString
             TxtTasiyiciUnvan.Text = dr1("Tasiyici_Unvan").ToString
             TxtTasiyiciVKNTCKN.Text = dr1("Tasiyici_VKN_TCKN").ToString
+            dr1.Close()
             ' A locked customer is cleared here, but the note lines and invoice list below are
             ' still loaded.
             Cari_Kontrol_Yap()
@@ -327,6 +328,7 @@ Partial Public Class FrmSatisIrsaliyesi
                 SatIrsator += 1
 
             End While
+            dr2.Close()
             Satirtoplamlarial()
             ' The truck icon appears only when carrier name, surname, TCKN and dispatch type are
             ' all non-blank. Whitespace-only text counts as blank.
@@ -361,6 +363,7 @@ Partial Public Class FrmSatisIrsaliyesi
             DataGridView6.Columns("Sirket_Kodu").Visible = False
             Cari_Eirsaliye_Kontrol()
         Else
+            dr1.Close()
             Label30.Text = "0"
         End If
     End Sub
