@@ -50,6 +50,8 @@ Public Class FrmSatisRaporu
 
         End If
 
+        If sorgu = "" Then Exit Sub
+
         Dim BndSrc As New BindingSource
 
         Dim ds As New DataSet
