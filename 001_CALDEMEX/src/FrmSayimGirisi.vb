@@ -99,6 +99,7 @@ Partial Public Class FrmSayimGirisi
         Ilk_Birim = DataGridView4.Item("Birim1", 0).Value
         ' The conversion checks are separate If statements, not ElseIf. If two unit names are
         ' equal, the later check wins.
+        Genel_Miktar = TextBox5.Text
         If DataGridView4.Item("Birim1", 0).Value = ComboBox1.Text Then Genel_Miktar = TextBox5.Text
         '
         '            -----------[ KATSAYILI HALİ ]-----------
@@ -151,7 +152,7 @@ Partial Public Class FrmSayimGirisi
         ' Birim is always the first unit, matching the converted Miktar.
         komut1.Parameters.Add("@Birim", SqlDbType.VarChar, 50).Value = Ilk_Birim
         komut1.Parameters.Add("@Fiili_Miktar", SqlDbType.Real).Value = TextBox7.Text
-        komut1.Parameters.Add("@Fark", SqlDbType.Real).Value = TextBox5.Text - TextBox7.Text
+        komut1.Parameters.Add("@Fark", SqlDbType.Real).Value = Genel_Miktar - TextBox7.Text
         komut1.Parameters.Add("@Depo_Kodu", SqlDbType.VarChar, 50).Value = TextBox1.Text
         komut1.Parameters.Add("@Depo_Adi", SqlDbType.VarChar, 250).Value = TextBox2.Text
         komut1.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
