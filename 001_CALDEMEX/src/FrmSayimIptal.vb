@@ -16,7 +16,7 @@ Public Class FrmSayimIptal
             ' Both statements share one transaction, so stock movements are not removed unless the
             ' count is also reset. Rows match on the calendar date only, whatever their stored
             ' time.
-            command = " BEGIN TRAN " _
+            command = " SET XACT_ABORT ON BEGIN TRAN " _
                & " DELETE FROM TBLSTHARK WHERE Fis_No=@FisNo AND @Tarih=convert(date,Tarih) " _
                & " UPDATE [TBLSTSAYIM] " _
                & "  SET [Kontrol] = '0'" _
