@@ -100,11 +100,9 @@ Public Class FrmTeraziUrunleri
                         Dim didisi As Integer = Integer.Parse(sonuc(1))
                         komut.Parameters.Add("@ID004", OleDbType.Integer).Value = didisi
                         komut.Parameters.Add("@ID005", OleDbType.Integer).Value = 0
-                        ' The price is turned into an integer by dropping commas from the
-                        ' decimal's culture-formatted text. Under a culture with a comma as the
-                        ' decimal separator, 11.80 prints as "11,80" and is sent as 1180, i.e.
-                        ' hundredths.
-                        komut.Parameters.Add("@ID006", OleDbType.Decimal).Value = CInt(DataGridTeraziUrunleri.Item("SatisFiyati", c).Value.ToString.Replace(",", ""))
+                        ' The price is turned into an integer count of hundredths by multiplying
+                        ' the decimal by 100, so 11.80 is sent as 1180 under any culture.
+                        komut.Parameters.Add("@ID006", OleDbType.Decimal).Value = CInt(CDec(DataGridTeraziUrunleri.Item("SatisFiyati", c).Value) * 100)
                         komut.Parameters.Add("@ID007", OleDbType.Integer).Value = 0
                         komut.Parameters.Add("@ID008", OleDbType.Integer).Value = 0
                         komut.Parameters.Add("@ID009", OleDbType.Integer).Value = 0
