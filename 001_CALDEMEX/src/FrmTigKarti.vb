@@ -51,9 +51,9 @@ Public Class FrmTigKarti
 
     End Sub
     Public Sub Bilgileri_Getir()
-        ' The text boxes are filled only when the grid holds at least two rows. No new-row
+        ' The text boxes are filled only when the grid holds at least one row. No new-row
         ' placeholder is counted, because AllowUserToAddRows is False.
-        If DataGridTig.Rows.Count - 1 > 0 Then
+        If DataGridTig.Rows.Count > 0 AndAlso DataGridTig.CurrentCell IsNot Nothing Then
             TxtTigKodu.Text = DataGridTig.Item("TIG_Kodu", DataGridTig.CurrentCell.RowIndex).Value
             TxtTigAdi.Text = DataGridTig.Item("TIG_Adi", DataGridTig.CurrentCell.RowIndex).Value
         End If
@@ -65,6 +65,7 @@ Public Class FrmTigKarti
         Dim bin_2 As BindingSource
         Dim sqlquery_2 As String
 
+        If DataGridTig.CurrentCell Is Nothing Then Exit Sub
         sqlquery_2 = "DELETE FROM TBL_TIG WHERE Primary_Key=@pk"
         CMD_2 = New SqlClient.SqlCommand(sqlquery_2, baglanti)
         ' This deletes by the current row's primary key. Unlike Guncelle, it leaves TBLCARI rows
@@ -255,10 +256,14 @@ Public Class FrmTigKarti
     ''' </summary>
     Private Sub BtnYeni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnYeni.Click
         YeniKayit()
-        BtnSil.Enabled = False
-        BtnKaydet.Enabled = True
-        BtnYeni.Enabled = False
-        BtnDuzelt.Enabled = False
+        Dim izin As Boolean
+        Yetki_Sorgula("223", izin)
+        If izin = True Then
+            BtnSil.Enabled = False
+            BtnKaydet.Enabled = True
+            BtnYeni.Enabled = False
+            BtnDuzelt.Enabled = False
+        End If
     End Sub
 
     Private Sub BtnKaydet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnKaydet.Click
