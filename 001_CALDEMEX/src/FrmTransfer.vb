@@ -4,10 +4,11 @@ Imports ExcelDataReader
 Imports System.Data
 Public Class FrmTransfer
     ''' <summary>
-    ''' Both tabs share this field. Opening a workbook on either tab replaces the sheets that the
-    ''' other tab's import or price load reads from.
+    ''' Sheets of the workbook opened on the import tab. The price tab keeps its own sheets in
+    ''' tablesFiyat.
     ''' </summary>
     Dim tables As DataTableCollection
+    Dim tablesFiyat As DataTableCollection
     Dim seri As String
     Dim kod1 As String
     Dim ayrac As String
@@ -46,6 +47,7 @@ Public Sub Excel_Oku()
         Dim Miktar As Integer = Sutun_Sorgula("Miktar")
 
         'tabloların sınır olan alanı belirlenir
+        If tables Is Nothing OrElse Me.CboxCalismasayfasi.SelectedItem Is Nothing Then Exit Sub
         Dim response As DataTable = tables(Me.CboxCalismasayfasi.SelectedItem)
         Dim nRow As Integer = 0
 
@@ -117,7 +119,7 @@ Public Sub Excel_Oku()
                 If Barkod = -1 Then
                     command2.Parameters.Add("@Stok_Kodu", SqlDbType.VarChar, 50).Value = StokKod
                 Else
-                    command2.Parameters.Add("@Stok_Kodu", SqlDbType.VarChar, 50).Value = DATA.Rows(Row)(Barkod)
+                    command2.Parameters.Add("@Stok_Kodu", SqlDbType.VarChar, 50).Value = StokKod
 
                 End If
                 command2.Parameters.Add("@Stok_Adi", SqlDbType.VarChar, 250).Value = DATA.Rows(Row)(UrunAdi)
@@ -196,7 +198,7 @@ Public Sub Excel_Oku()
                 If Barkod = -1 Then
                     command.Parameters.Add("@Stok_Kodu", SqlDbType.VarChar, 50).Value = seri & kod1 & ayrac & kod2
                 Else
-                    command.Parameters.Add("@Stok_Kodu", SqlDbType.VarChar, 50).Value = DATA.Rows(Row)(Barkod)
+                    command.Parameters.Add("@Stok_Kodu", SqlDbType.VarChar, 50).Value = StokKod
 
                 End If
                 command.Parameters.Add("@Stok_Adi", SqlDbType.VarChar, 250).Value = DATA.Rows(Row)(UrunAdi)
@@ -404,7 +406,7 @@ Public Sub Excel_Oku()
 
                 command01.Parameters.Add("@Birim", SqlDbType.VarChar, 50).Value = DATA.Rows(Row)(FiyatBirimi)
                 ' A positive Miktar goes to Giris_Miktari. Zero or a negative value goes to
-                ' Cikis_Miktari unchanged, so -5 is stored as a Cikis_Miktari of -5, not 5. The
+                ' Cikis_Miktari as its absolute value, so -5 is stored as a Cikis_Miktari of 5. The
                 ' cell must convert to a number.
                 If Miktar = -1 Then
                     command01.Parameters.Add("@Giris_Miktari", SqlDbType.Real).Value = 0
@@ -415,7 +417,7 @@ Public Sub Excel_Oku()
                         command01.Parameters.Add("@Cikis_Miktari", SqlDbType.Real).Value = 0
                     Else
                         command01.Parameters.Add("@Giris_Miktari", SqlDbType.Real).Value = 0
-                        command01.Parameters.Add("@Cikis_Miktari", SqlDbType.Real).Value = DATA.Rows(Row)(Miktar)
+                        command01.Parameters.Add("@Cikis_Miktari", SqlDbType.Real).Value = Math.Abs(CDbl(DATA.Rows(Row)(Miktar)))
                     End If
                 End If
 
@@ -606,9 +608,9 @@ Public Sub Excel_Oku()
                         }
                         }
                         Dim result = reader.AsDataSet(conf)
-                        tables = result.Tables
+                        tablesFiyat = result.Tables
                         CboxCalismaSayfasiFiyat.Items.Clear()
-                        For Each table As DataTable In tables
+                        For Each table As DataTable In tablesFiyat
                             CboxCalismaSayfasiFiyat.Items.Add(table.TableName)
                         Next
                         If CboxCalismaSayfasiFiyat.Items.Count > 0 Then
@@ -754,7 +756,8 @@ Public Sub Excel_Oku()
         Dim SatisFiyat2 As Integer = Sutun_SorgulaFiyat("Satış Fiyatı2")
         Dim SatisFiyat3 As Integer = Sutun_SorgulaFiyat("Satış Fiyatı3")
         Dim SatisFiyat4 As Integer = Sutun_SorgulaFiyat("Satış Fiyatı4")
-        Dim response As DataTable = tables(Me.CboxCalismaSayfasiFiyat.SelectedItem)
+        If tablesFiyat Is Nothing OrElse Me.CboxCalismaSayfasiFiyat.SelectedItem Is Nothing Then Exit Sub
+        Dim response As DataTable = tablesFiyat(Me.CboxCalismaSayfasiFiyat.SelectedItem)
         Dim nRow As Integer = 0
         Dim DATA As DataTable
         Dim nRowSayisi As Integer = 0
@@ -796,11 +799,11 @@ Public Sub Excel_Oku()
                 dr2.Close()
 
                 ' The price cells are copied from the sheet whether or not a product matched.
-                DataGridStoklar.Rows.Item(nRowSayisi).Cells("AlisFiyati1").Value = DATA.Rows(Row)(AlisFiyat1)
-                DataGridStoklar.Rows.Item(nRowSayisi).Cells("SatisFiyati1").Value = DATA.Rows(Row)(SatisFiyat1)
-                DataGridStoklar.Rows.Item(nRowSayisi).Cells("SatisFiyati2").Value = DATA.Rows(Row)(SatisFiyat2)
-                DataGridStoklar.Rows.Item(nRowSayisi).Cells("SatisFiyati3").Value = DATA.Rows(Row)(SatisFiyat3)
-                DataGridStoklar.Rows.Item(nRowSayisi).Cells("SatisFiyati4").Value = DATA.Rows(Row)(SatisFiyat4)
+                If AlisFiyat1 <> -1 Then DataGridStoklar.Rows.Item(nRowSayisi).Cells("AlisFiyati1").Value = DATA.Rows(Row)(AlisFiyat1)
+                If SatisFiyat1 <> -1 Then DataGridStoklar.Rows.Item(nRowSayisi).Cells("SatisFiyati1").Value = DATA.Rows(Row)(SatisFiyat1)
+                If SatisFiyat2 <> -1 Then DataGridStoklar.Rows.Item(nRowSayisi).Cells("SatisFiyati2").Value = DATA.Rows(Row)(SatisFiyat2)
+                If SatisFiyat3 <> -1 Then DataGridStoklar.Rows.Item(nRowSayisi).Cells("SatisFiyati3").Value = DATA.Rows(Row)(SatisFiyat3)
+                If SatisFiyat4 <> -1 Then DataGridStoklar.Rows.Item(nRowSayisi).Cells("SatisFiyati4").Value = DATA.Rows(Row)(SatisFiyat4)
 
             Next
             ' The import tab's file name box is cleared as well.
