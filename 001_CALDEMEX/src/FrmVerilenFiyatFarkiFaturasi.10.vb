@@ -153,7 +153,9 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         Dim pen1 As New Pen(Color.Black)
         pen1.DashStyle = Drawing2D.DashStyle.Solid
 
-        yazi = DataGridView1.Item("Cari_Adi", 0).Value & " " & DataGridView1.Item("Ad", 0).Value & " " & DataGridView1.Item("Soyad", 0).Value
+        If DataGridView1.RowCount > 0 Then
+            yazi = DataGridView1.Item("Cari_Adi", 0).Value & " " & DataGridView1.Item("Ad", 0).Value & " " & DataGridView1.Item("Soyad", 0).Value
+        End If
         If Len(yazi) > AdSinir Then
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
             anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
@@ -184,7 +186,9 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
             anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
 
-            e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), aFont1, Brushes.Black, i, i2, New StringFormat)
+            If DataGridView1.RowCount > 0 Then
+                e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), aFont1, Brushes.Black, i, i2, New StringFormat)
+            End If
 
         Else
 
@@ -194,7 +198,9 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
             anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
-            e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), aFont1, Brushes.Black, i, i2, New StringFormat)
+            If DataGridView1.RowCount > 0 Then
+                e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), aFont1, Brushes.Black, i, i2, New StringFormat)
+            End If
 
         End If
 
@@ -457,7 +463,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 yazi = DataGridView3.Item("ReasonCode", i23).Value & " : " & Microsoft.VisualBasic.Left(Aciklama, 90)
                 anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
                 anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
-                e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + Summary, New StringFormat)
+                e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + xSummary, New StringFormat)
                 xSummary = xSummary + 15
 
             End If
@@ -489,7 +495,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + Summary, New StringFormat)
 
-        If item < SayfaSayisi Then           ' sayfa bitmedi
+        If y2 >= 0 AndAlso item < SayfaSayisi Then           ' sayfa bitmedi
             e.HasMorePages = True
             pcount += 1
             cons += ychk
@@ -498,6 +504,10 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         Else               'sayfa bitti
             e.HasMorePages = False       'baskı bitti
         End If
+
+        aFont1.Dispose()
+        aFont2.Dispose()
+        pen1.Dispose()
 
 
     End Sub
