@@ -111,7 +111,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         Dim DS As New DataSet
         Dim strSQL As String
 
-        strSQL = "SELECT  Barkod, Stok_Kodu,Stok_Adi,Fiyat_Birimi,Kdv_Oran1,Alis_Fiyati1 ,Fiyat_Birimi  FROM TBLSTOK A WHERE Sirket_Kodu=@SirketKodu AND Stok_Kodu = @StokKodu"
+        strSQL = "SELECT  Barkod, Stok_Kodu,Stok_Adi,Fiyat_Birimi,Kdv_Oran1,Alis_Fiyati1,Alis_Fiyati2,Alis_Fiyati3,Alis_Fiyati4 ,Fiyat_Birimi  FROM TBLSTOK A WHERE Sirket_Kodu=@SirketKodu AND Stok_Kodu = @StokKodu"
         Dim sqlc As New SqlClient.SqlCommand(strSQL, baglanti)
         sqlc.Parameters.AddWithValue("@SirketKodu", FrmGiris.txtsubekodu.Text)
         sqlc.Parameters.AddWithValue("@StokKodu", Convert.ToString(DataGridKalemler("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value))
