@@ -5,9 +5,9 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
     ''' <summary>
     ''' Saves the price-difference invoice in this order: required fields, user confirmation,
-    ''' scenario or e-document limit, grid checks, voiding the earlier version, customer lock,
-    ''' header insert, line inserts, account posting, close. Nothing here catches exceptions, so a
-    ''' failure partway leaves whatever was already written.
+    ''' scenario or e-document limit, grid checks, customer lock, voiding the earlier version,
+    ''' header insert, line inserts, account posting, close. The void and the inserts share one
+    ''' transaction that is rolled back if any of them throws; the exception is then rethrown.
     ''' </summary>
     Private Sub Button9_Click(sender As Object, e As EventArgs) Handles BtnKaydet.Click
 
@@ -51,7 +51,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             ' String plus Double is a numeric addition here, so the net total text must convert to
             ' a number or this line throws. Example: "1500" + 3000 = 4500 against a limit of 5000
             ' gives no prompt; reaching the limit exactly does prompt because of >=.
-            If TxtNetTutar.Text + earsivdakitoplam >= ebelgelimit Then
+            If ebelgelimit <> -1 And TxtNetTutar.Text + earsivdakitoplam >= ebelgelimit Then
                 ' The amount shown is the day's existing total only, without this invoice's net
                 ' total.
                 uyari = MsgBox("Uyarı : " + vbCr + FormatNumber(earsivdakitoplam, 2) + vbCr + "Ebelge Limiti Aşılmaktadır. Devam Edilsin Mi?" + vbCr + "Dizin : " + vbCr + Application.ExecutablePath + vbCr + "Gecerli Modul : Fatura\Satıs Faturası", vbYesNo + vbCritical + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
@@ -126,9 +126,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         deletemaster_cmd.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
         deletemaster_cmd.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
         deletemaster_cmd.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
-        ' This runs before the customer lock check. If the customer turns out to be locked, the
-        ' earlier version is already voided and no new one is saved.
-        deletemaster_cmd.ExecuteNonQuery()
+        ' The void itself runs after the customer lock check, inside the save transaction.
 
 
         Dim Cari_Kilit As String = ""
@@ -158,6 +156,11 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         ' The net total is turned into words and stored with the prefix below in Yaziyla_Tutar.
         SayıyıYazıyaCevir(TxtNetTutar.Text, Yazilitutar)
         Dim YazilitutarParametere = "YALNIZ : " + Yazilitutar
+
+        Dim kayit_tran As SqlTransaction = baglanti.BeginTransaction()
+        Try
+        deletemaster_cmd.Transaction = kayit_tran
+        deletemaster_cmd.ExecuteNonQuery()
 
             ' The column list and the VALUES list are matched by position. Adding or removing a
             ' column means changing both lists and adding the matching parameter below.
@@ -292,6 +295,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
 
             Dim addmaster_cmd As New SqlCommand(Fatura_ekle, baglanti)
+            addmaster_cmd.Transaction = kayit_tran
             addmaster_cmd.Parameters.Add("@Fatura_Turu", SqlDbType.VarChar, 50).Value = "14"
             addmaster_cmd.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
             addmaster_cmd.Parameters.Add("@Fatura_No", SqlDbType.VarChar, 50).Value = txtfaturano.Text
@@ -308,7 +312,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             addmaster_cmd.Parameters.Add("@Kdv_Muafiyet_Kodu", SqlDbType.VarChar, 50).Value = TextBox8.Text
             addmaster_cmd.Parameters.Add("@Otv_Muafiyet_Kodu", SqlDbType.VarChar, 50).Value = TextBox25.Text
             ' Totals are passed as the text boxes hold them. Each must convert to a money value or
-            ' the insert fails, after the earlier version was already voided.
+            ' the insert fails and the void of the earlier version is rolled back.
             addmaster_cmd.Parameters.Add("@T_Masraf", SqlDbType.Money).Value = TxtToplamMasraf.Text
             addmaster_cmd.Parameters.Add("@T_Indirim", SqlDbType.Money).Value = TxtToplamIndirim.Text
             addmaster_cmd.Parameters.Add("@T_Tutar", SqlDbType.Money).Value = TxtToplam.Text
@@ -479,12 +483,12 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                             ",@ID)"
 
                     Dim details_cmd As New SqlCommand(order_detail, baglanti)
+                    details_cmd.Transaction = kayit_tran
 
                     ' Each item row gets a new GUID. A discount row reuses the GUID of the nearest
                     ' item row above it, which ties the discount to that item. A discount row
-                    ' before any item row leaves ID6 as Nothing, and the insert then fails for
-                    ' want of a value.
-                    If DataGridKalemler.Item("Tur", sayac).Value <> "Indirim" Then
+                    ' before any item row gets a new GUID of its own.
+                    If DataGridKalemler.Item("Tur", sayac).Value <> "Indirim" Or ID6 Is Nothing Then
                         ID6 = System.Guid.NewGuid.ToString
                         details_cmd.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = ID6
 
@@ -653,6 +657,11 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
             Next
 
+            kayit_tran.Commit()
+        Catch
+            kayit_tran.Rollback()
+            Throw
+        End Try
 
             ' Runs only after the header and every line were inserted without an exception. The
             ' account movements it writes replace those voided in TBLCARIHAR above.
