@@ -373,11 +373,13 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 DataGridKalemler.Item("Kdv_D_H", Row).Value = CMRD3("Kdv_D_H").ToString
                 Row += 1
             End While
+            CMRD3.Close()
             ' Totals are recalculated only after every line is in the grid.
             Satirtoplamlarial()
         Else
             Label30.Text = "0"
         End If
+        CMRD.Close()
     End Sub
 
     Private Sub DataGridView12_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) Handles DataGridView12.CellPainting
