@@ -8,10 +8,14 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
         Catch ex As Exception
             ' Any exception from the first call, such as FocusedItem being Nothing, lands here.
-            ' The list is selected and the call repeated once, and a second exception is not
-            ' caught.
+            ' The list is selected and the call repeated once, and a second exception is
+            ' shown to the user.
             ListView1.Select()
-            Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
+            Try
+                Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
         End Try
     End Sub
 End Class
