@@ -32,7 +32,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
             " set @BirimFiyatIndirimliKdvHaric =(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/@miktar" &
             " set @NetBirimFiyat=@BirimFiyatIndirimliKdvHaric+((@BirimFiyatIndirimliKdvHaric*@kdv)/100)" &
             " set @TutarIndirimliKdvHaric=(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))" &
-            " set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-((((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100))" &
+            " set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-(CASE WHEN @vergikodu='9015' THEN (((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100 ELSE 0 END))" &
             " if (@vergikodu='9015')   " &
             " begin   " &
             " set @TevkifatTutari=(((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100   " &
@@ -121,6 +121,8 @@ PrintDocument1.DefaultPageSettings.Margins.Bottom
             ' Resetting lets the next preview or print start at the first character again.
             ac = 0
         End If
+        sf.Dispose()
+        pFont.Dispose()
 
     End Sub
 
