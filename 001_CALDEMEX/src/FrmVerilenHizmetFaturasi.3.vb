@@ -330,7 +330,6 @@ Partial Public Class FrmVerilenHizmetFaturasi
         Dim tevkifat As Double
         For i = 0 To DataGridKalemler.RowCount - 1
             KDVTOPLAM = KDVTOPLAM + DataGridKalemler.Item("Kdv_Tutari", i).Value
-            ekvergiler = ekvergiler + DataGridKalemler.Item("Vergi_Tutari", i).Value
             toplam = toplam + DataGridKalemler.Item("NetTutar", i).Value
             toplampuan = toplampuan + DataGridKalemler.Item("Puan", i).Value
             puandegeri = puandegeri + DataGridKalemler.Item("Puan_Degeri", i).Value
@@ -355,6 +354,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 tevkifatlitutar = tevkifatlitutar + tevkifat
 
             End If
+            ekvergiler = ekvergiler + DataGridKalemler.Item("Vergi_Tutari", i).Value
         Next
         ' Invoice total = net total + extra taxes + VAT - withholding. For example, 1000 + 0 + 180
         ' - 90 = 1090.
