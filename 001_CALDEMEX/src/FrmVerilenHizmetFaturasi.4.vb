@@ -126,10 +126,9 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 cmd.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = txtnettutar.Text
                 cmd.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
             End If
-        End If
-        ' If the customer type is none of these four, no balance parameters are added, and the
-        ' INSERT fails on the undeclared @Borc_Bakiye.
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
+            ' Satıcı, Diger and any other customer type, including an empty one, get the same
+            ' balance parameters.
             If CBoxKasa.Text = "" Then
                 cmd.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = txtnettutar.Text
                 cmd.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
