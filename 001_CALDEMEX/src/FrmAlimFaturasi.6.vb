@@ -164,10 +164,9 @@ Partial Public Class FrmAlimFaturasi
                 DataGridView4.Refresh()
                 ' Lines of type Indirim get no Sf1 price.
                 If DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
-                    ' The string "0,01" is converted with the current culture, so it equals 0.01
-                    ' only where the comma is the decimal separator. Example: Satis_Fiyati1 50
+                    ' The factor is 1 + VAT/100 in every culture. Example: Satis_Fiyati1 50
                     ' with Kdv 18 gives 50 * 118 * 0.01 = 59.00.
-                    DataGridKalemler.Item("Sf1", i).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + ccvv) * "0,01"), 2), 2)
+                    DataGridKalemler.Item("Sf1", i).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + ccvv) * 0.01), 2), 2)
                 End If
 
                 i = i + 1
@@ -196,8 +195,8 @@ Partial Public Class FrmAlimFaturasi
     Public Sub faturanokontrol()
         Dim c As String
         ' The check runs only when invoice number, supplier code and supplier name are all filled
-        ' in and no warning has been shown yet.
-        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
+        ' in.
+        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
             ' "-1" is passed as the default, and both sides are RTRIMmed so padded numbers still
             ' match. The check is limited to this supplier, to F='0' rows and to the current
             ' company.
