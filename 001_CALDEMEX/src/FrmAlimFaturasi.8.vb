@@ -352,13 +352,12 @@ Partial Public Class FrmAlimFaturasi
                     ' kdvoran is an Integer, so a fractional rate is rounded to a whole number.
                     Dim kdvoran As Integer = DataGridView4.Item("Kdv_Oran1", 0).Value
 
-                    ' "0,01" is converted with the current culture, so this factor is 0.01 only
-                    ' where the comma is the decimal separator. Sale prices always include VAT,
+                    ' The factor is 1 + VAT/100 in every culture. Sale prices always include VAT,
                     ' because the Hariç reset comes after. For example, 10 at 18% gives 11.80.
-                    DataGridKalemler.Item("Sf1", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + kdvoran) * "0,01"), 2), 2)
-                    DataGridKalemler.Item("Sf2", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + kdvoran) * "0,01"), 2), 2)
-                    DataGridKalemler.Item("Sf3", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + kdvoran) * "0,01"), 2), 2)
-                    DataGridKalemler.Item("Sf4", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + kdvoran) * "0,01"), 2), 2)
+                    DataGridKalemler.Item("Sf1", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + kdvoran) * 0.01), 2), 2)
+                    DataGridKalemler.Item("Sf2", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + kdvoran) * 0.01), 2), 2)
+                    DataGridKalemler.Item("Sf3", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + kdvoran) * 0.01), 2), 2)
+                    DataGridKalemler.Item("Sf4", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + kdvoran) * 0.01), 2), 2)
                     ' For the purchase price, Hariç means the rate is treated as 0.
                     If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = "Hariç" Then
                         kdvoran = 0
@@ -372,7 +371,7 @@ Partial Public Class FrmAlimFaturasi
 
                         Else
                             ' Dahil: 100 at 18% gives 118.
-                            DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + kdvoran) * "0,01")
+                            DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + kdvoran) * 0.01)
 
                         End If
 
