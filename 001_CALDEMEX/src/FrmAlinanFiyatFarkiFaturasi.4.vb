@@ -52,20 +52,19 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                 Else
                     kdvoran = CInt(DataGridView4.Item("Kdv_Oran1", 0).Value)
                 End If
-                ' Birim_Fiyat2 is the gross price for the selected price tier. The string "0,01"
-                ' is converted to a number under the current culture. For example, Alis_Fiyati1 =
+                ' Birim_Fiyat2 is the gross price for the selected price tier. For example, Alis_Fiyati1 =
                 ' 100 with kdvoran 18 gives 118.
                 If fiyatturu = "1-1.Fiyat" Then
-                    DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + kdvoran) * "0,01")
+                    DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + kdvoran) * 0.01)
                 End If
                 If fiyatturu = "2-2.Fiyat" Then
-                    DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + kdvoran) * "0,01")
+                    DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + kdvoran) * 0.01)
                 End If
                 If fiyatturu = "3-3.Fiyat" Then
-                    DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + kdvoran) * "0,01")
+                    DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + kdvoran) * 0.01)
                 End If
                 If fiyatturu = "4-4.Fiyat" Then
-                    DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + kdvoran) * "0,01")
+                    DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + kdvoran) * 0.01)
                 End If
                 ' This recovers the net price from the gross price. Continuing the example, 118 /
                 ' 1.18 = 100. If fiyatturu matches no tier, the value already in Birim_Fiyat2 is
@@ -167,16 +166,16 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                         kdvoran = CInt(DataGridView4.Item("Kdv_Oran1", 0).Value)
                     End If
                     If fiyatturu = "1-1.Fiyat" Then
-                        DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + kdvoran) * "0,01")
+                        DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + kdvoran) * 0.01)
                     End If
                     If fiyatturu = "2-2.Fiyat" Then
-                        DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + kdvoran) * "0,01")
+                        DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + kdvoran) * 0.01)
                     End If
                     If fiyatturu = "3-3.Fiyat" Then
-                        DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + kdvoran) * "0,01")
+                        DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + kdvoran) * 0.01)
                     End If
                     If fiyatturu = "4-4.Fiyat" Then
-                        DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + kdvoran) * "0,01")
+                        DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + kdvoran) * 0.01)
                     End If
                     DataGridkalemler.Item("Birim_Fiyat", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridkalemler.Item("Birim_Fiyat2", DataGridkalemler.CurrentCell.RowIndex).Value / ((100 + kdvoran) / 100)
                 Catch ex As ArgumentOutOfRangeException
