@@ -61,19 +61,18 @@ Partial Public Class FormAlinanProformaFatura
                 End If
 
                 If fiyatturu = "1-1.Fiyat" Then
-                    ' The string "0,01" is converted with the current culture, so it reads as 0.01
-                    ' only where the comma is the decimal separator. With Alis_Fiyati1 = 100 and
+                    ' The factor is 1 + VAT/100 in every culture. With Alis_Fiyati1 = 100 and
                     ' Vergi = 18, this gives 100 * 118 * 0.01 = 118.
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + Vergi) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + Vergi) * 0.01)
                 End If
                 If fiyatturu = "2-2.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + Vergi) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + Vergi) * 0.01)
                 End If
                 If fiyatturu = "3-3.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + Vergi) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + Vergi) * 0.01)
                 End If
                 If fiyatturu = "4-4.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + Vergi) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + Vergi) * 0.01)
                 End If
 
                 ' This turns the gross price back into a net price: 118 / (118 / 100) = 100. When
@@ -204,16 +203,16 @@ Partial Public Class FormAlinanProformaFatura
                     End If
 
                     If fiyatturu = "1-1.Fiyat" Then
-                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + Vergi) * "0,01")
+                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + Vergi) * 0.01)
                     End If
                     If fiyatturu = "2-2.Fiyat" Then
-                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + Vergi) * "0,01")
+                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + Vergi) * 0.01)
                     End If
                     If fiyatturu = "3-3.Fiyat" Then
-                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + Vergi) * "0,01")
+                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + Vergi) * 0.01)
                     End If
                     If fiyatturu = "4-4.Fiyat" Then
-                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + Vergi) * "0,01")
+                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + Vergi) * 0.01)
                     End If
 
                     DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + Vergi) / 100)
