@@ -23,7 +23,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
         DataGridView4.Refresh()
         Dim stokbirim1fiyat As Double
         ' The lookup above runs outside the Try, so database errors reach the caller. Inside it,
-        ' any failure, such as no stock row or an empty cell, is swallowed and the line keeps its
+        ' any failure, such as no stock row or an empty cell, is shown and the line keeps its
         ' old values.
         Try
             stokbirim1fiyat = 0
@@ -99,10 +99,10 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                         DataGridkalemler.Item("Puan", DataGridkalemler.CurrentCell.RowIndex).Value = puandegerbirim1
                         DataGridkalemler.Item("Puan_Degeri", DataGridkalemler.CurrentCell.RowIndex).Value = pdeger
                     End If
-                    ' Runs when the unit is unchanged and is Birim1. The price is reset to the
-                    ' stock card's Alis_Fiyati1, overwriting any price typed on the line, and
-                    ' points become Birim_Puan times Miktar.
-                    If fiyatbirimi = DataGridkalemler.Item("Birim", DataGridkalemler.CurrentCell.RowIndex).Value And DataGridkalemler.Item("Birim", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
+                    ' Runs when the chosen unit is fiyatbirimi, whichever of Birim1 to Birim3. The
+                    ' price is reset to the stock card's Alis_Fiyati1, overwriting any price typed
+                    ' on the line, and points become Birim_Puan times Miktar.
+                    If fiyatbirimi = DataGridkalemler.Item("Birim", DataGridkalemler.CurrentCell.RowIndex).Value Then
                         DataGridkalemler.Item("Birim_Fiyat", DataGridkalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value
                         Dim puandegerbirim1 As Double = DataGridkalemler.Item("Birim_Puan", DataGridkalemler.CurrentCell.RowIndex).Value * DataGridkalemler.Item("Miktar", DataGridkalemler.CurrentCell.RowIndex).Value
                         Dim pdeger As Double
@@ -113,6 +113,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -186,9 +187,6 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
         Dim _vektifat As Double = 0
         For y As Integer = 0 To DataGridkalemler.RowCount - 1
             toplamkdv = toplamkdv + DataGridkalemler.Item("Kdv_Tutari", y).Value
-            ' This adds Vergi_Tutari as it stood before this row is recalculated below in the same
-            ' pass. Moving the recalculation above this line changes the extra-tax total.
-            toplamvergi = toplamvergi + DataGridkalemler.Item("Vergi_Tutari", y).Value
             toplam = toplam + DataGridkalemler.Item("NetTutar", y).Value
             toplamPuan = toplamPuan + DataGridkalemler.Item("Puan", y).Value
             toplamPuanDegeri = toplamPuanDegeri + DataGridkalemler.Item("Puan_Degeri", y).Value
@@ -209,6 +207,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                 End If
                 toplamtevkifat = toplamtevkifat + _vektifat
             End If
+            toplamvergi = toplamvergi + DataGridkalemler.Item("Vergi_Tutari", y).Value
         Next
         Dim netToplam As Double
         ' Net total is net amount plus extra taxes plus KDV minus withholding. Example: 100.00 + 0
