@@ -218,9 +218,6 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
     Sub faturanokontrol()
         Dim onaydeger As String
         If Len(TxtFaturaNo.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
-            ' Once a warning has been shown, uyarildimi stays True and later exits from the box
-            ' skip the check. Only the branch below sets it back to False.
-            If uyarildimi = False Then
                 ' SQL trims the stored number, but the box text is compared untrimmed below, so
                 ' input with trailing spaces never counts as a duplicate.
                 Call strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_AGFATURA where RTRIM(Fatura_No)='" & Replace(TxtFaturaNo.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", onaydeger)
@@ -234,7 +231,6 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                     TxtFaturaNo.BackColor = Color.White
                     TxtFaturaNo.ForeColor = Color.Black
                 End If
-            End If
         End If
     End Sub
     Private Sub DateTimePicker1_GotFocus(sender As Object, e As EventArgs) Handles DtFaturaTarihi.GotFocus
