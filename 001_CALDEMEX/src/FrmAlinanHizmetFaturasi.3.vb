@@ -439,9 +439,8 @@ Partial Public Class FrmAlinanHizmetFaturasi
     Sub faturanokontrol()
 
         Dim fatura As String
-        ' All three fields must be filled before checking. While uyarildimi is True the check is
-        ' skipped, so the warning appears once.
-        If Len(TxtFaturaNo.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
+        ' All three fields must be filled before checking.
+        If Len(TxtFaturaNo.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
             ' RTRIM drops trailing spaces from stored numbers so they match the typed text. "-1"
             ' comes back when no invoice matches.
             fatura = TekDegerAl("Select RTRIM(Fatura_No) AS Fatura_No From TBL_AGFATURA where RTRIM(Fatura_No)=@Fatura_No AND Cari_Kodu=@Cari_Kodu AND F='0' AND Sirket_Kodu=@Sirket_Kodu", "Fatura_No", "-1", _
