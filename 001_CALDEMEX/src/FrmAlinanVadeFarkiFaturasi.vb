@@ -48,8 +48,8 @@ Public Class FrmAlinanVadeFarkiFaturasi
         For i = 0 To (kayitsayisi)
             ComboBox1.Items.Add(DataGridView2("Sembol", i).Value())
         Next
-        ' If the company has no currency rows, the combo is empty and this index throws.
-        ComboBox1.SelectedIndex = 0
+        ' Index 0 is selected only when the company has at least one currency row.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
     End Sub
     Private Sub TextBox6_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles txtcarikod.GotFocus
         txtcarikod.BackColor = Color.LightYellow
@@ -143,9 +143,6 @@ Public Class FrmAlinanVadeFarkiFaturasi
     Sub faturanokontrol()
         Dim sFaturaKontrol As String
         If Len(TxtFaturaNo.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
-            ' Once a warning has set uyarildimi to True, later numbers are not checked again in
-            ' this form.
-            If uyarildimi = False Then
                 ' "-1" comes back when no live invoice matches.
                 sFaturaKontrol = Deger_Al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_AGFATURA where RTRIM(Fatura_No)=@Fatura_No AND Cari_Kodu=@Cari_Kodu AND F='0' AND Sirket_Kodu=@Sirket_Kodu", "Fatura_No", "-1",
                     New SqlParameter("@Fatura_No", SqlDbType.VarChar, 50) With {.Value = TxtFaturaNo.Text},
@@ -162,7 +159,6 @@ Public Class FrmAlinanVadeFarkiFaturasi
                     TxtFaturaNo.BackColor = Color.White
                     TxtFaturaNo.ForeColor = Color.Black
                 End If
-            End If
         End If
     End Sub
     Private Sub DateTimePicker1_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles DtFaturaTarihi.GotFocus
@@ -198,7 +194,7 @@ Public Class FrmAlinanVadeFarkiFaturasi
         Label6.ForeColor = Color.Black
     End Sub
     ''' <summary>
-    ''' Saves the invoice in this order: void the earlier version, check the lock, then insert
+    ''' Saves the invoice in this order: check the lock, void the earlier version, then insert
     ''' header, line and ledger entry. Only an account code and an invoice number are required up
     ''' front.
     ''' </summary>
@@ -234,12 +230,11 @@ Public Class FrmAlinanVadeFarkiFaturasi
             tcomutrd.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
             tcomutrd.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
             tcomutrd.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
-            tcomutrd.ExecuteNonQuery()
 
             'Cari Kilit Kontrolu Yapılıyor
             Dim cariKilitKontrol As String
-            ' This runs after the void batch has committed. An exit on a locked account therefore
-            ' leaves the earlier rows flagged F='1' and writes no new ones.
+            ' This runs before the void batch, so an exit on a locked account leaves the earlier
+            ' rows live.
             cariKilitKontrol = Deger_Al("SELECT Kilit FROM TBLCARI WHERE Cari_Kod=@Cari_Kod And Sirket_Kodu=@Sirket_Kodu", "Kilit", "",
                 New SqlParameter("@Cari_Kod", SqlDbType.VarChar, 50) With {.Value = txtcarikod.Text},
                 New SqlParameter("@Sirket_Kodu", SqlDbType.VarChar, 50) With {.Value = FrmGiris.txtsubekodu.Text})
@@ -255,6 +250,7 @@ Public Class FrmAlinanVadeFarkiFaturasi
             Else
                 MsgBox("Uyarı : " + vbCr + "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." + vbCr + "Dizin : " + vbCr + System.Windows.Forms.Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alınan Vade Farkı Faturası", MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım") 'Bilgi Mesajı Information
             End If
+            tcomutrd.ExecuteNonQuery()
 
             'FATURA ANA BILGILER
 
@@ -391,7 +387,7 @@ Public Class FrmAlinanVadeFarkiFaturasi
                 For i As Integer = 0 To DataGridkalemler.RowCount - 2
                 Dim comutr As SqlCommand = New SqlCommand(scmd, baglanti)
                 Dim sID As String
-                If DataGridkalemler.Item("Tur", i).Value <> "Indirim" Then
+                If DataGridkalemler.Item("Tur", i).Value <> "Indirim" OrElse sID Is Nothing Then
                     sID = System.Guid.NewGuid().ToString()
                     comutr.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = sID
                 Else
