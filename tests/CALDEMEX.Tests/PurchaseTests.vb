@@ -412,6 +412,13 @@ Public Class PurchaseTests
         Assert.Equal(84.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", islemNo))
         liste.Yenile()
         Assert.Equal(1, liste.DataGridAlimFaturalari.Rows.Count)
+
+        ' a locked supplier stops the next save and leaves the invoice live
+        liste.DataGridAlimFaturalari.CurrentCell = liste.DataGridAlimFaturalari.Rows(0).Cells("Fatura_No")
+        liste.Incelemenuitem.PerformClick()
+        TestDb.Deger("UPDATE TBLCARI SET Kilit='Etkin' WHERE Cari_Kod='S001'")
+        F.FrmAlimFaturasi.SfBtnKaydet.PerformClick()
+        Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
     End Sub
 
     <Fact>
