@@ -182,9 +182,6 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
             ' These sums cover every row, including Indirim and Promosyon rows.
             kdv_topla += DataGridKalemler.Item("Kdv_Tutari", i).Value
-            ' Each row's Vergi_Tutari is added before the branch below rewrites it, so this sum
-            ' sees the value left by the previous pass.
-            kdv_toplaF += DataGridKalemler.Item("Vergi_Tutari", i).Value
             NetToplam += DataGridKalemler.Item("NetTutar", i).Value
             brimpuan += DataGridKalemler.Item("Puan", i).Value
             brimpuandegeri += DataGridKalemler.Item("Puan_Degeri", i).Value
@@ -210,6 +207,8 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 End If
                 Ek_vergi_toplam += oran
             End If
+            ' Vergi_Tutari is read after the branch above has recalculated it.
+            kdv_toplaF += DataGridKalemler.Item("Vergi_Tutari", i).Value
 
         Next
         ' Payable total is net plus extra taxes plus VAT minus withholding: 855 + 0 + 171 - 85.5 =
