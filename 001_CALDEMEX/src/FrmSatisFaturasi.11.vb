@@ -50,8 +50,8 @@ Partial Public Class FrmSatisFaturasi
             ' The text of TxtNetTutar is converted to a number by late binding, using the current
             ' culture. Example: net 1,500 + 8,600 already invoiced today = 10,100 >= limit 10,000,
             ' so the user is asked whether to go on. If no limit row was found, the limit stays
-            ' -1, and the prompt shows for any non-negative total.
-            If TxtNetTutar.Text + dblGenelToplam >= dblLimit Then
+            ' -1 and there is no prompt.
+            If dblLimit <> -1 And TxtNetTutar.Text + dblGenelToplam >= dblLimit Then
                 uyari = MsgBox("Uyarı : " & vbCr & "" & FormatNumber((dblGenelToplam), 2) & vbCr & "Ebelge Limiti Aşılmaktadır. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & "" & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Satıs Faturası", MsgBoxStyle.MsgBoxHelp Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "© Cyletix Yazılım")
                 If uyari = vbYes Then
                 Else
