@@ -52,8 +52,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
             Else
                 Dim ebelge_limiti As Double
                 ' A missing or NULL limit comes back as -1. The message does not stop the save,
-                ' and with -1 the test below holds for any non-negative total, so the prompt
-                ' follows.
+                ' and with -1 the test below is skipped.
                 ebelge_limiti = CDbl(SirketDegeriAl("SELECT Ebelge_Limit FROM TBLSRKT WHERE Sirket_Kodu=@Sirket_Kodu", Nothing, "-1"))
                 If ebelge_limiti = -1 Then MsgBox("Ebelge Limiti Tanımı Bulunamadı", vbCritical, "Cyletix Yazılım")
 
@@ -66,7 +65,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 ' Here equality counts as over the limit, unlike the account limit below. Example:
                 ' a net of 5000 plus a day total of 2000 against a limit of 7000 prompts. CDbl
                 ' uses the current culture and throws on an empty or non-numeric net amount.
-                If CDbl(txtnettutar.Text) + satir_cari_harketbakiyesi >= ebelge_limiti Then
+                If ebelge_limiti <> -1 And CDbl(txtnettutar.Text) + satir_cari_harketbakiyesi >= ebelge_limiti Then
                     uyari = MsgBox("Uyarı : " & vbCr & FormatNumber(satir_cari_harketbakiyesi, 2) & vbCr & "Ebelge Limiti Aşılmaktadır. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Satıs Faturası", vbCritical + vbYesNo + vbMsgBoxHelp, "© Cyletix Yazılım")
                     If uyari = vbYes Then
 
