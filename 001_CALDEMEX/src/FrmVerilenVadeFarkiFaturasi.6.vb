@@ -46,8 +46,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
                     eArsivLimit = CDbl(limitSonuc)
                 End If
             End Using
-            ' A missing limit only shows a message. The save goes on, and the comparison below
-            ' runs against -1.
+            ' A missing limit only shows a message. The save goes on without the limit check.
             If eArsivLimit = -1 Then
                 MsgBox("Ebelge Limiti Tanımı Bulunamadı", MsgBoxStyle.Critical, "Cyletix Yazılım")
             End If
@@ -56,8 +55,8 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
             ' TextBox16 holds this invoice's net total. It is added to lblnum as left by the call
             ' above and compared with the company limit. For example, a net of 1,500 plus 3,600
             ' already recorded that day, against a limit of 5,000, gives 5,100 and asks for
-            ' confirmation. With the -1 fallback, any total of zero or more meets the condition.
-            If TextBox16.Text + lblnum >= eArsivLimit Then
+            ' confirmation. With the -1 fallback there is no prompt.
+            If eArsivLimit <> -1 And TextBox16.Text + lblnum >= eArsivLimit Then
                 uyari = MsgBox("Uyarı : " + vbCr + FormatNumber(lblnum, 2) + vbCr + "Ebelge Limiti Aşılmaktadır. Devam Edilsin Mi?" + vbCr + "Dizin : " + vbCr + Application.ExecutablePath + vbCr + "Gecerli Modul : Fatura\Satıs Faturası", vbCritical + vbYesNo + vbMsgBoxHelp, "© Cyletix Yazılım")
                 If uyari = vbNo Then
                     Exit Sub
