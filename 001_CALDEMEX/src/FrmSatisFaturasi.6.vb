@@ -130,9 +130,7 @@ Partial Public Class FrmSatisFaturasi
         ' With no cash register chosen, the net amount goes to debit only and stays open on the
         ' account. With a register chosen, the same amount goes to both debit and credit: a net of
         ' 150.00 posts Borc 150.00 and Alacak 150.00, netting to zero. Bakiye is always 0 here.
-        ' TxtNetTutar.Text must convert to a number, or the insert throws. A type other than the
-        ' four named here adds none of the three amount parameters, so the insert fails on execute
-        ' because @Borc_Bakiye is never declared.
+        ' TxtNetTutar.Text must convert to a number, or the insert throws.
         If TextBox32.Text = "Alıcı" Or TextBox32.Text = "Kefil" Then
             If CBoxKasa.Text = "" Then
                 SQLCommandCH.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
@@ -144,9 +142,8 @@ Partial Public Class FrmSatisFaturasi
                 SQLCommandCH.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
                 SQLCommandCH.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
             End If
-        End If
-        ' Satıcı and Diger post exactly as Alıcı and Kefil do.
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
+            ' Satıcı, Diger and any other type, including an empty one, post as Alıcı and Kefil do.
             If CBoxKasa.Text = "" Then
                 SQLCommandCH.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
                 SQLCommandCH.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
