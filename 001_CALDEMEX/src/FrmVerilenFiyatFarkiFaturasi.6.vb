@@ -29,16 +29,13 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         komut.Parameters.Add("@Vade_Tarihi", SqlDbType.DateTime).Value = DtFaturaTarihi.Value
         komut.Parameters.Add("@Doviz_Turu", SqlDbType.VarChar, 50).Value = ComboBox1.Text
 
-        ' The account type must be one of these four values, or the three balance parameters are
-        ' never added and the insert cannot run. Both branches put the full net amount in the
-        ' debit column and zero in the others.
+        ' Both branches put the full net amount in the debit column and zero in the others; any
+        ' type other than Alıcı and Kefil, including an empty one, takes the second.
         If TextBox32.Text = "Alıcı" Or TextBox32.Text = "Kefil" Then
             komut.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
             komut.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
             komut.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
-        End If
-
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
             komut.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
             komut.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
             komut.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
