@@ -164,15 +164,14 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         ' The due date is always the invoice date.
         kayitkomutu.Parameters.Add("@Vade_Tarihi", SqlDbType.DateTime).Value = Dtfaturatarihi.Value
 
-        ' Both branches post the whole amount as a debit. For any other customer type, the three
-        ' balance parameters are never added, and the INSERT fails on the undeclared names.
+        ' Both branches post the whole amount as a debit; any type other than Alıcı and Kefil,
+        ' including an empty one, takes the second.
         If TextBox32.Text = "Alıcı" Or TextBox32.Text = "Kefil" Then
             ' TextBox16.Text is passed as text and converted to money when the command runs.
             kayitkomutu.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = TextBox16.Text
             kayitkomutu.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
             kayitkomutu.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
-        End If
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
             kayitkomutu.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = TextBox16.Text
             kayitkomutu.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
             kayitkomutu.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
