@@ -29,7 +29,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
             " FETCH NEXT FROM _kalemler INTO  @primary,@islemno,@faturano,@kdv, @StokKodu ,@StokAdi ,@Miktar ,@Birim,@BirimFiyat,@Tutar,@vergikodu,@vergiorani,@reasoncode,@sirketkodu   " &
             " WHILE @@FETCH_STATUS <> -1           begin " &
             " set @iskontoorani=REPLACE(ISNULL((SELECT  Indirim as [data()] FROM TBL_SDFATURA where Tur='Indirim' AND ID=@primary FOR XML PATH('')),''),' ',' ' ) " &
-            " set @BirimFiyatIndirimliKdvHaric =(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/@miktar" &
+            " set @BirimFiyatIndirimliKdvHaric =ISNULL((@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/NULLIF(@miktar,0),0)" &
             " set @NetBirimFiyat=@BirimFiyatIndirimliKdvHaric+((@BirimFiyatIndirimliKdvHaric*@kdv)/100)" &
             " set @TutarIndirimliKdvHaric=(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))" &
             " set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-(CASE WHEN @vergikodu='9015' THEN (((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100 ELSE 0 END))" &
@@ -67,12 +67,12 @@ Partial Public Class FrmVerilenHizmetFaturasi
 
         Dim sql As String
 
-        ' This runs only after the preview window closes. It matches on IslemNo alone, without the
-        ' company code.
-        sql = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@IslemNo "
+        ' This runs only after the preview window closes. It matches on IslemNo and company.
+        sql = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@IslemNo AND SirketKodu=@SirketKodu "
 
         Dim cmd As New SqlCommand(sql, baglanti)
         cmd.Parameters.AddWithValue("@IslemNo", TxtIslemNo.Text)
+        cmd.Parameters.AddWithValue("@SirketKodu", FrmGiris.txtsubekodu.Text)
         Dim adp As New SqlDataAdapter(cmd)
 
         cmd.ExecuteNonQuery()
