@@ -22,9 +22,9 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
 
         ' Discount rows (Tur='Indirim') share the ID of the line they reduce. Each other line is
         ' copied into tblftkalem with its discounts applied. Example: Tutar 1000, discounts 100,
-        ' Miktar 2, Kdv 18, Vergi_Orani 50 gives unit price 900/2 = 450 and net unit price 450 +
-        ' 81 = 531. VAT is 162, the withheld share is 81, and NetTutar = 900 + 162 - 81 = 981. A
-        ' Miktar of 0 raises a divide-by-zero error.
+        ' Miktar 2, Kdv 18, Vergi_Kodu 9015, Vergi_Orani 50 gives unit price 900/2 = 450 and net
+        ' unit price 450 + 81 = 531. VAT is 162, the withheld share is 81, and NetTutar = 900 + 162
+        ' - 81 = 981. A Miktar of 0 gives unit price 0.
         strsql = " declare @primary as varchar(50)" _
             & " declare @kdv as tinyint" _
             & " declare @StokKodu as varchar(50)" _
@@ -53,10 +53,10 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
             & " WHILE @@FETCH_STATUS <> -1          " _
             & " begin " _
             & " set @iskontoorani=REPLACE(ISNULL((SELECT  Indirim as [data()] FROM TBL_SDFATURA where Tur='Indirim' AND ID=@primary FOR XML PATH('')),''),' ',' ' ) " _
-            & " set @BirimFiyatIndirimliKdvHaric =(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/@miktar" _
+            & " set @BirimFiyatIndirimliKdvHaric =ISNULL((@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/NULLIF(@miktar,0),0)" _
             & " set @NetBirimFiyat=@BirimFiyatIndirimliKdvHaric+((@BirimFiyatIndirimliKdvHaric*@kdv)/100)" _
             & " set @TutarIndirimliKdvHaric=(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))" _
-            & " set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-((((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100))" _
+            & " set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-(CASE WHEN @vergikodu='9015' THEN (((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100 ELSE 0 END))" _
             & " if (@vergikodu='9015')  " _
             & "  begin " _
             & "  set @TevkifatTutari=(((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100  " _
@@ -90,11 +90,11 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         PrintPreviewDialog1.ShowDialog()
 
         Dim strsql1 As String
-        ' This deletes the staged rows by IslemNo only, so it removes every tblftkalem row with
-        ' this number.
-        strsql1 = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@IslemNo "
+        ' This deletes the staged rows of this IslemNo and company.
+        strsql1 = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@IslemNo AND SirketKodu=@SirketKodu "
         Dim kmt1 As New SqlClient.SqlCommand(strsql1, baglanti)
         kmt1.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
+        kmt1.Parameters.Add("@SirketKodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
         Dim Da As New SqlClient.SqlDataAdapter(kmt1)
         kmt1.ExecuteNonQuery()
         FrmFaturalar.Yenile()
