@@ -563,11 +563,15 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
     Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
         Try
             ' If the first call fails for any reason, the list is focused and the call is repeated
-            ' once. A failure on the retry is not caught.
+            ' once. A failure on the retry is shown to the user.
             Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
         Catch ex As Exception
             ListView1.Select()
-            Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
+            Try
+                Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
         End Try
     End Sub
 
