@@ -272,11 +272,15 @@ Partial Public Class FrmVerilenHizmetFaturasi
     Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
         Try
             ' Any exception here, such as having no focused item, gives the list focus and retries
-            ' once. An exception on the retry is not caught.
+            ' once. An exception on the retry is shown to the user.
             Fatura_Hazırla(ListView1.FocusedItem.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
         Catch ex As Exception
             ListView1.Select()
-            Fatura_Hazırla(ListView1.FocusedItem.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
+            Try
+                Fatura_Hazırla(ListView1.FocusedItem.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
         End Try
     End Sub
 
@@ -285,7 +289,11 @@ Partial Public Class FrmVerilenHizmetFaturasi
             Fatura_Hazırla(ListView1.FocusedItem.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
         Catch ex As Exception
             ListView1.Select()
-            Fatura_Hazırla(ListView1.FocusedItem.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
+            Try
+                Fatura_Hazırla(ListView1.FocusedItem.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
         End Try
     End Sub
 End Class
