@@ -305,4 +305,36 @@ Public Class SalesTests
         Assert.Equal("ANA DEPO", f.TextBox64.Text)
         Assert.False(Application.OpenForms.OfType(Of FrmAlinanFiyatFarkiFaturasi)().Any())
     End Sub
+
+    <Fact>
+    Public Sub Kilitli_cariye_yeniden_kaydedilen_fiyat_farki_faturasi_onceki_kaydini_korur()
+        Hazirla("315", "316")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[14] VERILEN FIYAT FARKI FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenFiyatFarkiFaturasi
+        Doldur(f, AddressOf f.Satirtoplamlarial)
+        f.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(100)
+        ' no e-document limit is defined: nothing to exceed
+        Assert.DoesNotContain(TestOrtam.Mesajlar, Function(m) m.Contains("Ebelge Limiti Aşılmaktadır"))
+        Dim islemNo = f.TxtIslemNo.Text
+        Yeniden_ac(liste, islemNo)
+        TestDb.Deger("UPDATE TBLCARI SET Kilit='Etkin' WHERE Cari_Kod='M001'")
+        CALDEMEX.My.MyProject.Forms.FrmVerilenFiyatFarkiFaturasi.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(50)
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kilitlenmiştir"))
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(94.4, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", islemNo)), 2)
+    End Sub
+
+    <Fact>
+    Public Sub Tipi_bos_cariye_hizmet_faturasi_cari_hesaba_islenir()
+        Hazirla("315", "316")
+        TestDb.Deger("UPDATE TBLCARI SET Cari_Tipi=NULL WHERE Cari_Kod='M001'")
+        Dim f = Hizmet_faturasi(ListeAc())
+        f.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(50)
+        Assert.Equal(94.4, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", f.TxtIslemNo.Text)), 2)
+    End Sub
 End Class
