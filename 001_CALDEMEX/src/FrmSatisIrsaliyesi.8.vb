@@ -262,7 +262,7 @@ Partial Public Class FrmSatisIrsaliyesi
             ' Any values this call puts into the carrier title and VKN/TCKN boxes are replaced by
             ' the stored ones set below.
             TasiyiciBilgileriSorgula(dr1("Tasiyici_VKN_TCKN").ToString)
-            DtTasimaTarihi.Value = dr1("Tasima_Tarihi").ToString
+            If Not IsDBNull(dr1("Tasima_Tarihi")) Then DtTasimaTarihi.Value = dr1("Tasima_Tarihi").ToString
             TxtTasiyiciUnvan.Text = dr1("Tasiyici_Unvan").ToString
             TxtTasiyiciVKNTCKN.Text = dr1("Tasiyici_VKN_TCKN").ToString
             dr1.Close()
