@@ -236,10 +236,10 @@ Partial Public Class FrmAlimIrsaliyesi
     Private Sub BtnKolonKaydet_Click(sender As Object, e As EventArgs) Handles BtnKolonKaydet.Click
         Dim secilenler As String
         If Me.SecilenList.Items.Count > 0 Then
-            ' Each item is prepended, so the saved order is the reverse of the list. For example,
-            ' A, B, C builds "C,B,A," and the trailing comma is then cut to give "C,B,A".
+            ' Each item is appended, so the saved order is the order of the list. For example,
+            ' A, B, C builds "A,B,C," and the trailing comma is then cut to give "A,B,C".
             For SecilenIndex = 0 To Me.SecilenList.Items.Count - 1
-                secilenler = SecilenList.Items(SecilenIndex).ToString & "," & secilenler
+                secilenler = secilenler & SecilenList.Items(SecilenIndex).ToString & ","
             Next
             secilenler = secilenler.Remove(Len(secilenler) - 1, 1)
         Else
