@@ -325,6 +325,31 @@ Public Class PurchaseTests
     End Sub
 
     <Fact>
+    Public Sub Yeniden_acilan_alim_irsaliyesi_kilitli_cariye_kaydedilmez_ve_eski_kaydi_kalir()
+        Dim ana = AnaPencere("311", "312")
+        Dim liste = IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
+        Dim irs = F.FrmAlimIrsaliyesi
+        Dim islemNo = irs.TxtIslemNo.Text
+        irs.txtirsaliyeno.Text = "A-0001"
+        CariSec(irs.Button1)
+        irs.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(irs.DataGridKalemler, AddressOf irs.StokKoduAra)
+        irs.BtnKaydet.PerformClick()
+        irs.Close()
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.YeniLoad()
+        liste.DataGridAlimIrsaliyeler.CurrentCell = liste.DataGridAlimIrsaliyeler.Rows(0).Cells("Irsaliye_No")
+        liste.InceleMenuItem.PerformClick()
+        ' the supplier is locked before the reopened waybill is saved again: nothing changes
+        TestDb.Deger("UPDATE TBLCARI SET Kilit='Etkin' WHERE Cari_Kod='S001'")
+        F.FrmAlimIrsaliyesi.BtnKaydet.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kilitlenmiştir"))
+        Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(5.0, Sayi("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo))
+    End Sub
+
+    <Fact>
     Public Sub Alinan_iade_irsaliyesi_kaydedilir_listelenir_ve_yeniden_acilir()
         Dim ana = AnaPencere("311", "312")
         Dim liste = IrsaliyeListesi(ana, "[22] ALINAN IADE IRSALIYESI")
