@@ -285,13 +285,35 @@ Public Class PosTests
         Assert.Equal(-2D, CDec(TestDb.Deger("SELECT SUM(Giris_Miktari - Cikis_Miktari) FROM TBLSTHARK")))
     End Sub
 
+    <Fact>
+    Public Sub Kayitli_musterinin_kodu_faturada_degisince_hareketleri_yeni_koda_gecer()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806")
+        SatisKayitlari()
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Vergi_Kimlik_No, Cari_Tipi, Kilit, Sirket_Kodu) VALUES ('C1', 'ESKI LTD.', '1234567890', 'Alıcı', 'Etkin Degil', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARIHAR (Cari_Kod, Cari_Adi, Borc_Bakiye, F, Sirket_Kodu) VALUES ('C1', 'ESKI LTD.', 10, 0, @p0)", TestDb.SirketKodu)
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFatura.PerformClick()
+        se.Fat_TxtVKNTCKN.Text = "1234567890"
+        se.Fat_Btn_Sorgula.PerformClick()
+        Assert.Equal("C1", se.Fat_Txt_CariKod.Text)
+        se.Fat_Txt_CariKod.Text = "C2" : se.Fat_Txt_CariAdi.Text = "YENI LTD."
+        se.BtnHizliCariKaydet.PerformClick()
+        Assert.Equal("YENI LTD.", TestDb.Deger("SELECT Cari_Adi FROM TBLCARI WHERE Cari_Kod='C2'"))
+        Assert.Equal("C2", TestDb.Deger("SELECT Cari_Kod FROM TBLCARIHAR WHERE Borc_Bakiye=10"))
+    End Sub
+
     ' ---- rules and branches the jobs rest on ----
 
     <Fact>
     Public Sub Ayni_barkod_tek_satirda_toplanir_iade_modu_eksi_satir_acar()
         TestDb.Ac()
         TestOrtam.Basla()
-        Yetkiler("801", "803", "804")
+        Yetkiler("801", "803", "804", "818")
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         For Each tus In {Keys.Enter, Keys.Enter, Keys.F8, Keys.Enter}
@@ -305,6 +327,12 @@ Public Class PosTests
         Assert.Equal(-10D, CDec(se.DataGridSatis.Item("BirimFiyat", 1).Value))
         Assert.Equal("12,00", se.Label11.Text)
         Assert.Equal("S", se.TextBox13.Text)
+        ' the first line's quantity typed as 0 leaves that line at no charge
+        se.DataGridSatis.CurrentCell = se.DataGridSatis.Item("Miktar", 0)
+        se.DataGridSatis.BeginEdit(True)
+        se.DataGridSatis.EditingControl.Text = "0"
+        se.DataGridSatis.EndEdit()
+        Assert.Equal("-12,00", se.Label11.Text)
     End Sub
 
     <Fact>
