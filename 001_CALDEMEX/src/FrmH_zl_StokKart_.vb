@@ -117,7 +117,7 @@ Partial Public Class FrmHizliStokKarti
             ' movement rows in TBLSTHARK are kept and only flagged with F = 1, the user and the
             ' time. The TBLSTMULT delete also matches on Stok_Adi, so an image row under a
             ' different name stays.
-            sorgu = "BEGIN TRAN DELETE FROM [TBLSTMULT] WHERE Stok_Kodu=@Stok_Kodu AND Stok_Adi=@Stok_Adi DELETE FROM [TBLSTOK] WHERE Stok_Kodu=@Stok_Kodu AND Sirket_Kodu=@Sirket_kodu UPDATE [TBLSTHARK]   SET [F] = @F ,Kullanici=@Kullanici,KayitTarihi=@KayitTarihi WHERE Stok_Kodu=@Stok_Kodu AND Sirket_Kodu =@Sirket_kodu  DELETE FROM [TBLSTDEPO] WHERE Stok_Kodu=@Stok_Kodu AND Sirket_Kodu=@Sirket_kodu  COMMIT TRAN "
+            sorgu = "SET XACT_ABORT ON BEGIN TRAN DELETE FROM [TBLSTMULT] WHERE Stok_Kodu=@Stok_Kodu AND Stok_Adi=@Stok_Adi DELETE FROM [TBLSTOK] WHERE Stok_Kodu=@Stok_Kodu AND Sirket_Kodu=@Sirket_kodu UPDATE [TBLSTHARK]   SET [F] = @F ,Kullanici=@Kullanici,KayitTarihi=@KayitTarihi WHERE Stok_Kodu=@Stok_Kodu AND Sirket_Kodu =@Sirket_kodu  DELETE FROM [TBLSTDEPO] WHERE Stok_Kodu=@Stok_Kodu AND Sirket_Kodu=@Sirket_kodu  COMMIT TRAN "
             Dim k As New SqlCommand(sorgu, baglanti)
             k.Parameters.Add("@F", SqlDbType.Int).Value = 1
             k.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = sirketkodu
