@@ -395,7 +395,8 @@ Public Class StockTests
     Public Sub Excel_urun_aktarimi_ve_fiyat_guncellemesi()
         Baslat()
         Dim dosya = Xlsx(New Object() {"8691", "K1", "CAY", 7, "ADET", 20, 30, 45, "D1", "MERKEZ", "G2"},
-                         New Object() {"8692", "K2", "KAHVE", 3, "ADET", 20, 50, 80, "D1", "MERKEZ", "G2"})
+                         New Object() {"8692", "K2", "KAHVE", 3, "ADET", 20, 50, 80, "D1", "MERKEZ", "G2"},
+                         New Object() {"8693", "", "SEKER", -2, "ADET", 20, 40, 60, "D1", "MERKEZ", "G2"})
         Dim t = F.FrmTransfer
         t.Show()
         DosyaSec(dosya)
@@ -407,6 +408,12 @@ Public Class StockTests
         Assert.Equal("ADET", TestDb.Deger("SELECT Birim1 FROM TBLSTOK WHERE Stok_Kodu='K1'"))
         Assert.Equal(7.0, CDbl(TestDb.Deger("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE Stok_Kodu='K1' AND Depo_Kodu='D1'")))
         Assert.Equal("G2", TestDb.Deger("SELECT Grup_Kodu FROM TBLSTGRUP WHERE Grup_Kodu='G2'"))
+        ' an empty stock code cell takes the next code on every row; a negative amount goes out of stock
+        Dim seker = CStr(TestDb.Deger("SELECT Stok_Kodu FROM TBLSTHARK WHERE Stok_Adi='SEKER'"))
+        Assert.StartsWith("S1-", seker)
+        Assert.Equal(seker, TestDb.Deger("SELECT Stok_Kodu FROM TBLSTOK WHERE Barkod='8693'"))
+        Assert.Equal(seker, TestDb.Deger("SELECT Stok_Kodu FROM TBLSTDEPO WHERE Stok_Adi='SEKER'"))
+        Assert.Equal(-2.0, CDbl(TestDb.Deger("SELECT SUM(Giris_Miktari)-SUM(Cikis_Miktari) FROM TBLSTHARK WHERE Stok_Kodu=@p0", seker)))
 
         ' price update: the sheet's barcodes pick the products, the prices replace theirs
         Dim fiyatlar = Xlsx(New Object() {"8692", 55, 90, 91, 92, 93})
@@ -476,18 +483,21 @@ Public Class StockTests
         Urun("A2", "PEYNIR", 4)
         Dim g = F.FrmSayimGirisi
         g.Show()
-        For Each u In {"A1|SUT|12", "A2|PEYNIR|3"}
+        TestDb.Deger("UPDATE TBLSTOK SET Birim2='KOLI', Birim2_Miktar=12, Birim3='' WHERE Stok_Kodu='A2'")
+        For Each u In {"A1|SUT|12|ADET", "A2|PEYNIR|3|ADET", "A2|PEYNIR|1|KOLI"}
             Dim p = u.Split("|"c)
             g.ToolStripButton3.PerformClick()
             g.TextBox1.Text = "D1" : g.TextBox2.Text = "MERKEZ"
             g.TextBox4.Text = p(0) : g.TextBox3.Text = p(1)
-            g.ComboBox1.Text = "ADET"
+            g.ComboBox1.Text = p(3)
             g.TextBox5.Text = p(2)
             g.BindingNavigatorAddNewItem.PerformClick()
         Next
         Assert.Equal(10.0, CDbl(TestDb.Deger("SELECT Fiili_Miktar FROM TBLSTSAYIM WHERE Stok_Kodu='A1'")))
         Assert.Equal(2.0, CDbl(TestDb.Deger("SELECT Fark FROM TBLSTSAYIM WHERE Stok_Kodu='A1'")))
-        Assert.Equal(4.0, CDbl(TestDb.Deger("SELECT Fiili_Miktar FROM TBLSTSAYIM WHERE Stok_Kodu='A2'")))
+        Assert.Equal(4.0, CDbl(TestDb.Deger("SELECT Fiili_Miktar FROM TBLSTSAYIM WHERE Stok_Kodu='A2' AND Miktar=3")))
+        ' a box of 12 counted against 4 in stock: 8 more, in the first unit
+        Assert.Equal(8.0, CDbl(TestDb.Deger("SELECT Fark FROM TBLSTSAYIM WHERE Stok_Kodu='A2' AND Miktar=12")))
         HataYok()
     End Sub
 
@@ -697,6 +707,10 @@ Public Class StockTests
         d.BtnDuzelt.PerformClick()
         Assert.Equal(5.0, CDbl(TestDb.Deger("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE Depo_Kodu='MRK' AND Depo_Adi='MERKEZ DEPO'")))
         Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE Depo_Kodu='D1'")))
+        ' F4 on a new, unsaved card moves no movements of the warehouse shown before
+        d.BtnYeni.PerformClick()
+        d.Guncelle()
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE Depo_Kodu='MRK'")))
         d.Close()
         HataYok()
     End Sub
