@@ -18,8 +18,8 @@ Public Class FrmCariHesapFisi
     ''' </summary>
     Public Sub Bul_Goster()
         If Me.Text = "NAKIT TAHSILAT" Or Me.Text = "NAKIT ODEME" Or Me.Text = "BORC DEKONTU" Or Me.Text = "ALACAK DEKONTU" Or Me.Text = "VIRMAN FISI" Or Me.Text = "OZEL FIS" Or Me.Text = "ACILIS FISI" Then
-            ' Each call moves the grid up 57 pixels and shrinks the form by 57.
-            DataGridView3.Location = New Point(12, DataGridView3.Location.Y - 57)
+            ' The grid sits 57 pixels up and the form 57 shorter than as designed.
+            DataGridView3.Location = New Point(12, 128 - 57)
             DataGridView3.Columns("Kdv_Orani").Visible = False
             ' NullValue only changes what an empty cell displays; the cell Value stays Nothing,
             ' which is why save checks each of these columns for Nothing.
@@ -43,10 +43,10 @@ Public Class FrmCariHesapFisi
             Label2.Visible = False
             TextBox2.Visible = False
             SplitContainer1.SplitterDistance = 70
-            Me.Height = Me.Height - 57
+            Me.ClientSize = New Size(ClientSize.Width, 528 - 57)
         End If
         If Me.Text = "KUR FARKI FISI" Then
-            DataGridView3.Location = New Point(12, DataGridView3.Location.Y - 57)
+            DataGridView3.Location = New Point(12, 128 - 57)
             DataGridView3.Columns("Kdv_Orani").Visible = True
             DataGridView3.Columns("Kdv_Orani").DefaultCellStyle.NullValue = 0
             DataGridView3.Columns("Kdv_Tutari").Visible = True
@@ -67,7 +67,7 @@ Public Class FrmCariHesapFisi
             Label2.Visible = False
             TextBox2.Visible = False
             SplitContainer1.SplitterDistance = 60
-            Me.Height = Me.Height - 57
+            Me.ClientSize = New Size(ClientSize.Width, 528 - 57)
         End If
         ' Card slips show bank, time and Batch/Onay/Tutar, hide the debit and credit columns, and
         ' keep the full form height.
