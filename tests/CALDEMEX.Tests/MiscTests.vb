@@ -641,6 +641,25 @@ Public Class MiscTests
     End Sub
 
     <Fact>
+    Public Sub Kasa_islemlerinden_firma_kredi_karti_fisi_kasaya_kaydedilir()
+        Baslat("504")
+        AnaPencere().KasaIslemleriToolStripMenuItem.PerformClick()
+        Dim islemler = F.FrmKasaIslemleri
+        islemler.CBoxKasa.SelectedValue = "K01"
+        islemler.BankayaYatirilanToolStripMenuItem.PerformClick()
+        Dim fis = F.FrmHizliIslemFisi
+        Dim g = fis.DataGridListe
+        g.Item("Fis_Turu", 0).Value = "FIRMA KREDI KARTI FISI"
+        g.Item("Cari_Kodu", 0).Value = "C002"
+        g.Item("Banka", 0).Value = "ZIRAAT"
+        TutarYaz(g, 0, "400")
+        Dim no = fis.TxtIslemNo.Text
+        fis.BtnKaydet.PerformClick()
+        Assert.Equal(400D, Sayi("SELECT Borc FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K01' AND F=0", no))
+        fis.Close()
+    End Sub
+
+    <Fact>
     Public Sub Kasa_islemlerinden_incelenen_banka_fisi_satirlariyla_acilir()
         Baslat("504")
         ' dated a day below 10, which the date's text writes with one digit
