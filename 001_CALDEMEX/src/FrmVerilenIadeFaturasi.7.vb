@@ -283,16 +283,14 @@ Partial Public Class FrmVerilenIadeFaturasi
 
         ' With VAT included, the net unit price is the gross price divided by (100 + rate) / 100.
         ' For example, Birim_Fiyat2 118 at Kdv 18 gives 118 / 1.18 = 100.0000, and an empty Kdv
-        ' counts as 0, so the price stays unchanged. Kdv_D_H is only defaulted from kdvstr further
-        ' down, so a row whose Kdv_D_H is still empty takes the excluded branch on this edit.
+        ' counts as 0, so the price stays unchanged. An empty Kdv_D_H first takes kdvstr.
+        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
+            DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
+        End If
         If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = "Dahil" Then
             DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round(DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + DataGridKalemler.Item("Kdv", DataGridKalemler.CurrentCell.RowIndex).Value) / 100), 4)
         Else
             DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round(CDbl(DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value), 4)
-        End If
-
-        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
-            DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
         End If
 
         If DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
