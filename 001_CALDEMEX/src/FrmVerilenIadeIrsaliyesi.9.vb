@@ -41,11 +41,12 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
             DataGridKalemler.Rows(DataGridKalemler.CurrentCell.RowIndex).Cells("Indirim").ReadOnly = True
         End If
 
+        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
+            DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
+        End If
         If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = "Dahil" Then
             ' Tax-included price is turned into a net price by dividing by (100 + Kdv) / 100. For
-            ' example, Birim_Fiyat2 118 with Kdv 18 gives 118 / 1.18 = 100.0000. This runs before
-            ' Kdv_D_H is defaulted further down, so on a fresh row with no setting it takes the
-            ' other branch this time.
+            ' example, Birim_Fiyat2 118 with Kdv 18 gives 118 / 1.18 = 100.0000.
             DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round(DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + DataGridKalemler.Item("Kdv", DataGridKalemler.CurrentCell.RowIndex).Value) / 100), 4)
         Else
 
@@ -57,10 +58,6 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
 
         ' In these Nothing tests, VB compares an empty string and a numeric 0 as equal to Nothing.
         ' A cell already holding 0 is simply rewritten as 0.
-        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
-            DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
-        End If
-
         If DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
             DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = 0
         End If
