@@ -109,7 +109,6 @@ ek:             Dim sorgu As String
                 sorgukomut.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
                 sorgukomut.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
                 sorgukomut.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
-                sorgukomut.ExecuteNonQuery()
                 Dim deger As String
                 ' A Kilit value of "Etkin" stops the save and clears the customer fields. An empty
                 ' value only shows a warning and the save continues.
@@ -125,6 +124,7 @@ ek:             Dim sorgu As String
                 Else
                     MsgBox("Uyarı : " + Chr(13) + "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." + Chr(13) + "Dizin : " + Chr(13) + Application.ExecutablePath & Chr(13) & "Gecerli Modul : Fatura\Verilen Iade Faturası", MsgBoxStyle.Information + vbMsgBoxHelpButton, "© Cyletix Yazılım")
                 End If
+                sorgukomut.ExecuteNonQuery()
 
                 Dim bs As New BindingSource()
 
@@ -281,12 +281,13 @@ ek:             Dim sorgu As String
                         Dim str As String
                         ' str is declared inside the loop with no initializer, so in VB it keeps
                         ' its value from the previous pass. A discount row therefore stores the ID
-                        ' of the item row written before it. A discount row written first gets
-                        ' Nothing.
+                        ' of the item row written before it. A discount row written first gets a
+                        ' GUID of its own.
                         If DataGridKalemler.Item("Tur", k).Value <> "Indirim" Then
                             str = Guid.NewGuid().ToString
                             sorgukomut1.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = str
                         Else
+                            If str Is Nothing Then str = Guid.NewGuid().ToString
                             sorgukomut1.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = str
                         End If
 
