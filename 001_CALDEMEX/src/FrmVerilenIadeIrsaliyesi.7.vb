@@ -59,7 +59,6 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
             ' Every query in this save is limited to the company code from the login form.
             komut.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
             komut.Parameters.AddWithValue("@Kullanici", FrmGiris.TxtKullaniciAdi.Text)
-            komut.ExecuteNonQuery()
             Dim bs3 = New BindingSource
             Dim ds3 = New DataSet
             ' The customer must match on both code and name within the current company. The row is
@@ -87,7 +86,9 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
             Catch ex As ArgumentOutOfRangeException
                 Dim cevaplama As Integer
                 cevaplama = MsgBox("Uyarı : " & vbCr & "Hata Oluştu.Lütfen Cari Seçiniz" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Irsaliye\Satış Irsaliyesi", 64 + 16384, "© Cyletix Yazılım")
+                Exit Sub
             End Try
+            komut.ExecuteNonQuery()
             Dim sorgu4 As String = "INSERT INTO [TBL_SGIRSALIYE] ([Irsaliye_Turu] " _
                 & ",[IslemNo] " _
                 & ",[Irsaliye_No] " _
@@ -265,12 +266,13 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                     ' In VB, a Dim without an initializer inside a loop keeps its value from the
                     ' previous pass. So a discount row reuses the GUID of the last item row
                     ' written before it, which ties the discount to the item above it. A discount
-                    ' row that comes before any item row has no ID to share.
+                    ' row that comes before any item row gets a GUID of its own.
                     Dim idgen As String
                     If DataGridKalemler.Item("Tur", k).Value <> "Indirim" Then
                         idgen = System.Guid.NewGuid().ToString()
                         komut5.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = idgen
                     Else
+                        If idgen Is Nothing Then idgen = System.Guid.NewGuid().ToString()
                         komut5.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = idgen
                     End If
                     komut5.Parameters.Add("@Irsaliye_Turu", SqlDbType.VarChar, 50).Value = TextBox26.Text
@@ -314,9 +316,9 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         komut5.Parameters.Add("@Birim_Fiyat", SqlDbType.Money).Value = DataGridKalemler.Item("Birim_Fiyat", k).Value
                     End If
                     ' The net unit price is the line net total divided by the quantity. For
-                    ' example, NetTutar 150 with Miktar 3 gives 50. A zero or empty NetTutar
-                    ' stores 0 without dividing; a non-zero NetTutar needs a non-zero Miktar.
-                    If DataGridKalemler.Item("NetTutar", k).Value = Nothing Or DataGridKalemler.Item("NetTutar", k).Value = 0 Then
+                    ' example, NetTutar 150 with Miktar 3 gives 50. A zero or empty NetTutar or
+                    ' Miktar stores 0 without dividing.
+                    If DataGridKalemler.Item("NetTutar", k).Value = Nothing Or DataGridKalemler.Item("NetTutar", k).Value = 0 Or DataGridKalemler.Item("Miktar", k).Value = Nothing Then
                         komut5.Parameters.Add("@Net_Birim_Fiyat", SqlDbType.Money).Value = 0
                     Else
                         komut5.Parameters.Add("@Net_Birim_Fiyat", SqlDbType.Money).Value = DataGridKalemler.Item("NetTutar", k).Value / DataGridKalemler.Item("Miktar", k).Value
