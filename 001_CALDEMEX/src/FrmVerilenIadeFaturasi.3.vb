@@ -39,6 +39,7 @@ Partial Public Class FrmVerilenIadeFaturasi
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns.Item("Birim").Index Then
                 ' The conversion requires at least two rows in the grid.
                 If DataGridKalemler.RowCount - 1 > 0 Then
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
 
                     ''verilen fiyat=birim2 ve yazılan birim1 ise
                     If fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim2", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
@@ -193,7 +194,6 @@ Partial Public Class FrmVerilenIadeFaturasi
         tutartoplami = DataGridKalemler.RowCount - 1
         For i = 0 To tutartoplami Step 1
             kdvtutar = kdvtutar + DataGridKalemler.Item("Kdv_Tutari", i).Value
-            indkdvtutar = indkdvtutar + DataGridKalemler.Item("Vergi_Tutari", i).Value
             nettoplam = nettoplam + DataGridKalemler.Item("NetTutar", i).Value
             indtoplam = indtoplam + DataGridKalemler.Item("Puan", i).Value
             indkdvtoplam = indkdvtoplam + DataGridKalemler.Item("Puan_Degeri", i).Value
@@ -212,6 +212,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                 End If
                 tev_tutar = tev_tutar + tev
             End If
+            indkdvtutar = indkdvtutar + DataGridKalemler.Item("Vergi_Tutari", i).Value
         Next
 
         ' The grand total is net plus extra taxes plus VAT minus withheld VAT. For example, net
