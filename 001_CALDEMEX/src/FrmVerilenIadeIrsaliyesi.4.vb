@@ -33,6 +33,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns.Item("Birim").Index Then
                 ' Nothing is converted unless the grid has at least two rows.
                 If DataGridKalemler.RowCount - 1 > 0 Then
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
                     If fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim2", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
                         ' Prices always come from the card's Satis_Fiyati1 taken as the Birim1
                         ' price, never from the row's current price. Example: 2.50 per Birim1 with
@@ -193,12 +194,11 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         For i = 0 To DataGridKalemler.RowCount - 1
             ' Unlike the first loop, these sums do not check for DBNull.
             kdv = kdv + DataGridKalemler.Item("Kdv_Tutari", i).Value
-            eklavers = eklavers + DataGridKalemler.Item("Vergi_Tutari", i).Value
             netlertoplamı = netlertoplamı + DataGridKalemler.Item("NetTutar", i).Value
             ptntoplam = ptntoplam + DataGridKalemler.Item("Puan", i).Value
             ptndegeri = ptndegeri + DataGridKalemler.Item("Puan_Degeri", i).Value
             ' Indirim rows are skipped, so their Vergi_Tutari is left as it was but is still
-            ' included in the sum above.
+            ' included in the sum below.
             If DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
                 ' Vergi_Kodu 9015 means withholding: Vergi_Orani percent of the row's KDV is
                 ' withheld instead of an extra tax being added. Example: KDV 17.10 at Vergi_Orani
@@ -216,6 +216,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                 End If
                 toplamtevkifat = toplamtevkifat + kdvtoplam
             End If
+            eklavers = eklavers + DataGridKalemler.Item("Vergi_Tutari", i).Value
         Next
         ' Net total is lines plus extra taxes plus KDV minus withholding. For example, 85.50 + 0 +
         ' 17.10 - 8.55 = 94.05.
