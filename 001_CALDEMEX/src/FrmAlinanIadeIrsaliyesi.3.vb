@@ -31,6 +31,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns.Item("Birim").Index Then
                 ' This needs at least two grid rows. With one, nothing is recalculated.
                 If DataGridKalemler.RowCount - 1 > 0 Then
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
                     ' VB And does not short-circuit, so every cell here is read even when the
                     ' first test fails. With no stock row in DataGridView4, the Item(…, 0) read
                     ' throws and the empty Catch ends the method silently.
