@@ -45,6 +45,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
     End Sub
     Sub STOK_HAREKETLERINE_ISLE()
         Dim BirimFiyat As Double
+        Dim birimHatasi As Boolean = False
         For i = 0 To DataGridKalemler.RowCount - 1
             Try
                 ' Rows without both a stock code and a stock name, such as an empty last row, are
@@ -95,10 +96,10 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                             End If
                         Catch err As DivideByZeroException
                             MsgBox("Uyarı : " & vbCr & "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." & vbCr & "Dizin : " & vbCr & System.Windows.Forms.Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alım Faturası", vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
-                            ' Exit For stops the whole loop. Rows before this one keep their
-                            ' TBLSTHARK records, and later rows are not written.
-                            Irsaliye_Bul_Goster()
-                            Exit For
+                            ' This row gets no movement; later rows are still written and the
+                            ' note is reloaded after the loop.
+                            birimHatasi = True
+                            Continue For
                         End Try
                     End If
                     Dim StokSorgu As String = "INSERT INTO [TBLSTHARK]        ([Stok_Kodu]         ,[Stok_Adi]  ,[Tarih]  ,[IslemNo]  ,[Fis_No]   ,[Islem]    ,[Cari_Kodu]     ,[Cari_Adi]      ,[Fiyat]       ,[Birim]        ,[Giris_Miktari]         ,[Cikis_Miktari]          ,[Bakiye]           ,[Aciklama]   ,[Sirket_Kodu]    ,[Depo_Kodu]     ,[Depo_Adi]      ,[F]       ,[Alis_Fiyat]      ,[Kullanici]       ,[KayitTarihi])  VALUES  (@Stok_Kodu  ,@Stok_Adi   ,@Tarih    ,@IslemNo    ,@Fis_No     ,@Islem      ,@Cari_Kodu       ,@Cari_Adi        ,@Fiyat         ,@Birim          ,@Giris_Miktari  ,@Cikis_Miktari   ,@Bakiye    ,@Aciklama       ,@Sirket_Kodu        ,@Depo_Kodu         ,@Depo_Adi          ,@F         ,@Alis_Fiyat         ,@Kullanici         ,@KayitTarihi ) "
@@ -133,6 +134,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                 MsgBox("Uyarı : " & vbCr & "Bir Hata Olustu. Urun Hareket Bilgileri Islenemedi." & vbCr & "Dizin : " & vbCr & System.Windows.Forms.Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alım Faturası", vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
             End Try
         Next
+        If birimHatasi Then Irsaliye_Bul_Goster()
     End Sub
     Private Sub DataGridKalemler_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridKalemler.CellMouseDown
         ' Both indexes are -1 only for the top-left header cell. A click there opens the column
