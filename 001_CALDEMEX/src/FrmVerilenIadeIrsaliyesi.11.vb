@@ -163,6 +163,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         Dim say As Integer
         Dim brt As Double
         Dim bfiyati As Double
+        Dim birimHatasi As Boolean = False
 
         For say = 0 To DataGridKalemler.RowCount - 1
             Try
@@ -228,8 +229,8 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
 
                             Catch myexp As DivideByZeroException
                                 MsgBox("Uyarı : " + vbCr + "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." + vbCr + "Dizin : " + vbCr + System.Windows.Forms.Application.ExecutablePath + vbCr + "Gecerli Modul : Fatura\Satış Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Vega Soft")
-                                Irsaliye_Bul_Goster()
-                                Exit For
+                                birimHatasi = True
+                                Continue For
                             End Try
 
                         End If
@@ -324,6 +325,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
             End Try
 
         Next
+        If birimHatasi Then Irsaliye_Bul_Goster()
 
     End Sub
 
