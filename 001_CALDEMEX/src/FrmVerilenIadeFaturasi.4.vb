@@ -18,6 +18,7 @@ Partial Public Class FrmVerilenIadeFaturasi
     ''' nothing wraps the rows in a transaction.
     ''' </summary>
     Sub STOK_HAREKETLERINE_ISLE()
+        Dim birimHatasi As Boolean = False
 
         For satir As Integer = 0 To DataGridKalemler.RowCount - 1
 
@@ -104,12 +105,10 @@ Partial Public Class FrmVerilenIadeFaturasi
                                 & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath _
                                 & Chr(13) & "Gecerli Modul : Fatura\Satış Faturası", 64 + 16384, "© Cyletix Yazılım")
 
-                                Fatura_Bul_Goster()
-
-                                ' After this message the form is reloaded from the database and
-                                ' the loop stops. Later lines are not posted, and rows already
-                                ' inserted by earlier passes stay in TBLSTHARK.
-                                Exit For
+                                ' This line is not posted; later lines still are, and the form
+                                ' is reloaded from the database after the loop.
+                                birimHatasi = True
+                                Continue For
 
                             End Try
 
@@ -207,6 +206,7 @@ Partial Public Class FrmVerilenIadeFaturasi
 
 
         Next
+        If birimHatasi Then Fatura_Bul_Goster()
 
     End Sub
 
@@ -442,6 +442,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                 DataGridIadeFaturalar.Item("IadeFaturaTarihi", 0).Value = readeriadefatsorgu("IadeFaturaTarihi").ToString
 
             Loop
+            readeriadefatsorgu.Close()
 
             Dim sorgufaturakalem As String = "SELECT * FROM TBL_SDFATURA WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu AND F='0' ORDER BY Primary_Key ASC"
             Dim cmdfaturakalem As New SqlCommand(sorgufaturakalem, baglanti)
@@ -525,6 +526,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                 i = i + 1
 
             Loop
+            readerkalem.Close()
 
             ' Called once, after every line is in the grid.
             Satirtoplamlarial()
@@ -532,6 +534,7 @@ Partial Public Class FrmVerilenIadeFaturasi
         Else
             Label30.Text = "0"
         End If
+        readerfaturabul.Close()
 
     End Sub
 
