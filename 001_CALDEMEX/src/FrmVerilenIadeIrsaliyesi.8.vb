@@ -346,6 +346,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
 
                 r = r + 1
             Loop
+            YEN2.Close()
 
 
             ' Totals are computed once the lines are in the grid, and again after the shipping
@@ -377,7 +378,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                             ' TxtTasiyiciUnvan and TxtTasiyiciVKNTCKN are assigned after this
                             ' lookup, so the stored values are what remain in those two boxes.
                             TasiyiciBilgileriSorgula((myread11("Tasiyici_VKN_TCKN").ToString()))
-                            DtTasimaTarihi.Value = myread11("Tasima_Tarihi").ToString()
+                            If Not IsDBNull(myread11("Tasima_Tarihi")) Then DtTasimaTarihi.Value = myread11("Tasima_Tarihi").ToString()
                             TxtTasiyiciUnvan.Text = myread11("Tasiyici_Unvan").ToString()
                             TxtTasiyiciVKNTCKN.Text = myread11("Tasiyici_VKN_TCKN").ToString()
                         End While
@@ -421,6 +422,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         Else
             Label30.Text = "0"
         End If
+        YEN.Close()
     End Sub
 
 
