@@ -9,7 +9,7 @@ Partial Public Class FrmVerilenIadeFaturasi
             ' Quotes are doubled so the typed values stay inside their SQL literals. The company
             ' comes from the login form's branch code.
             strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_SGFATURA where RTRIM(Fatura_No)='" & Replace(txtfaturano.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", bu_odenek)
-            If txtfaturano.Text = bu_odenek Then
+            If RTrim(txtfaturano.Text) = bu_odenek Then
                 MsgBox(txtfaturano.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", vbCritical)
                 txtfaturano.BackColor = Color.Red
                 txtfaturano.ForeColor = Color.Black
