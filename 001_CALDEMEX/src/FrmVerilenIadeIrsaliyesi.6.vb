@@ -179,7 +179,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
             ' Single quotes are doubled so the text stays inside the SQL literals. "-1" is what
             ' comes back when no row matches.
             strdeger_al("Select RTRIM(Irsaliye_No)" + " AS Irsaliye_No From TBL_SGIRSALIYE where RTRIM(Irsaliye_No)='" & Replace(txtirsaliyeno.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Irsaliye_No", "-1", bul_degistir)
-            If txtirsaliyeno.Text = bul_degistir Then
+            If RTrim(txtirsaliyeno.Text) = bul_degistir Then
                 MsgBox(txtirsaliyeno.Text + " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 txtirsaliyeno.BackColor = Color.Red
                 txtirsaliyeno.ForeColor = Color.Black
