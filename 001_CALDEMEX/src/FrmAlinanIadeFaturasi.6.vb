@@ -14,7 +14,7 @@ Partial Public Class FrmAlinanIadeFaturasi
             ' RTRIM drops trailing padding from stored numbers before comparing.
             strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_AGFATURA where RTRIM(Fatura_No)='" & Replace(txtfaturano.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(My.Forms.FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", eskifaturano)
             ' The red background marks the number as already saved for this account and branch.
-            If txtfaturano.Text = eskifaturano Then
+            If RTrim(txtfaturano.Text) = eskifaturano Then
                 MsgBox(txtfaturano.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 txtfaturano.BackColor = Color.Red
                 txtfaturano.ForeColor = Color.Black
