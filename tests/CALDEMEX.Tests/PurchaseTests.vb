@@ -240,6 +240,30 @@ Public Class PurchaseTests
     End Sub
 
     <Fact>
+    Public Sub Alinan_iade_faturasinda_listeden_secilen_ek_vergi_toplama_ve_cariye_girer()
+        Dim ana = AnaPencere("314", "315", "316")
+        TestDb.Deger("INSERT INTO TBLVERGILER (Vergi_Kodu, Vergi_Aciklamasi, Vergi_Orani, Istisna_Zorunlulugu) VALUES ('0071', 'OTV 1', 10, 0)")
+        TestDb.Deger("UPDATE TBLKLLNC SET FaturaAlanlari=@p0", "Tur,Stok_Kodu,Stok_Adi,Miktar,Birim,Birim_Fiyat2,Kdv,Vergi_Kodu,Tutar")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        F.FrmFaturalar.ComboBox1.Text = "[03] ALINAN IADE FATURASI"
+        F.FrmFaturalar.EkleToolStripMenuItem1.PerformClick()
+        Dim fat = F.FrmAlinanIadeFaturasi
+        Dim islemNo = fat.TxtIslemNo.Text
+        CariSec(fat.Button1)
+        fat.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(fat.DataGridKalemler, AddressOf fat.StokKoduAra)
+        ' entering the first line's empty tax cell opens the tax list; its pick recalculates the totals
+        fat.DataGridKalemler.CurrentCell = fat.DataGridKalemler.Item("Vergi_Kodu", 0)
+        Dim vergi = F.FrmVergiListesi
+        vergi.DataGridView1.CurrentCell = vergi.DataGridView1.Item("Vergi_Kodu", 0)
+        vergi.Gonder()
+        ' 10 % of the first line's net 20
+        Assert.Equal(2.0, CDbl(fat.TxtToplamEkVergiler.Text))
+        fat.SfBtnKaydet.PerformClick()
+        Assert.Equal(62.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", islemNo))
+    End Sub
+
+    <Fact>
     Public Sub Alinan_hizmet_faturasi_hizmet_listesinden_kaydedilir_listelenir_ve_yeniden_acilir()
         Dim ana = AnaPencere("314", "315", "316")
         ana.FaturalarToolStripMenuItem1.PerformClick()
