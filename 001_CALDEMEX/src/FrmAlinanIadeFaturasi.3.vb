@@ -258,27 +258,25 @@ Partial Public Class FrmAlinanIadeFaturasi
                     oran = 0
                 Else
                     oran = DataGridView4.Item("Kdv_Oran1", 0).Value
-                    ' The string "0,01" is converted with the current culture, so the factor is
-                    ' 1.18 for oran 18 only where the comma is the decimal separator; for example,
-                    ' a price of 100 then becomes 118.00.
-                    DataGridKalemler.Item("Sf1", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + oran) * "0,01"), 2), 2)
-                    DataGridKalemler.Item("Sf2", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + oran) * "0,01"), 2), 2)
-                    DataGridKalemler.Item("Sf3", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + oran) * "0,01"), 2), 2)
-                    DataGridKalemler.Item("Sf4", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + oran) * "0,01"), 2), 2)
+                    ' The factor is 1.18 for oran 18; for example, a price of 100 becomes 118.00.
+                    DataGridKalemler.Item("Sf1", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + oran) * 0.01), 2), 2)
+                    DataGridKalemler.Item("Sf2", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + oran) * 0.01), 2), 2)
+                    DataGridKalemler.Item("Sf3", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + oran) * 0.01), 2), 2)
+                    DataGridKalemler.Item("Sf4", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + oran) * 0.01), 2), 2)
                 End If
                 ' If fiyatturu matches none of the four values, Birim_Fiyat2 keeps whatever the
                 ' row already held, and Birim_Fiyat is still derived from it.
                 If fiyatturu = "1-1.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + oran) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + oran) * 0.01)
                 End If
                 If fiyatturu = "2-2.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + oran) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + oran) * 0.01)
                 End If
                 If fiyatturu = "3-3.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + oran) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + oran) * 0.01)
                 End If
                 If fiyatturu = "4-4.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + oran) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + oran) * 0.01)
                 End If
                 ' Birim_Fiyat is the VAT-exclusive price worked back from Birim_Fiyat2; for
                 ' example, 118 / (118 / 100) = 100. When oran is 0, both columns hold the same
