@@ -113,20 +113,18 @@ Partial Public Class FrmAlinanIadeFaturasi
                 Else
                     kdvstr1 = DataGridView4.Item("Kdv_Oran1", 0).Value
                 End If
-                ' The string "0,01" is converted with the current culture, so this factor is 0.01
-                ' only where comma is the decimal separator. For example, price 100 at rate 18
-                ' gives Birim_Fiyat2 118.
+                ' For example, price 100 at rate 18 gives Birim_Fiyat2 118.
                 If fiyatturu = "1-1.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + kdvstr1) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + kdvstr1) * 0.01)
                 End If
                 If fiyatturu = "2-2.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + kdvstr1) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + kdvstr1) * 0.01)
                 End If
                 If fiyatturu = "3-3.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + kdvstr1) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + kdvstr1) * 0.01)
                 End If
                 If fiyatturu = "4-4.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + kdvstr1) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + kdvstr1) * 0.01)
                 End If
                 ' Removing the same factor again gives the net unit price. For example, 118 / 1.18
                 ' = 100. With "Hariç" the factor is 1, so both prices equal the list price.
