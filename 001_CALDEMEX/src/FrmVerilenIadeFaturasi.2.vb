@@ -175,13 +175,11 @@ Partial Public Class FrmVerilenIadeFaturasi
                     carpan1 = DataGridView4.Item("Kdv_Oran1", 0).Value
                 End If
 
-                ' The string "0,01" is converted with the current culture. Where the comma is the
-                ' decimal sign, carpan1 = 18 turns Alis_Fiyati1 = 100 into a gross Birim_Fiyat2 of
-                ' 118.
-                If fiyatturu = "1-1.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + carpan1) * "0,01")
-                If fiyatturu = "2-2.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + carpan1) * "0,01")
-                If fiyatturu = "3-3.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + carpan1) * "0,01")
-                If fiyatturu = "4-4.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + carpan1) * "0,01")
+                ' carpan1 = 18 turns Alis_Fiyati1 = 100 into a gross Birim_Fiyat2 of 118.
+                If fiyatturu = "1-1.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + carpan1) * 0.01)
+                If fiyatturu = "2-2.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + carpan1) * 0.01)
+                If fiyatturu = "3-3.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + carpan1) * 0.01)
+                If fiyatturu = "4-4.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + carpan1) * 0.01)
                 ' This backs the VAT out of the gross price into the hidden Birim_Fiyat, for
                 ' example 118 / 1.18 = 100. If fiyatturu matches none of the four choices,
                 ' Birim_Fiyat2 keeps whatever the row already held.
@@ -271,10 +269,10 @@ Partial Public Class FrmVerilenIadeFaturasi
                     Else
                         carpan1 = DataGridView4.Item("Kdv_Oran1", 0).Value
                     End If
-                    If fiyatturu = "1-1.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + carpan1) * "0,01")
-                    If fiyatturu = "2-2.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + carpan1) * "0,01")
-                    If fiyatturu = "3-3.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + carpan1) * "0,01")
-                    If fiyatturu = "4-4.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + carpan1) * "0,01")
+                    If fiyatturu = "1-1.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + carpan1) * 0.01)
+                    If fiyatturu = "2-2.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + carpan1) * 0.01)
+                    If fiyatturu = "3-3.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + carpan1) * 0.01)
+                    If fiyatturu = "4-4.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + carpan1) * 0.01)
                     DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + carpan1) / 100)
                 Catch ex As ArgumentOutOfRangeException
                 End Try
