@@ -35,6 +35,7 @@ Partial Public Class FrmVerilenProformaFatura
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns.Item("Birim").Index Then
                 ' More than one grid row is required, otherwise nothing is repriced.
                 If DataGridKalemler.RowCount - 1 > 0 Then
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
                     ' Each branch treats Satis_Fiyati1 as the price of one fiyatbirimi unit and
                     ' converts it to the chosen unit. Birim2_Miktar counts Birim1 in a Birim2, and
                     ' Birim3_Miktar counts Birim2 in a Birim3. Example: with 12 and 10 and a price
@@ -229,7 +230,6 @@ Partial Public Class FrmVerilenProformaFatura
 
             kdvtutar = kdvtutar + DataGridKalemler.Item("Kdv_Tutari", i).Value
 
-            ekverg = ekverg + DataGridKalemler.Item("Vergi_Tutari", i).Value
             '***NET TUTARIN HESAPLANMASI
             netutar = netutar + DataGridKalemler.Item("NetTutar", i).Value
 
@@ -258,6 +258,7 @@ Partial Public Class FrmVerilenProformaFatura
                 End If
                 toplamekler = toplamekler + (ektutar5)
             End If
+            ekverg = ekverg + DataGridKalemler.Item("Vergi_Tutari", i).Value
 
 
         Next
