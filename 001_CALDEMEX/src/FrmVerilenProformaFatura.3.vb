@@ -87,18 +87,16 @@ Partial Public Class FrmVerilenProformaFatura
                 ' fiyatturu picks which of the four sale prices is used. If it matches none of
                 ' them, Birim_Fiyat2 keeps its previous value.
                 If fiyatturu = "1-1.Fiyat" Then
-                    ' The string "0,01" is converted using the current culture, so it equals 0.01
-                    ' only where the comma is the decimal separator.
-                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati1", 0).Value * ((100 + kdvcarpaniki) * "0,01")
+                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati1", 0).Value * ((100 + kdvcarpaniki) * 0.01)
                 End If
                 If fiyatturu = "2-2.Fiyat" Then
-                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati2", 0).Value * ((100 + kdvcarpaniki) * "0,01")
+                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati2", 0).Value * ((100 + kdvcarpaniki) * 0.01)
                 End If
                 If fiyatturu = "3-3.Fiyat" Then
-                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati3", 0).Value * ((100 + kdvcarpaniki) * "0,01")
+                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati3", 0).Value * ((100 + kdvcarpaniki) * 0.01)
                 End If
                 If fiyatturu = "4-4.Fiyat" Then
-                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati4", 0).Value * ((100 + kdvcarpaniki) * "0,01")
+                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati4", 0).Value * ((100 + kdvcarpaniki) * 0.01)
                 End If
                 ' This takes the VAT back out of the gross price. For example, a price of 100 at
                 ' 18 gives a Birim_Fiyat2 of 118 and a Birim_Fiyat of 118 / 1.18 = 100.
@@ -213,16 +211,16 @@ Partial Public Class FrmVerilenProformaFatura
                         kdvcarpaniki = DataGridView4("Kdv_Oran1", 0).Value
                     End If
                     If fiyatturu = "1-1.Fiyat" Then
-                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati1", 0).Value * ((100 + kdvcarpaniki) * "0,01")
+                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati1", 0).Value * ((100 + kdvcarpaniki) * 0.01)
                     End If
                     If fiyatturu = "2-2.Fiyat" Then
-                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati2", 0).Value * ((100 + kdvcarpaniki) * "0,01")
+                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati2", 0).Value * ((100 + kdvcarpaniki) * 0.01)
                     End If
                     If fiyatturu = "3-3.Fiyat" Then
-                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati3", 0).Value * ((100 + kdvcarpaniki) * "0,01")
+                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati3", 0).Value * ((100 + kdvcarpaniki) * 0.01)
                     End If
                     If fiyatturu = "4-4.Fiyat" Then
-                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati4", 0).Value * ((100 + kdvcarpaniki) * "0,01")
+                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Satis_Fiyati4", 0).Value * ((100 + kdvcarpaniki) * 0.01)
                     End If
                     DataGridKalemler("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + kdvcarpaniki) / 100)
                 Catch ex As ArgumentOutOfRangeException
