@@ -142,13 +142,11 @@ Partial Public Class FrmSatisFaturasi
                 If Me.DataGridKalemler.Item("Kdv_D_H", Me.DataGridKalemler.CurrentCell.RowIndex).Value = "Hariç" Then
                     Kat_Sayisi = 0
                 Else : Kat_Sayisi = sqldr.Item("Kdv_Oran1").ToString() : End If
-                ' The string "0,01" is converted using the current culture, so it only equals 0.01
-                ' where comma is the decimal separator. Example: price 100 at 18% gives 100 * 118
-                ' * 0.01 = 118.00.
-                If fiyatturu = "1-1.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber((sqldr.Item("Satis_Fiyati1").ToString() * ((100 + Kat_Sayisi) * "0,01")), 2) : End If
-                If fiyatturu = "2-2.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber((sqldr.Item("Satis_Fiyati2").ToString() * ((100 + Kat_Sayisi) * "0,01")), 2) : End If
-                If fiyatturu = "3-3.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber((sqldr.Item("Satis_Fiyati3").ToString() * ((100 + Kat_Sayisi) * "0,01")), 2) : End If
-                If fiyatturu = "4-4.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber((sqldr.Item("Satis_Fiyati4").ToString() * ((100 + Kat_Sayisi) * "0,01")), 2) : End If
+                ' Example: price 100 at 18% gives 100 * 118 * 0.01 = 118.00.
+                If fiyatturu = "1-1.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber((sqldr.Item("Satis_Fiyati1").ToString() * ((100 + Kat_Sayisi) * 0.01)), 2) : End If
+                If fiyatturu = "2-2.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber((sqldr.Item("Satis_Fiyati2").ToString() * ((100 + Kat_Sayisi) * 0.01)), 2) : End If
+                If fiyatturu = "3-3.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber((sqldr.Item("Satis_Fiyati3").ToString() * ((100 + Kat_Sayisi) * 0.01)), 2) : End If
+                If fiyatturu = "4-4.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber((sqldr.Item("Satis_Fiyati4").ToString() * ((100 + Kat_Sayisi) * 0.01)), 2) : End If
                 ' Birim_Fiyat is the VAT-free price worked back from Birim_Fiyat2, e.g. 118 / 1.18
                 ' = 100. If fiyatturu matches none of the four values, Birim_Fiyat2 keeps whatever
                 ' it held.
@@ -255,10 +253,10 @@ Partial Public Class FrmSatisFaturasi
                     Kat_Sayisi = dr.Item("SatisKdv").ToString
                 End If
                 ' Unlike StokKoduAra, this price is not rounded to two decimals.
-                If fiyatturu = "1-1.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = dr.Item("SatisFiyati1").ToString() * ((100 + Kat_Sayisi) * "0,01") : End If
-                If fiyatturu = "2-2.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = dr.Item("SatisFiyati2").ToString() * ((100 + Kat_Sayisi) * "0,01") : End If
-                If fiyatturu = "3-3.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = dr.Item("SatisFiyati3").ToString() * ((100 + Kat_Sayisi) * "0,01") : End If
-                If fiyatturu = "4-4.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = dr.Item("SatisFiyati4").ToString() * ((100 + Kat_Sayisi) * "0,01") : End If
+                If fiyatturu = "1-1.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = dr.Item("SatisFiyati1").ToString() * ((100 + Kat_Sayisi) * 0.01) : End If
+                If fiyatturu = "2-2.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = dr.Item("SatisFiyati2").ToString() * ((100 + Kat_Sayisi) * 0.01) : End If
+                If fiyatturu = "3-3.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = dr.Item("SatisFiyati3").ToString() * ((100 + Kat_Sayisi) * 0.01) : End If
+                If fiyatturu = "4-4.Fiyat" Then : Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value = dr.Item("SatisFiyati4").ToString() * ((100 + Kat_Sayisi) * 0.01) : End If
                 Me.DataGridKalemler.Item("Birim_Fiyat", Me.DataGridKalemler.CurrentCell.RowIndex).Value = Me.DataGridKalemler.Item("Birim_Fiyat2", Me.DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + Kat_Sayisi) / 100)
             Catch ex1 As System.ArgumentOutOfRangeException
             End Try
@@ -293,8 +291,8 @@ Partial Public Class FrmSatisFaturasi
         For i = 0 To bdgrid.Count - 1
             ComboBox1.Items.Add(DataGridView5.Item("Sembol", i).Value)
         Next
-        ' Needs at least one currency row, otherwise setting index 0 throws.
-        ComboBox1.SelectedIndex = 0
+        ' Index 0 is selected only when there is a currency row; on an empty list it throws.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
     End Sub
 
 
