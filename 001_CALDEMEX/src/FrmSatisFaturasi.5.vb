@@ -119,7 +119,7 @@ Partial Public Class FrmSatisFaturasi
 
     ''' <summary>
     ''' Writes one outgoing stock movement per grid row that has both a stock code and a stock name.
-    ''' Each row is inserted on its own, so rows written before an early exit stay in the table.
+    ''' Each row is inserted on its own; a row with bad unit data or a 0 quantity is skipped.
     ''' ExecuteNonQuery needs baglanti to be open already.
     ''' </summary>
     Sub STOK_HAREKETLERINE_ISLE()
@@ -172,9 +172,8 @@ Partial Public Class FrmSatisFaturasi
                                 End If
                             Catch ex As DivideByZeroException
                                 MsgBox("Uyarı : " & vbCr & "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Satış Faturası", vbInformation + vbMsgBoxHelp, "© Örnek Soft")
-                                Fatura_Bul_Goster()
-                                ' Stops posting the remaining rows after reloading the invoice.
-                                Exit For
+                                ' This row gets no movement; later rows are still posted.
+                                Continue For
                             End Try
                         End If
                     Catch ex As ArgumentOutOfRangeException
