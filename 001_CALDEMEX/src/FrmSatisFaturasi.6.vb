@@ -213,15 +213,11 @@ Partial Public Class FrmSatisFaturasi
 
         Dim fatno As String
 
-        ' Runs only when number, customer code and name are all filled and no warning has been
-        ' given yet. While uyarildimi is True the whole check is skipped, so the Else branch that
-        ' clears it cannot run from here and the red stays.
-        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
+        ' Runs only when number, customer code and name are all filled.
+        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
 
             ' Only open invoices (F='0') of the same customer and company count. RTRIM strips char
-            ' padding so the value read back can equal the typed text. SQL "=" ignores trailing
-            ' spaces but the comparison below is exact, so a typed number with trailing spaces is
-            ' found yet not flagged.
+            ' padding so the value read back can equal the right-trimmed typed text.
             Dim SQLCommandFN As New SqlClient.SqlCommand("Select RTRIM(Fatura_No) AS Fatura_No From TBL_SGFATURA where RTRIM(Fatura_No)=@Fatura_No AND Cari_Kodu=@Cari_Kodu AND F='0' AND Sirket_Kodu=@Sirket_Kodu", baglanti)
             SQLCommandFN.Parameters.AddWithValue("@Fatura_No", txtfaturano.Text)
             SQLCommandFN.Parameters.AddWithValue("@Cari_Kodu", txtcarikod.Text)
@@ -233,7 +229,7 @@ Partial Public Class FrmSatisFaturasi
             Else
                 fatno = Convert.ToString(fatnoSonuc)
             End If
-            If txtfaturano.Text = fatno Then
+            If RTrim(txtfaturano.Text) = fatno Then
                 txtfaturano.BackColor = Color.Red
                 txtfaturano.ForeColor = Color.Black
                 uyarildimi = True
