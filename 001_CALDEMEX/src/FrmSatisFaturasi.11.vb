@@ -12,8 +12,8 @@ Partial Public Class FrmSatisFaturasi
     ''' <summary>
     ''' Saves the invoice on screen. It returns False on any failed check or refused prompt. It
     ''' returns True only after the header, lines and postings are written, and then it disables the
-    ''' save buttons. The order is fixed: input checks and prompts, voiding the earlier copy, the
-    ''' lock and credit checks, the header, the lines, then stock, customer and cash postings.
+    ''' save buttons. The order is fixed: input checks and prompts, the lock check, voiding the
+    ''' earlier copy, the credit check, the header, the lines, then stock, customer and cash postings.
     ''' </summary>
     Function Kaydet() As Boolean
         ' An empty customer code or invoice number stops the save before any prompt or database
@@ -149,7 +149,7 @@ Partial Public Class FrmSatisFaturasi
         ' re-saving an invoice replaces it. Rows are never deleted. They are flagged F='1', and
         ' every reader below counts only F=0. The BEGIN/COMMIT covers only this batch. The header,
         ' lines and postings after it are separate commands outside any transaction.
-        Dim strkomut = "declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from tbl_sgfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 begin" & vbCr & " UPDATE TBLCARIHAR   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SGFATURA SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SDFATURA SET F='1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLSTHARK    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_FATIRSHAR    SET F='1' WHERE Fat_IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_FATSIPHAR    SET F='1' WHERE Fat_IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_FATTEKHAR    SET F='1' WHERE Fat_IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLSERILOTHARK    SET F='1' WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLKASAISL   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu" & vbCr & "end  COMMIT TRAN"
+        Dim strkomut = "SET XACT_ABORT ON declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from tbl_sgfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 begin" & vbCr & " UPDATE TBLCARIHAR   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SGFATURA SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SDFATURA SET F='1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLSTHARK    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_FATIRSHAR    SET F='1' WHERE Fat_IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_FATSIPHAR    SET F='1' WHERE Fat_IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_FATTEKHAR    SET F='1' WHERE Fat_IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLSERILOTHARK    SET F='1' WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLKASAISL   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu" & vbCr & "end  COMMIT TRAN"
 
         Dim sqlkomut2 As New SqlClient.SqlCommand(strkomut, baglanti)
         ' IslemNo, together with Sirket_Kodu, identifies the invoice in every table the script
@@ -157,10 +157,9 @@ Partial Public Class FrmSatisFaturasi
         sqlkomut2.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
         sqlkomut2.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
         sqlkomut2.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
-        sqlkomut2.ExecuteNonQuery()
 
-        ' The voiding above has already run when the lock and limit checks below return False. In
-        ' that case the earlier copy stays flagged F='1' and no new copy is written.
+        ' The voiding above runs after the lock check below and before the limit check, so only a
+        ' limit refusal leaves the earlier copy flagged F='1' with no new copy written.
         Dim strLocation As String
         Dim dblcariborc As Double, dblcarihesaplimiti As Double
         strdeger_al("SELECT Kilit FROM TBLCARI WHERE Cari_Kod='" & txtcarikod.Text.Replace("'", "''") & "' ", "Kilit", "", strLocation)
@@ -181,6 +180,7 @@ Partial Public Class FrmSatisFaturasi
             ' An empty lock value only shows a message. The save still continues.
             MsgBox("Uyarı : " & vbCr & "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." & vbCr & "Dizin : " & vbCr & "" & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Satış Faturası", MsgBoxStyle.MsgBoxHelp Or MsgBoxStyle.Information, "© Cyletix Yazılım")
         End If
+        sqlkomut2.ExecuteNonQuery()
 
         ' The balance is debit minus credit over active (F='0') movements of this customer in the
         ' current branch only.
@@ -351,8 +351,8 @@ Partial Public Class FrmSatisFaturasi
                 Dim sqlkomut4 As New SqlClient.SqlCommand(sorgu4, baglanti)
                 ' Each item row gets a new GUID. A discount row reuses the id of the nearest item
                 ' row above it, which ties the discount to that line. A discount row that comes
-                ' before any item row finds id still unset.
-                If DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
+                ' before any item row gets a new GUID of its own.
+                If DataGridKalemler.Item("Tur", i).Value <> "Indirim" Or id Is Nothing Then
                     id = Guid.NewGuid.ToString()
                     sqlkomut4.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = id
                 Else
