@@ -15,7 +15,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             cols.Items.Add(DataGridKalemler.Columns(i).Name)
         Next
 
-        ' An empty field list yields a single empty entry, so every grid column gets hidden.
+        ' An empty field list yields a single empty entry; then no grid column is hidden.
         Dim lstir = Split(filtrelenebilir, ",", , CompareMethod.Text)
 
         For i = 0 To UBound(lstir)
@@ -26,7 +26,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
             ' Entries must equal column names exactly. Any column not in the list is hidden and
             ' offered in KaldirilanList.
-            If SecilenList.Items.Contains(itr) = False Then
+            If filtrelenebilir <> "" And SecilenList.Items.Contains(itr) = False Then
                 KaldirilanList.Items.Add(itr)
                 DataGridKalemler.Columns(itr.ToString).Visible = False
 
@@ -99,8 +99,8 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             ComboBox1.Items.Add(DataGridView5("Sembol", i).Value)
         Next
 
-        ' This needs at least one currency row for the branch, otherwise setting index 0 throws.
-        ComboBox1.SelectedIndex = 0
+        ' Index 0 is selected only when the branch has a currency row; on an empty list it throws.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
     End Sub
     ''' <summary>
     ''' This looks up the current line's stock code and fills barcode, name, unit, VAT, warehouse
@@ -157,18 +157,17 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 ' cell as it was before the net price is derived from it.
                 If fiyatturu = "1-1.Fiyat" Then
                     ' Gross price is the purchase price times (100 + rate) / 100; for example, 100
-                    ' at rate 18 gives 118. CDbl parses "0,01" with the current culture, so this
-                    ' factor is 0.01 only where the comma is the decimal separator.
-                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati1", 0).Value * ((100 + kdv_oran) * CDbl("0,01"))
+                    ' at rate 18 gives 118.
+                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati1", 0).Value * ((100 + kdv_oran) * 0.01)
                 End If
                 If fiyatturu = "2-2.Fiyat" Then
-                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati2", 0).Value * ((100 + kdv_oran) * CDbl("0,01"))
+                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati2", 0).Value * ((100 + kdv_oran) * 0.01)
                 End If
                 If fiyatturu = "3-3.Fiyat" Then
-                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati3", 0).Value * ((100 + kdv_oran) * CDbl("0,01"))
+                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati3", 0).Value * ((100 + kdv_oran) * 0.01)
                 End If
                 If fiyatturu = "4-4.Fiyat" Then
-                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati4", 0).Value * ((100 + kdv_oran) * CDbl("0,01"))
+                    DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati4", 0).Value * ((100 + kdv_oran) * 0.01)
                 End If
                 ' The net price is recovered from the gross one, so 118 / 1.18 gives 100. With
                 ' "Hariç" the rate is 0, so both prices are equal.
@@ -283,16 +282,16 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                     End If
 
                     If fiyatturu = "1-1.Fiyat" Then
-                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati1", 0).Value * ((100 + kdv_oran) * CDbl("0,01"))
+                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati1", 0).Value * ((100 + kdv_oran) * 0.01)
                     End If
                     If fiyatturu = "2-2.Fiyat" Then
-                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati2", 0).Value * ((100 + kdv_oran) * CDbl("0,01"))
+                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati2", 0).Value * ((100 + kdv_oran) * 0.01)
                     End If
                     If fiyatturu = "3-3.Fiyat" Then
-                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati3", 0).Value * ((100 + kdv_oran) * CDbl("0,01"))
+                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati3", 0).Value * ((100 + kdv_oran) * 0.01)
                     End If
                     If fiyatturu = "4-4.Fiyat" Then
-                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati4", 0).Value * ((100 + kdv_oran) * CDbl("0,01"))
+                        DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4("Alis_Fiyati4", 0).Value * ((100 + kdv_oran) * 0.01)
                     End If
                     DataGridKalemler("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + kdv_oran) / 100)
 
