@@ -32,6 +32,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns("Birim").Index Then
                 ' Requires at least two grid rows.
                 If DataGridKalemler.RowCount - 1 > 0 Then
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
                     ' Satis_Fiyati1 is treated as the price in the fiyatbirimi unit. Birim2_Miktar
                     ' is read as Birim1 per Birim2, and Birim3_Miktar as Birim2 per Birim3. Each
                     ' of the six branches covers one old/new unit pair: Birim1 to Birim2, with
