@@ -89,18 +89,16 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
         Dim fno As String
 
-        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
-            ' The stored number is right-trimmed before matching, but the typed text is compared
-            ' as is. Only invoices with F='0' for this account and company count.
+        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
+            ' The stored and the typed number are right-trimmed before matching. Only invoices
+            ' with F='0' for this account and company count.
             strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_SGFATURA where RTRIM(Fatura_No)='" & Replace(txtfaturano.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", fno)
-            If txtfaturano.Text = fno Then
+            If RTrim(txtfaturano.Text) = fno Then
                 MsgBox(txtfaturano.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 txtfaturano.BackColor = Color.Red
                 txtfaturano.ForeColor = Color.Black
                 uyarildimi = True
             Else
-                ' This branch only runs while uyarildimi is already False, so this method never
-                ' clears a True flag; once warned, later calls skip the lookup.
                 uyarildimi = False
                 txtfaturano.BackColor = Color.White
                 txtfaturano.ForeColor = Color.Black
