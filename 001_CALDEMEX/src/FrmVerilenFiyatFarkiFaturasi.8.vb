@@ -255,8 +255,9 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             ComboBox6.Text = CMRD("Fatura_Tipi").ToString
             ComboEtiket.Text = CMRD("Etiket").ToString
             txtETTN.Text = CMRD("UUID").ToString
-            ' Tarih, Irsaliye_Tarihi, Odeme_Tarihi and Tasima_Tasihi are assigned without
-            ' ToString, so a NULL in any of them throws here and stops the load partway.
+            ' Tarih, Irsaliye_Tarihi and Odeme_Tarihi are assigned without ToString, so a NULL
+            ' in any of them throws here and stops the load partway; a NULL Tasima_Tarihi is
+            ' skipped.
             DtFaturaTarihi.Value = CMRD("Tarih")
             txtcarikod.Text = CMRD("Cari_Kodu").ToString
             txtcariadi.Text = CMRD("Cari_Adi").ToString
@@ -282,7 +283,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             ComboBox4.Text = CMRD("Odeme_Yontemi").ToString
             TextBox5.Text = CMRD("Odeme_Yontemi_Aciklama").ToString
             DtOdemeTarihi.Value = CMRD("Odeme_Tarihi")
-            DtTasimaTarihi.Value = CMRD("Tasima_Tarihi")
+            If Not IsDBNull(CMRD("Tasima_Tarihi")) Then DtTasimaTarihi.Value = CMRD("Tasima_Tarihi")
             TextBox54.Text = CMRD("Tasiyici_Unvan").ToString
             TextBox55.Text = CMRD("Tasiyici_VKN_TCKN").ToString
             ' This runs after txtcarikod is filled. A locked customer clears the code and name,
