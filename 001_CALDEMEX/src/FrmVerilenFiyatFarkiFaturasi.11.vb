@@ -406,11 +406,10 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 ListBox_Tum_Alanlar.Items.Add(DataGridKalemler.Columns(i).Name)
             Next
 
-            ' Split of an empty setting returns one empty element, so a user with nothing saved
-            ' starts with one blank entry in the selected list.
+            ' Split of an empty setting returns one empty element, which is not added.
             Dim fff = Split(user_kolon_Char, ",", , CompareMethod.Text)
             For i As Integer = 0 To UBound(fff)
-                SecilenList.Items.Add((fff(i))) ' Secilenlere Ekle
+                If CStr(fff(i)) <> "" Then SecilenList.Items.Add((fff(i))) ' Secilenlere Ekle
             Next
 
             ' Removed columns are the grid columns not in the saved list. The names must match
@@ -473,10 +472,10 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
         If SecilenList.Items.Count > 0 Then
             For i As Integer = 0 To SecilenList.Items.Count - 1
-                ' Each name is put in front of the string, so the saved order is the reverse of
-                ' the list. For A, B, C the string becomes "C,B,A," and then "C,B,A" once the
+                ' Each name is put after the previous ones, so the saved order is the order of
+                ' the list. For A, B, C the string becomes "A,B,C," and then "A,B,C" once the
                 ' trailing comma is cut.
-                Kolon_Adlari_son = SecilenList.Items(i).ToString & "," & Kolon_Adlari_son
+                Kolon_Adlari_son = Kolon_Adlari_son & SecilenList.Items(i).ToString & ","
             Next
             Kolon_Adlari_son = Kolon_Adlari_son.Remove(Len(Kolon_Adlari_son) - 1, 1) 'YANLIZ ELEMANLARI AL SON VİRGÜLÜ ATLA
         Else
