@@ -75,11 +75,12 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         PrintPreviewDialog1.PrintPreviewControl.Zoom = 1
         PrintPreviewDialog1.Document = PrintDocument1
         ' The printer chosen here is copied into PrintDocument1 before the preview opens, so the
-        ' preview and the print use the same printer.
-        PrintDialog1.ShowDialog()
+        ' preview and the print use the same printer. Cancel skips the preview.
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then
         PrintDocument1.PrinterSettings.PrinterName = PrintDialog1.PrinterSettings.PrinterName
         PrintPreviewDialog1.ShowDialog()
-        ' Runs only after the preview dialog closes, so the rows written above exist only while
+        End If
+        ' Runs only after the dialogs close, so the rows written above exist only while
         ' this invoice is being printed. The delete filters on IslemNo and company.
         Dim sil As String
         sil = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@prmIslemNo AND SirketKodu=@prmSirketKodu "
