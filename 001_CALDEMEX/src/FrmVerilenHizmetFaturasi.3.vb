@@ -76,14 +76,13 @@ Partial Public Class FrmVerilenHizmetFaturasi
 
         Dim Values
         ' Column names must match exactly. Items.Contains compares strings case-sensitively, and
-        ' spaces after commas are not trimmed. With no stored list, no name matches and every
-        ' column is hidden.
+        ' spaces after commas are not trimmed. With no stored list no column is hidden.
         Values = Split(secilen, ",", -1, CompareMethod.Text)
         For i = 0 To UBound(Values)
             SecilenList.Items.Add(Values(i))
         Next
         For Each sutunad In cols.Items
-            If Not SecilenList.Items.Contains(sutunad) Then
+            If secilen <> "" AndAlso Not SecilenList.Items.Contains(sutunad) Then
                 KaldirilanList.Items.Add(sutunad)
                 DataGridKalemler.Columns(sutunad.ToString()).Visible = False
             End If
@@ -204,8 +203,8 @@ Partial Public Class FrmVerilenHizmetFaturasi
         For i = 0 To DOVBND.Count - 1
             ComboBox1.Items.Add(DataGridView5.Item("Sembol", i).Value)
         Next i
-        ' At least one currency row is required, otherwise selecting index 0 throws.
-        ComboBox1.SelectedIndex = 0
+        ' Index 0 is selected only when there is a currency row; on an empty list it throws.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
         txtfaturano.Focus()
     End Sub
 
