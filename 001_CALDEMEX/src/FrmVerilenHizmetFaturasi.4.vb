@@ -192,20 +192,16 @@ Partial Public Class FrmVerilenHizmetFaturasi
     Sub faturanokontrol()
         Dim s6 As String
         If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
-            ' Once a warning has been shown, uyarildimi stays True, so later focus losses skip the
-            ' query and the red highlight remains.
-            If uyarildimi = False Then
-                strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_SGFATURA where RTRIM(Fatura_No)='" & Replace(txtfaturano.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", s6)
-                If txtfaturano.Text = s6 Then
-                    MsgBox(txtfaturano.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
-                    txtfaturano.BackColor = System.Drawing.Color.Red
-                    txtfaturano.ForeColor = System.Drawing.Color.Black
-                    uyarildimi = True
-                Else
-                    uyarildimi = False
-                    txtfaturano.BackColor = System.Drawing.Color.White
-                    txtfaturano.ForeColor = System.Drawing.Color.Black
-                End If
+            strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_SGFATURA where RTRIM(Fatura_No)='" & Replace(txtfaturano.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", s6)
+            If RTrim(txtfaturano.Text) = s6 Then
+                MsgBox(txtfaturano.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
+                txtfaturano.BackColor = System.Drawing.Color.Red
+                txtfaturano.ForeColor = System.Drawing.Color.Black
+                uyarildimi = True
+            Else
+                uyarildimi = False
+                txtfaturano.BackColor = System.Drawing.Color.White
+                txtfaturano.ForeColor = System.Drawing.Color.Black
             End If
         End If
     End Sub
