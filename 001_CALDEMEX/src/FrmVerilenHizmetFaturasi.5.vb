@@ -132,7 +132,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
             ' run before those inserts or it would void them too. The cash table keys on Islem_No,
             ' not IslemNo. The transaction covers only these updates; the inserts below run as
             ' separate commands.
-            GuncelleSorgu = "declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from tbl_sgfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 begin" & vbCr & " UPDATE TBLCARIHAR    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SGFATURA  SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SDFATURA  SET F='1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLSTHARK     SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLKASAISL    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu" & vbCr & " END COMMIT TRAN"
+            GuncelleSorgu = "SET XACT_ABORT ON declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from tbl_sgfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 begin" & vbCr & " UPDATE TBLCARIHAR    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SGFATURA  SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SDFATURA  SET F='1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLSTHARK     SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLKASAISL    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu" & vbCr & " END COMMIT TRAN"
             GuncelleSayi = New SqlCommand(GuncelleSorgu, baglanti)
             GuncelleSayi.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
             ' Every query in this handler scopes rows by the branch code from the login form.
@@ -140,8 +140,8 @@ Partial Public Class FrmVerilenHizmetFaturasi
             GuncelleSayi.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
             ' The balance query below counts only F='0' rows, so after this runs the earlier
             ' version of this invoice no longer adds to the customer balance. Example: a balance
-            ' of 12000 that includes 2000 from the old version is read as 10000.
-            GuncelleSayi.ExecuteNonQuery()
+            ' of 12000 that includes 2000 from the old version is read as 10000. It runs after the
+            ' lock check, so a locked customer leaves the earlier version as it is.
 
             Dim cari_kilidi As String
             cari_kilidi = CStr(SirketDegeriAl("SELECT Kilit FROM TBLCARI WHERE Cari_Kod=@Cari_Kod And Sirket_Kodu=@Sirket_Kodu", txtcarikod.Text, ""))
@@ -159,6 +159,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
             Else
                 MsgBox("Uyarı : " & vbCr & "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Verilen Hizmet Faturası", vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
             End If
+            GuncelleSayi.ExecuteNonQuery()
 
             Dim kalanbakiye As Double
             ' Sums only current rows (F='0'). The result is positive when debits exceed credits. A
@@ -541,9 +542,9 @@ Partial Public Class FrmVerilenHizmetFaturasi
 
                     ' Each item row gets a new GUID in rnd. A discount row gets no GUID of its own
                     ' and reuses rnd, the ID of the last item row written before it in this loop,
-                    ' which links the discount to that item. Reordering grid rows changes that
-                    ' link.
-                    If DataGridKalemler.Item("Tur", satir).Value <> "Indirim" Then
+                    ' which links the discount to that item; with no item row before it, it gets
+                    ' a new one. Reordering grid rows changes that link.
+                    If DataGridKalemler.Item("Tur", satir).Value <> "Indirim" Or rnd Is Nothing Then
                         'Her stokun her satır için id değeri var.
                         rnd = Guid.NewGuid.ToString
                         FaturaEkle.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = rnd
