@@ -38,6 +38,13 @@ Partial Public Class FrmVerilenHizmetFaturasi
             DataGridKalemler.Rows(DataGridKalemler.CurrentCell.RowIndex).Cells("Indirim").ReadOnly = True
         End If
 
+        'Kdv_D_H
+        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
+            ' A late-bound VB comparison treats "" as equal to Nothing, so this check also catches
+            ' empty strings. The "" written on discount rows above is therefore replaced by kdvstr
+            ' here, before the price conversion below.
+            DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
+        End If
         If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = "Dahil" Then
             ' When Kdv_D_H is "Dahil", Birim_Fiyat2 holds a VAT-inclusive price and is turned into
             ' the net price: net = gross / ((100 + rate) / 100), rounded to 4 places. Example: 118
@@ -50,13 +57,6 @@ Partial Public Class FrmVerilenHizmetFaturasi
             DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round(CDbl(DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value), 4)
         End If
 
-        'Kdv_D_H
-        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
-            ' A late-bound VB comparison treats "" as equal to Nothing, so this check also catches
-            ' empty strings. The "" written on discount rows above is therefore replaced by kdvstr
-            ' here.
-            DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
-        End If
         'Miktar
         If DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
             DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = 0
