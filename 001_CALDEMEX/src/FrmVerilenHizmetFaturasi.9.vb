@@ -137,7 +137,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
         PrintDocument1.DefaultPageSettings.Landscape = False
         Dim p As New Pen(Color.Black)
         p.DashStyle = Drawing2D.DashStyle.Solid
-        ddr = DataGridView1.Item("Cari_Adi", 0).Value & " " & DataGridView1.Item("Ad", 0).Value & " " & DataGridView1.Item("Soyad", 0).Value
+        If DataGridView1.RowCount > 0 Then ddr = DataGridView1.Item("Cari_Adi", 0).Value & " " & DataGridView1.Item("Ad", 0).Value & " " & DataGridView1.Item("Soyad", 0).Value
 
         If Len(ddr) > sirinci Then
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cari Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
@@ -164,14 +164,14 @@ Partial Public Class FrmVerilenHizmetFaturasi
             e.Graphics.DrawString(Mid(UCase(ddr), yukkac + 1, yukkac), font11, Brushes.Black, uarisi, varisi, New StringFormat)
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres 2 (Il/Ilce)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
             anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres 2 (Il/Ilce)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
-            e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), font11, Brushes.Black, uarisi, varisi, New StringFormat)
+            If DataGridView1.RowCount > 0 Then e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), font11, Brushes.Black, uarisi, varisi, New StringFormat)
         Else
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
             anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
             e.Graphics.DrawString(UCase(ddr), font11, Brushes.Black, uarisi, varisi, New StringFormat)
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres (Il/Ilce)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
             anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres (Il/Ilce)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
-            e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), font11, Brushes.Black, uarisi, varisi, New StringFormat)
+            If DataGridView1.RowCount > 0 Then e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), font11, Brushes.Black, uarisi, varisi, New StringFormat)
         End If
 
         ''vergi dairesi vergi numarası
@@ -381,7 +381,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 ddr = DataGridView3.Item("ReasonCode", i).Value & " : " & Microsoft.VisualBasic.Strings.Left(sx, 90)
                 anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Nedeni" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
                 anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Nedeni" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
-                e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + m, New StringFormat)
+                e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + o, New StringFormat)
                 'bir satır boşlama
                 o += 15
             End If
@@ -406,13 +406,16 @@ Partial Public Class FrmVerilenHizmetFaturasi
         anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Genel Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + m, New StringFormat)
 
-        If i3 < i1 Then
+        If DataGridView2.RowCount > 0 AndAlso i3 < i1 Then
             e.HasMorePages = True
             pcount += 1
             cons += Count
         Else
             e.HasMorePages = False
         End If
+        font11.Dispose()
+        font12.Dispose()
+        p.Dispose()
     End Sub
 
 End Class
