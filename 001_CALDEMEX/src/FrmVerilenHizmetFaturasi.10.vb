@@ -59,15 +59,16 @@ Partial Public Class FrmVerilenHizmetFaturasi
         End With
 
         PrintPreviewDialog1.Document = PrintDocument1
-        PrintDialog1.ShowDialog()
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then
         ' The chosen printer is copied to the document before the preview, so printing from the
-        ' preview window goes to it. The preview opens whichever button closed the dialog.
+        ' preview window goes to it. Cancel skips the preview.
         PrintDocument1.PrinterSettings.PrinterName = PrintDialog1.PrinterSettings.PrinterName
         PrintPreviewDialog1.ShowDialog()
+        End If
 
         Dim sql As String
 
-        ' This runs only after the preview window closes. It matches on IslemNo and company.
+        ' This runs only after the dialogs close. It matches on IslemNo and company.
         sql = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@IslemNo AND SirketKodu=@SirketKodu "
 
         Dim cmd As New SqlCommand(sql, baglanti)
@@ -365,11 +366,10 @@ PrintDocument1.DefaultPageSettings.Margins.Bottom
                 Sutunlar.Items.Add(DataGridKalemler.Columns(i).Name)
             Next
 
-            ' Splitting an empty setting yields one empty item, so SecilenList then holds a blank
-            ' entry.
+            ' Splitting an empty setting yields one empty item, which is not added.
             value = Split(chc, ",", , vbTextCompare)
             For i = 0 To UBound(value)
-                SecilenList.Items.Add(value(i))
+                If CStr(value(i)) <> "" Then SecilenList.Items.Add(value(i))
             Next
 
 
@@ -395,10 +395,9 @@ PrintDocument1.DefaultPageSettings.Margins.Bottom
         Dim i As Integer
         If SecilenList.Items.Count > 0 Then
             For i = 0 To SecilenList.Items.Count - 1
-                ' Each name is prepended, so the saved order is reversed: A, B, C becomes "C,B,A,"
-                ' and the trailing comma is cut to give "C,B,A". Loading and saving again flips
-                ' the order back.
-                str = SecilenList.Items(i).ToString & "," & str
+                ' Each name is appended, so the saved order is the list's: A, B, C becomes
+                ' "A,B,C," and the trailing comma is cut to give "A,B,C".
+                str = str & SecilenList.Items(i).ToString & ","
             Next
             str = str.Remove(Len(str) - 1, 1)
         Else
