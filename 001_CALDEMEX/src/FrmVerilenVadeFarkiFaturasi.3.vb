@@ -54,9 +54,9 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
             ComboBox1.Items.Add(DataGridView5.Item("Sembol", ii).Value)
         Next
 
-        ' This needs at least one symbol for the company; with no rows there is no index 0 and the
-        ' assignment throws.
-        ComboBox1.SelectedIndex = 0
+        ' Index 0 is selected only when the company has a symbol; with no rows there is no index
+        ' 0 and the assignment would throw.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
 
     End Sub
 
