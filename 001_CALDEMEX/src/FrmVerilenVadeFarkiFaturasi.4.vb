@@ -146,7 +146,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         '******* URUN TABLOSU BASLIYOR **************
         ''''''''''''''''''''''''''''''''''''''''''''''
 
-        myText = DataGridView1.Item("Cari_Adi", 0).Value & " " & DataGridView1.Item("Ad", 0).Value & " " & DataGridView1.Item("Soyad", 0).Value
+        If Not DataGridView1.RowCount <= 0 Then myText = DataGridView1.Item("Cari_Adi", 0).Value & " " & DataGridView1.Item("Ad", 0).Value & " " & DataGridView1.Item("Soyad", 0).Value
 
         If Len(myText) > carikarsa Then
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
@@ -173,7 +173,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
 
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
             anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
-            e.Graphics.DrawString((UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value)), myfont1, Brushes.Black, x1, y1, New StringFormat)
+            If Not DataGridView1.RowCount <= 0 Then e.Graphics.DrawString((UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value)), myfont1, Brushes.Black, x1, y1, New StringFormat)
 
         Else
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
@@ -182,7 +182,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
 
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
             anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
-            e.Graphics.DrawString((UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value)), myfont1, Brushes.Black, x1, y1, New StringFormat)
+            If Not DataGridView1.RowCount <= 0 Then e.Graphics.DrawString((UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value)), myfont1, Brushes.Black, x1, y1, New StringFormat)
         End If
         'sahis sirketleri icin TC kimlik no basilir
 
@@ -398,7 +398,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
                 myText = DataGridView3.Item("ReasonCode", i).Value & " : " & Microsoft.VisualBasic.Left(tevkifatAciklama, 90)
                 anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
                 anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
-                e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + m, New StringFormat)
+                e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + j, New StringFormat)
                 j = j + 15
             End If
         Next
@@ -427,7 +427,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
         anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + m, New StringFormat)
-        If count < pagecount Then
+        If DataGridView2.RowCount > 0 AndAlso count < pagecount Then
 
             e.HasMorePages = True
             pcount += 1
@@ -435,6 +435,9 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         Else
             e.HasMorePages = False
         End If
+        myfont1.Dispose()
+        myfont2.Dispose()
+        mypen.Dispose()
     End Sub
 
 End Class
