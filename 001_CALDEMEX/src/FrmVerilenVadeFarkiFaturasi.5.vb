@@ -84,10 +84,11 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
         PrintPreviewDialog1.PrintPreviewControl.Zoom = 1.0 '100% zoom
         PrintPreviewDialog1.Document = PrintDocument1
-        PrintDialog1.ShowDialog()
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then
         ' The printer picked in the dialog is copied to the document before the preview is shown.
         PrintDocument1.PrinterSettings.PrinterName = PrintDialog1.PrinterSettings.PrinterName
         PrintPreviewDialog1.ShowDialog()
+        End If
 
         Dim strsql1 As String
         ' This deletes the staged rows of this IslemNo and company.
@@ -219,12 +220,11 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         Dim yenifatura As String
         ' The check runs only when the invoice number, customer code and customer name are all
         ' filled in.
-        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
+        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
             ' When no matching row exists, "-1" comes back, so the comparison below fails and the
-            ' number is treated as new. Only the stored value is trimmed; the typed number is
-            ' compared as entered.
+            ' number is treated as new. Both the stored and the typed number are right-trimmed.
             strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_SGFATURA where RTRIM(Fatura_No)='" & Replace(txtfaturano.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", yenifatura)
-            If txtfaturano.Text = yenifatura Then
+            If RTrim(txtfaturano.Text) = yenifatura Then
                 ' 16 is the critical-error icon style.
                 MsgBox(txtfaturano.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", 16)
                 txtfaturano.BackColor = Color.Red
