@@ -4,7 +4,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Validates the input, voids earlier records with the same IslemNo, checks the account lock,
+    ''' Validates the input, checks the account lock, voids earlier records with the same IslemNo,
     ''' writes the header and lines, then posts to the ledger, in that order. Every command uses the
     ''' shared connection baglanti, which must already be open.
     ''' </summary>
@@ -69,7 +69,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         ' IslemNo as F=1 in one transaction. If no live header exists, nothing is marked, even
         ' where other tables still hold F=0 rows. Line rows are marked whatever their current F
         ' is.
-        FaturaKayit = "declare @sayi as int" & vbCr &
+        FaturaKayit = "SET XACT_ABORT ON declare @sayi as int" & vbCr &
 "BEGIN TRAN " & vbCr &
 "set @sayi=(select count(IslemNo) from tbl_sgfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr &
 "if @sayi>0 begin" & vbCr &
@@ -83,10 +83,9 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         sorgu1.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
         sorgu1.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
         sorgu1.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
-        ' This void is committed before the lock check and before the new header is written. An
-        ' exit or an error further down leaves the earlier records marked F=1 with nothing saved
-        ' in their place.
-        sorgu1.ExecuteNonQuery()
+        ' This void is committed after the lock check and before the new header is written. An
+        ' error further down leaves the earlier records marked F=1 with nothing saved in their
+        ' place.
         Using kilitSorgu As New SqlCommand("SELECT Kilit FROM TBLCARI WHERE Cari_Kod=@Cari_Kod And Sirket_Kodu=@Sirket_Kodu", baglanti)
             kilitSorgu.Parameters.Add("@Cari_Kod", SqlDbType.VarChar, 50).Value = txtcarikod.Text
             kilitSorgu.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
@@ -111,6 +110,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         Else
             MsgBox("Uyarı : " + vbCr + "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." + vbCr + "Dizin : " + vbCr + Application.ExecutablePath + vbCr + "Gecerli Modul : Fatura\Verilen Vade Farkı Faturası", vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
         End If
+        sorgu1.ExecuteNonQuery()
         Dim bind As New BindingSource
         Dim tbl As New DataSet
         ' Yazilitutar, as set by this call from the net total, is stored in Yaziyla_Tutar with a
@@ -444,8 +444,8 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
             Dim stguid As String
             ' stguid is declared without an initializer inside the loop, so VB keeps its value
             ' from the previous iteration. A non-"Indirim" row gets a fresh GUID, and an "Indirim"
-            ' row gets the same ID as the row before it. On the first row stguid is still Nothing.
-            If DataGridKalemler.Item("Tur", s).Value <> "Indirim" Then
+            ' row gets the same ID as the row before it, or a fresh GUID while stguid is Nothing.
+            If DataGridKalemler.Item("Tur", s).Value <> "Indirim" Or stguid Is Nothing Then
                 stguid = Guid.NewGuid.ToString
                 sorgu.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = stguid
             Else
