@@ -20,7 +20,7 @@ Partial Public Class FrmVerilenProformaFatura
 
         ' Entries are not trimmed. With "Stok_Kodu, Miktar", the second entry is " Miktar", which
         ' matches no column and leaves Miktar hidden. An empty setting splits into one empty
-        ' entry, so every column is hidden.
+        ' entry, and then no column is hidden.
         SplitAlan = Split(stral, ",")
         For i = 0 To UBound(SplitAlan)
             SecilenList.Items.Add(SplitAlan(i))
@@ -30,7 +30,7 @@ Partial Public Class FrmVerilenProformaFatura
         ' column. Names in the setting that match no column stay in SecilenList but change nothing
         ' in the grid.
         For Each as00 In cols.Items
-            If Not SecilenList.Items.Contains(as00) Then
+            If stral <> "" AndAlso Not SecilenList.Items.Contains(as00) Then
                 KaldirilanList.Items.Add(as00)
                 DataGridKalemler.Columns(as00.ToString).Visible = False
             End If
@@ -100,9 +100,9 @@ Partial Public Class FrmVerilenProformaFatura
         For i = 0 To bindingSource3.Count - 1
             ComboBox1.Items.Add(DataGridView5("Sembol", i).Value)
         Next
-        ' This needs at least one TBLDOVKUR row for the company. With none, index 0 is out of
-        ' range and throws.
-        ComboBox1.SelectedIndex = 0
+        ' Index 0 is selected only when the company has a TBLDOVKUR row. With none, index 0 is
+        ' out of range and would throw.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
         txtfaturano.Focus()
     End Sub
     ''' <summary>
