@@ -14,10 +14,9 @@ Partial Public Class FrmVerilenProformaFatura
         ' For each non-discount line of this IslemNo and company, the discount rows sharing its ID
         ' are subtracted, then VAT and withholding are applied and the result goes into
         ' tblftkalem. Example: Tutar 1000, discounts 100, Miktar 10, Kdv 20, Vergi_Orani 50 give
-        ' unit 90, NetBirimFiyat 108, VAT 180, withheld 90 and NetTutar 990. NetTutar always
-        ' deducts the withheld share, but TevkifatTutari is stored only for tax code '9015'. A
-        ' Miktar of 0 stops the batch with a division error.
-        Dim str As String = " declare @primary as varchar(50) declare @kdv as tinyint declare @StokKodu as varchar(50) declare @StokAdi as varchar(150) declare @Miktar as real declare @Birim as varchar(50) declare @BirimFiyat as money declare @NetBirimFiyat as money declare @BirimFiyatIndirimliKdvHaric as money declare @Tutar as money declare @NetTutar as money declare @TutarIndirimliKdvHaric as money declare @vergikodu as varchar(50) declare @vergiorani as int declare @TevkifatTutari as money declare @iskontoorani as varchar(50) declare @islemno as varchar(50) declare @reasoncode as varchar(50)  declare @sirketkodu as varchar(50) DECLARE _kalemler CURSOR FOR SELECT [ID],[IslemNo] ,[Kdv] , [Stok_Kodu] ,[Stok_Adi],[Miktar],[Birim] ,[Birim_Fiyat],[Tutar],[Vergi_Kodu],[Vergi_Orani],[ReasonCode],[Sirket_Kodu]   FROM [dbo].[TBL_SDFATURA]   where Tur<>'Indirim' And IslemNo=@prmIslemNo AND Sirket_Kodu=@prmSirketKodu AND F='0'   OPEN _kalemler       FETCH NEXT FROM _kalemler INTO  @primary,@islemno,@kdv, @StokKodu ,@StokAdi ,@Miktar ,@Birim,@BirimFiyat,@Tutar,@vergikodu,@vergiorani,@reasoncode,@sirketkodu    WHILE @@FETCH_STATUS <> -1           begin  set @iskontoorani=REPLACE(ISNULL((SELECT  Indirim as [data()] FROM TBL_SDFATURA where Tur='Indirim' AND ID=@primary FOR XML PATH('')),''),' ',' ' )  set @BirimFiyatIndirimliKdvHaric =(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/@miktar set @NetBirimFiyat=@BirimFiyatIndirimliKdvHaric+((@BirimFiyatIndirimliKdvHaric*@kdv)/100) set @TutarIndirimliKdvHaric=(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0)) set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-((((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100)) if (@vergikodu='9015')    begin    set @TevkifatTutari=(((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100    end else begin    set @TevkifatTutari=0 end " & vbTab & "insert into tblftkalem ([IslemNo],[Kdv],[StokKodu],[StokAdi],[Miktar],[Birim],[BirimFiyat],[Tutar],[IskontoOrani],[NetBirimFiyat],[BirimFiyatIndirimliKdvHaric],[NetTutar] " & vbCr & "                           ,[TutarIndirimliKdvHaric],[ReasonCode],[TevkifatOrani],[TevkifatTutari],[SirketKodu])" & vbCr & "    values (@islemno,@kdv,@StokKodu,@StokAdi,@Miktar,@Birim,@BirimFiyat,@Tutar,@iskontoorani,@NetBirimFiyat," & vbTab & "@BirimFiyatIndirimliKdvHaric,@NetTutar,@TutarIndirimliKdvHaric,@reasoncode,@vergiorani ,@TevkifatTutari ,@sirketkodu) FETCH NEXT FROM _kalemler  INTO  @primary,@islemno,@kdv, @StokKodu ,@StokAdi ,@Miktar ,@Birim,@BirimFiyat,@Tutar,@vergikodu,@vergiorani,@reasoncode,@sirketkodu            end            CLOSE _kalemler       DEALLOCATE _kalemler  "
+        ' unit 90, NetBirimFiyat 108, VAT 180, withheld 90 and NetTutar 990. The withheld share
+        ' is deducted and stored only for tax code '9015'. A Miktar of 0 gets unit price 0.
+        Dim str As String = " declare @primary as varchar(50) declare @kdv as tinyint declare @StokKodu as varchar(50) declare @StokAdi as varchar(150) declare @Miktar as real declare @Birim as varchar(50) declare @BirimFiyat as money declare @NetBirimFiyat as money declare @BirimFiyatIndirimliKdvHaric as money declare @Tutar as money declare @NetTutar as money declare @TutarIndirimliKdvHaric as money declare @vergikodu as varchar(50) declare @vergiorani as int declare @TevkifatTutari as money declare @iskontoorani as varchar(50) declare @islemno as varchar(50) declare @reasoncode as varchar(50)  declare @sirketkodu as varchar(50) DECLARE _kalemler CURSOR FOR SELECT [ID],[IslemNo] ,[Kdv] , [Stok_Kodu] ,[Stok_Adi],[Miktar],[Birim] ,[Birim_Fiyat],[Tutar],[Vergi_Kodu],[Vergi_Orani],[ReasonCode],[Sirket_Kodu]   FROM [dbo].[TBL_SDFATURA]   where Tur<>'Indirim' And IslemNo=@prmIslemNo AND Sirket_Kodu=@prmSirketKodu AND F='0'   OPEN _kalemler       FETCH NEXT FROM _kalemler INTO  @primary,@islemno,@kdv, @StokKodu ,@StokAdi ,@Miktar ,@Birim,@BirimFiyat,@Tutar,@vergikodu,@vergiorani,@reasoncode,@sirketkodu    WHILE @@FETCH_STATUS <> -1           begin  set @iskontoorani=REPLACE(ISNULL((SELECT  Indirim as [data()] FROM TBL_SDFATURA where Tur='Indirim' AND ID=@primary FOR XML PATH('')),''),' ',' ' )  set @BirimFiyatIndirimliKdvHaric =ISNULL((@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/NULLIF(@miktar,0),0) set @NetBirimFiyat=@BirimFiyatIndirimliKdvHaric+((@BirimFiyatIndirimliKdvHaric*@kdv)/100) set @TutarIndirimliKdvHaric=(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0)) set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-(CASE WHEN @vergikodu='9015' THEN (((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100 ELSE 0 END)) if (@vergikodu='9015')    begin    set @TevkifatTutari=(((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100    end else begin    set @TevkifatTutari=0 end " & vbTab & "insert into tblftkalem ([IslemNo],[Kdv],[StokKodu],[StokAdi],[Miktar],[Birim],[BirimFiyat],[Tutar],[IskontoOrani],[NetBirimFiyat],[BirimFiyatIndirimliKdvHaric],[NetTutar] " & vbCr & "                           ,[TutarIndirimliKdvHaric],[ReasonCode],[TevkifatOrani],[TevkifatTutari],[SirketKodu])" & vbCr & "    values (@islemno,@kdv,@StokKodu,@StokAdi,@Miktar,@Birim,@BirimFiyat,@Tutar,@iskontoorani,@NetBirimFiyat," & vbTab & "@BirimFiyatIndirimliKdvHaric,@NetTutar,@TutarIndirimliKdvHaric,@reasoncode,@vergiorani ,@TevkifatTutari ,@sirketkodu) FETCH NEXT FROM _kalemler  INTO  @primary,@islemno,@kdv, @StokKodu ,@StokAdi ,@Miktar ,@Birim,@BirimFiyat,@Tutar,@vergikodu,@vergiorani,@reasoncode,@sirketkodu            end            CLOSE _kalemler       DEALLOCATE _kalemler  "
         Dim komut As New SqlCommand(str, baglanti)
         komut.Parameters.AddWithValue("@prmIslemNo", TxtIslemNo.Text)
         komut.Parameters.AddWithValue("@prmSirketKodu", FrmGiris.txtsubekodu.Text)
@@ -27,17 +26,19 @@ Partial Public Class FrmVerilenProformaFatura
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
         PrintPreviewDialog1.PrintPreviewControl.Zoom = 1
         PrintPreviewDialog1.Document = PrintDocument1
-        PrintDialog1.ShowDialog()
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then
         ' The chosen printer is copied to the document so that printing from the preview goes to
-        ' it.
+        ' it. Cancel skips the preview.
         PrintDocument1.PrinterSettings.PrinterName() = PrintDialog1.PrinterSettings.PrinterName
         PrintPreviewDialog1.ShowDialog()
+        End If
 
         ' The preview dialog is modal, so the temporary rows exist only while the preview is open.
-        ' This removes every row with this IslemNo, whatever its company code.
-        Dim str1 As String = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@prmIslemNo "
+        ' This removes the rows with this IslemNo and company code.
+        Dim str1 As String = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@prmIslemNo AND SirketKodu=@prmSirketKodu "
         Dim komut2 As New SqlCommand(str1, baglanti)
         komut2.Parameters.AddWithValue("@prmIslemNo", TxtIslemNo.Text)
+        komut2.Parameters.AddWithValue("@prmSirketKodu", FrmGiris.txtsubekodu.Text)
         Dim da2 As New SqlDataAdapter(komut2)
         komut2.ExecuteNonQuery()
         FrmFaturalar.Yenile()
@@ -110,13 +111,12 @@ Partial Public Class FrmVerilenProformaFatura
     ''' </summary>
     Sub faturanokontrol()
         Dim faturano As String = Nothing
-        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
+        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
             ' Single quotes are doubled so each value stays inside its SQL string literal.
             strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_SGFATURA where RTRIM(Fatura_No)='" & txtfaturano.Text.Replace("'", "''") & "' AND Cari_Kodu='" & txtcarikod.Text.Replace("'", "''") & "' AND F='0' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text.Replace("'", "''") & "'", "Fatura_No", "-1", faturano)
 
-            ' The stored number is trimmed before comparing, but the typed text is not. Trailing
-            ' spaces in the field therefore never match.
-            If txtfaturano.Text = faturano Then
+            ' Both the stored and the typed number are right-trimmed before comparing.
+            If RTrim(txtfaturano.Text) = faturano Then
                 MsgBox(txtfaturano.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 txtfaturano.BackColor = Color.Red
                 txtfaturano.ForeColor = Color.Black
