@@ -16,8 +16,8 @@ Partial Public Class FrmVerilenProformaFatura
 
 
     ''' <summary>
-    ''' Saves the proforma invoice on screen. It checks the input, voids any earlier live copy with
-    ''' the same IslemNo and company code, checks the customer lock, then inserts the header and one
+    ''' Saves the proforma invoice on screen. It checks the input and the customer lock, voids any
+    ''' earlier live copy with the same IslemNo and company code, then inserts the header and one
     ''' row per saved grid line.
     ''' </summary>
     Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
@@ -93,7 +93,7 @@ Partial Public Class FrmVerilenProformaFatura
         ' voided whatever their F value, while the other tables only touch rows that are still
         ' F=0.
         silsgstok =
-            "declare @sayi as int" & vbCr &
+            "SET XACT_ABORT ON declare @sayi as int" & vbCr &
             "BEGIN TRAN " & vbCr &
             "set @sayi=(select count(IslemNo) from tbl_sgfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr &
             "if @sayi>0 begin" & vbCr &
@@ -113,9 +113,8 @@ Partial Public Class FrmVerilenProformaFatura
         varsakstok.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
         varsakstok.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
         varsakstok.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
-        ' This runs before the customer lock check, so the earlier copy is already voided when the
-        ' save stops for a locked customer.
-        varsakstok.ExecuteNonQuery()
+        ' This runs after the customer lock check, so a locked customer leaves the earlier copy
+        ' as it is.
 
         Dim deger As String
 
@@ -139,6 +138,7 @@ Partial Public Class FrmVerilenProformaFatura
         Else
             MsgBox("Uyarı : " & vbCr & "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Verilen Proforma Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
         End If
+        varsakstok.ExecuteNonQuery()
 
 
         Dim bindingSource1 As New BindingSource
@@ -256,8 +256,9 @@ Partial Public Class FrmVerilenProformaFatura
                 Dim varsadfatura As New SqlCommand(sorgusdfatura, baglanti)
                 ' Each item row gets a new GUID. A discount row reuses the ID of the last item row
                 ' before it, which ties the discount to that item. id is declared outside the loop
-                ' so it carries over between iterations.
-                If DataGridKalemler.Item("Tur", y).Value <> "Indirim" Then
+                ' so it carries over between iterations; with no item row before it, a discount
+                ' row gets a new GUID.
+                If DataGridKalemler.Item("Tur", y).Value <> "Indirim" Or id Is Nothing Then
                     id = Guid.NewGuid.ToString
                     varsadfatura.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = id
                 Else
