@@ -10,8 +10,8 @@ Partial Public Class FrmVerilenProformaFatura
         Dim KayitSayisi As Integer
 
         ' A discount row carries no quantity, price, VAT or points of its own. The Indirim cell is
-        ' unlocked and every money cell is reset. Because Kdv_D_H is cleared here, the price step
-        ' below takes its Else branch and copies the zeroed Birim_Fiyat2.
+        ' unlocked and every money cell is reset. Kdv_D_H is cleared here and refilled from kdvstr
+        ' below, so the price step turns the zeroed Birim_Fiyat2 into 0 in either branch.
         If DataGridKalemler("Tur", DataGridKalemler.CurrentCell.RowIndex).Value = "Indirim" Then
             DataGridKalemler.Rows.Item(DataGridKalemler.CurrentCell.RowIndex).Cells("Indirim").ReadOnly = False
             DataGridKalemler("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = 0
@@ -36,6 +36,12 @@ Partial Public Class FrmVerilenProformaFatura
             DataGridKalemler.Rows.Item(DataGridKalemler.CurrentCell.RowIndex).Cells("Indirim").ReadOnly = True
         End If
 
+        ' This runs before the price is derived below, so a row whose VAT mode is still blank
+        ' is converted according to the default from kdvstr.
+        If DataGridKalemler("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
+            DataGridKalemler("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
+        End If
+
         If DataGridKalemler("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = "Dahil" Then
             ' VAT-inclusive price: the net unit price is the gross price in Birim_Fiyat2 divided
             ' by (100 + Kdv) / 100 and rounded to 4 places. For example, 118 with Kdv 18 gives 118
@@ -43,13 +49,6 @@ Partial Public Class FrmVerilenProformaFatura
             DataGridKalemler("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round((DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + DataGridKalemler("Kdv", DataGridKalemler.CurrentCell.RowIndex).Value) / 100)), 4)
         Else
             DataGridKalemler("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round(CDbl(DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value), 4)
-        End If
-
-        ' This runs after the price has been derived above. On a row whose VAT mode is still
-        ' blank, the first price is therefore derived as if VAT were excluded, and only then is
-        ' the mode filled from kdvstr.
-        If DataGridKalemler("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
-            DataGridKalemler("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
         End If
 
         If DataGridKalemler("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
@@ -296,12 +295,16 @@ Partial Public Class FrmVerilenProformaFatura
 
         Try
             ' If the call fails, for example because no layout item is focused, the list is given
-            ' focus and the call is tried once more. A second failure is not caught.
+            ' focus and the call is tried once more. A second failure is shown to the user.
             Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
         Catch ex As Exception
 
             ListView1.Select()
-            Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
+            Try
+                Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
 
         End Try
 
@@ -312,7 +315,16 @@ Partial Public Class FrmVerilenProformaFatura
     End Sub
 
     Private Sub Button16_Click(sender As Object, e As EventArgs) Handles Button16.Click
-        Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
+        Try
+            Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
+        Catch ex As Exception
+            ListView1.Select()
+            Try
+                Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
+        End Try
 
     End Sub
 
