@@ -95,10 +95,10 @@ Partial Public Class FrmVerilenProformaFatura
         Dim alanlar As String
         If SecilenList.Items.Count > 0 Then
             For i = 0 To SecilenList.Items.Count - 1
-                ' Each name is put in front of the previous ones, so the saved order is the
-                ' reverse of the list. For A, B, C the loop builds "C,B,A," and the next step
-                ' strips the trailing comma.
-                alanlar = SecilenList.Items(i).ToString & "," & alanlar
+                ' Each name is put after the previous ones, so the saved order is the order of
+                ' the list. For A, B, C the loop builds "A,B,C," and the next step strips the
+                ' trailing comma.
+                alanlar = alanlar & SecilenList.Items(i).ToString & ","
             Next
             alanlar = alanlar.Remove(Len(alanlar) - 1, 1)
         Else
@@ -165,12 +165,11 @@ Partial Public Class FrmVerilenProformaFatura
             For i = 0 To DataGridKalemler.Columns.Count - 1
                 list.Items.Add(DataGridKalemler.Columns(i).Name)
             Next
-            ' An empty saved value splits into one empty string, which shows up as a blank entry
-            ' in the selected list.
+            ' An empty saved value splits into one empty string, which is not added.
             Dim s = Split(alanlar, ",")
 
             For i As Integer = 0 To UBound(s)
-                SecilenList.Items.Add(s(i))
+                If CStr(s(i)) <> "" Then SecilenList.Items.Add(s(i))
             Next
 
             ' Grid columns missing from the saved list go to the removed list. Saved names with no
