@@ -189,8 +189,8 @@ Partial Public Class FrmAlimFaturasi
         For i = 0 To bindingsource.Count - 1
             ComboBox1.Items.Add(DataGridView2.Item("Sembol", i).Value)
         Next
-        ' This needs at least one currency row, or setting index 0 throws.
-        ComboBox1.SelectedIndex = 0
+        ' Index 0 is selected only when the company has at least one currency row.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
         txtfaturano.Focus()
 
     End Sub
