@@ -193,10 +193,9 @@ Partial Public Class FrmAlimFaturasi
                             End If
                         Catch ex As DivideByZeroException
                             MsgBox("Uyarı : " & vbCr & "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alım Faturası", vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
-                            Fatura_Bul_Goster()
-                            ' Exit For stops here, so later lines get no stock movement while
-                            ' earlier ones are already inserted.
-                            Exit For
+                            ' This line gets no movement after the warning; later lines are
+                            ' still recorded.
+                            Continue For
                         End Try
                     End If
 
@@ -328,11 +327,9 @@ Partial Public Class FrmAlimFaturasi
                 cmd4.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
             End If
 
-        End If
-
-        ' Any account type other than these four leaves the three balance parameters unadded, so
-        ' the insert below fails.
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
+            ' Satıcı, Diger and any other account type, including an empty one, get the same
+            ' balance parameters.
 
             If CBoxKasa.Text = "" Then
                 cmd4.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = 0
