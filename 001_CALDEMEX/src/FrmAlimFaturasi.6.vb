@@ -205,7 +205,7 @@ Partial Public Class FrmAlimFaturasi
 
             ' A match means this supplier already has this invoice number, so the field is shown
             ' in red.
-            If txtfaturano.Text = c Then
+            If RTrim(txtfaturano.Text) = c Then
                 txtfaturano.BackColor = Color.Red
                 txtfaturano.ForeColor = Color.Black
                 uyarildimi = True
