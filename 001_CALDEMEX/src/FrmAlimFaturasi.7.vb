@@ -76,7 +76,7 @@ Partial Public Class FrmAlimFaturasi
                 ' F=0 filter. The batch is run after the supplier lock check and commits on its
                 ' own, before any new row is written.
                 Dim sorg As String =
-                            "declare @sayi as int" & vbCr &
+                            "SET XACT_ABORT ON declare @sayi as int" & vbCr &
                             "BEGIN TRAN " & vbCr &
                             "set @sayi=(select count(IslemNo) from tbl_agfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr &
                             "if @sayi>0 begin" & vbCr &
