@@ -35,8 +35,8 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
         For Each temp As Object In cols.Items
 
             ' A column stays visible only if its Name exactly equals an entry in the saved list.
-            ' With no saved list, every column is hidden.
-            If Not SecilenList.Items.Contains(temp) Then
+            ' With no saved list, no column is hidden.
+            If fatgelenstr <> "" AndAlso Not SecilenList.Items.Contains(temp) Then
 
                 KaldirilanList.Items.Add(temp)
 
