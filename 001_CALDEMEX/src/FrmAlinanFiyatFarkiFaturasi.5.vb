@@ -31,6 +31,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
             If DataGridkalemler.CurrentCell.ColumnIndex = DataGridkalemler.Columns.Item("Birim").Index Then
                 ' Requires the grid to have more than one row.
                 If DataGridkalemler.RowCount - 1 > 0 Then
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
                     ' These are separate Ifs, not ElseIf. Each needs a different from/to unit
                     ' pair, so at most one matches unless the stock card repeats a unit name, in
                     ' which case a later branch overwrites an earlier one.
