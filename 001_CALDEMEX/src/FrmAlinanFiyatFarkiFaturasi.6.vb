@@ -24,17 +24,15 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
         ' The due date is set equal to the invoice date, so no payment term is recorded.
         komut.Parameters.Add("@Vade_Tarihi", SqlDbType.DateTime).Value = DtFaturaTarihi.Value
         komut.Parameters.Add("@Doviz_Turu", SqlDbType.VarChar, 50).Value = ComboBox1.Text
-        ' Every account type listed here gets the same split: the net amount as credit, zero debit
-        ' and zero balance. Cari_Tipi must be one of these four values, otherwise the three amount
-        ' parameters are never added and the INSERT fails for lack of them.
+        ' Every account type gets the same split: the net amount as credit, zero debit and zero
+        ' balance.
         If TextBox32.Text = "Alıcı" Or TextBox32.Text = "Kefil" Then
             komut.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = 0
             ' The Money parameter converts this text when the command runs, so non-numeric net
             ' amount text makes the insert fail.
             komut.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
             komut.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
-        End If
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
             komut.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = 0
             komut.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
             komut.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
@@ -218,10 +216,10 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
     Sub faturanokontrol()
         Dim onaydeger As String
         If Len(TxtFaturaNo.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
-                ' SQL trims the stored number, but the box text is compared untrimmed below, so
-                ' input with trailing spaces never counts as a duplicate.
+                ' SQL trims the stored number, and the box text is right-trimmed below, so input
+                ' with trailing spaces still counts as a duplicate.
                 Call strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_AGFATURA where RTRIM(Fatura_No)='" & Replace(TxtFaturaNo.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", onaydeger)
-                If TxtFaturaNo.Text = onaydeger Then
+                If RTrim(TxtFaturaNo.Text) = onaydeger Then
                     MsgBox(TxtFaturaNo.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                     TxtFaturaNo.BackColor = Color.Red
                     TxtFaturaNo.ForeColor = Color.Black
