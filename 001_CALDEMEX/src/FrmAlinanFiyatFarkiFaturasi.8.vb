@@ -225,6 +225,11 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
             ' Every non-discount row keeps its Indirim cell read-only.
             DataGridkalemler.Rows(DataGridkalemler.CurrentCell.RowIndex).Cells("Indirim").ReadOnly = True
         End If
+        ' This default is applied before the price conversion below, so a row with no Kdv_D_H yet
+        ' is converted according to the default.
+        If DataGridkalemler.Item("Kdv_D_H", DataGridkalemler.CurrentCell.RowIndex).Value = Nothing Then
+            DataGridkalemler.Item("Kdv_D_H", DataGridkalemler.CurrentCell.RowIndex).Value = kdvstr
+        End If
         If DataGridkalemler.Item("Kdv_D_H", DataGridkalemler.CurrentCell.RowIndex).Value = "Dahil" Then
             ' For a VAT-included line (Kdv_D_H = "Dahil"), the typed gross price in Birim_Fiyat2
             ' is turned into a net unit price: gross / ((100 + Kdv) / 100), rounded to 4 places.
@@ -237,9 +242,6 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
         End If
         ' In VB an empty string also compares equal to Nothing, so blank cells get these defaults
         ' as well as truly empty ones.
-        If DataGridkalemler.Item("Kdv_D_H", DataGridkalemler.CurrentCell.RowIndex).Value = Nothing Then
-            DataGridkalemler.Item("Kdv_D_H", DataGridkalemler.CurrentCell.RowIndex).Value = kdvstr
-        End If
         If DataGridkalemler.Item("Miktar", DataGridkalemler.CurrentCell.RowIndex).Value = Nothing Then
             DataGridkalemler.Item("Miktar", DataGridkalemler.CurrentCell.RowIndex).Value = 0
         End If
