@@ -309,7 +309,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
             Dim splitstr As Object = Split(alanlar, ",", -1, CompareMethod.Text)
 
             For i As Integer = 0 To UBound(splitstr)
-                SecilenList.Items.Add(splitstr(i))
+                If CStr(splitstr(i)) <> "" Then SecilenList.Items.Add(splitstr(i))
             Next
 
             For Each i As Object In tumListe.Items
@@ -358,8 +358,8 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
         End If
     End Sub
     ''' <summary>
-    ''' The list is built by putting each name in front of the previous text, so the saved order is
-    ''' the reverse of SecilenList. For example, A, B, C becomes "C,B,A," and then "C,B,A" once the
+    ''' The list is built by putting each name after the previous text, so the saved order is the
+    ''' order of SecilenList. For example, A, B, C becomes "A,B,C," and then "A,B,C" once the
     ''' trailing comma is cut. Loading only checks membership, so the order does not change which
     ''' columns are shown.
     ''' </summary>
@@ -370,7 +370,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
             For i = 0 To SecilenList.Items.Count - 1 Step 1
                 ' In the first pass kolonlar is still Nothing, which VB joins as an empty string,
                 ' so the first name gets just a comma after it.
-                kolonlar = SecilenList.Items(i).ToString & "," & kolonlar
+                kolonlar = kolonlar & SecilenList.Items(i).ToString & ","
             Next
             kolonlar = kolonlar.Remove(Len(kolonlar) - 1, 1)
         Else
