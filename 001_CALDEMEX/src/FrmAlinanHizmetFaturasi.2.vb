@@ -79,9 +79,9 @@ Partial Public Class FrmAlinanHizmetFaturasi
             SecilenList.Items.Add(kllan(i))
         Next
         ' A column whose name is not in the saved list is hidden and moved to the removed list.
-        ' With no saved list, every column is hidden.
+        ' With no saved list, no column is hidden.
         For Each obj In cols.Items
-            If Not SecilenList.Items.Contains(obj) Then
+            If sutunlar <> "" AndAlso Not SecilenList.Items.Contains(obj) Then
                 KaldirilanList.Items.Add(obj)
                 DataGridKalemler.Columns(obj.ToString).Visible = False
             End If
@@ -162,8 +162,8 @@ Partial Public Class FrmAlinanHizmetFaturasi
         For i = 0 To bindingSource1.Count - 1
             ComboBox1.Items.Add(DataGridView2.Item("Sembol", i).Value)
         Next
-        ' At least one currency row must exist, because index 0 is out of range on an empty list.
-        ComboBox1.SelectedIndex = 0
+        ' Index 0 is selected only when the company has at least one currency row.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
     End Sub
     Public Sub StokKoduAra()
         Dim bindingSource1 As New BindingSource()
