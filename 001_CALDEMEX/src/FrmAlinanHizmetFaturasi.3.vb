@@ -234,9 +234,9 @@ Partial Public Class FrmAlinanHizmetFaturasi
                 Carihareketekle.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
                 Carihareketekle.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
             End If
-        End If
-
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
+            ' Satıcı, Diger and any other account type, including an empty one, get the same
+            ' balance parameters.
             If CBoxKasa.Text = "" Then
                 Carihareketekle.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = 0
                 Carihareketekle.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
@@ -447,7 +447,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
                 New SqlParameter("@Fatura_No", SqlDbType.VarChar) With {.Value = TxtFaturaNo.Text}, _
                 New SqlParameter("@Cari_Kodu", SqlDbType.VarChar) With {.Value = txtcarikod.Text}, _
                 New SqlParameter("@Sirket_Kodu", SqlDbType.VarChar) With {.Value = FrmGiris.txtsubekodu.Text})
-            If TxtFaturaNo.Text = fatura Then
+            If RTrim(TxtFaturaNo.Text) = fatura Then
                 MsgBox(TxtFaturaNo.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 TxtFaturaNo.BackColor = Color.Red
                 TxtFaturaNo.ForeColor = Color.Black
