@@ -286,7 +286,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
         Dim experss As String
         If SecilenList.Items.Count > 0 Then
             For i As Integer = 0 To SecilenList.Items.Count - 1
-                experss = SecilenList.Items(i).ToString + "," + experss
+                experss = experss + SecilenList.Items(i).ToString + ","
             Next
             experss = experss.Remove(Len(experss) - 1, 1)
         Else
@@ -398,14 +398,14 @@ Partial Public Class FrmAlinanHizmetFaturasi
             For i As Integer = 0 To DataGridKalemler.Columns.Count - 1
                 List_All_Tum.Items.Add(DataGridKalemler.Columns(i).Name)
             Next
-            ' If nothing is saved, splitting an empty string gives one empty element. SecilenList
-            ' then holds a single blank entry and every real column goes to KaldirilanList.
+            ' If nothing is saved, splitting an empty string gives one empty element, which is not
+            ' added, and every real column goes to KaldirilanList.
             ' CompareMethod.Text only affects how the delimiter is matched. Contains below
             ' compares names exactly, so stored names must match column names character for
             ' character.
             Dim Kolonlar = Split(FaturaKolonlar, ",", -1, CompareMethod.Text)
             For i As Integer = 0 To UBound(Kolonlar)
-                SecilenList.Items.Add(Kolonlar(i))
+                If Kolonlar(i) <> "" Then SecilenList.Items.Add(Kolonlar(i))
             Next
 
             For Each myitem As Object In List_All_Tum.Items
