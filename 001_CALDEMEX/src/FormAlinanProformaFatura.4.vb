@@ -37,6 +37,7 @@ Partial Public Class FormAlinanProformaFatura
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns("Birim").Index Then
                 ' Runs only when the grid holds more than one row.
                 If DataGridKalemler.RowCount - 1 > 0 Then
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
 
 
                     'BİRİM2 SEÇİLDİŞİ DURUMDA BİRİM FİYAT ŞU FORMÜLLE HESAPLANACAK.
