@@ -233,7 +233,7 @@ Partial Public Class FormAlinanProformaFatura
                 sorgu7 = sonuc7.ToString
             End If
 
-            If txtfaturano.Text = sorgu7 Then
+            If RTrim(txtfaturano.Text) = sorgu7 Then
 
                 MsgBox(txtfaturano.Text + " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 ' The red background stays until a later check finds no duplicate.
