@@ -263,8 +263,11 @@ Partial Public Class FormAlinanProformaFatura
         End If
 
 
-        ' This branch reads Kdv_D_H and Kdv before the defaults below fill empty cells, so on a
-        ' fresh row it runs against whatever the cells hold at that moment.
+        ' This default is applied before the price conversion below, so a row with no Kdv_D_H yet
+        ' is converted according to the default.
+        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
+        ' This branch reads Kdv before the defaults below fill empty cells, so on a fresh row it
+        ' runs against whatever the cell holds at that moment.
         If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = "Dahil" Then
             ' VAT-inclusive entry: the net unit price is the gross price in Birim_Fiyat2 divided
             ' by (100 + Kdv) / 100. For example, 118 with Kdv 18 gives 118 / 1.18 = 100, and with
@@ -274,7 +277,6 @@ Partial Public Class FormAlinanProformaFatura
             DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value
         End If
 
-        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
         If DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = 0
         If DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
             DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(0, 4)
