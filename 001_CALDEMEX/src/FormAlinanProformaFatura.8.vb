@@ -269,9 +269,9 @@ Partial Public Class FormAlinanProformaFatura
         Dim i As Integer
         If SecilenList.Items.Count > 0 Then
             For i = 0 To SecilenList.Items.Count - 1
-                ' Each name is prepended, so the saved order is the reverse of the list order. For
-                ' items A, B, C this builds "C,B,A," before the trailing comma is cut.
-                kolonlar = SecilenList.Items(i).ToString & "," & kolonlar
+                ' Each name is appended, so the saved order is the list order. For items A, B, C
+                ' this builds "A,B,C," before the trailing comma is cut.
+                kolonlar = kolonlar & SecilenList.Items(i).ToString & ","
             Next
             kolonlar = kolonlar.Remove(Len(kolonlar) - 1, 1)
         Else
