@@ -89,16 +89,14 @@ Public Class FrmAlinanVadeFarkiFaturasi
         tcomutr.Parameters.Add("@Doviz_Turu", SqlDbType.VarChar, 50).Value = ComboBox1.Text
         tcomutr.Parameters.Add("@Vade_Tarihi", SqlDbType.DateTime).Value = DtFaturaTarihi.Value
         ' TextBox32 is a hidden holder for Cari_Tipi. Any other value, including "" for an unknown
-        ' account, never adds the three balance parameters, and the insert fails because the SQL
-        ' still names them.
+        ' account, gets the same balance parameters.
         If TextBox32.Text = "Alıcı" Or TextBox32.Text = "Kefil" Then
             ' Both account-type branches put the Net total on the credit (Alacak) side with a zero
             ' debit, because this is an invoice received from the account.
             tcomutr.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = 0
             tcomutr.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = TextBox16.Text
             tcomutr.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
-        End If
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
             tcomutr.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = 0
             tcomutr.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = TextBox16.Text
             tcomutr.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
@@ -148,7 +146,7 @@ Public Class FrmAlinanVadeFarkiFaturasi
                     New SqlParameter("@Fatura_No", SqlDbType.VarChar, 50) With {.Value = TxtFaturaNo.Text},
                     New SqlParameter("@Cari_Kodu", SqlDbType.VarChar, 50) With {.Value = txtcarikod.Text},
                     New SqlParameter("@Sirket_Kodu", SqlDbType.VarChar, 50) With {.Value = FrmGiris.txtsubekodu.Text})
-                If TxtFaturaNo.Text = sFaturaKontrol Then
+                If RTrim(TxtFaturaNo.Text) = sFaturaKontrol Then
                     ' The warning only colors the box. Button9_Click does not read uyarildimi.
                     MsgBox(TxtFaturaNo.Text + " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                     TxtFaturaNo.BackColor = Color.Red
@@ -213,7 +211,7 @@ Public Class FrmAlinanVadeFarkiFaturasi
         If msg = vbYes Then
 
             'Cariye Fatura Kayıt Edilmiş Ise Siliyoruz
-            Dim stranaizah As String = "declare @sayi as int" & vbCr _
+            Dim stranaizah As String = "SET XACT_ABORT ON declare @sayi as int" & vbCr _
                 & "BEGIN TRAN " & vbCr _
                 & "set @sayi=(select count(IslemNo) from tbl_agfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr _
                 & "if @sayi>0 begin" & vbCr _
