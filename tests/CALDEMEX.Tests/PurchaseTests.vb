@@ -435,6 +435,15 @@ Public Class PurchaseTests
     End Sub
 
     <Fact>
+    Public Sub Tipi_bos_tedarikciye_alim_faturasi_cari_hesaba_islenir()
+        Dim ana = AnaPencere("314", "315")
+        TestDb.Deger("UPDATE TBLCARI SET Cari_Tipi=NULL WHERE Cari_Kod='S001'")
+        Dim fat = YeniAlimFaturasi(ana)
+        fat.SfBtnKaydet.PerformClick()
+        Assert.Equal(60.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", fat.TxtIslemNo.Text))
+    End Sub
+
+    <Fact>
     Public Sub Yeniden_acilip_kaydedilen_alim_faturasi_eski_kayitlarini_iptal_eder()
         Dim ana = AnaPencere("314", "315", "316")
         Dim fat = YeniAlimFaturasi(ana)
