@@ -8,7 +8,7 @@ Partial Public Class FrmAlimIrsaliyesi
 
     ''' <summary>
     ''' Shows only the line columns listed in the user's saved IrsaliyeAlanlari for this company,
-    ''' and hides every other column.
+    ''' and hides every other column; with no saved list every column stays visible.
     ''' </summary>
     Private Sub Form52_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Kolonlar As String
@@ -24,15 +24,14 @@ Partial Public Class FrmAlimIrsaliyesi
         Dim IrsaliyeAlani As Object
 
         ' Split does not trim, so each saved name must match a column name exactly, with no spaces
-        ' around the commas. An empty list gives one empty entry, which matches no column, so
-        ' every column is hidden.
+        ' around the commas. An empty list gives one empty entry, and then no column is hidden.
         IrsaliyeAlanlari = Split(Kolonlar, ",", -1, CompareMethod.Text)
         For satir = 0 To UBound(IrsaliyeAlanlari)
             SecilenList.Items.Add((CType(IrsaliyeAlanlari, Object))(satir))
         Next
 
         For Each IrsaliyeAlani In cols.Items
-            If Not SecilenList.Items.Contains(IrsaliyeAlani) = True Then
+            If Kolonlar <> "" AndAlso Not SecilenList.Items.Contains(IrsaliyeAlani) = True Then
                 KaldirilanList.Items.Add(IrsaliyeAlani)
                 DataGridKalemler.Columns(IrsaliyeAlani.ToString).Visible = False
             End If
@@ -143,13 +142,12 @@ Partial Public Class FrmAlimIrsaliyesi
                 End If
 
                 ' fiyatturu picks one of the four purchase prices. If no case matches,
-                ' Birim_Fiyat2 is not written. "0,01" is converted with the current culture, so it
-                ' equals 0.01 only where comma is the decimal separator. Example: price 100 at 18%
+                ' Birim_Fiyat2 is not written. Example: price 100 at 18%
                 ' gives 100 * 118 * 0.01 = 118.
-                If fiyatturu = "1-1.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + kdvdegeri) * "0,01") : End If
-                If fiyatturu = "2-2.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + kdvdegeri) * "0,01") : End If
-                If fiyatturu = "3-3.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + kdvdegeri) * "0,01") : End If
-                If fiyatturu = "4-4.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + kdvdegeri) * "0,01") : End If
+                If fiyatturu = "1-1.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + kdvdegeri) * 0.01) : End If
+                If fiyatturu = "2-2.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + kdvdegeri) * 0.01) : End If
+                If fiyatturu = "3-3.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + kdvdegeri) * 0.01) : End If
+                If fiyatturu = "4-4.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + kdvdegeri) * 0.01) : End If
 
                 ' Strips VAT back out of the price. Example: 118 / (118 / 100) = 100.
                 DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + kdvdegeri) / 100)
@@ -270,10 +268,10 @@ Partial Public Class FrmAlimIrsaliyesi
                         kdvdegeri = DataGridView4.Item("Kdv_Oran1", 0).Value
                     End If
 
-                    If fiyatturu = "1-1.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + kdvdegeri) * "0,01") : End If
-                    If fiyatturu = "2-2.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + kdvdegeri) * "0,01") : End If
-                    If fiyatturu = "3-3.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + kdvdegeri) * "0,01") : End If
-                    If fiyatturu = "4-4.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + kdvdegeri) * "0,01") : End If
+                    If fiyatturu = "1-1.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + kdvdegeri) * 0.01) : End If
+                    If fiyatturu = "2-2.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + kdvdegeri) * 0.01) : End If
+                    If fiyatturu = "3-3.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + kdvdegeri) * 0.01) : End If
+                    If fiyatturu = "4-4.Fiyat" Then : DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + kdvdegeri) * 0.01) : End If
 
                     DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + kdvdegeri) / 100)
                 Catch ex As ArgumentOutOfRangeException
