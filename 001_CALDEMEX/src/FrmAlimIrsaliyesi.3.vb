@@ -45,6 +45,7 @@ Partial Public Class FrmAlimIrsaliyesi
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns("Birim").Index Then
                 ' This needs at least two grid rows before anything is repriced.
                 If DataGridKalemler.RowCount - 1 > 0 Then
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
 
 
                     ' Each block fires only when the chosen unit differs from fiyatbirimi and the
@@ -241,9 +242,6 @@ Partial Public Class FrmAlimIrsaliyesi
         ' Kdv_Tutari and Puan they hold.
         For t = 0 To DataGridKalemler.RowCount - 1
             kdvtutari += DataGridKalemler.Item("Kdv_Tutari", t).Value
-            ' Vergi_Tutari is added before the branch below rewrites it, so this total uses the
-            ' value the cell held on entry.
-            toplamvergi += DataGridKalemler.Item("Vergi_Tutari", t).Value
             toplamnettutar += DataGridKalemler.Item("NetTutar", t).Value
             toplanacakpuan += DataGridKalemler.Item("Puan", t).Value
             toplanacakpuandegeri += DataGridKalemler.Item("Puan_Degeri", t).Value
@@ -266,6 +264,8 @@ Partial Public Class FrmAlimIrsaliyesi
                 Tevkifatyuruttugudeger += Tevkifatdegeri
 
             End If
+            ' Vergi_Tutari is added after the branch above has set it for this row.
+            toplamvergi += DataGridKalemler.Item("Vergi_Tutari", t).Value
         Next
 
 
