@@ -4,8 +4,8 @@ Partial Public Class FrmAlimIrsaliyesi
     Sub irsaliyenokontrol()
         Dim kontrolirsaliyeno As String
         ' The check runs only when waybill number, supplier code and supplier name are all filled
-        ' and no warning is pending; after a warning nothing in this method clears uyarildimi.
-        If Len(txtirsaliyeno.Text) > 0 And Len(TxtCarikod.Text) > 0 And Len(Txtcariadi.Text) > 0 And uyarildimi = False Then
+        ' in.
+        If Len(txtirsaliyeno.Text) > 0 And Len(TxtCarikod.Text) > 0 And Len(Txtcariadi.Text) > 0 Then
             ' Single quotes are doubled so each value stays inside its SQL string literal. The
             ' match covers only rows with F='0' in the branch typed on FrmGiris.
             strdeger_al("Select RTRIM(Irsaliye_No) AS Irsaliye_No From TBL_AGIRSALIYE where RTRIM(Irsaliye_No)='" & Replace(txtirsaliyeno.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(TxtCarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Irsaliye_No", "-1", kontrolirsaliyeno)
