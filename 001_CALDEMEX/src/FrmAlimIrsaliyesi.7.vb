@@ -31,9 +31,13 @@ Partial Public Class FrmAlimIrsaliyesi
             DataGridKalemler.Rows(DataGridKalemler.CurrentCell.RowIndex).Cells("Indirim").ReadOnly = True
         End If
 
+        ' The row's VAT flag falls back to kdvstr before the split below, so a row whose flag is
+        ' still empty is priced in the default mode.
+        If DataGridKalemler("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
+            DataGridKalemler("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
+        End If
         ' Splits a VAT-inclusive price into a net unit price. For example, Birim_Fiyat2 118 with
-        ' Kdv 18 gives 118 / 1.18 = 100.0000. This runs before Kdv_D_H is defaulted further down,
-        ' so a row whose flag is still empty is treated as already net.
+        ' Kdv 18 gives 118 / 1.18 = 100.0000.
         If DataGridKalemler("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = "Dahil" Then
             DataGridKalemler("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round(DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + DataGridKalemler("Kdv", DataGridKalemler.CurrentCell.RowIndex).Value) / 100), 4)
         Else
@@ -42,12 +46,6 @@ Partial Public Class FrmAlimIrsaliyesi
             DataGridKalemler("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round(CDbl(DataGridKalemler("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value), 4)
         End If
 
-
-        ' The row's VAT flag falls back to kdvstr only after the split above. The default
-        ' therefore takes effect from the next edit of the row.
-        If DataGridKalemler("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
-            DataGridKalemler("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
-        End If
         If DataGridKalemler("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
             DataGridKalemler("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value = 0
         End If
