@@ -54,6 +54,7 @@ Partial Public Class FrmAlimIrsaliyesi
     ''' </summary>
     Sub STOK_HAREKETLERINE_ISLE()
         Dim BirBirimFiyati As Double
+        Dim birimHatasi As Boolean = False
         For I = 0 To DataGridKalemler.RowCount - 1
             Try
                 ' A cell holding Nothing compares equal to "", so rows without both a code and a
@@ -109,11 +110,11 @@ Partial Public Class FrmAlimIrsaliyesi
                                 brfiyat = (BirBirimFiyati / DataGridView4("Birim3_Miktar", 0).Value) / DataGridView4("Birim2_Miktar", 0).Value
                             End If
                         Catch f As System.DivideByZeroException
-                            ' Exit For stops the remaining rows, but rows already inserted stay
-                            ' written. The note is then reloaded on screen.
+                            ' This row gets no movement; later rows are still written and the
+                            ' note is reloaded after the loop.
                             MsgBox("Uyarı : " & vbCr & "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alım Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-                            Irsaliye_Bul_Goster()
-                            Exit For
+                            birimHatasi = True
+                            Continue For
                         End Try
                     End If
 
@@ -160,6 +161,7 @@ Partial Public Class FrmAlimIrsaliyesi
                 MsgBox("Uyarı : " & vbCr & "Bir Hata Olustu. Urun Hareket Bilgileri Islenemedi." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alım Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
             End Try
         Next
+        If birimHatasi Then Irsaliye_Bul_Goster()
     End Sub
 
     Private Sub DataGridKalemler_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridKalemler.CellMouseDown
@@ -177,11 +179,11 @@ Partial Public Class FrmAlimIrsaliyesi
             For SipIndex = 0 To DataGridKalemler.Columns.Count - 1
                 BakLan.Items.Add(DataGridKalemler.Columns(SipIndex).Name)
             Next
-            ' Split of an empty string returns one empty element. With nothing saved, the chosen
-            ' list gets a single blank entry and every grid column goes to the removed list.
+            ' Split of an empty string returns one empty element, which is not listed. With nothing
+            ' saved, every grid column goes to the removed list.
             DegerlerSiparis = Split(KolonSiparis, ",", -1, CompareMethod.Text)
             For i = 0 To UBound(DegerlerSiparis)
-                SecilenList.Items.Add(DegerlerSiparis(i))
+                If CStr(DegerlerSiparis(i)) <> "" Then SecilenList.Items.Add(DegerlerSiparis(i))
             Next
             ' Every grid column not named in the saved list is offered as removable.
             For Each x In BakLan.Items
