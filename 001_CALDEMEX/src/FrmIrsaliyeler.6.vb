@@ -59,7 +59,7 @@ Partial Public Class FrmIrsaliyeler
                     ' header is picked by @pk. Lines are picked by the old note number within the
                     ' branch, with F='0' only. Stock movements and account entries are picked by
                     ' the old IslemNo and given the new one, which links them to the copy.
-                    Dim cihdegersrgl As String = (" BEGIN TRAN " & vbCr & _
+                    Dim cihdegersrgl As String = (" SET XACT_ABORT ON BEGIN TRAN " & vbCr & _
                                            " declare @irskalemdahil as bit" & vbCr & _
                                             " declare @chirsdeger as bit" & vbCr & _
                                             " declare @islemno as varchar(50)" & vbCr & _
@@ -128,7 +128,7 @@ Partial Public Class FrmIrsaliyeler
                     ' A purchase copy takes no new number. Header and lines get the old number
                     ' plus '-1', so "A-100" becomes "A-100-1". Copying it again gives "A-100-1"
                     ' once more, and copying the copy gives "A-100-1-1".
-                    Dim cihdegersrgl As String = (" BEGIN TRAN  declare @irskalemdahil as bit" & vbCr & _
+                    Dim cihdegersrgl As String = (" SET XACT_ABORT ON BEGIN TRAN  declare @irskalemdahil as bit" & vbCr & _
                                            " declare @chirsdeger as bit" & vbCr & _
                                             " declare @islemno as varchar(50)" & vbCr & _
                                               " set @islemno = (@yeniislemno)" & vbCr & _
