@@ -23,8 +23,8 @@ Partial Public Class FrmSatisIrsaliyesi
             cols.Items.Add(DataGridKalemler.Columns(sayac).Name)
         Next
 
-        ' If the user has no saved column list, Split returns one empty entry, so no grid column
-        ' matches and every column is hidden. The last argument makes splitting case-insensitive,
+        ' If the user has no saved column list, Split returns one empty entry, and then no grid
+        ' column is hidden. The last argument makes splitting case-insensitive,
         ' but that only affects the comma separator.
         SecilenAlanlar = Split(Kullanıcının_Görebildiği_Kolonları, ",", , 1)
 
@@ -36,7 +36,7 @@ Partial Public Class FrmSatisIrsaliyesi
             ' Contains does an exact, case-sensitive match, so each saved entry must equal the
             ' column Name exactly. An entry like " Miktar" with a leading space would leave that
             ' column hidden.
-            If Not SecilenList.Items.Contains(KullanıcınınGorduguKolon) Then
+            If Kullanıcının_Görebildiği_Kolonları <> "" AndAlso Not SecilenList.Items.Contains(KullanıcınınGorduguKolon) Then
                 KaldirilanList.Items.Add(KullanıcınınGorduguKolon)
                 ' The name comes from cols, which was filled from this same grid, so the lookup
                 ' always finds a column.
