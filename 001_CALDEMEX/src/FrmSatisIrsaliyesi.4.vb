@@ -34,7 +34,8 @@ Partial Public Class FrmSatisIrsaliyesi
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns("Birim").Index Then
                 ' Needs at least two rows, counting the grid's last row.
                 If DataGridKalemler.RowCount - 1 > 0 Then
-                    ' fiyatbirimi must hold the row's unit before the edit; each branch handles
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
+                    ' fiyatbirimi is the price unit of this row's stock record; each branch handles
                     ' one from/to pair of the stock record's three units.
                     If fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = Me.DataGridView4.Item("Birim2", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
                         ' Moving from Birim1 to Birim2 multiplies the base price by the Birim2
