@@ -163,7 +163,7 @@ Partial Public Class FrmSatisIrsaliyesi
         Dim pen As New Pen(Color.Black)
         pen.DashStyle = Drawing2D.DashStyle.Solid
 
-        sat = DataGridView1.Item("Cari_Adi", 0).Value & " " & DataGridView1.Item("Ad", 0).Value & " " & DataGridView1.Item("Soyad", 0).Value
+        If DataGridView1.RowCount > 0 Then sat = DataGridView1.Item("Cari_Adi", 0).Value & " " & DataGridView1.Item("Ad", 0).Value & " " & DataGridView1.Item("Soyad", 0).Value
         ' Names longer than CariAdiKarAdet are split over two configured positions. Mid is
         ' 1-based: with a limit of 30, characters 1–30 go on the first line and 31–60 on the
         ' second. Anything past 60 is not printed.
@@ -203,7 +203,7 @@ Partial Public Class FrmSatisIrsaliyesi
             anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, c)
 
 
-            e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), MainFont, Brushes.Black, l, c, New StringFormat)
+            If DataGridView1.RowCount > 0 Then e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), MainFont, Brushes.Black, l, c, New StringFormat)
 
         Else
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, l)
@@ -213,7 +213,7 @@ Partial Public Class FrmSatisIrsaliyesi
             anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, l)
             anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, c)
 
-            e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), MainFont, Brushes.Black, l, c, New StringFormat)
+            If DataGridView1.RowCount > 0 Then e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), MainFont, Brushes.Black, l, c, New StringFormat)
         End If
 
         Dim vergi_dairesi, vergi_no As String
