@@ -20,10 +20,10 @@ Partial Public Class FrmSatisIrsaliyesi
         ' with Tur='Indirim' and the same ID. Their Indirim texts are joined into IskontoOrani and
         ' their Tutar sum is subtracted before KDV. Example: Tutar 1000, discounts 100, Miktar 10,
         ' Kdv 20, Vergi_Orani 50 gives a unit price of 90 before KDV and 108 after. The discounted
-        ' total is 900, KDV is 180 and withholding is 90, so NetTutar is 990. TevkifatTutari is
-        ' recorded only for tax code 9015, otherwise 0. Miktar must be non-zero because it divides
-        ' the discounted total.
-        satir = " declare @primary as varchar(50) declare @kdv as tinyint declare @StokKodu as varchar(50) declare @StokAdi as varchar(150) declare @Miktar as real declare @Birim as varchar(50) declare @BirimFiyat as money declare @NetBirimFiyat as money declare @BirimFiyatIndirimliKdvHaric as money declare @Tutar as money declare @NetTutar as money declare @TutarIndirimliKdvHaric as money declare @vergikodu as varchar(50) declare @vergiorani as int declare @TevkifatTutari as money declare @iskontoorani as varchar(50) declare @islemno as varchar(50) declare @reasoncode as varchar(50)  declare @sirketkodu as varchar(50) DECLARE _kalemler CURSOR FOR SELECT [ID],[IslemNo] ,[Kdv] , [Stok_Kodu] ,[Stok_Adi],[Miktar],[Birim] ,[Birim_Fiyat],[Tutar],[Vergi_Kodu],[Vergi_Orani],[ReasonCode],[Sirket_Kodu]   FROM [dbo].[TBL_SDIRSALIYE]   where Tur<>'Indirim' And IslemNo=@pIslemNo AND Sirket_Kodu=@pSirketKodu AND F='0'   OPEN _kalemler       FETCH NEXT FROM _kalemler INTO  @primary,@islemno,@kdv, @StokKodu ,@StokAdi ,@Miktar ,@Birim,@BirimFiyat,@Tutar,@vergikodu,@vergiorani,@reasoncode,@sirketkodu    WHILE @@FETCH_STATUS <> -1           begin  set @iskontoorani=REPLACE(ISNULL((SELECT  Indirim as [data()] FROM TBL_SDIRSALIYE where Tur='Indirim' AND ID=@primary FOR XML PATH('')),''),' ',' ' )  set @BirimFiyatIndirimliKdvHaric =(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDIRSALIYE WHERE Tur='Indirim' AND ID=@primary ),0))/@miktar set @NetBirimFiyat=@BirimFiyatIndirimliKdvHaric+((@BirimFiyatIndirimliKdvHaric*@kdv)/100) set @TutarIndirimliKdvHaric=(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDIRSALIYE WHERE Tur='Indirim' AND ID=@primary ),0)) set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-((((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100)) if (@vergikodu='9015')    begin    set @TevkifatTutari=(((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100    end else begin    set @TevkifatTutari=0 end " & vbTab & "insert into TBLIRSKALEM ([IslemNo],[Kdv],[StokKodu],[StokAdi],[Miktar],[Birim],[BirimFiyat],[Tutar],[IskontoOrani],[NetBirimFiyat]," & vbCr & "           [BirimFiyatIndirimliKdvHaric],[NetTutar],[TutarIndirimliKdvHaric],[ReasonCode],[TevkifatOrani],[TevkifatTutari],[SirketKodu]) " & vbCr & "   values (@islemno,@kdv,@StokKodu,@StokAdi,@Miktar,@Birim,@BirimFiyat,@Tutar,@iskontoorani,@NetBirimFiyat," & vbTab & "@BirimFiyatIndirimliKdvHaric,@NetTutar,@TutarIndirimliKdvHaric,@reasoncode,@vergiorani ,@TevkifatTutari ,@sirketkodu) FETCH NEXT FROM _kalemler  INTO  @primary,@islemno,@kdv, @StokKodu ,@StokAdi ,@Miktar ,@Birim,@BirimFiyat,@Tutar,@vergikodu,@vergiorani,@reasoncode,@sirketkodu            end            CLOSE _kalemler       DEALLOCATE _kalemler  "
+        ' total is 900, KDV is 180 and withholding is 90, so NetTutar is 990 for tax code 9015.
+        ' Withholding is recorded and subtracted only for 9015, otherwise 0 and NetTutar is 1080.
+        ' A Miktar of 0 gives a unit price of 0.
+        satir = " declare @primary as varchar(50) declare @kdv as tinyint declare @StokKodu as varchar(50) declare @StokAdi as varchar(150) declare @Miktar as real declare @Birim as varchar(50) declare @BirimFiyat as money declare @NetBirimFiyat as money declare @BirimFiyatIndirimliKdvHaric as money declare @Tutar as money declare @NetTutar as money declare @TutarIndirimliKdvHaric as money declare @vergikodu as varchar(50) declare @vergiorani as int declare @TevkifatTutari as money declare @iskontoorani as varchar(50) declare @islemno as varchar(50) declare @reasoncode as varchar(50)  declare @sirketkodu as varchar(50) DECLARE _kalemler CURSOR FOR SELECT [ID],[IslemNo] ,[Kdv] , [Stok_Kodu] ,[Stok_Adi],[Miktar],[Birim] ,[Birim_Fiyat],[Tutar],[Vergi_Kodu],[Vergi_Orani],[ReasonCode],[Sirket_Kodu]   FROM [dbo].[TBL_SDIRSALIYE]   where Tur<>'Indirim' And IslemNo=@pIslemNo AND Sirket_Kodu=@pSirketKodu AND F='0'   OPEN _kalemler       FETCH NEXT FROM _kalemler INTO  @primary,@islemno,@kdv, @StokKodu ,@StokAdi ,@Miktar ,@Birim,@BirimFiyat,@Tutar,@vergikodu,@vergiorani,@reasoncode,@sirketkodu    WHILE @@FETCH_STATUS <> -1           begin  set @iskontoorani=REPLACE(ISNULL((SELECT  Indirim as [data()] FROM TBL_SDIRSALIYE where Tur='Indirim' AND ID=@primary FOR XML PATH('')),''),' ',' ' )  set @BirimFiyatIndirimliKdvHaric =ISNULL((@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDIRSALIYE WHERE Tur='Indirim' AND ID=@primary ),0))/NULLIF(@miktar,0),0) set @NetBirimFiyat=@BirimFiyatIndirimliKdvHaric+((@BirimFiyatIndirimliKdvHaric*@kdv)/100) set @TutarIndirimliKdvHaric=(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDIRSALIYE WHERE Tur='Indirim' AND ID=@primary ),0)) set @NetTutar=@TutarIndirimliKdvHaric+((@TutarIndirimliKdvHaric*@kdv)/100) if (@vergikodu='9015')    begin    set @TevkifatTutari=(((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100    set @NetTutar=@NetTutar-@TevkifatTutari    end else begin    set @TevkifatTutari=0 end " & vbTab & "insert into TBLIRSKALEM ([IslemNo],[Kdv],[StokKodu],[StokAdi],[Miktar],[Birim],[BirimFiyat],[Tutar],[IskontoOrani],[NetBirimFiyat]," & vbCr & "           [BirimFiyatIndirimliKdvHaric],[NetTutar],[TutarIndirimliKdvHaric],[ReasonCode],[TevkifatOrani],[TevkifatTutari],[SirketKodu]) " & vbCr & "   values (@islemno,@kdv,@StokKodu,@StokAdi,@Miktar,@Birim,@BirimFiyat,@Tutar,@iskontoorani,@NetBirimFiyat," & vbTab & "@BirimFiyatIndirimliKdvHaric,@NetTutar,@TutarIndirimliKdvHaric,@reasoncode,@vergiorani ,@TevkifatTutari ,@sirketkodu) FETCH NEXT FROM _kalemler  INTO  @primary,@islemno,@kdv, @StokKodu ,@StokAdi ,@Miktar ,@Birim,@BirimFiyat,@Tutar,@vergikodu,@vergiorani,@reasoncode,@sirketkodu            end            CLOSE _kalemler       DEALLOCATE _kalemler  "
 
 
         ' The rows inserted into TBLIRSKALEM live only for this printout and are deleted after the
@@ -38,12 +38,13 @@ Partial Public Class FrmSatisIrsaliyesi
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
         PrintPreviewDialog1.PrintPreviewControl.Zoom = 1
         PrintPreviewDialog1.Document = PrintDocument1
-        PrintDialog1.ShowDialog()
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then
         ' The printer picked in the dialog is copied onto the document the preview uses.
         PrintDocument1.PrinterSettings.PrinterName = PrintDialog1.PrinterSettings.PrinterName
 
         ' The preview is modal, so the temporary rows are deleted only after it is closed.
         PrintPreviewDialog1.ShowDialog()
+        End If
         Dim satir2 As String
         satir2 = "DELETE  FROM TBLIRSKALEM WHERE IslemNo=@pIslemNo AND SirketKodu=@pSirketKodu "
         Dim mykomut2 As New SqlCommand(satir2, baglanti)
@@ -122,15 +123,14 @@ Partial Public Class FrmSatisIrsaliyesi
         Dim vmusteridurum As String
         ' The check runs only when the note number, customer code and customer name are all filled
         ' in.
-        If Len(txtirsaliyeno.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
+        If Len(txtirsaliyeno.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
             ' Single quotes are doubled because the values are concatenated into the SQL text.
             strdeger_al("Select RTRIM(Irsaliye_No) AS Irsaliye_No From TBL_SGIRSALIYE where RTRIM(Irsaliye_No)='" & Replace(txtirsaliyeno.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Irsaliye_No", "-1", vmusteridurum)
 
-            If txtirsaliyeno.Text = vmusteridurum Then
+            If RTrim(txtirsaliyeno.Text) = vmusteridurum Then
                 MsgBox(txtirsaliyeno.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 txtirsaliyeno.BackColor = Color.Red
                 txtirsaliyeno.ForeColor = Color.Black
-                ' Stops the warning repeating each time the box loses focus.
                 uyarildimi = True
                 Exit Sub
             Else
