@@ -58,7 +58,7 @@ Partial Public Class FrmSatisIrsaliyesi
             ' for IslemNo and company become F=1: the header, its lines, and, when the company
             ' flags allow, the customer account and stock movements. This must run before the
             ' inserts below, which write F=0 rows, or the new rows would be closed as well.
-            islem = ("declare @sayi as int" & vbCr &
+            islem = ("SET XACT_ABORT ON declare @sayi as int" & vbCr &
                      "BEGIN TRAN " & vbCr &
                      "set @sayi=(select count(IslemNo) from tbl_SGIRSALIYE where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr &
                      "if @sayi>0 begin" & vbCr &
@@ -422,8 +422,8 @@ Partial Public Class FrmSatisIrsaliyesi
                     ' In VB a Dim without an initializer inside a loop keeps its value between
                     ' iterations. An item row gets a fresh GUID here, and a discount row reuses
                     ' the ID of the last item row before it, so each discount line shares the ID
-                    ' of the item it follows.
-                    If DataGridKalemler.Item("Tur", a).Value <> "Indirim" Then
+                    ' of the item it follows. A discount row before any item row gets its own.
+                    If DataGridKalemler.Item("Tur", a).Value <> "Indirim" Or yeniId Is Nothing Then
                         yeniId = System.Guid.NewGuid.ToString()
                         tbl_sdirsaliye_kalem1.Parameters.Add("@ID", SqlDbType.VarChar, 50).Value = yeniId
                     Else
