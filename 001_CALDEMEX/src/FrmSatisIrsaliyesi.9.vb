@@ -41,8 +41,11 @@ Partial Public Class FrmSatisIrsaliyesi
 
         End If
 
-        ' This conversion runs before the empty-cell defaults below. A row whose Kdv_D_H is still
-        ' empty copies the price unchanged this time and takes kdvstr only afterwards.
+        ' kdvstr is the default "Dahil"/other choice for rows left empty. It is set before the
+        ' conversion below, so such a row is converted in the default mode.
+        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
+            DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
+        End If
         If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = "Dahil" Then
             ' Strips VAT from the entered gross price, for example 118 with Kdv 18 gives 118 /
             ' 1.18 = 100.0000.
@@ -50,10 +53,6 @@ Partial Public Class FrmSatisIrsaliyesi
         Else
             ' Without "Dahil" the entered price is already net and is only rounded to 4 places.
             DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Math.Round(CDbl(DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value), 4)
-        End If
-        ' kdvstr is the default "Dahil"/other choice for rows left empty.
-        If DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = Nothing Then
-            DataGridKalemler.Item("Kdv_D_H", DataGridKalemler.CurrentCell.RowIndex).Value = kdvstr
         End If
 
         '30.07.2018
