@@ -159,7 +159,11 @@ Partial Public Class FrmSatisIrsaliyesi
 
         Catch ex As Exception
             ListView1.Select()
-            Irsaliye_Hazırla(ListView1.FocusedItem.Text, TxtIslemNo.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
+            Try
+                Irsaliye_Hazırla(ListView1.FocusedItem.Text, TxtIslemNo.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
 
         End Try
 
@@ -174,7 +178,11 @@ Partial Public Class FrmSatisIrsaliyesi
 
         Catch ex As Exception
             ListView1.Select()
-            Irsaliye_Hazırla(ListView1.FocusedItem.Text, TxtIslemNo.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
+            Try
+                Irsaliye_Hazırla(ListView1.FocusedItem.Text, TxtIslemNo.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
 
         End Try
 
