@@ -311,17 +311,15 @@ Partial Public Class FrmSatisIrsaliyesi
 
         komutveri2.Parameters.Add("@Vade_Tarihi", SqlDbType.DateTime).Value = Format(DtDTarih.Value, "yyyy-MM-dd HH:mm:ss")
 
-        ' Both branches post the net total as a debit. If Cari_Tipi is none of these four, for
-        ' example empty, the three balance parameters are never added and the insert fails.
+        ' Both branches post the net total as a debit. Satıcı, Diger and any other Cari_Tipi,
+        ' including an empty one, take the second branch.
         If Carikarttipiirskontrol = "Alıcı" Or Carikarttipiirskontrol = "Kefil" Then
 
             komutveri2.Parameters.Add("@Borc_Bakiye", SqlDbType.money).Value = TxtNetTutar.Text
             komutveri2.Parameters.Add("@Alacak_Bakiye", SqlDbType.money).Value = 0
             komutveri2.Parameters.Add("@Bakiye", SqlDbType.money).Value = 0
 
-        End If
-
-        If Carikarttipiirskontrol = "Satıcı" Or Carikarttipiirskontrol = "Diger" Then
+        Else
             komutveri2.Parameters.Add("@Borc_Bakiye", SqlDbType.money).Value = TxtNetTutar.Text
             komutveri2.Parameters.Add("@Alacak_Bakiye", SqlDbType.money).Value = 0
             komutveri2.Parameters.Add("@Bakiye", SqlDbType.money).Value = 0
@@ -359,6 +357,7 @@ Partial Public Class FrmSatisIrsaliyesi
     Sub STOK_HAREKETLERINE_ISLE()
 
         Dim donusum2a As Double
+        Dim birimHatasi As Boolean = False
 
         For i3a As Integer = 0 To DataGridKalemler.RowCount - 1
             Try
@@ -432,8 +431,10 @@ Partial Public Class FrmSatisIrsaliyesi
 
                             Catch ex As DivideByZeroException
                                 Dim result As Integer = MsgBox("Uyarı : " & Chr(13) & "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." & Chr(13) & "Dizin : " & Chr(13) & "" & Application.ExecutablePath & "" & Chr(13) & "Gecerli Modul : Fatura\Satış Faturası", vbOKOnly + vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
-                                Call Irsaliye_Bul_Goster()
-                                Exit For
+                                ' This line gets no movement; later lines are still posted and the
+                                ' note is reloaded after the loop.
+                                birimHatasi = True
+                                Continue For
                             End Try
 
                         End If
@@ -505,6 +506,7 @@ Partial Public Class FrmSatisIrsaliyesi
             End Try
 
         Next
+        If birimHatasi Then Irsaliye_Bul_Goster()
 
     End Sub
 
