@@ -98,10 +98,10 @@ Partial Public Class FrmSatisIrsaliyesi
                 KaldiralanList.Items.Add(DataGridKalemler.Columns(i).Name)
 
             Next
-            ' An empty stored value splits into one empty string, which is added as a list item.
+            ' An empty stored value splits into one empty string, which is not listed.
             Dim items As Object = Split(IrsaliyeAlanlari, ",")
             For i = 0 To UBound(items)
-                SecilenList.Items.Add(items(i))
+                If CStr(items(i)) <> "" Then SecilenList.Items.Add(items(i))
 
             Next
 
