@@ -172,8 +172,9 @@ Public Class SalesTests
 
     ''' <summary>Enters a waybill of the given type from FrmIrsaliyeler for the customer with two lines, saves it,
     ''' checks its header, lines and postings, and reopens it from the list.</summary>
-    Private Shared Sub Irsaliye(tur As String, kod As String)
+    Private Shared Sub Irsaliye(tur As String, kod As String, Optional cariTipiBos As Boolean = False)
         Hazirla("311", "312")
+        If cariTipiBos Then TestDb.Deger("UPDATE TBLCARI SET Cari_Tipi=NULL WHERE Cari_Kod='M001'")
         TestDb.Deger("UPDATE TBLSRKT SET IrsKalemleriDahil=1, Ch_Irs_Degeri=1")
         Dim liste As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
         liste.Show()
@@ -214,6 +215,11 @@ Public Class SalesTests
     <Fact>
     Public Sub Satis_irsaliyesi_kaydedilir_ve_listeden_acilir()
         Irsaliye("[16] SATIS IRSALIYESI", "16")
+    End Sub
+
+    <Fact>
+    Public Sub Tipi_bos_cariye_satis_irsaliyesi_cari_hesaba_islenir()
+        Irsaliye("[16] SATIS IRSALIYESI", "16", True)
     End Sub
 
     <Fact>
