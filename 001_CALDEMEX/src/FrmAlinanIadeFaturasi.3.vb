@@ -216,8 +216,8 @@ Partial Public Class FrmAlinanIadeFaturasi
         For l As Integer = 0 To BS3.Count - 1
             ComboBox1.Items.Add(DataGridView2.Item("Sembol", l).Value())
         Next l
-        ' Selecting index 0 requires at least one currency row for the company.
-        ComboBox1.SelectedIndex = 0
+        ' Nothing is selected when the company has no currency rows.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
     End Sub
 
     Public Sub StokKoduAra()
