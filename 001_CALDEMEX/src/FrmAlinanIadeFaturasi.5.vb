@@ -309,8 +309,8 @@ Partial Public Class FrmAlinanIadeFaturasi
         KOMUT76.Parameters.Add("@Doviz_Turu", SqlDbType.VarChar, 50).Value = ComboBox1.Text
 
 
-        ' The insert needs the account type to be one of these four values. Otherwise the balance
-        ' parameters are never added and the command lacks values for them.
+        ' Alıcı and Kefil take this branch; every other account type, an empty one included, the
+        ' Else branch, which adds the same balance parameters.
         If TextBox32.Text = "Alıcı" Or TextBox32.Text = "Kefil" Then
             If CBoxKasa.Text = "" Then
                 KOMUT76.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = 0
@@ -324,8 +324,7 @@ Partial Public Class FrmAlinanIadeFaturasi
                 KOMUT76.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
                 KOMUT76.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
             End If
-        End If
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
             If CBoxKasa.Text = "" Then
                 KOMUT76.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = 0
                 KOMUT76.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
