@@ -8,7 +8,7 @@ Partial Public Class FrmAlinanIadeFaturasi
         Dim eskifaturano As String
         ' The check runs only when invoice number, account code and account name are all filled
         ' in.
-        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
+        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
             ' Single quotes are doubled so the typed values stay inside the SQL literals. The
             ' match is limited to the chosen account and the branch code entered on FrmGiris.
             ' RTRIM drops trailing padding from stored numbers before comparing.
