@@ -13,8 +13,8 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         For i = 0 To DataGridKalemler.Columns.Count - 1
             cols.Items.Add(Me.DataGridKalemler.Columns(i).Name)
         Next
-        ' With no saved field list, strList is empty and Split returns a single empty entry. Every
-        ' grid column is then hidden.
+        ' With no saved field list, strList is empty and Split returns a single empty entry; no
+        ' grid column is then hidden below.
         Dim SplitArray = Split(strList, ",", -1, CompareMethod.Text)
         For i = 0 To UBound(SplitArray)
             Me.SecilenList.Items.Add(SplitArray(i))
@@ -22,7 +22,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         ' Columns missing from the user's saved list are hidden and listed as removed. Matching is
         ' by exact column name.
         For Each item As Object In cols.Items
-            If Not Me.SecilenList.Items.Contains(item) Then
+            If strList <> "" AndAlso Not Me.SecilenList.Items.Contains(item) Then
                 Me.KaldirilanList.Items.Add(item)
                 Me.DataGridKalemler.Columns(item.ToString).Visible = False
             End If
