@@ -4,9 +4,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
 
     Sub irsaliyenokontrol()
         Dim bulunanNo As String
-        ' uyarildimi stops the same warning from showing again. While it is True, this whole check
-        ' is skipped, so the number field stays red and no query runs.
-        If Len(txtirsaliyeno.Text) > 0 And Len(TxtCarikod.Text) > 0 And Len(Txtcariadi.Text) > 0 And uyarildimi = False Then
+        If Len(txtirsaliyeno.Text) > 0 And Len(TxtCarikod.Text) > 0 And Len(Txtcariadi.Text) > 0 Then
             ' Single quotes are doubled so that typed apostrophes stay inside the SQL string
             ' literals. Only rows for this account, with F='0', under the branch code from the
             ' login form are matched.
