@@ -19,7 +19,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         ' and stock movements. @izin is read twice: first Ch_Irs_Degeri gates TBLCARIHAR, then
         ' IrsKalemleriDahil gates TBLSTHARK. A NULL flag or a missing TBLSRKT row makes "@izin=1"
         ' false, so those movements stay untouched.
-        Dim sqlirsdurum As String = "declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from TBL_AGIRSALIYE where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 begin" & vbCr & _
+        Dim sqlirsdurum As String = "SET XACT_ABORT ON declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from TBL_AGIRSALIYE where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 begin" & vbCr & _
         "  UPDATE TBL_AGIRSALIYE SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo " & _
         " AND F=0 " & _
         " AND Sirket_Kodu=@Sirket_Kodu  " & _
