@@ -149,11 +149,11 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                 KolonBasliklari.Items.Add(DataGridKalemler.Columns(i).Name)
             Next
             Dim sonuc
-            ' The saved setting is a comma-separated list of column names. Anything that is not a
-            ' grid column name still shows up in the selected list.
+            ' The saved setting is a comma-separated list of column names. Any non-empty piece that
+            ' is not a grid column name still shows up in the selected list.
             sonuc = Split(KolonAlanlari, ",", -1, CompareMethod.Text)
             For i = 0 To UBound(sonuc)
-                SecilenList.Items.Add(sonuc(i))
+                If CStr(sonuc(i)) <> "" Then SecilenList.Items.Add(sonuc(i))
             Next
             For Each c In KolonBasliklari.Items
                 ' Contains compares the names exactly, so a saved name with different case or
@@ -202,9 +202,9 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         Dim tmpset As String
         If SecilenList.Items.Count > 0 Then
             For i = 0 To SecilenList.Items.Count - 1
-                ' Each item is prepended, so the saved order is the reverse of the list. Example:
-                ' A, B, C builds "C,B,A," and the trailing comma is then removed, giving "C,B,A".
-                tmpset = SecilenList.Items(i).ToString & "," & tmpset
+                ' Each item is appended, so the saved order is the order of the list. Example:
+                ' A, B, C builds "A,B,C," and the trailing comma is then removed, giving "A,B,C".
+                tmpset = tmpset & SecilenList.Items(i).ToString & ","
             Next
             tmpset = tmpset.Remove((Len(tmpset) - 1), 1)
         Else
