@@ -55,6 +55,7 @@ Partial Public Class FrmVerilenIadeFaturasi
             cols.Items.Add(DataGridKalemler.Columns(i).Name)
         Next
 
+        ' With no saved list no column is hidden below.
         ComboArray = Split(stralanlar, ",", -1, CompareMethod.Text)
         For i = 0 To UBound(ComboArray)
             SecilenList.Items.Add(ComboArray(i))
@@ -63,7 +64,7 @@ Partial Public Class FrmVerilenIadeFaturasi
         For Each cb As String In cols.Items
             ' Names must match column names exactly; CompareMethod.Text only affects the comma
             ' split.
-            If Not SecilenList.Items.Contains(cb) Then
+            If stralanlar <> "" AndAlso Not SecilenList.Items.Contains(cb) Then
                 KaldirilanList.Items.Add(cb)
                 DataGridKalemler.Columns(cb.ToString).Visible = False
             End If
@@ -141,8 +142,8 @@ Partial Public Class FrmVerilenIadeFaturasi
         For i13 = 0 To BS_TBLBirim.Count - 1
             ComboBox1.Items.Add(DataGridView5.Item("Sembol", i13).Value)
         Next
-        ' This throws ArgumentOutOfRangeException when the company has no currency rows.
-        ComboBox1.SelectedIndex = 0
+        ' Nothing is selected when the company has no currency rows.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
     End Sub
     Public Sub StokKoduAra()
         Dim BS_TBLSTOK As New BindingSource
