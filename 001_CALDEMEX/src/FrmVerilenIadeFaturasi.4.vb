@@ -283,8 +283,8 @@ Partial Public Class FrmVerilenIadeFaturasi
         ' Parameters are matched by name, so their order here need not follow the column list.
         cariharcmd.Parameters.Add("@Doviz_Turu", SqlDbType.VarChar, 50).Value = ComboBox1.Text '*
 
-        ' Cari_Tipi must be one of the four values tested here. Otherwise @Borc_Bakiye,
-        ' @Alacak_Bakiye and @Bakiye are never added, and the INSERT fails at execution.
+        ' Alıcı and Kefil take this branch; every other Cari_Tipi, an empty one included, the
+        ' Else branch, which adds the same balance parameters.
         If TextBox32.Text = "Alıcı" Or TextBox32.Text = "Kefil" Then
 
             If CBoxKasa.Text = "" Then
@@ -301,9 +301,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                 cariharcmd.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
             End If
 
-        End If
-
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
 
             If CBoxKasa.Text = "" Then
                 cariharcmd.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
