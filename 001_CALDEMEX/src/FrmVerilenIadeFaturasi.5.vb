@@ -5,7 +5,7 @@ Partial Public Class FrmVerilenIadeFaturasi
         Dim bu_odenek As String
         ' The check needs an invoice number, a customer code and a customer name. Without all
         ' three, nothing is queried and the field colours are left as they are.
-        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
+        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
             ' Quotes are doubled so the typed values stay inside their SQL literals. The company
             ' comes from the login form's branch code.
             strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_SGFATURA where RTRIM(Fatura_No)='" & Replace(txtfaturano.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", bu_odenek)
