@@ -57,9 +57,9 @@ Partial Public Class FrmVerilenIadeFaturasi
 
                     ' The limit is reached when the new net total plus the day's total is greater
                     ' than or equal to the limit. Example: net 600, durum 500, limit 1000 gives
-                    ' 1100 >= 1000, which shows the warning. CDbl throws if the net total text is
-                    ' not numeric.
-                    If CDbl(TxtNetTutar.Text) + durum >= e_lim Then
+                    ' 1100 >= 1000, which shows the warning. Without a limit row (-1) there is no
+                    ' warning. CDbl throws if the net total text is not numeric.
+                    If e_lim <> -1 And CDbl(TxtNetTutar.Text) + durum >= e_lim Then
                         uyari = MsgBox("Uyarı : " + Chr(13) + FormatNumber(durum, 2) + Chr(13) + "Ebelge Limiti Aşılmaktadır. Devam Edilsin Mi?" + Chr(13) + "Dizin : " + Chr(13) + Application.ExecutablePath & Chr(13) & "Gecerli Modul : Fatura\Satıs Faturası", MsgBoxStyle.Critical + vbMsgBoxHelpButton + MsgBoxStyle.YesNo, "© Cyletix Yazılım")
                         If uyari <> vbYes Then Exit Sub
                     End If
@@ -102,7 +102,7 @@ ek:             Dim sorgu As String
                 ' to '1'. The update runs only when a live header (F=0) exists, and it is wrapped
                 ' in its own transaction. Afterwards, only the rows written below carry F=0 for
                 ' this IslemNo. TBL_IADEFAT names its company column SirketKodu, not Sirket_Kodu.
-                sorgu = "declare @sayi as int" + Chr(13) + "BEGIN TRAN " + Chr(13) + "set @sayi=(select count(IslemNo) from tbl_sgfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " + Chr(13) + "if @sayi>0 begin" + Chr(13) +
+                sorgu = "SET XACT_ABORT ON declare @sayi as int" + Chr(13) + "BEGIN TRAN " + Chr(13) + "set @sayi=(select count(IslemNo) from tbl_sgfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " + Chr(13) + "if @sayi>0 begin" + Chr(13) +
                     " UPDATE TBLCARIHAR    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0    AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SGFATURA  SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SDFATURA  SET F='1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_IADEFAT   SET F='1' WHERE IslemNo=@IslemNo AND SirketKodu=@Sirket_Kodu  UPDATE TBLSTHARK     SET F='1' ,Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo    AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLKASAISL   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu" + Chr(13) +
                     " END COMMIT TRAN"
                 sorgukomut = New SqlCommand(sorgu, baglanti)
