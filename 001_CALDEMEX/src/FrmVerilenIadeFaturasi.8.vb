@@ -530,11 +530,10 @@ Partial Public Class FrmVerilenIadeFaturasi
             For index = 0 To DataGridKalemler.Columns.Count - 1
                 tumlist.Items.Add(DataGridKalemler.Columns.Item(index).Name)
             Next
-            ' An empty stored value splits into a single "" entry, which is then added to
-            ' SecilenList.
+            ' An empty stored value splits into a single "" entry, which is skipped.
             Dim intArr As Object = Split(kolonlar, ",", -1, CompareMethod.Text)
             For i As Integer = 0 To UBound(intArr)
-                SecilenList.Items.Add(intArr(i))
+                If CStr(intArr(i)) <> "" Then SecilenList.Items.Add(intArr(i))
             Next
             For Each item In tumlist.Items
                 ' The match is exact, so stored names must equal the grid's column names.
