@@ -33,9 +33,10 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
     ''' </summary>
     Sub TasiyiciBilgileriSorgula(ByVal vkntckn As String)
 
-        ' Rows are filtered by the current company. When several rows match, each one overwrites
-        ' the fields and the last row read wins. No match leaves the previous values in place.
-        Using komut As New SqlCommand("Select * From TBLCARI WHERE (@vkntckn IN (TC_Kimlik_No + Vergi_Kimlik_No) ) AND Sirket_Kodu=@Sirket_Kodu", Baglanti)
+        ' Rows are filtered by the current company. A row matches when TC_Kimlik_No or
+        ' Vergi_Kimlik_No equals the given number, or both joined do. When several rows match, each
+        ' one overwrites the fields and the last row read wins. No match leaves the previous values.
+        Using komut As New SqlCommand("Select * From TBLCARI WHERE (@vkntckn IN (TC_Kimlik_No + Vergi_Kimlik_No, NULLIF(TC_Kimlik_No, ''), NULLIF(Vergi_Kimlik_No, '')) ) AND Sirket_Kodu=@Sirket_Kodu", Baglanti)
             ' A null id is sent as an empty string so the parameter always carries a value.
             komut.Parameters.AddWithValue("@vkntckn", If(vkntckn, ""))
             komut.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
@@ -120,9 +121,8 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                 .Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
                 .Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
                 .Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
-            End If
-
-            If cari_tipi = "Satıcı" Or cari_tipi = "Diger" Then
+            Else
+                ' Satıcı, Diger and any other type, an empty one included.
                 .Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
                 .Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
                 .Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
@@ -382,10 +382,9 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         Dim i As Integer
         If SecilenList.Items.Count > 0 Then
             For i = 0 To SecilenList.Items.Count - 1
-                ' Each name is put in front, so A, B, C becomes "C,B,A," and the trailing comma is
-                ' cut below. The stored order is the reverse of the list, and it flips again each
-                ' time it is loaded and saved.
-                kolonlar = SecilenList.Items(i).ToString & "," & kolonlar
+                ' Each name is put after the previous ones, so A, B, C becomes "A,B,C," and the
+                ' trailing comma is cut below. The stored order is the order of the list.
+                kolonlar = kolonlar & SecilenList.Items(i).ToString & ","
             Next
             kolonlar = kolonlar.Remove(Len(kolonlar) - 1, 1)
         Else
@@ -468,10 +467,10 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                 cols.Items.Add(DataGridKalemler.Columns(i).Name)
 
             Next
-            ' An empty setting still yields one empty entry in the selected list.
+            ' An empty setting yields one empty entry, which is skipped.
             k = Split(columns, ",", -1, CompareMethod.Text)
             For i = 0 To UBound(k)
-                SecilenList.Items.Add(k(i))
+                If CStr(k(i)) <> "" Then SecilenList.Items.Add(k(i))
             Next
 
             ' Grid columns absent from the saved setting go to the removed list. Saved names that
