@@ -19,8 +19,8 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
             Me.cols.Items.Add(DataGridKalemler.Columns(s).Name)
         Next
 
-        ' Splitting an empty string gives one blank entry. Every grid column then lands in the
-        ' removed list and is hidden.
+        ' Splitting an empty string gives one blank entry. With no saved list no grid column is
+        ' hidden below.
         Dim r = Split(sonuc, ",", -1, CompareMethod.Text)
         For s = 0 To UBound(r)
             SecilenList.Items.Add(r(s))
@@ -28,7 +28,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         For Each it As Object In cols.Items
             ' Names must match column names exactly; a space after a comma in the saved list stops
             ' that column from matching.
-            If Not SecilenList.Items.Contains(it) Then
+            If sonuc <> "" AndAlso Not SecilenList.Items.Contains(it) Then
                 KaldirilanList.Items.Add(it)
                 DataGridKalemler.Columns(it.ToString).Visible = False
             End If
