@@ -40,11 +40,11 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         ' Birim2_Miktar 12 gives 30.00 per Birim2.
                         indirimlubirim = DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = indirimlubirim
-                        ' Puan is multiplied by the conversion factor and by Miktar, then written
-                        ' back into Puan, so a later unit change starts from this scaled figure.
-                        ' Example: Puan 2, Birim2_Miktar 12 and Miktar 3 give 72 points; with
-                        ' Birim_Deger 0.01, Puan_Degeri is 0.72.
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        ' Puan is multiplied by the conversion factor, then written back into
+                        ' Puan, so a later unit change starts from this scaled figure.
+                        ' Example: Puan 2 and Birim2_Miktar 12 give 24 points; with
+                        ' Birim_Deger 0.01, Puan_Degeri is 0.24.
+                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -55,7 +55,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         ' 300.00.
                         indirimlubirim = DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = indirimlubirim
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value) * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value)
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -67,7 +67,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         ' From here on the price is stored as text rounded to two decimals, while
                         ' the first two branches store an unrounded Double.
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(ll, 2), 2)
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -77,7 +77,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         Dim aa As Double = DataGridView4.Item("Satis_Fiyati1", 0).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim ll As Double = aa
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(ll, 2), 2)
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value)
+                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -87,7 +87,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         Dim aa As Double = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim ll As Double = aa
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(ll, 2), 2)
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -96,18 +96,18 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         Dim aa As Double = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim ll As Double = aa
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(ll, 2), 2)
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
                     End If
                     ' When the unit is unchanged and equal to Birim1, the price resets to the card
-                    ' price and Puan is still multiplied by Miktar.
+                    ' price and Puan is kept as it is.
                     If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
                         Dim ptn As Double
                         Dim pdegeri As Double
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
-                        ptn = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        ptn = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value
                         pdegeri = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
