@@ -490,7 +490,8 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
         anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po1, New StringFormat())
-        If Count < NoOfItems Then
+        ' With no line rows Count stays 0, so the empty grid must not ask for another page.
+        If DataGridView2.RowCount > 0 AndAlso Count < NoOfItems Then
             e.HasMorePages = True
             pcount += 1
             cons += LineCount
