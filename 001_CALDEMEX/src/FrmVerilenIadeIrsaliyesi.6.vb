@@ -16,9 +16,9 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         ' Its discounts are the 'Indirim' rows that share its ID. Their amounts are summed, and
         ' their Indirim values are joined with spaces into IskontoOrani. Example: Tutar 1000,
         ' discounts 100, Miktar 10, Kdv 20, Vergi_Orani 50 gives TutarIndirimliKdvHaric 900, unit
-        ' price 90, NetBirimFiyat 108, VAT 180 and NetTutar 900 + 180 - 90 = 990. NetTutar always
-        ' takes off the Vergi_Orani share of VAT, but TevkifatTutari holds it only for tax code
-        ' '9015' and is 0 otherwise. A Miktar of 0 makes the unit-price division fail.
+        ' price 90, NetBirimFiyat 108, VAT 180 and, for tax code '9015', NetTutar 900 + 180 - 90 = 990.
+        ' Only '9015' takes off the Vergi_Orani share of VAT, as TevkifatTutari. A Miktar of 0
+        ' gives a unit price of 0.
         _fatura = " declare @primary as varchar(50) " & _
                             "declare @kdv as tinyint " & _
                             "declare @StokKodu as varchar(50) " & _
@@ -48,10 +48,10 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                             " WHILE @@FETCH_STATUS <> -1 " & _
                             "          begin " & _
                             " set @iskontoorani=REPLACE(ISNULL((SELECT  Indirim as [data()] FROM TBL_SDIRSALIYE where Tur='Indirim' AND ID=@primary FOR XML PATH('')),''),' ',' ' )  " & _
-                            " set @BirimFiyatIndirimliKdvHaric =(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDIRSALIYE WHERE Tur='Indirim' AND ID=@primary ),0))/@miktar " & _
+                            " set @BirimFiyatIndirimliKdvHaric =ISNULL((@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDIRSALIYE WHERE Tur='Indirim' AND ID=@primary ),0))/NULLIF(@miktar,0),0) " & _
                             "set @NetBirimFiyat=@BirimFiyatIndirimliKdvHaric+((@BirimFiyatIndirimliKdvHaric*@kdv)/100) " & _
                             "set @TutarIndirimliKdvHaric=(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDIRSALIYE WHERE Tur='Indirim' AND ID=@primary ),0))  " & _
-                            "set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-((((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100)) " & _
+                            "set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-(CASE WHEN @vergikodu='9015' THEN (((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100 ELSE 0 END)) " & _
                             "if (@vergikodu='9015')  " & _
                             "   begin " & _
                             "   set @TevkifatTutari=(((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100 " & _
@@ -77,17 +77,19 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         PrintPreviewDialog1.Document = PrintDocument1
         ' The chosen printer is copied into PrintDocument1 before the preview opens, so printing
         ' from the preview uses it.
-        Me.PrintDialog1.ShowDialog()
+        If Me.PrintDialog1.ShowDialog() = DialogResult.OK Then
         Me.PrintDocument1.PrinterSettings.PrinterName = Me.PrintDialog1.PrinterSettings.PrinterName
         Me.PrintPreviewDialog1.ShowDialog()
+        End If
 
 
-        ' Runs only after the preview closes, so the rows inserted above are removed once printing
-        ' is done.
-        Dim sqlsil As String = "DELETE  FROM TBLIRSKALEM WHERE IslemNo=@prmIslemNoFiltre "
+        ' Runs only after the dialogs close, so the rows inserted above (this IslemNo and
+        ' company) are removed once printing is done or cancelled.
+        Dim sqlsil As String = "DELETE  FROM TBLIRSKALEM WHERE IslemNo=@prmIslemNoFiltre AND SirketKodu=@prmSirketKoduFiltre "
 
         Dim sil As New SqlCommand(sqlsil, baglanti)
         sil.Parameters.AddWithValue("@prmIslemNoFiltre", TxtIslemNo.Text)
+        sil.Parameters.AddWithValue("@prmSirketKoduFiltre", FrmGiris.txtsubekodu.Text)
         Dim da3 As New SqlDataAdapter(sil)
         sil.ExecuteNonQuery()
 
@@ -173,9 +175,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
     Sub irsaliyenokontrol()
 
         Dim bul_degistir As String
-        ' Once uyarildimi is True this check is skipped on every later call, because the Else
-        ' branch that clears it is inside the check.
-        If Len(txtirsaliyeno.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
+        If Len(txtirsaliyeno.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
             ' Single quotes are doubled so the text stays inside the SQL literals. "-1" is what
             ' comes back when no row matches.
             strdeger_al("Select RTRIM(Irsaliye_No)" + " AS Irsaliye_No From TBL_SGIRSALIYE where RTRIM(Irsaliye_No)='" & Replace(txtirsaliyeno.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Irsaliye_No", "-1", bul_degistir)
