@@ -42,7 +42,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
             ' when the TBLSRKT settings read at the posting step are 1. The GETDATE call is split
             ' over two string pieces but joins into GETDATE(). Only this batch runs inside BEGIN
             ' TRAN; the inserts and updates that follow are separate commands.
-            Dim sorgu As String = "declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from TBL_SGIRSALIYE where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 begin" & vbCr & "  UPDATE TBL_SGIRSALIYE SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0  AND Sirket_Kodu=@Sirket_Kodu  " _
+            Dim sorgu As String = "SET XACT_ABORT ON declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from TBL_SGIRSALIYE where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 begin" & vbCr & "  UPDATE TBL_SGIRSALIYE SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0  AND Sirket_Kodu=@Sirket_Kodu  " _
                 & " UPDATE TBL_SDIRSALIYE SET F='1' WHERE IslemNo=@IslemNo AND F=0  AND Sirket_Kodu=@Sirket_Kodu  " _
                 & "declare @izin bit " _
                 & " select @izin=(select Ch_Irs_Degeri from TBLSRKT where Sirket_Kodu=@Sirket_Kodu) " _
