@@ -456,12 +456,16 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
     Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
 
         ' If the first call throws, for example because no list item is focused, the list is
-        ' selected and the call is tried once more. A second failure is not caught here.
+        ' selected and the call is tried once more. A second failure is shown to the user.
         Try
             Irsaliye_Hazırla(ListView1.FocusedItem.Text, txtirsaliyeno.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
         Catch ex As Exception
             ListView1.Select()
-            Irsaliye_Hazırla(ListView1.FocusedItem.Text, txtirsaliyeno.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
+            Try
+                Irsaliye_Hazırla(ListView1.FocusedItem.Text, txtirsaliyeno.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
         End Try
 
     End Sub
@@ -472,7 +476,11 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
             Irsaliye_Hazırla(ListView1.FocusedItem.Text, txtirsaliyeno.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
         Catch ex As Exception
             ListView1.Select()
-            Irsaliye_Hazırla(ListView1.FocusedItem.Text, txtirsaliyeno.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
+            Try
+                Irsaliye_Hazırla(ListView1.FocusedItem.Text, txtirsaliyeno.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
         End Try
 
 
