@@ -263,7 +263,7 @@ Public Class FrmCariHesapFisleri
         Dim Karar As Integer = MsgBox("Uyarı : " & vbCr & "Seçili Kayıt Tüm Baglantıları ile Silinecektir. Devam Edilsin Mi ?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Cari\Cari Hesap Fişleri", MsgBoxStyle.Information + vbYesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
         If Karar = vbYes Then
             Dim numara As String = DataGridView1.Item("Fis_No", DataGridView1.CurrentCell.RowIndex).Value
-            Dim stm As String = "BEGIN TRAN" & vbCr & "UPDATE TBLKASAISL SET F='1'," & "Kullanici=@Kullanici," & "KayitTarihi=GETDATE() WHERE Belge_No=@Numara AND F=0 AND Sirket_Kodu=@Sirket_Kodu UPDATE TBLNAKIT SET F='1'  WHERE Fis_No=@Numara AND F=0 AND " & " Sirket_Kodu=@Sirket_Kodu UPDATE TBLCARIHAR SET F='1'," & "Kullanici=@Kullanici," & "KayitTarihi=GETDATE() WHERE Fis_No=@Numara AND F=0 AND Sirket_Kodu=@Sirket_Kodu " & vbCr & "COMMIT TRAN"
+            Dim stm As String = "SET XACT_ABORT ON BEGIN TRAN" & vbCr & "UPDATE TBLKASAISL SET F='1'," & "Kullanici=@Kullanici," & "KayitTarihi=GETDATE() WHERE Belge_No=@Numara AND F=0 AND Sirket_Kodu=@Sirket_Kodu UPDATE TBLNAKIT SET F='1'  WHERE Fis_No=@Numara AND F=0 AND " & " Sirket_Kodu=@Sirket_Kodu UPDATE TBLCARIHAR SET F='1'," & "Kullanici=@Kullanici," & "KayitTarihi=GETDATE() WHERE Fis_No=@Numara AND F=0 AND Sirket_Kodu=@Sirket_Kodu " & vbCr & "COMMIT TRAN"
             Dim cmm As New SqlCommand(stm, baglanti)
             cmm.Parameters.AddWithValue("@Kullanici", FrmGiris.TxtKullaniciAdi.Text)
             cmm.Parameters.AddWithValue("@Numara", If(numara, ""))
