@@ -394,7 +394,7 @@ Partial Public Class FrmCariKart
             ' the columns TBLCARI takes on insert; a column added to the table breaks or shifts
             ' the copy. Cari_Kod is replaced by the new code, the last two values by the current
             ' user and GETDATE(), and every other column is copied as it is.
-            Dim C_Kopyalama As String = "BEGIN TRAN       declare @Yeni_Cari_Kod as varchar(50)  set @Yeni_Cari_Kod =@CariKod  INSERT INTO TBLCARI  Select @Yeni_Cari_Kod,[Cari_Adi],[Adres],[Ulke_Kodu],[Ulke],[Il_Kodu],[Il],[Ilce_Kodu],[Ilce],[Posta_Kodu],[Sahis_Sirketi],[Ad],[Soyad],[Vergi_Dairesi],[TC_Kimlik_No],[Vergi_Kimlik_No],[Telefon1],[Telefon1_Dahili],[Telefon2],[Telefon2_Dahili],[Cep_Telefonu],[Fax],[Fax_Dahili],[Ilgili_Kisi],[E_Posta],[Web_Sayfa],[Cari_Tipi],[Plasiyer_Kodu],[Plasiyer_Adi],[Mutabakat_Tarihi],[Vade_Gunu],[Iskonto_Orani],[Fiyat_Turu],[Hesap_Limiti],[Kilit],[Resim],[Aciklama],[Sirket_Kodu],[Trans],[Cari_Grup],[Senaryo],[E_Fatura],[TIG_Kodu],@Kullanici,GETDATE() FROM TBLCARI   WHERE Primary_Key='" & anahtar & "' COMMIT TRAN"
+            Dim C_Kopyalama As String = "SET XACT_ABORT ON BEGIN TRAN       declare @Yeni_Cari_Kod as varchar(50)  set @Yeni_Cari_Kod =@CariKod  INSERT INTO TBLCARI  Select @Yeni_Cari_Kod,[Cari_Adi],[Adres],[Ulke_Kodu],[Ulke],[Il_Kodu],[Il],[Ilce_Kodu],[Ilce],[Posta_Kodu],[Sahis_Sirketi],[Ad],[Soyad],[Vergi_Dairesi],[TC_Kimlik_No],[Vergi_Kimlik_No],[Telefon1],[Telefon1_Dahili],[Telefon2],[Telefon2_Dahili],[Cep_Telefonu],[Fax],[Fax_Dahili],[Ilgili_Kisi],[E_Posta],[Web_Sayfa],[Cari_Tipi],[Plasiyer_Kodu],[Plasiyer_Adi],[Mutabakat_Tarihi],[Vade_Gunu],[Iskonto_Orani],[Fiyat_Turu],[Hesap_Limiti],[Kilit],[Resim],[Aciklama],[Sirket_Kodu],[Trans],[Cari_Grup],[Senaryo],[E_Fatura],[TIG_Kodu],@Kullanici,GETDATE() FROM TBLCARI   WHERE Primary_Key='" & anahtar & "' COMMIT TRAN"
             Dim k_kopyalama As New SqlCommand(C_Kopyalama, baglanti)
             k_kopyalama.Parameters.AddWithValue("@CariKod", strCariKod)
             k_kopyalama.Parameters.AddWithValue("@Kullanici", FrmGiris.TxtKullaniciAdi.Text)
@@ -494,11 +494,15 @@ Partial Public Class FrmCariKart
     Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         Try
             ' Any exception, including one thrown inside Mutabakat_Hazırla, causes one retry after
-            ' selecting ListView1; a second failure is not caught.
+            ' selecting ListView1; a second failure is shown to the user.
             Mutabakat_Hazırla(ListView1.FocusedItem.Text, DataGridCariListe.Item("Cari_Kod", DataGridCariListe.CurrentCell.RowIndex).Value, "design")
         Catch ex As Exception
             ListView1.Select()
-            Mutabakat_Hazırla(ListView1.FocusedItem.Text, DataGridCariListe.Item("Cari_Kod", DataGridCariListe.CurrentCell.RowIndex).Value, "design")
+            Try
+                Mutabakat_Hazırla(ListView1.FocusedItem.Text, DataGridCariListe.Item("Cari_Kod", DataGridCariListe.CurrentCell.RowIndex).Value, "design")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
         End Try
     End Sub
 
@@ -507,7 +511,11 @@ Partial Public Class FrmCariKart
             Mutabakat_Hazırla(ListView1.FocusedItem.Text, DataGridCariListe.Item("Cari_Kod", DataGridCariListe.CurrentCell.RowIndex).Value, "show")
         Catch ex As Exception
             ListView1.Select()
-            Mutabakat_Hazırla(ListView1.FocusedItem.Text, DataGridCariListe.Item("Cari_Kod", DataGridCariListe.CurrentCell.RowIndex).Value, "show")
+            Try
+                Mutabakat_Hazırla(ListView1.FocusedItem.Text, DataGridCariListe.Item("Cari_Kod", DataGridCariListe.CurrentCell.RowIndex).Value, "show")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
         End Try
     End Sub
 
