@@ -309,7 +309,7 @@ Public Class FrmHizliIslemFisi
                     ' transaction number in the current-account, cash and till ledgers are flagged
                     ' F=1 in one transaction, and every grid row is then inserted again as a new
                     ' F=0 row. The reload queries in Fisleri_Getir read only F=0 rows.
-                    Dim sorgu As String = "BEGIN TRAN " & vbCr & _
+                    Dim sorgu As String = "SET XACT_ABORT ON BEGIN TRAN " & vbCr & _
                     " UPDATE TBLCARIHAR SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo" & " AND F=0 AND Sirket_Kodu=@Sirket_Kodu " & _
                      " UPDATE TBLNAKIT SET F='1' WHERE IslemNo=@IslemNo" & " AND F=0 AND Sirket_Kodu=@Sirket_Kodu " & _
                      " UPDATE TBLKASAISL SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@IslemNo" & " AND F=0 AND Sirket_Kodu=@Sirket_Kodu" & _
