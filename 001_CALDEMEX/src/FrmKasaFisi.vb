@@ -22,7 +22,7 @@ Public Class FrmKasaFisi
         ' therefore replaces the earlier version instead of adding to it. This must run before the
         ' INSERTs: run after them, it would flag the rows just written. The transaction begun
         ' here stays open across the INSERTs below and is committed only once new live rows exist.
-        Dim F As New SqlCommand("BEGIN TRAN " & vbCr & " UPDATE TBLKASAISL   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@Islem_No AND F=0 AND Sirket_Kodu=@Sirket_Kodu", baglanti)
+        Dim F As New SqlCommand("SET XACT_ABORT ON BEGIN TRAN " & vbCr & " UPDATE TBLKASAISL   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@Islem_No AND F=0 AND Sirket_Kodu=@Sirket_Kodu", baglanti)
         F.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
         F.Parameters.Add("@Islem_No", SqlDbType.VarChar, 50).Value = txtIslemNo.Text
         ' Every read and write in this form is scoped to the company code taken from the login
