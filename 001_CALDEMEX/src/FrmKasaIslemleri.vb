@@ -575,7 +575,7 @@ Public Class FrmKasaIslemleri
         If sonuc = 6 Then
             If DataGridKasaIslemler.CurrentCell Is Nothing Then Exit Sub
             Dim secilenfis As String = DataGridKasaIslemler.Item("Islem_No", DataGridKasaIslemler.CurrentCell.RowIndex).Value
-            Dim deletekomutu As String = "BEGIN TRAN" & vbCr &
+            Dim deletekomutu As String = "SET XACT_ABORT ON BEGIN TRAN" & vbCr &
         "UPDATE TBLKASAISL SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@IslemNo AND F=0 AND Sirket_Kodu=@SirketKodu " &
         "UPDATE TBLNAKIT SET F='1'  WHERE IslemNo=@IslemNo AND F=0 AND  Sirket_Kodu=@SirketKodu " &
         "UPDATE TBLCARIHAR SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@SirketKodu " & vbCr &
