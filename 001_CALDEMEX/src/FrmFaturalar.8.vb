@@ -8,7 +8,7 @@ Partial Public Class FrmFaturalar
         Dim tsorgu As String
 
         ' This batch copies each non-discount line of the invoice into tblftkalem with its
-        ' discounts, VAT and withholding worked out. A line with Miktar 0 gets no unit price.
+        ' discounts, VAT and withholding worked out. A line with Miktar 0 gets unit price 0.
         tsorgu = " declare @primary as varchar(50) " _
                 & "declare @kdv as tinyint " _
                 & "declare @StokKodu as varchar(50) " _
@@ -39,13 +39,14 @@ Partial Public Class FrmFaturalar
               & "    WHILE @@FETCH_STATUS <> -1       " _
               & "    begin " _
               & " set @iskontoorani=REPLACE(ISNULL((SELECT  Indirim as [data()] FROM TBL_SDFATURA where Tur='Indirim' AND ID=@primary FOR XML PATH('')),''),' ',' ' ) " _
-              & " set @BirimFiyatIndirimliKdvHaric =(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/NULLIF(@miktar,0)" _
+              & " set @BirimFiyatIndirimliKdvHaric =ISNULL((@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/NULLIF(@miktar,0),0)" _
               & " set @NetBirimFiyat=@BirimFiyatIndirimliKdvHaric+((@BirimFiyatIndirimliKdvHaric*@kdv)/100)" _
               & " set @TutarIndirimliKdvHaric=(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))" _
-              & " set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-((((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100))" _
+              & " set @NetTutar=@TutarIndirimliKdvHaric+((@TutarIndirimliKdvHaric*@kdv)/100)" _
               & " if (@vergikodu='9015')" _
               & "    begin" _
               & "    set @TevkifatTutari=(((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100" _
+              & "    set @NetTutar=@NetTutar-@TevkifatTutari" _
               & "    end" _
               & " else" _
               & " begin" _
