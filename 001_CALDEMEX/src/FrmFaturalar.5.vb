@@ -476,9 +476,13 @@ Partial Public Class FrmFaturalar
 
     Private Sub Button16_Click(sender As Object, e As EventArgs) Handles Button16.Click
 
-        ' ListView1.FocusedItem must not be Nothing, or this throws. "design" is passed as the
-        ' mode.
+        ' With ListView1.FocusedItem Nothing this throws and the error is shown. "design" is
+        ' passed as the mode.
+        Try
         Fatura_Hazırla(Me.ListView1.FocusedItem.Text, Me.DataGridSatisFaturalari.Item("IslemNo", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Kodu", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Adi", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, FrmGiris.txtsubekodu.Text, "design")
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
 
     End Sub
 
@@ -490,11 +494,15 @@ Partial Public Class FrmFaturalar
         Try
 
             ' On any failure ListView1 gets focus and the same call is made once more. A second
-            ' failure is not caught.
+            ' failure is shown to the user.
             Fatura_Hazırla(Me.ListView1.FocusedItem.Text, Me.DataGridSatisFaturalari.Item("IslemNo", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Kodu", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Adi", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, FrmGiris.txtsubekodu.Text, "show")
         Catch ex As Exception
             Me.ListView1.Select()
-            Fatura_Hazırla(Me.ListView1.FocusedItem.Text, Me.DataGridSatisFaturalari.Item("IslemNo", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Kodu", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Adi", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, FrmGiris.txtsubekodu.Text, "show")
+            Try
+                Fatura_Hazırla(Me.ListView1.FocusedItem.Text, Me.DataGridSatisFaturalari.Item("IslemNo", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Kodu", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Adi", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, FrmGiris.txtsubekodu.Text, "show")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
 
         End Try
 
