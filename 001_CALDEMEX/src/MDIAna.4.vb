@@ -514,9 +514,9 @@ Partial Public Class MDIAna
 
     Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
         ' rapor decides which report is built; a value matching none of these does nothing.
+        Try
         If rapor = "kritikseviye" Then
-            ' FocusedItem is Nothing when no item has focus, so an item must be focused before
-            ' this button is used.
+            ' FocusedItem is Nothing when no item has focus; the error is then shown.
             ListView1.Select()
             KritikSeviyeStokRaporuHazirla(ListView1.FocusedItem.Text, "show")
 
@@ -531,6 +531,9 @@ Partial Public Class MDIAna
             TETTSKTRaporuHazirla(ListView1.FocusedItem.Text, "show")
 
         End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
 
     End Sub
 
