@@ -111,11 +111,12 @@ Partial Public Class MDIAna
 
     ''' <summary>
     ''' Opens the designer for the design file named by the item focused in ListView1. With no
-    ''' focused item FocusedItem is Nothing and reading its Text throws.
+    ''' focused item FocusedItem is Nothing and reading its Text throws; the error is shown.
     ''' </summary>
     Private Sub Button16_Click(sender As Object, e As EventArgs) Handles Button16.Click
         ' The checks compare rapor exactly, case and spaces included. Because rapor holds one
         ' value, at most one branch runs.
+        Try
         If rapor = "kritikseviye" Then
 
             ListView1.Select()
@@ -134,6 +135,9 @@ Partial Public Class MDIAna
             TETTSKTRaporuHazirla(ListView1.FocusedItem.Text, "design")
 
         End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
     End Sub
 
     Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
