@@ -99,7 +99,7 @@ Public Class FrmStokListesi
 
 
         Dim KolonList As String
-        ' The saved column list is kept per user and per branch code. An empty result hides every
+        ' The saved column list is kept per user and per branch code. An empty result hides no
         ' column, as described below.
         strdeger_al("SELECT StokListesiAlanlari FROM TBLKLLNC WHERE Kullanici_kodu='" & SqlMetni(FrmGiris.KullaniciKodu) & "' AND Sirket_Kodu='" & SqlMetni(FrmGiris.txtsubekodu.Text) & "'", "StokListesiAlanlari", "", KolonList)
 
@@ -109,9 +109,9 @@ Public Class FrmStokListesi
             cols.Items.Add(DataGridStoklar.Columns(i).Name)
         Next
         Dim secilenKolonlar As Object
-        ' Split on an empty or missing value gives one empty element. Saved names are matched to
-        ' column names by exact, case-sensitive string equality, so a name that differs only in
-        ' case counts as not selected.
+        ' Split on an empty or missing value gives one empty element; then no column is hidden
+        ' below. Saved names are matched to column names by exact, case-sensitive string
+        ' equality, so a name that differs only in case counts as not selected.
         secilenKolonlar = Split(KolonList, ",", -1, CompareMethod.Text)
         ' Appends without clearing, so SecilenList has to be empty when Hizala runs.
         For i = 0 To UBound(secilenKolonlar)
@@ -120,7 +120,7 @@ Public Class FrmStokListesi
         ' cols is the class-level list declared further down. It has to be filled here because the
         ' save button sets visibility from it.
         For Each item In cols.Items
-            If SecilenList.Items.Contains(item) = False Then
+            If KolonList <> "" AndAlso SecilenList.Items.Contains(item) = False Then
                 KaldirilanList.Items.Add(item)
                 DataGridStoklar.Columns(item.ToString).Visible = False
             End If
@@ -760,18 +760,16 @@ Public Class FrmStokListesi
         If SecilenList.Items.Count > 0 Then
             Dim i As Integer
             For i = 0 To SecilenList.Items.Count - 1
-                ' Each name goes in front of the text built so far, so the saved order is the
-                ' reverse of the list. Items A, B, C give "C,B,A," before the trailing comma is
-                ' cut.
-                KolonYazi = SecilenList.Items(i).ToString + "," + KolonYazi
+                ' Each name goes after the text built so far, so the saved order is the order
+                ' of the list. Items A, B, C give "A,B,C," before the trailing comma is cut.
+                KolonYazi = KolonYazi + SecilenList.Items(i).ToString + ","
             Next
             ' Drops the one trailing comma. This branch runs only with at least one item, so the
             ' text here is never empty.
             KolonYazi = KolonYazi.Remove(Len(KolonYazi) - 1, 1)
         Else
-            ' An empty text is saved when nothing is selected. On the next load Split turns it
-            ' into one empty name that matches no column, so every column of the grid starts
-            ' hidden.
+            ' An empty text is saved when nothing is selected. On the next load it counts as no
+            ' saved list, so no column of the grid starts hidden.
             KolonYazi = ""
         End If
         For Each item In cols.Items
@@ -811,7 +809,7 @@ Public Class FrmStokListesi
             Dim secilenKolonlar As Object
             secilenKolonlar = Split(KolonList, ",", -1, CompareMethod.Text)
             For i = 0 To UBound(secilenKolonlar)
-                SecilenList.Items.Add(secilenKolonlar(i))
+                If CStr(secilenKolonlar(i)) <> "" Then SecilenList.Items.Add(secilenKolonlar(i))
             Next
             For Each item In cols.Items
                 If SecilenList.Items.Contains(item) = False Then
