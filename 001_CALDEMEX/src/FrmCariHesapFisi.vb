@@ -992,8 +992,8 @@ Public Class FrmCariHesapFisi
         Label3.ForeColor = Color.Black
     End Sub
     ''' <summary>
-    ''' Fills ComboBox3 from TBLDOVKUR through the hidden DataGridView2. At least one currency for
-    ''' the branch is required: with none, SelectedIndex = 0 throws.
+    ''' Fills ComboBox3 from TBLDOVKUR through the hidden DataGridView2. With no currency for the
+    ''' branch nothing is selected.
     ''' </summary>
     Public Sub Dovizleri_Getir()
         Dim bindcr4 = New BindingSource
@@ -1010,7 +1010,7 @@ Public Class FrmCariHesapFisi
         For x = 0 To bindcr4.Count - 1
             ComboBox3.Items.Add(DataGridView2.Item("Sembol", x).Value)
         Next
-        ComboBox3.SelectedIndex = 0
+        If ComboBox3.Items.Count > 0 Then ComboBox3.SelectedIndex = 0
     End Sub
     ''' <summary>
     ''' Every parameter is sent as VarChar(250) text; Nothing and DBNull become "".
