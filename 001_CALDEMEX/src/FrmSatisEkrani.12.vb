@@ -281,7 +281,7 @@ Partial Public Class FrmSatisEkrani
         CboxDovizTuru.DataSource = Dovizler()
         CboxDovizTuru.DisplayMember = "Sembol"
         CboxDovizTuru.ValueMember = "Primary_Key"
-        CboxDovizTuru.SelectedIndex = 0
+        If CboxDovizTuru.Items.Count > 0 Then CboxDovizTuru.SelectedIndex = 0
         TextBox16.Text = FormatNumber(0, 2)
         Me.AsilHsira = seri + kod1 + ayrac + kod2
         TextBox7.Text = seri + kod1 + ayrac + kod2
