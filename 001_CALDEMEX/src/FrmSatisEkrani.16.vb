@@ -157,8 +157,8 @@ Partial Public Class FrmSatisEkrani
         DataGridKurlar.Rows.Clear()
         DataGridKurlar.Columns.Clear()
         PanelOdeme.Visible = 0
-        ' Needs at least one currency item. Otherwise setting index 0 throws.
-        CboxDovizTuru.SelectedIndex = 0
+        ' With no currency item nothing is selected, as index 0 would throw.
+        If CboxDovizTuru.Items.Count > 0 Then CboxDovizTuru.SelectedIndex = 0
         PanelOdeme.Visible = False
         SplitContainer1.Visible = True
         SplitContainer3.Visible = True
