@@ -388,9 +388,7 @@ Partial Public Class FrmSatisEkrani
         Next
 
         Dim cariturumu As String
-        ' cariturumu must come back as "Alıcı", "Kefil", "Satıcı" or "Diger". For any other value
-        ' the three balance parameters below are never added and the account insert fails. It also
-        ' decides which side card payments are booked on further down.
+        ' cariturumu decides which side card payments are booked on further down.
         strdeger_al("SELECT Cari_Tipi FROM TBLCARI WHERE Cari_Kod='" & Fat_Txt_CariKod.Text.Replace("'", "''") & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text.Replace("'", "''") & "'", "Cari_Tipi", "", cariturumu)
 
         Dim sorgucarihar As String =
@@ -405,15 +403,14 @@ Partial Public Class FrmSatisEkrani
         komutcarihar.Parameters.Add("@Aciklama", SqlDbType.VarChar, 250).Value = "SATIS FATURASI"
         komutcarihar.Parameters.Add("@Doviz_Turu", SqlDbType.VarChar, 50).Value = "TL"
         komutcarihar.Parameters.Add("@Vade_Tarihi", SqlDbType.DateTime).Value = Now
-        ' Every accepted account type gets the same values. The net total is debited and the
+        ' Every account type gets the same values. The net total is debited and the
         ' payments loop later credits what was paid. For example, a net of 500 with a 200 cash
         ' payment leaves 300 open on the account.
         If cariturumu = "Alıcı" Or cariturumu = "Kefil" Then
             komutcarihar.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = toplamnet
             komutcarihar.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
             komutcarihar.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
-        End If
-        If cariturumu = "Satıcı" Or cariturumu = "Diger" Then
+        Else
             komutcarihar.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = toplamnet
             komutcarihar.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
             komutcarihar.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
