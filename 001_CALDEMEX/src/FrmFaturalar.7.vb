@@ -456,7 +456,7 @@ Partial Public Class FrmFaturalar
         sabit_font.Dispose()
         kalem.Dispose()
 
-        If counter < Total_Page Then
+        If ykey1 > 0 AndAlso counter < Total_Page Then
             e.HasMorePages = True
             pcount += 1
             cons += ykey1
