@@ -307,6 +307,26 @@ Public Class PosTests
         Assert.Equal("C2", TestDb.Deger("SELECT Cari_Kod FROM TBLCARIHAR WHERE Borc_Bakiye=10"))
     End Sub
 
+    <Fact>
+    Public Sub Tipi_bos_kayitli_musteriye_kesilen_fatura_cariye_borc_yazar()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806")
+        SatisKayitlari()
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Vergi_Kimlik_No, Cari_Tipi, Kilit, Sirket_Kodu) VALUES ('C1', 'ESKI LTD.', '1234567890', '', 'Etkin Degil', @p0)", TestDb.SirketKodu)
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFatura.PerformClick()
+        se.Fat_TxtVKNTCKN.Text = "1234567890"
+        se.Fat_Btn_Sorgula.PerformClick()
+        se.BtnHizliCariKaydet.PerformClick()
+        se.BtnFisSonlandir.PerformClick()
+        TestOrtam.Bekle(200)
+        Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='C1'")))
+    End Sub
+
     ' ---- rules and branches the jobs rest on ----
 
     <Fact>
