@@ -457,9 +457,9 @@ Partial Public Class FrmVerilenIadeFaturasi
         Dim secilenKolon As String
         If SecilenList.Items.Count > 0 Then
             For index = 0 To SecilenList.Items.Count - 1
-                ' Builds the list in reverse order. For example, A, B, C gives "C,B,A," and the
-                ' trailing comma is then removed, giving "C,B,A".
-                secilenKolon = SecilenList.Items.Item(index).ToString() + "," + secilenKolon
+                ' Each name is put after the previous ones. For example, A, B, C gives "A,B,C," and the
+                ' trailing comma is then removed, giving "A,B,C".
+                secilenKolon = secilenKolon + SecilenList.Items.Item(index).ToString() + ","
             Next
             secilenKolon = secilenKolon.Remove(Len(secilenKolon) - 1, 1)
         Else
