@@ -279,7 +279,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
     End Sub
     ''' <summary>
     ''' Reports the invoice linked to this note. It matches TxtIslemNo against the semicolon parts
-    ''' of each invoice's Irsaliye_No in the current branch.
+    ''' of each invoice's Irsaliye_IslemNo in the current branch.
     ''' </summary>
     Sub Ft_No_Getir()
         Dim Dtablm4 As New DataTable
@@ -303,10 +303,10 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         Dim oku2 As SqlDataReader = komut2.ExecuteReader()
         Dim Irsno As String
         While oku2.Read
-            Irsno = oku2("Irsaliye_No").ToString
-            ' Irsaliye_No can hold several values separated by semicolons, and each part becomes
+            Irsno = oku2("Irsaliye_IslemNo").ToString
+            ' Irsaliye_IslemNo can hold several values separated by semicolons, and each part becomes
             ' its own row. So "A;B" yields two rows carrying the same invoice number. An empty
-            ' Irsaliye_No still yields one row, with an empty part.
+            ' Irsaliye_IslemNo still yields one row, with an empty part.
             Dim parcalar() As String = Irsno.Split({";"c})
             Dim slt As Integer = parcalar.Length - 1
             For i = 0 To slt
