@@ -216,7 +216,7 @@ Partial Public Class FormAlinanProformaFatura
     Public Sub faturanokontrol()
         Dim sorgu7 As String = Nothing
 
-        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And Not uyarildimi Then
+        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
 
             ' RTRIM on both sides makes trailing spaces in the stored number irrelevant, so the
             ' returned value can be compared with the typed text.
@@ -233,7 +233,7 @@ Partial Public Class FormAlinanProformaFatura
                 sorgu7 = sonuc7.ToString
             End If
 
-            If txtfaturano.Text = sorgu7 Then
+            If RTrim(txtfaturano.Text) = sorgu7 Then
 
                 MsgBox(txtfaturano.Text + " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 ' The red background stays until a later check finds no duplicate.

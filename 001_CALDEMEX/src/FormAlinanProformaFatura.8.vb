@@ -206,11 +206,11 @@ Partial Public Class FormAlinanProformaFatura
 
             Dim dizi As Object
 
-            ' The saved setting is a comma-separated list of column names. Each piece becomes one
-            ' entry in the visible list.
+            ' The saved setting is a comma-separated list of column names. Each non-empty piece
+            ' becomes one entry in the visible list.
             dizi = Split(kolonlar, ",", -1, CompareMethod.Text)
             For i As Integer = 0 To UBound(dizi) Step 1
-                SecilenList.Items.Add(dizi(i))
+                If CStr(dizi(i)) <> "" Then SecilenList.Items.Add(dizi(i))
             Next
 
             ' Any grid column whose exact name is not in the saved list is offered as a removed
@@ -269,9 +269,9 @@ Partial Public Class FormAlinanProformaFatura
         Dim i As Integer
         If SecilenList.Items.Count > 0 Then
             For i = 0 To SecilenList.Items.Count - 1
-                ' Each name is prepended, so the saved order is the reverse of the list order. For
-                ' items A, B, C this builds "C,B,A," before the trailing comma is cut.
-                kolonlar = SecilenList.Items(i).ToString & "," & kolonlar
+                ' Each name is appended, so the saved order is the list order. For items A, B, C
+                ' this builds "A,B,C," before the trailing comma is cut.
+                kolonlar = kolonlar & SecilenList.Items(i).ToString & ","
             Next
             kolonlar = kolonlar.Remove(Len(kolonlar) - 1, 1)
         Else

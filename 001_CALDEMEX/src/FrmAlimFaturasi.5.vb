@@ -91,7 +91,6 @@ Partial Public Class FrmAlimFaturasi
         For i = 0 To DataGridKalemler.RowCount - 1 Step 1
 
             ktoplam = ktoplam + DataGridKalemler.Item("Kdv_Tutari", i).Value
-            vtoplam = vtoplam + DataGridKalemler.Item("Vergi_Tutari", i).Value
             ntoplam = ntoplam + DataGridKalemler.Item("NetTutar", i).Value
             Puan = Puan + DataGridKalemler.Item("Puan", i).Value
             Puandeg = Puandeg + DataGridKalemler.Item("Puan_Degeri", i).Value
@@ -119,6 +118,8 @@ Partial Public Class FrmAlimFaturasi
 
                 tevkifat = tevkifat + vtplmtevk
             End If
+
+            vtoplam = vtoplam + DataGridKalemler.Item("Vergi_Tutari", i).Value
 
         Next
 
@@ -175,11 +176,14 @@ Partial Public Class FrmAlimFaturasi
                         DataGridView4.DataSource = bs
                         DataGridView4.Refresh()
 
-                        ' Unit price after discounts, taken from the discounted net: 855 over 10
-                        ' units gives 85.5.
-                        brutfiyat = DataGridKalemler.Item("NetTutar", mk).Value / DataGridKalemler.Item("Miktar", mk).Value
-
                         Try
+                            ' Unit price after discounts, taken from the discounted net: 855 over 10
+                            ' units gives 85.5.
+                            If DataGridKalemler.Item("Miktar", mk).Value = 0 Then
+                                Throw New DivideByZeroException()
+                            End If
+                            brutfiyat = DataGridKalemler.Item("NetTutar", mk).Value / DataGridKalemler.Item("Miktar", mk).Value
+
                             ' Quantity and price are set only when the line's unit matches the
                             ' stock card's price unit; a line in any other unit is still inserted,
                             ' with zero quantity and price.
@@ -189,10 +193,9 @@ Partial Public Class FrmAlimFaturasi
                             End If
                         Catch ex As DivideByZeroException
                             MsgBox("Uyarı : " & vbCr & "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alım Faturası", vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
-                            Fatura_Bul_Goster()
-                            ' Exit For stops here, so later lines get no stock movement while
-                            ' earlier ones are already inserted.
-                            Exit For
+                            ' This line gets no movement after the warning; later lines are
+                            ' still recorded.
+                            Continue For
                         End Try
                     End If
 
@@ -324,11 +327,9 @@ Partial Public Class FrmAlimFaturasi
                 cmd4.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
             End If
 
-        End If
-
-        ' Any account type other than these four leaves the three balance parameters unadded, so
-        ' the insert below fails.
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
+            ' Satıcı, Diger and any other account type, including an empty one, get the same
+            ' balance parameters.
 
             If CBoxKasa.Text = "" Then
                 cmd4.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = 0

@@ -4,7 +4,8 @@ Partial Public Class FrmAlimFaturasi
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' The form is cleared before the lookup so that an unknown IslemNo leaves an empty form.
+    ''' The form is cleared before the lookup so that an unknown IslemNo leaves a new form (first
+    ''' depot), keeping the invoice number typed before Enter.
     ''' </summary>
     Public Sub Fatura_Bul_Goster()
         DataGridKalemler.Rows.Clear()
@@ -13,6 +14,12 @@ Partial Public Class FrmAlimFaturasi
         txtcariadi.Text = ""
         DtFaturaTarihi.Value = Now
         DtIrsaliyeTarihi.Value = Now
+        txtsiparisislemno.Text = ""
+        CBoxKasa.SelectedIndex = -1
+        CBoxDepo.SelectedIndex = 0
+        TextBox31.Text = ""
+        TextBox27.Text = ""
+        TextBox28.Text = ""
 
 
         ' Only rows with F='0' are loaded, scoped to the company code entered on FrmGiris.
@@ -29,6 +36,7 @@ Partial Public Class FrmAlimFaturasi
         ' it is still open. SqlClient allows this only when the connection permits multiple active
         ' result sets.
         dr = cmd.ExecuteReader
+        Try
 
         If dr.Read Then
             faturaprimary = dr("Primary_Key").ToString()
@@ -75,6 +83,7 @@ Partial Public Class FrmAlimFaturasi
             cmd2.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
             Dim dr2 As SqlDataReader
             dr2 = cmd2.ExecuteReader
+            Try
             Dim i As Integer = 0
 
             While dr2.Read
@@ -155,16 +164,17 @@ Partial Public Class FrmAlimFaturasi
                 DataGridView4.Refresh()
                 ' Lines of type Indirim get no Sf1 price.
                 If DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
-                    ' The string "0,01" is converted with the current culture, so it equals 0.01
-                    ' only where the comma is the decimal separator. Example: Satis_Fiyati1 50
+                    ' The factor is 1 + VAT/100 in every culture. Example: Satis_Fiyati1 50
                     ' with Kdv 18 gives 50 * 118 * 0.01 = 59.00.
-                    DataGridKalemler.Item("Sf1", i).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + ccvv) * "0,01"), 2), 2)
+                    DataGridKalemler.Item("Sf1", i).Value = FormatNumber(Math.Round(DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + ccvv) * 0.01), 2), 2)
                 End If
 
                 i = i + 1
             End While
 
-            dr2.Close()
+            Finally
+                dr2.Close()
+            End Try
 
             ' Totals are computed only after every line has been loaded.
             Satirtoplamlarial()
@@ -172,7 +182,9 @@ Partial Public Class FrmAlimFaturasi
             ' This is the path taken when no header row matches.
             Label30.Text = "0"
         End If
-        dr.Close()
+        Finally
+            dr.Close()
+        End Try
     End Sub
 
     Private Sub TextBox1_LostFocus(sender As Object, e As EventArgs) Handles txtfaturano.LostFocus
@@ -183,8 +195,8 @@ Partial Public Class FrmAlimFaturasi
     Public Sub faturanokontrol()
         Dim c As String
         ' The check runs only when invoice number, supplier code and supplier name are all filled
-        ' in and no warning has been shown yet.
-        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
+        ' in.
+        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
             ' "-1" is passed as the default, and both sides are RTRIMmed so padded numbers still
             ' match. The check is limited to this supplier, to F='0' rows and to the current
             ' company.
@@ -193,7 +205,7 @@ Partial Public Class FrmAlimFaturasi
 
             ' A match means this supplier already has this invoice number, so the field is shown
             ' in red.
-            If txtfaturano.Text = c Then
+            If RTrim(txtfaturano.Text) = c Then
                 txtfaturano.BackColor = Color.Red
                 txtfaturano.ForeColor = Color.Black
                 uyarildimi = True

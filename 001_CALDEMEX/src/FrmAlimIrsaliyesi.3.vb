@@ -45,6 +45,7 @@ Partial Public Class FrmAlimIrsaliyesi
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns("Birim").Index Then
                 ' This needs at least two grid rows before anything is repriced.
                 If DataGridKalemler.RowCount - 1 > 0 Then
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
 
 
                     ' Each block fires only when the chosen unit differs from fiyatbirimi and the
@@ -58,11 +59,11 @@ Partial Public Class FrmAlimIrsaliyesi
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakBirim
 
                         'puan
-                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value
                         HesaplamaPuan = HesaplanacakPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
-                        ' The new Puan is scaled from the value already in this cell and includes
-                        ' Miktar. Each run therefore scales whatever the cell holds at that
-                        ' moment. Puan_Degeri is that result times Birim_Deger.
+                        ' The new Puan is scaled from the value already in this cell. Each run
+                        ' therefore scales whatever the cell holds at that moment. Puan_Degeri is
+                        ' that result times Birim_Deger.
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplamaPuan
 
@@ -74,7 +75,7 @@ Partial Public Class FrmAlimIrsaliyesi
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakBirim
 
                         'puan
-                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value) * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value)
                         HesaplamaPuan = HesaplanacakPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplamaPuan
@@ -89,7 +90,7 @@ Partial Public Class FrmAlimIrsaliyesi
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DegerA8, 2), 2)
 
                         'puan
-                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         HesaplamaPuan = HesaplanacakPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplamaPuan
@@ -104,7 +105,7 @@ Partial Public Class FrmAlimIrsaliyesi
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DegerA77, 2), 2)
 
                         'puan
-                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value)
+                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         HesaplamaPuan = HesaplanacakPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplamaPuan
@@ -117,7 +118,7 @@ Partial Public Class FrmAlimIrsaliyesi
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DegerA7, 2), 2)
 
                         'puan
-                        HesaplanacakPuan = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        HesaplanacakPuan = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value
                         HesaplamaPuan = HesaplanacakPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplamaPuan
@@ -129,7 +130,7 @@ Partial Public Class FrmAlimIrsaliyesi
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DegerA7, 2), 2)
 
                         'puan
-                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
                         HesaplamaPuan = HesaplanacakPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplamaPuan
@@ -141,7 +142,7 @@ Partial Public Class FrmAlimIrsaliyesi
                     If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
                         'puan
-                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value
                         HesaplamaPuan = HesaplanacakPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplamaPuan
@@ -241,9 +242,6 @@ Partial Public Class FrmAlimIrsaliyesi
         ' Kdv_Tutari and Puan they hold.
         For t = 0 To DataGridKalemler.RowCount - 1
             kdvtutari += DataGridKalemler.Item("Kdv_Tutari", t).Value
-            ' Vergi_Tutari is added before the branch below rewrites it, so this total uses the
-            ' value the cell held on entry.
-            toplamvergi += DataGridKalemler.Item("Vergi_Tutari", t).Value
             toplamnettutar += DataGridKalemler.Item("NetTutar", t).Value
             toplanacakpuan += DataGridKalemler.Item("Puan", t).Value
             toplanacakpuandegeri += DataGridKalemler.Item("Puan_Degeri", t).Value
@@ -266,6 +264,8 @@ Partial Public Class FrmAlimIrsaliyesi
                 Tevkifatyuruttugudeger += Tevkifatdegeri
 
             End If
+            ' Vergi_Tutari is added after the branch above has set it for this row.
+            toplamvergi += DataGridKalemler.Item("Vergi_Tutari", t).Value
         Next
 
 

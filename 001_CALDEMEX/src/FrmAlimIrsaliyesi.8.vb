@@ -54,6 +54,7 @@ Partial Public Class FrmAlimIrsaliyesi
     ''' </summary>
     Sub STOK_HAREKETLERINE_ISLE()
         Dim BirBirimFiyati As Double
+        Dim birimHatasi As Boolean = False
         For I = 0 To DataGridKalemler.RowCount - 1
             Try
                 ' A cell holding Nothing compares equal to "", so rows without both a code and a
@@ -80,10 +81,14 @@ Partial Public Class FrmAlimIrsaliyesi
                         ' exist, and the indexer throws ArgumentOutOfRangeException.
                         DataGridView4.DataSource = Link11
                         DataGridView4.Refresh()
-                        ' This is the price per unit as entered on the row. For example, a net
-                        ' total of 480 for quantity 2 gives 240.
-                        BirBirimFiyati = DataGridKalemler("NetTutar", I).Value / DataGridKalemler("Miktar", I).Value
                         Try
+                            Dim miktarDegeri = DataGridKalemler("Miktar", I).Value
+                            If IsDBNull(miktarDegeri) OrElse CStr(miktarDegeri) = "" OrElse CDbl(miktarDegeri) = 0 Then
+                                Throw New System.DivideByZeroException()
+                            End If
+                            ' This is the price per unit as entered on the row. For example, a net
+                            ' total of 480 for quantity 2 gives 240.
+                            BirBirimFiyati = DataGridKalemler("NetTutar", I).Value / DataGridKalemler("Miktar", I).Value
                             ' These checks run in sequence, so if two unit names are equal, the
                             ' later match wins.
                             If DataGridKalemler("Birim", I).Value = DataGridView4("Birim1", 0).Value Then
@@ -105,11 +110,11 @@ Partial Public Class FrmAlimIrsaliyesi
                                 brfiyat = (BirBirimFiyati / DataGridView4("Birim3_Miktar", 0).Value) / DataGridView4("Birim2_Miktar", 0).Value
                             End If
                         Catch f As System.DivideByZeroException
-                            ' Exit For stops the remaining rows, but rows already inserted stay
-                            ' written. The note is then reloaded on screen.
+                            ' This row gets no movement; later rows are still written and the
+                            ' note is reloaded after the loop.
                             MsgBox("Uyarı : " & vbCr & "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alım Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-                            Irsaliye_Bul_Goster()
-                            Exit For
+                            birimHatasi = True
+                            Continue For
                         End Try
                     End If
 
@@ -156,6 +161,7 @@ Partial Public Class FrmAlimIrsaliyesi
                 MsgBox("Uyarı : " & vbCr & "Bir Hata Olustu. Urun Hareket Bilgileri Islenemedi." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alım Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
             End Try
         Next
+        If birimHatasi Then Irsaliye_Bul_Goster()
     End Sub
 
     Private Sub DataGridKalemler_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridKalemler.CellMouseDown
@@ -173,11 +179,11 @@ Partial Public Class FrmAlimIrsaliyesi
             For SipIndex = 0 To DataGridKalemler.Columns.Count - 1
                 BakLan.Items.Add(DataGridKalemler.Columns(SipIndex).Name)
             Next
-            ' Split of an empty string returns one empty element. With nothing saved, the chosen
-            ' list gets a single blank entry and every grid column goes to the removed list.
+            ' Split of an empty string returns one empty element, which is not listed. With nothing
+            ' saved, every grid column goes to the removed list.
             DegerlerSiparis = Split(KolonSiparis, ",", -1, CompareMethod.Text)
             For i = 0 To UBound(DegerlerSiparis)
-                SecilenList.Items.Add(DegerlerSiparis(i))
+                If CStr(DegerlerSiparis(i)) <> "" Then SecilenList.Items.Add(DegerlerSiparis(i))
             Next
             ' Every grid column not named in the saved list is offered as removable.
             For Each x In BakLan.Items
@@ -232,10 +238,10 @@ Partial Public Class FrmAlimIrsaliyesi
     Private Sub BtnKolonKaydet_Click(sender As Object, e As EventArgs) Handles BtnKolonKaydet.Click
         Dim secilenler As String
         If Me.SecilenList.Items.Count > 0 Then
-            ' Each item is prepended, so the saved order is the reverse of the list. For example,
-            ' A, B, C builds "C,B,A," and the trailing comma is then cut to give "C,B,A".
+            ' Each item is appended, so the saved order is the order of the list. For example,
+            ' A, B, C builds "A,B,C," and the trailing comma is then cut to give "A,B,C".
             For SecilenIndex = 0 To Me.SecilenList.Items.Count - 1
-                secilenler = SecilenList.Items(SecilenIndex).ToString & "," & secilenler
+                secilenler = secilenler & SecilenList.Items(SecilenIndex).ToString & ","
             Next
             secilenler = secilenler.Remove(Len(secilenler) - 1, 1)
         Else

@@ -35,8 +35,8 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
         For Each temp As Object In cols.Items
 
             ' A column stays visible only if its Name exactly equals an entry in the saved list.
-            ' With no saved list, every column is hidden.
-            If Not SecilenList.Items.Contains(temp) Then
+            ' With no saved list, no column is hidden.
+            If fatgelenstr <> "" AndAlso Not SecilenList.Items.Contains(temp) Then
 
                 KaldirilanList.Items.Add(temp)
 
@@ -139,9 +139,9 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
 
         Next
 
-        ' This needs at least one currency row for the company, because selecting index 0 in an
-        ' empty ComboBox throws.
-        ComboBox1.SelectedIndex = 0
+        ' Index 0 is selected only when the company has at least one currency row, because
+        ' selecting index 0 in an empty ComboBox throws.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
 
     End Sub
 

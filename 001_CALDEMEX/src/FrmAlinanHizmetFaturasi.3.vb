@@ -110,7 +110,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
                 ' reads.
                 SthareketEkle.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
 
-                If DataGridKalemler("Depo_Adi", i).Value = Nothing Then
+                If DataGridKalemler("Depo_Kodu", i).Value = Nothing Then
                     SthareketEkle.Parameters.Add("@Depo_Kodu", SqlDbType.VarChar, 50).Value = ""
                 Else
                     SthareketEkle.Parameters.Add("@Depo_Kodu", SqlDbType.VarChar, 50).Value = DataGridKalemler("Depo_Kodu", i).Value
@@ -234,9 +234,9 @@ Partial Public Class FrmAlinanHizmetFaturasi
                 Carihareketekle.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
                 Carihareketekle.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
             End If
-        End If
-
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
+            ' Satıcı, Diger and any other account type, including an empty one, get the same
+            ' balance parameters.
             If CBoxKasa.Text = "" Then
                 Carihareketekle.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = 0
                 Carihareketekle.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
@@ -307,6 +307,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
         Komut.Parameters.Add("@IslemNo", SqlDbType.VarChar).Value = TxtIslemNo.Text
         Komut.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar).Value = FrmGiris.txtsubekodu.Text
         Dim bul As SqlDataReader = Komut.ExecuteReader
+        Try
 
         If bul.Read Then
 
@@ -348,6 +349,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
             KomutF.Parameters.Add("@IslemNo", SqlDbType.VarChar).Value = TxtIslemNo.Text
             KomutF.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar).Value = FrmGiris.txtsubekodu.Text
             Dim bulF As SqlDataReader = KomutF.ExecuteReader
+            Try
             Dim sayac As Integer = 0
             Do While bulF.Read
                 ' Inserts one row at position sayac, which keeps the loaded lines in read order
@@ -416,14 +418,18 @@ Partial Public Class FrmAlinanHizmetFaturasi
 
                 sayac = sayac + 1
             Loop
+            Finally
             bulF.Close()
+            End Try
 
             ' Runs once after the loop, so it sees every loaded line.
             Satirtoplamlarial()
         Else
             Label30.Text = "0"
         End If
+        Finally
         bul.Close()
+        End Try
     End Sub
 
     Private Sub TextBox1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtFaturaNo.LostFocus
@@ -433,16 +439,15 @@ Partial Public Class FrmAlinanHizmetFaturasi
     Sub faturanokontrol()
 
         Dim fatura As String
-        ' All three fields must be filled before checking. While uyarildimi is True the check is
-        ' skipped, so the warning appears once.
-        If Len(TxtFaturaNo.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
+        ' All three fields must be filled before checking.
+        If Len(TxtFaturaNo.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
             ' RTRIM drops trailing spaces from stored numbers so they match the typed text. "-1"
             ' comes back when no invoice matches.
             fatura = TekDegerAl("Select RTRIM(Fatura_No) AS Fatura_No From TBL_AGFATURA where RTRIM(Fatura_No)=@Fatura_No AND Cari_Kodu=@Cari_Kodu AND F='0' AND Sirket_Kodu=@Sirket_Kodu", "Fatura_No", "-1", _
                 New SqlParameter("@Fatura_No", SqlDbType.VarChar) With {.Value = TxtFaturaNo.Text}, _
                 New SqlParameter("@Cari_Kodu", SqlDbType.VarChar) With {.Value = txtcarikod.Text}, _
                 New SqlParameter("@Sirket_Kodu", SqlDbType.VarChar) With {.Value = FrmGiris.txtsubekodu.Text})
-            If TxtFaturaNo.Text = fatura Then
+            If RTrim(TxtFaturaNo.Text) = fatura Then
                 MsgBox(TxtFaturaNo.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 TxtFaturaNo.BackColor = Color.Red
                 TxtFaturaNo.ForeColor = Color.Black

@@ -113,20 +113,18 @@ Partial Public Class FrmAlinanIadeFaturasi
                 Else
                     kdvstr1 = DataGridView4.Item("Kdv_Oran1", 0).Value
                 End If
-                ' The string "0,01" is converted with the current culture, so this factor is 0.01
-                ' only where comma is the decimal separator. For example, price 100 at rate 18
-                ' gives Birim_Fiyat2 118.
+                ' For example, price 100 at rate 18 gives Birim_Fiyat2 118.
                 If fiyatturu = "1-1.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + kdvstr1) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + kdvstr1) * 0.01)
                 End If
                 If fiyatturu = "2-2.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + kdvstr1) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + kdvstr1) * 0.01)
                 End If
                 If fiyatturu = "3-3.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + kdvstr1) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + kdvstr1) * 0.01)
                 End If
                 If fiyatturu = "4-4.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + kdvstr1) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + kdvstr1) * 0.01)
                 End If
                 ' Removing the same factor again gives the net unit price. For example, 118 / 1.18
                 ' = 100. With "Hariç" the factor is 1, so both prices equal the list price.
@@ -135,8 +133,7 @@ Partial Public Class FrmAlinanIadeFaturasi
             Catch ex As ArgumentOutOfRangeException
             End Try
 
-            ' This is form-wide. It holds the price unit of the most recently inserted item and is
-            ' the base unit BirimHesapla converts from.
+            ' This is form-wide. It holds the price unit of the most recently inserted item.
             fiyatbirimi = DataGridView4.Item("Fiyat_Birimi", 0).Value
 
             DataGridKalemler.Item("Vergi_Orani", DataGridKalemler.CurrentCell.RowIndex).Value = 0
@@ -197,6 +194,7 @@ bitti:
             ' row.
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns("Birim").Index Then
                 If DataGridKalemler.RowCount - 1 > 0 Then
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
                     ' Base Birim1 to Birim2. For example, Birim2_Miktar 12 and price 2.50 give 30.
                     ' And evaluates every comparison; it does not short-circuit.
                     If (fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value) And (DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim2", 0).Value) And (fiyatbirimi = DataGridView4.Item("Birim1", 0).Value) Then

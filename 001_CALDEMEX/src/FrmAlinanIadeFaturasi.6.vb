@@ -8,13 +8,13 @@ Partial Public Class FrmAlinanIadeFaturasi
         Dim eskifaturano As String
         ' The check runs only when invoice number, account code and account name are all filled
         ' in.
-        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
+        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
             ' Single quotes are doubled so the typed values stay inside the SQL literals. The
             ' match is limited to the chosen account and the branch code entered on FrmGiris.
             ' RTRIM drops trailing padding from stored numbers before comparing.
             strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_AGFATURA where RTRIM(Fatura_No)='" & Replace(txtfaturano.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(My.Forms.FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", eskifaturano)
             ' The red background marks the number as already saved for this account and branch.
-            If txtfaturano.Text = eskifaturano Then
+            If RTrim(txtfaturano.Text) = eskifaturano Then
                 MsgBox(txtfaturano.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 txtfaturano.BackColor = Color.Red
                 txtfaturano.ForeColor = Color.Black

@@ -13,8 +13,8 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         For i = 0 To DataGridKalemler.Columns.Count - 1
             cols.Items.Add(Me.DataGridKalemler.Columns(i).Name)
         Next
-        ' With no saved field list, strList is empty and Split returns a single empty entry. Every
-        ' grid column is then hidden.
+        ' With no saved field list, strList is empty and Split returns a single empty entry; no
+        ' grid column is then hidden below.
         Dim SplitArray = Split(strList, ",", -1, CompareMethod.Text)
         For i = 0 To UBound(SplitArray)
             Me.SecilenList.Items.Add(SplitArray(i))
@@ -22,7 +22,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         ' Columns missing from the user's saved list are hidden and listed as removed. Matching is
         ' by exact column name.
         For Each item As Object In cols.Items
-            If Not Me.SecilenList.Items.Contains(item) Then
+            If strList <> "" AndAlso Not Me.SecilenList.Items.Contains(item) Then
                 Me.KaldirilanList.Items.Add(item)
                 Me.DataGridKalemler.Columns(item.ToString).Visible = False
             End If
@@ -132,16 +132,16 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                 If fiyatturu = "1-1.Fiyat" Then
                     ' Birim_Fiyat2 is the gross price: list price 100 with rate 18 gives 100 *
                     ' 1.18 = 118. With "Hariç" the rate is 0, so it stays 100.
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + kdo) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + kdo) * 0.01)
                 End If
                 If fiyatturu = "2-2.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + kdo) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + kdo) * 0.01)
                 End If
                 If fiyatturu = "3-3.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + kdo) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + kdo) * 0.01)
                 End If
                 If fiyatturu = "4-4.Fiyat" Then
-                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + kdo) * "0,01")
+                    DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + kdo) * 0.01)
                 End If
                 ' The net price is recovered from the gross one: 118 / 1.18 = 100. If fiyatturu
                 ' matches none of the four, this uses whatever Birim_Fiyat2 already held.
@@ -250,16 +250,16 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                     End If
                     If fiyatturu = "1-1.Fiyat" Then
                         ' Gross price from the chosen price level, for example 100 * 1.18 = 118.
-                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + kdo) * "0,01")
+                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value * ((100 + kdo) * 0.01)
                     End If
                     If fiyatturu = "2-2.Fiyat" Then
-                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + kdo) * "0,01")
+                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati2", 0).Value * ((100 + kdo) * 0.01)
                     End If
                     If fiyatturu = "3-3.Fiyat" Then
-                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + kdo) * "0,01")
+                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati3", 0).Value * ((100 + kdo) * 0.01)
                     End If
                     If fiyatturu = "4-4.Fiyat" Then
-                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + kdo) * "0,01")
+                        DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati4", 0).Value * ((100 + kdo) * 0.01)
                     End If
                     ' Same net-from-gross step as above: 118 / 1.18 = 100 when the rate is 18.
                     DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + kdo) / 100)

@@ -31,6 +31,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns.Item("Birim").Index Then
                 ' This needs at least two grid rows. With one, nothing is recalculated.
                 If DataGridKalemler.RowCount - 1 > 0 Then
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
                     ' VB And does not short-circuit, so every cell here is read even when the
                     ' first test fails. With no stock row in DataGridView4, the Item(…, 0) read
                     ' throws and the empty Catch ends the method silently.
@@ -39,9 +40,9 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                         ' Birim2_Miktar 12 gives 60.
                         Satir_Butun = DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Satir_Butun
-                        ' Puan is overwritten with the converted points multiplied by Miktar.
+                        ' Puan is overwritten with the converted points.
                         ' Puan_Degeri is that result times Birim_Deger.
-                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri
@@ -50,7 +51,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                         ' Birim1 to Birim3 chains both factors. With 5, 12 and 4 that gives 240.
                         Satir_Butun = DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Satir_Butun
-                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value) * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value)
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri
@@ -62,7 +63,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                         Satir_Butun = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim xyz As Double = Satir_Butun
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(xyz, 2), 2)
-                        Dim ToplamPuan As Double = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value) * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ToplamPuan As Double = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value)
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri
@@ -71,7 +72,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                         Satir_Butun = DataGridView4.Item("Satis_Fiyati1", 0).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim xyz As Double = Satir_Butun
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(xyz, 2), 2)
-                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value)
+                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri
@@ -83,7 +84,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                         Satir_Butun = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim xyz As Double = Satir_Butun
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(xyz, 2), 2)
-                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri
@@ -92,16 +93,16 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                         Satir_Butun = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim xyz As Double = Satir_Butun
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(xyz, 2), 2)
-                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri
                     End If
                     ' Same unit, and it is Birim1: the price is reset to Satis_Fiyati1 and points
-                    ' are scaled by Miktar only.
+                    ' are kept as they are.
                     If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
-                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri
@@ -188,9 +189,6 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         Toplam_Tevkifat_Kalem = 0
         For Indexs = 0 To DataGridKalemler.RowCount - 1
             Toplam_Kdv_Tutar = Toplam_Kdv_Tutar + DataGridKalemler.Item("Kdv_Tutari", Indexs).Value
-            ' This adds Vergi_Tutari as it stands before the lines below rewrite it for this row
-            ' in the same pass.
-            Toplam_Ekvergiler_Tutar = Toplam_Ekvergiler_Tutar + DataGridKalemler.Item("Vergi_Tutari", Indexs).Value
             Toplam_Net_Toplam = Toplam_Net_Toplam + DataGridKalemler.Item("NetTutar", Indexs).Value
             Toplam_Puan = Toplam_Puan + DataGridKalemler.Item("Puan", Indexs).Value
             Toplam_Puan_Degeri = Toplam_Puan_Degeri + DataGridKalemler.Item("Puan_Degeri", Indexs).Value
@@ -211,6 +209,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                 ' reset per row so that a non-9015 line adds 0.
                 Toplam_Tevkifat_Tutar = Toplam_Tevkifat_Tutar + Toplam_Tevkifat_Kalem
             End If
+            Toplam_Ekvergiler_Tutar = Toplam_Ekvergiler_Tutar + DataGridKalemler.Item("Vergi_Tutari", Indexs).Value
         Next
         ' Grand total is net plus extra taxes plus VAT minus withholding. Example: 85.5 + 0 + 17.1
         ' − 8.55 = 94.05.

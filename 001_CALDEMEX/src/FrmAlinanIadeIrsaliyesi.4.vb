@@ -4,16 +4,14 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
 
     Sub irsaliyenokontrol()
         Dim bulunanNo As String
-        ' uyarildimi stops the same warning from showing again. While it is True, this whole check
-        ' is skipped, so the number field stays red and no query runs.
-        If Len(txtirsaliyeno.Text) > 0 And Len(TxtCarikod.Text) > 0 And Len(Txtcariadi.Text) > 0 And uyarildimi = False Then
+        If Len(txtirsaliyeno.Text) > 0 And Len(TxtCarikod.Text) > 0 And Len(Txtcariadi.Text) > 0 Then
             ' Single quotes are doubled so that typed apostrophes stay inside the SQL string
             ' literals. Only rows for this account, with F='0', under the branch code from the
             ' login form are matched.
             strdeger_al("Select RTRIM(Irsaliye_No) AS Irsaliye_No From TBL_AGIRSALIYE where RTRIM(Irsaliye_No)='" & Replace(txtirsaliyeno.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(TxtCarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Irsaliye_No", "-1", bulunanNo)
-            ' The stored number is trimmed but the typed text is not, so "A12 " does not match
+            ' The stored number and the typed text are both right-trimmed, so "A12 " matches
             ' "A12".
-            If txtirsaliyeno.Text = bulunanNo Then
+            If RTrim(txtirsaliyeno.Text) = bulunanNo Then
                 MsgBox(txtirsaliyeno.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 txtirsaliyeno.BackColor = Color.Red
                 txtirsaliyeno.ForeColor = Color.Black

@@ -82,9 +82,9 @@ Partial Public Class FrmFaturalar
         Komut2.Parameters.AddWithValue("@Fatura_Durum_Aciklamasi", If(ftdurumaciklamasi, ""))
         Komut2.Parameters.AddWithValue("@Fatura_Durum_Aciklamasi_Detay", If(ftdurumdetayliaciklamasi, ""))
         Komut2.Parameters.AddWithValue("@Zarf_No", If(ftzarfkod, ""))
-        ' CStr formats the date with the current culture, so the stored text depends on the
-        ' machine's regional settings.
-        Komut2.Parameters.AddWithValue("@Zarf_Tarihi", CStr(ftzarftarih))
+        ' The date is passed as a Date value, so it does not depend on the machine's regional
+        ' settings.
+        Komut2.Parameters.AddWithValue("@Zarf_Tarihi", ftzarftarih)
         ' Stored as the text "True" or "False".
         Komut2.Parameters.AddWithValue("@Iptal", CStr(eArsivOzelDurum))
         Komut2.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
@@ -154,6 +154,7 @@ Partial Public Class FrmFaturalar
             ' Addresses are separated by semicolons. Empty pieces, such as one left by a trailing
             ' ";", are dropped.
             Dim mailler() As String = txtgonderilecekeposta.Text.Split(New String() {";"}, StringSplitOptions.RemoveEmptyEntries)
+            If mailler.Length = 0 Then Exit Sub
 
 
             For Each str As String In mailler
@@ -475,9 +476,13 @@ Partial Public Class FrmFaturalar
 
     Private Sub Button16_Click(sender As Object, e As EventArgs) Handles Button16.Click
 
-        ' ListView1.FocusedItem must not be Nothing, or this throws. "design" is passed as the
-        ' mode.
+        ' With ListView1.FocusedItem Nothing this throws and the error is shown. "design" is
+        ' passed as the mode.
+        Try
         Fatura_Hazırla(Me.ListView1.FocusedItem.Text, Me.DataGridSatisFaturalari.Item("IslemNo", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Kodu", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Adi", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, FrmGiris.txtsubekodu.Text, "design")
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
 
     End Sub
 
@@ -489,11 +494,15 @@ Partial Public Class FrmFaturalar
         Try
 
             ' On any failure ListView1 gets focus and the same call is made once more. A second
-            ' failure is not caught.
+            ' failure is shown to the user.
             Fatura_Hazırla(Me.ListView1.FocusedItem.Text, Me.DataGridSatisFaturalari.Item("IslemNo", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Kodu", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Adi", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, FrmGiris.txtsubekodu.Text, "show")
         Catch ex As Exception
             Me.ListView1.Select()
-            Fatura_Hazırla(Me.ListView1.FocusedItem.Text, Me.DataGridSatisFaturalari.Item("IslemNo", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Kodu", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Adi", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, FrmGiris.txtsubekodu.Text, "show")
+            Try
+                Fatura_Hazırla(Me.ListView1.FocusedItem.Text, Me.DataGridSatisFaturalari.Item("IslemNo", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Kodu", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, Me.DataGridSatisFaturalari.Item("Cari_Adi", DataGridSatisFaturalari.CurrentCell.RowIndex).Value, FrmGiris.txtsubekodu.Text, "show")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
 
         End Try
 

@@ -35,6 +35,8 @@ Partial Public Class FrmIrsaliyeler
                 ' 6 is the Yes result of MsgBox. Any other answer leaves the note uncopied.
                 If sor1 = 6 Then
 
+                    If DataGridSatisIrsaliyeler.CurrentCell Is Nothing Then Exit Sub
+
                     Dim no1, no2, no3, no4, ISLEMNO As String
 
                     'NUMARA GETIR
@@ -46,7 +48,7 @@ Partial Public Class FrmIrsaliyeler
                     Call Numara_Kaydet(no1, no2, no3, no4, "IRSALIYE", FrmGiris.txtsubekodu.Text)
 
                     ' This needs a current cell. With none selected, CurrentCell is Nothing and
-                    ' this line throws.
+                    ' the copy stops before a number is taken.
                     Dim Index = DataGridSatisIrsaliyeler.CurrentCell.RowIndex
                     ' The primary key picks only the header. Lines are matched by Irsaliye_No, so
                     ' every F='0' line in the branch with that number is copied.
@@ -57,7 +59,7 @@ Partial Public Class FrmIrsaliyeler
                     ' header is picked by @pk. Lines are picked by the old note number within the
                     ' branch, with F='0' only. Stock movements and account entries are picked by
                     ' the old IslemNo and given the new one, which links them to the copy.
-                    Dim cihdegersrgl As String = (" BEGIN TRAN " & vbCr & _
+                    Dim cihdegersrgl As String = (" SET XACT_ABORT ON BEGIN TRAN " & vbCr & _
                                            " declare @irskalemdahil as bit" & vbCr & _
                                             " declare @chirsdeger as bit" & vbCr & _
                                             " declare @islemno as varchar(50)" & vbCr & _
@@ -117,6 +119,8 @@ Partial Public Class FrmIrsaliyeler
 
                 If sor1 = 6 Then
 
+                    If DataGridAlimIrsaliyeler.CurrentCell Is Nothing Then Exit Sub
+
                     Dim Index = DataGridAlimIrsaliyeler.CurrentCell.RowIndex
                     Dim PID As Integer = DataGridAlimIrsaliyeler.Item("Primary_Key", Index).Value
                     Dim sIrs As String = DataGridAlimIrsaliyeler.Item("Irsaliye_No", Index).Value
@@ -124,7 +128,7 @@ Partial Public Class FrmIrsaliyeler
                     ' A purchase copy takes no new number. Header and lines get the old number
                     ' plus '-1', so "A-100" becomes "A-100-1". Copying it again gives "A-100-1"
                     ' once more, and copying the copy gives "A-100-1-1".
-                    Dim cihdegersrgl As String = (" BEGIN TRAN  declare @irskalemdahil as bit" & vbCr & _
+                    Dim cihdegersrgl As String = (" SET XACT_ABORT ON BEGIN TRAN  declare @irskalemdahil as bit" & vbCr & _
                                            " declare @chirsdeger as bit" & vbCr & _
                                             " declare @islemno as varchar(50)" & vbCr & _
                                               " set @islemno = (@yeniislemno)" & vbCr & _
@@ -138,13 +142,13 @@ Partial Public Class FrmIrsaliyeler
                                            " set @irskalemdahil=(select IrsKalemleriDahil from tblsrkt where Sirket_Kodu=@subekodu) " & vbCr & _
                                            " if @irskalemdahil=1 begin" & vbCr & _
                                             " INSERT INTO TBLSTHARK ([Stok_Kodu],[Stok_Adi],[Tarih],[Fis_No],[Islem],[Cari_Kodu],[Cari_Adi],[Fiyat],[Birim],[Giris_Miktari],[Cikis_Miktari],[Bakiye],[Aciklama],[Sirket_Kodu],[Depo_Kodu],[Depo_Adi],[F],[Alis_Fiyat],[Kullanici],[KayitTarihi],[IslemNo]) " & vbCr & _
-                                            " SELECT [Stok_Kodu],[Stok_Adi],[Tarih],@eskiirsno,[Islem],[Cari_Kodu],[Cari_Adi],[Fiyat],[Birim],[Giris_Miktari],[Cikis_Miktari],[Bakiye],[Aciklama],[Sirket_Kodu],[Depo_Kodu],[Depo_Adi],[F],[Alis_Fiyat],@kullanici,GETDATE(),@islemno " & vbCr & _
+                                            " SELECT [Stok_Kodu],[Stok_Adi],[Tarih],@eskiirsno+'-1',[Islem],[Cari_Kodu],[Cari_Adi],[Fiyat],[Birim],[Giris_Miktari],[Cikis_Miktari],[Bakiye],[Aciklama],[Sirket_Kodu],[Depo_Kodu],[Depo_Adi],[F],[Alis_Fiyat],@kullanici,GETDATE(),@islemno " & vbCr & _
                                             " FROM TBLSTHARK WHERE IslemNo=@eskiislemno AND Sirket_Kodu=@subekodu" & vbCr & _
                                            " end " & vbCr & _
                                             " set @chirsdeger=(select Ch_Irs_Degeri from tblsrkt where Sirket_Kodu=@subekodu) " & vbCr & _
                                          " if @chirsdeger=1 begin" & vbCr & _
                                             " INSERT INTO TBLCARIHAR ([Cari_Kod],[Cari_Adi],[Tarih],[Tip],[IslemNo],[Fis_No],[Aciklama],[Borc_Bakiye],[Alacak_Bakiye],[Bakiye],[Doviz_Turu],[Vade_Tarihi],[Plasiyer_Kodu],[Plasiyer_Adi],[Gun],[Adat],[TIG_Kodu],[Vardiya_No],[Sirket_Kodu],[F],[Kullanici],[KayitTarihi]) " & vbCr & _
-                                            " SELECT [Cari_Kod],[Cari_Adi],[Tarih],[Tip],@islemno,@eskiirsno,[Aciklama],[Borc_Bakiye],[Alacak_Bakiye],[Bakiye],[Doviz_Turu],[Vade_Tarihi],[Plasiyer_Kodu],[Plasiyer_Adi],[Gun],[Adat],[TIG_Kodu],[Vardiya_No],[Sirket_Kodu],[F],@kullanici,GETDATE() " & vbCr & _
+                                            " SELECT [Cari_Kod],[Cari_Adi],[Tarih],[Tip],@islemno,@eskiirsno+'-1',[Aciklama],[Borc_Bakiye],[Alacak_Bakiye],[Bakiye],[Doviz_Turu],[Vade_Tarihi],[Plasiyer_Kodu],[Plasiyer_Adi],[Gun],[Adat],[TIG_Kodu],[Vardiya_No],[Sirket_Kodu],[F],@kullanici,GETDATE() " & vbCr & _
                                             " FROM TBLCARIHAR WHERE IslemNo=@eskiislemno AND Sirket_Kodu=@subekodu" & vbCr & _
                                            " end " & vbCr & _
                                            " COMMIT TRAN ")

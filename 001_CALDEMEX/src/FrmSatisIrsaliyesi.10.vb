@@ -159,7 +159,11 @@ Partial Public Class FrmSatisIrsaliyesi
 
         Catch ex As Exception
             ListView1.Select()
-            Irsaliye_Hazırla(ListView1.FocusedItem.Text, TxtIslemNo.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
+            Try
+                Irsaliye_Hazırla(ListView1.FocusedItem.Text, TxtIslemNo.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
 
         End Try
 
@@ -174,7 +178,11 @@ Partial Public Class FrmSatisIrsaliyesi
 
         Catch ex As Exception
             ListView1.Select()
-            Irsaliye_Hazırla(ListView1.FocusedItem.Text, TxtIslemNo.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
+            Try
+                Irsaliye_Hazırla(ListView1.FocusedItem.Text, TxtIslemNo.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "design")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
 
         End Try
 
@@ -215,6 +223,7 @@ Partial Public Class FrmSatisIrsaliyesi
             CboxPlasiyer.Text = dr0.Item("Plasiyer_Adi").ToString
             txtteklifno.Text = dr0.Item("Teklif_No").ToString
             txtteklifislemno.Text = teklifislemno
+            dr0.Close()
 
             Cari_Kontrol_Yap()
 
@@ -301,6 +310,7 @@ Partial Public Class FrmSatisIrsaliyesi
 
                 sayac = sayac + 1
             End While
+            dr1.Close()
 
 
 
@@ -308,6 +318,7 @@ Partial Public Class FrmSatisIrsaliyesi
             ' Totals are recalculated only when the quotation was found.
             Satirtoplamlarial()
         Else
+            dr0.Close()
 
 
             Label30.Text = "0"

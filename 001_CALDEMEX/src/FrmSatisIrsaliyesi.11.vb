@@ -222,10 +222,9 @@ Partial Public Class FrmSatisIrsaliyesi
 
     Sub TasiyiciBilgileriSorgula(ByVal vkntckn As String)
 
-        ' The IN list holds a single value, the two columns joined, so a row matches only when
-        ' TC_Kimlik_No and Vergi_Kimlik_No together equal the given number, which means the other
-        ' column has to be empty.
-        Using CMD = New SqlClient.SqlCommand("Select * From TBLCARI WHERE (@VknTckn IN (TC_Kimlik_No + Vergi_Kimlik_No) ) AND Sirket_Kodu=@Sirket_Kodu", baglanti)
+        ' A row matches when TC_Kimlik_No or Vergi_Kimlik_No equals the given number, or both
+        ' joined do (as FrmCariListe sends it). An empty column matches nothing alone.
+        Using CMD = New SqlClient.SqlCommand("Select * From TBLCARI WHERE (@VknTckn IN (TC_Kimlik_No + Vergi_Kimlik_No, NULLIF(TC_Kimlik_No, ''), NULLIF(Vergi_Kimlik_No, '')) ) AND Sirket_Kodu=@Sirket_Kodu", baglanti)
 
             CMD.Parameters.AddWithValue("@VknTckn", vkntckn)
             CMD.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
@@ -312,17 +311,15 @@ Partial Public Class FrmSatisIrsaliyesi
 
         komutveri2.Parameters.Add("@Vade_Tarihi", SqlDbType.DateTime).Value = Format(DtDTarih.Value, "yyyy-MM-dd HH:mm:ss")
 
-        ' Both branches post the net total as a debit. If Cari_Tipi is none of these four, for
-        ' example empty, the three balance parameters are never added and the insert fails.
+        ' Both branches post the net total as a debit. Satıcı, Diger and any other Cari_Tipi,
+        ' including an empty one, take the second branch.
         If Carikarttipiirskontrol = "Alıcı" Or Carikarttipiirskontrol = "Kefil" Then
 
             komutveri2.Parameters.Add("@Borc_Bakiye", SqlDbType.money).Value = TxtNetTutar.Text
             komutveri2.Parameters.Add("@Alacak_Bakiye", SqlDbType.money).Value = 0
             komutveri2.Parameters.Add("@Bakiye", SqlDbType.money).Value = 0
 
-        End If
-
-        If Carikarttipiirskontrol = "Satıcı" Or Carikarttipiirskontrol = "Diger" Then
+        Else
             komutveri2.Parameters.Add("@Borc_Bakiye", SqlDbType.money).Value = TxtNetTutar.Text
             komutveri2.Parameters.Add("@Alacak_Bakiye", SqlDbType.money).Value = 0
             komutveri2.Parameters.Add("@Bakiye", SqlDbType.money).Value = 0
@@ -360,6 +357,7 @@ Partial Public Class FrmSatisIrsaliyesi
     Sub STOK_HAREKETLERINE_ISLE()
 
         Dim donusum2a As Double
+        Dim birimHatasi As Boolean = False
 
         For i3a As Integer = 0 To DataGridKalemler.RowCount - 1
             Try
@@ -427,10 +425,16 @@ Partial Public Class FrmSatisIrsaliyesi
                                     alis_faiyati1 = (DataGridView4.Item("Alis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value
                                 End If
 
+                                If Double.IsInfinity(donusum2a) OrElse Double.IsNaN(donusum2a) OrElse Double.IsInfinity(alis_faiyati1) OrElse Double.IsNaN(alis_faiyati1) Then
+                                    Throw New DivideByZeroException()
+                                End If
+
                             Catch ex As DivideByZeroException
                                 Dim result As Integer = MsgBox("Uyarı : " & Chr(13) & "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." & Chr(13) & "Dizin : " & Chr(13) & "" & Application.ExecutablePath & "" & Chr(13) & "Gecerli Modul : Fatura\Satış Faturası", vbOKOnly + vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
-                                Call Irsaliye_Bul_Goster()
-                                Exit For
+                                ' This line gets no movement; later lines are still posted and the
+                                ' note is reloaded after the loop.
+                                birimHatasi = True
+                                Continue For
                             End Try
 
                         End If
@@ -502,6 +506,7 @@ Partial Public Class FrmSatisIrsaliyesi
             End Try
 
         Next
+        If birimHatasi Then Irsaliye_Bul_Goster()
 
     End Sub
 

@@ -32,6 +32,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns("Birim").Index Then
                 ' Requires at least two grid rows.
                 If DataGridKalemler.RowCount - 1 > 0 Then
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
                     ' Satis_Fiyati1 is treated as the price in the fiyatbirimi unit. Birim2_Miktar
                     ' is read as Birim1 per Birim2, and Birim3_Miktar as Birim2 per Birim3. Each
                     ' of the six branches covers one old/new unit pair: Birim1 to Birim2, with
@@ -182,9 +183,6 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
             ' These sums cover every row, including Indirim and Promosyon rows.
             kdv_topla += DataGridKalemler.Item("Kdv_Tutari", i).Value
-            ' Each row's Vergi_Tutari is added before the branch below rewrites it, so this sum
-            ' sees the value left by the previous pass.
-            kdv_toplaF += DataGridKalemler.Item("Vergi_Tutari", i).Value
             NetToplam += DataGridKalemler.Item("NetTutar", i).Value
             brimpuan += DataGridKalemler.Item("Puan", i).Value
             brimpuandegeri += DataGridKalemler.Item("Puan_Degeri", i).Value
@@ -210,6 +208,8 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 End If
                 Ek_vergi_toplam += oran
             End If
+            ' Vergi_Tutari is read after the branch above has recalculated it.
+            kdv_toplaF += DataGridKalemler.Item("Vergi_Tutari", i).Value
 
         Next
         ' Payable total is net plus extra taxes plus VAT minus withholding: 855 + 0 + 171 - 85.5 =

@@ -29,16 +29,13 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         komut.Parameters.Add("@Vade_Tarihi", SqlDbType.DateTime).Value = DtFaturaTarihi.Value
         komut.Parameters.Add("@Doviz_Turu", SqlDbType.VarChar, 50).Value = ComboBox1.Text
 
-        ' The account type must be one of these four values, or the three balance parameters are
-        ' never added and the insert cannot run. Both branches put the full net amount in the
-        ' debit column and zero in the others.
+        ' Both branches put the full net amount in the debit column and zero in the others; any
+        ' type other than Alıcı and Kefil, including an empty one, takes the second.
         If TextBox32.Text = "Alıcı" Or TextBox32.Text = "Kefil" Then
             komut.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
             komut.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
             komut.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
-        End If
-
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
             komut.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = TxtNetTutar.Text
             komut.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
             komut.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
@@ -92,18 +89,16 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
         Dim fno As String
 
-        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
-            ' The stored number is right-trimmed before matching, but the typed text is compared
-            ' as is. Only invoices with F='0' for this account and company count.
+        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
+            ' The stored and the typed number are right-trimmed before matching. Only invoices
+            ' with F='0' for this account and company count.
             strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_SGFATURA where RTRIM(Fatura_No)='" & Replace(txtfaturano.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", fno)
-            If txtfaturano.Text = fno Then
+            If RTrim(txtfaturano.Text) = fno Then
                 MsgBox(txtfaturano.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 txtfaturano.BackColor = Color.Red
                 txtfaturano.ForeColor = Color.Black
                 uyarildimi = True
             Else
-                ' This branch only runs while uyarildimi is already False, so this method never
-                ' clears a True flag; once warned, later calls skip the lookup.
                 uyarildimi = False
                 txtfaturano.BackColor = Color.White
                 txtfaturano.ForeColor = Color.Black

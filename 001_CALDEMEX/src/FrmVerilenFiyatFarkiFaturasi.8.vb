@@ -255,8 +255,9 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             ComboBox6.Text = CMRD("Fatura_Tipi").ToString
             ComboEtiket.Text = CMRD("Etiket").ToString
             txtETTN.Text = CMRD("UUID").ToString
-            ' Tarih, Irsaliye_Tarihi, Odeme_Tarihi and Tasima_Tasihi are assigned without
-            ' ToString, so a NULL in any of them throws here and stops the load partway.
+            ' Tarih, Irsaliye_Tarihi and Odeme_Tarihi are assigned without ToString, so a NULL
+            ' in any of them throws here and stops the load partway; a NULL Tasima_Tarihi is
+            ' skipped.
             DtFaturaTarihi.Value = CMRD("Tarih")
             txtcarikod.Text = CMRD("Cari_Kodu").ToString
             txtcariadi.Text = CMRD("Cari_Adi").ToString
@@ -282,7 +283,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             ComboBox4.Text = CMRD("Odeme_Yontemi").ToString
             TextBox5.Text = CMRD("Odeme_Yontemi_Aciklama").ToString
             DtOdemeTarihi.Value = CMRD("Odeme_Tarihi")
-            DtTasimaTarihi.Value = CMRD("Tasima_Tarihi")
+            If Not IsDBNull(CMRD("Tasima_Tarihi")) Then DtTasimaTarihi.Value = CMRD("Tasima_Tarihi")
             TextBox54.Text = CMRD("Tasiyici_Unvan").ToString
             TextBox55.Text = CMRD("Tasiyici_VKN_TCKN").ToString
             ' This runs after txtcarikod is filled. A locked customer clears the code and name,
@@ -373,11 +374,13 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 DataGridKalemler.Item("Kdv_D_H", Row).Value = CMRD3("Kdv_D_H").ToString
                 Row += 1
             End While
+            CMRD3.Close()
             ' Totals are recalculated only after every line is in the grid.
             Satirtoplamlarial()
         Else
             Label30.Text = "0"
         End If
+        CMRD.Close()
     End Sub
 
     Private Sub DataGridView12_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) Handles DataGridView12.CellPainting
@@ -561,11 +564,15 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
     Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
         Try
             ' If the first call fails for any reason, the list is focused and the call is repeated
-            ' once. A failure on the retry is not caught.
+            ' once. A failure on the retry is shown to the user.
             Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
         Catch ex As Exception
             ListView1.Select()
-            Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
+            Try
+                Fatura_Hazırla(ListView1.FocusedItem.Text, txtfaturano.Text, txtcarikod.Text, txtcariadi.Text, FrmGiris.txtsubekodu.Text, "show")
+            Catch ex2 As Exception
+                MessageBox.Show(ex2.Message)
+            End Try
         End Try
     End Sub
 

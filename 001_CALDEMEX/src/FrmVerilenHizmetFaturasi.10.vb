@@ -29,10 +29,10 @@ Partial Public Class FrmVerilenHizmetFaturasi
             " FETCH NEXT FROM _kalemler INTO  @primary,@islemno,@faturano,@kdv, @StokKodu ,@StokAdi ,@Miktar ,@Birim,@BirimFiyat,@Tutar,@vergikodu,@vergiorani,@reasoncode,@sirketkodu   " &
             " WHILE @@FETCH_STATUS <> -1           begin " &
             " set @iskontoorani=REPLACE(ISNULL((SELECT  Indirim as [data()] FROM TBL_SDFATURA where Tur='Indirim' AND ID=@primary FOR XML PATH('')),''),' ',' ' ) " &
-            " set @BirimFiyatIndirimliKdvHaric =(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/@miktar" &
+            " set @BirimFiyatIndirimliKdvHaric =ISNULL((@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/NULLIF(@miktar,0),0)" &
             " set @NetBirimFiyat=@BirimFiyatIndirimliKdvHaric+((@BirimFiyatIndirimliKdvHaric*@kdv)/100)" &
             " set @TutarIndirimliKdvHaric=(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))" &
-            " set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-((((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100))" &
+            " set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-(CASE WHEN @vergikodu='9015' THEN (((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100 ELSE 0 END))" &
             " if (@vergikodu='9015')   " &
             " begin   " &
             " set @TevkifatTutari=(((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100   " &
@@ -59,20 +59,21 @@ Partial Public Class FrmVerilenHizmetFaturasi
         End With
 
         PrintPreviewDialog1.Document = PrintDocument1
-        PrintDialog1.ShowDialog()
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then
         ' The chosen printer is copied to the document before the preview, so printing from the
-        ' preview window goes to it. The preview opens whichever button closed the dialog.
+        ' preview window goes to it. Cancel skips the preview.
         PrintDocument1.PrinterSettings.PrinterName = PrintDialog1.PrinterSettings.PrinterName
         PrintPreviewDialog1.ShowDialog()
+        End If
 
         Dim sql As String
 
-        ' This runs only after the preview window closes. It matches on IslemNo alone, without the
-        ' company code.
-        sql = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@IslemNo "
+        ' This runs only after the dialogs close. It matches on IslemNo and company.
+        sql = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@IslemNo AND SirketKodu=@SirketKodu "
 
         Dim cmd As New SqlCommand(sql, baglanti)
         cmd.Parameters.AddWithValue("@IslemNo", TxtIslemNo.Text)
+        cmd.Parameters.AddWithValue("@SirketKodu", FrmGiris.txtsubekodu.Text)
         Dim adp As New SqlDataAdapter(cmd)
 
         cmd.ExecuteNonQuery()
@@ -121,6 +122,8 @@ PrintDocument1.DefaultPageSettings.Margins.Bottom
             ' Resetting lets the next preview or print start at the first character again.
             ac = 0
         End If
+        sf.Dispose()
+        pFont.Dispose()
 
     End Sub
 
@@ -363,11 +366,10 @@ PrintDocument1.DefaultPageSettings.Margins.Bottom
                 Sutunlar.Items.Add(DataGridKalemler.Columns(i).Name)
             Next
 
-            ' Splitting an empty setting yields one empty item, so SecilenList then holds a blank
-            ' entry.
+            ' Splitting an empty setting yields one empty item, which is not added.
             value = Split(chc, ",", , vbTextCompare)
             For i = 0 To UBound(value)
-                SecilenList.Items.Add(value(i))
+                If CStr(value(i)) <> "" Then SecilenList.Items.Add(value(i))
             Next
 
 
@@ -393,10 +395,9 @@ PrintDocument1.DefaultPageSettings.Margins.Bottom
         Dim i As Integer
         If SecilenList.Items.Count > 0 Then
             For i = 0 To SecilenList.Items.Count - 1
-                ' Each name is prepended, so the saved order is reversed: A, B, C becomes "C,B,A,"
-                ' and the trailing comma is cut to give "C,B,A". Loading and saving again flips
-                ' the order back.
-                str = SecilenList.Items(i).ToString & "," & str
+                ' Each name is appended, so the saved order is the list's: A, B, C becomes
+                ' "A,B,C," and the trailing comma is cut to give "A,B,C".
+                str = str & SecilenList.Items(i).ToString & ","
             Next
             str = str.Remove(Len(str) - 1, 1)
         Else

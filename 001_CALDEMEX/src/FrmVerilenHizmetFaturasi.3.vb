@@ -76,14 +76,13 @@ Partial Public Class FrmVerilenHizmetFaturasi
 
         Dim Values
         ' Column names must match exactly. Items.Contains compares strings case-sensitively, and
-        ' spaces after commas are not trimmed. With no stored list, no name matches and every
-        ' column is hidden.
+        ' spaces after commas are not trimmed. With no stored list no column is hidden.
         Values = Split(secilen, ",", -1, CompareMethod.Text)
         For i = 0 To UBound(Values)
             SecilenList.Items.Add(Values(i))
         Next
         For Each sutunad In cols.Items
-            If Not SecilenList.Items.Contains(sutunad) Then
+            If secilen <> "" AndAlso Not SecilenList.Items.Contains(sutunad) Then
                 KaldirilanList.Items.Add(sutunad)
                 DataGridKalemler.Columns(sutunad.ToString()).Visible = False
             End If
@@ -204,8 +203,8 @@ Partial Public Class FrmVerilenHizmetFaturasi
         For i = 0 To DOVBND.Count - 1
             ComboBox1.Items.Add(DataGridView5.Item("Sembol", i).Value)
         Next i
-        ' At least one currency row is required, otherwise selecting index 0 throws.
-        ComboBox1.SelectedIndex = 0
+        ' Index 0 is selected only when there is a currency row; on an empty list it throws.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
         txtfaturano.Focus()
     End Sub
 
@@ -330,7 +329,6 @@ Partial Public Class FrmVerilenHizmetFaturasi
         Dim tevkifat As Double
         For i = 0 To DataGridKalemler.RowCount - 1
             KDVTOPLAM = KDVTOPLAM + DataGridKalemler.Item("Kdv_Tutari", i).Value
-            ekvergiler = ekvergiler + DataGridKalemler.Item("Vergi_Tutari", i).Value
             toplam = toplam + DataGridKalemler.Item("NetTutar", i).Value
             toplampuan = toplampuan + DataGridKalemler.Item("Puan", i).Value
             puandegeri = puandegeri + DataGridKalemler.Item("Puan_Degeri", i).Value
@@ -355,6 +353,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 tevkifatlitutar = tevkifatlitutar + tevkifat
 
             End If
+            ekvergiler = ekvergiler + DataGridKalemler.Item("Vergi_Tutari", i).Value
         Next
         ' Invoice total = net total + extra taxes + VAT - withholding. For example, 1000 + 0 + 180
         ' - 90 = 1090.

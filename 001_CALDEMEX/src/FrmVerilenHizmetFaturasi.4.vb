@@ -126,10 +126,9 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 cmd.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = txtnettutar.Text
                 cmd.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
             End If
-        End If
-        ' If the customer type is none of these four, no balance parameters are added, and the
-        ' INSERT fails on the undeclared @Borc_Bakiye.
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
+            ' Satıcı, Diger and any other customer type, including an empty one, get the same
+            ' balance parameters.
             If CBoxKasa.Text = "" Then
                 cmd.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = txtnettutar.Text
                 cmd.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
@@ -193,20 +192,16 @@ Partial Public Class FrmVerilenHizmetFaturasi
     Sub faturanokontrol()
         Dim s6 As String
         If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
-            ' Once a warning has been shown, uyarildimi stays True, so later focus losses skip the
-            ' query and the red highlight remains.
-            If uyarildimi = False Then
-                strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_SGFATURA where RTRIM(Fatura_No)='" & Replace(txtfaturano.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", s6)
-                If txtfaturano.Text = s6 Then
-                    MsgBox(txtfaturano.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
-                    txtfaturano.BackColor = System.Drawing.Color.Red
-                    txtfaturano.ForeColor = System.Drawing.Color.Black
-                    uyarildimi = True
-                Else
-                    uyarildimi = False
-                    txtfaturano.BackColor = System.Drawing.Color.White
-                    txtfaturano.ForeColor = System.Drawing.Color.Black
-                End If
+            strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_SGFATURA where RTRIM(Fatura_No)='" & Replace(txtfaturano.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", s6)
+            If RTrim(txtfaturano.Text) = s6 Then
+                MsgBox(txtfaturano.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
+                txtfaturano.BackColor = System.Drawing.Color.Red
+                txtfaturano.ForeColor = System.Drawing.Color.Black
+                uyarildimi = True
+            Else
+                uyarildimi = False
+                txtfaturano.BackColor = System.Drawing.Color.White
+                txtfaturano.ForeColor = System.Drawing.Color.Black
             End If
         End If
     End Sub

@@ -55,6 +55,7 @@ Partial Public Class FrmVerilenIadeFaturasi
             cols.Items.Add(DataGridKalemler.Columns(i).Name)
         Next
 
+        ' With no saved list no column is hidden below.
         ComboArray = Split(stralanlar, ",", -1, CompareMethod.Text)
         For i = 0 To UBound(ComboArray)
             SecilenList.Items.Add(ComboArray(i))
@@ -63,7 +64,7 @@ Partial Public Class FrmVerilenIadeFaturasi
         For Each cb As String In cols.Items
             ' Names must match column names exactly; CompareMethod.Text only affects the comma
             ' split.
-            If Not SecilenList.Items.Contains(cb) Then
+            If stralanlar <> "" AndAlso Not SecilenList.Items.Contains(cb) Then
                 KaldirilanList.Items.Add(cb)
                 DataGridKalemler.Columns(cb.ToString).Visible = False
             End If
@@ -141,8 +142,8 @@ Partial Public Class FrmVerilenIadeFaturasi
         For i13 = 0 To BS_TBLBirim.Count - 1
             ComboBox1.Items.Add(DataGridView5.Item("Sembol", i13).Value)
         Next
-        ' This throws ArgumentOutOfRangeException when the company has no currency rows.
-        ComboBox1.SelectedIndex = 0
+        ' Nothing is selected when the company has no currency rows.
+        If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
     End Sub
     Public Sub StokKoduAra()
         Dim BS_TBLSTOK As New BindingSource
@@ -175,13 +176,11 @@ Partial Public Class FrmVerilenIadeFaturasi
                     carpan1 = DataGridView4.Item("Kdv_Oran1", 0).Value
                 End If
 
-                ' The string "0,01" is converted with the current culture. Where the comma is the
-                ' decimal sign, carpan1 = 18 turns Alis_Fiyati1 = 100 into a gross Birim_Fiyat2 of
-                ' 118.
-                If fiyatturu = "1-1.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + carpan1) * "0,01")
-                If fiyatturu = "2-2.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + carpan1) * "0,01")
-                If fiyatturu = "3-3.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + carpan1) * "0,01")
-                If fiyatturu = "4-4.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + carpan1) * "0,01")
+                ' carpan1 = 18 turns Alis_Fiyati1 = 100 into a gross Birim_Fiyat2 of 118.
+                If fiyatturu = "1-1.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + carpan1) * 0.01)
+                If fiyatturu = "2-2.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + carpan1) * 0.01)
+                If fiyatturu = "3-3.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + carpan1) * 0.01)
+                If fiyatturu = "4-4.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + carpan1) * 0.01)
                 ' This backs the VAT out of the gross price into the hidden Birim_Fiyat, for
                 ' example 118 / 1.18 = 100. If fiyatturu matches none of the four choices,
                 ' Birim_Fiyat2 keeps whatever the row already held.
@@ -271,10 +270,10 @@ Partial Public Class FrmVerilenIadeFaturasi
                     Else
                         carpan1 = DataGridView4.Item("Kdv_Oran1", 0).Value
                     End If
-                    If fiyatturu = "1-1.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + carpan1) * "0,01")
-                    If fiyatturu = "2-2.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + carpan1) * "0,01")
-                    If fiyatturu = "3-3.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + carpan1) * "0,01")
-                    If fiyatturu = "4-4.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + carpan1) * "0,01")
+                    If fiyatturu = "1-1.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati1", 0).Value * ((100 + carpan1) * 0.01)
+                    If fiyatturu = "2-2.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati2", 0).Value * ((100 + carpan1) * 0.01)
+                    If fiyatturu = "3-3.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati3", 0).Value * ((100 + carpan1) * 0.01)
+                    If fiyatturu = "4-4.Fiyat" Then DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Alis_Fiyati4", 0).Value * ((100 + carpan1) * 0.01)
                     DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridKalemler.Item("Birim_Fiyat2", DataGridKalemler.CurrentCell.RowIndex).Value / ((100 + carpan1) / 100)
                 Catch ex As ArgumentOutOfRangeException
                 End Try

@@ -457,9 +457,9 @@ Partial Public Class FrmVerilenIadeFaturasi
         Dim secilenKolon As String
         If SecilenList.Items.Count > 0 Then
             For index = 0 To SecilenList.Items.Count - 1
-                ' Builds the list in reverse order. For example, A, B, C gives "C,B,A," and the
-                ' trailing comma is then removed, giving "C,B,A".
-                secilenKolon = SecilenList.Items.Item(index).ToString() + "," + secilenKolon
+                ' Each name is put after the previous ones. For example, A, B, C gives "A,B,C," and the
+                ' trailing comma is then removed, giving "A,B,C".
+                secilenKolon = secilenKolon + SecilenList.Items.Item(index).ToString() + ","
             Next
             secilenKolon = secilenKolon.Remove(Len(secilenKolon) - 1, 1)
         Else
@@ -530,11 +530,10 @@ Partial Public Class FrmVerilenIadeFaturasi
             For index = 0 To DataGridKalemler.Columns.Count - 1
                 tumlist.Items.Add(DataGridKalemler.Columns.Item(index).Name)
             Next
-            ' An empty stored value splits into a single "" entry, which is then added to
-            ' SecilenList.
+            ' An empty stored value splits into a single "" entry, which is skipped.
             Dim intArr As Object = Split(kolonlar, ",", -1, CompareMethod.Text)
             For i As Integer = 0 To UBound(intArr)
-                SecilenList.Items.Add(intArr(i))
+                If CStr(intArr(i)) <> "" Then SecilenList.Items.Add(intArr(i))
             Next
             For Each item In tumlist.Items
                 ' The match is exact, so stored names must equal the grid's column names.

@@ -33,17 +33,18 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns.Item("Birim").Index Then
                 ' Nothing is converted unless the grid has at least two rows.
                 If DataGridKalemler.RowCount - 1 > 0 Then
+                    Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
                     If fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim2", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
                         ' Prices always come from the card's Satis_Fiyati1 taken as the Birim1
                         ' price, never from the row's current price. Example: 2.50 per Birim1 with
                         ' Birim2_Miktar 12 gives 30.00 per Birim2.
                         indirimlubirim = DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = indirimlubirim
-                        ' Puan is multiplied by the conversion factor and by Miktar, then written
-                        ' back into Puan, so a later unit change starts from this scaled figure.
-                        ' Example: Puan 2, Birim2_Miktar 12 and Miktar 3 give 72 points; with
-                        ' Birim_Deger 0.01, Puan_Degeri is 0.72.
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        ' Puan is multiplied by the conversion factor, then written back into
+                        ' Puan, so a later unit change starts from this scaled figure.
+                        ' Example: Puan 2 and Birim2_Miktar 12 give 24 points; with
+                        ' Birim_Deger 0.01, Puan_Degeri is 0.24.
+                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -54,7 +55,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         ' 300.00.
                         indirimlubirim = DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = indirimlubirim
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value) * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value)
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -66,7 +67,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         ' From here on the price is stored as text rounded to two decimals, while
                         ' the first two branches store an unrounded Double.
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(ll, 2), 2)
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -76,7 +77,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         Dim aa As Double = DataGridView4.Item("Satis_Fiyati1", 0).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim ll As Double = aa
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(ll, 2), 2)
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value)
+                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -86,7 +87,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         Dim aa As Double = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim ll As Double = aa
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(ll, 2), 2)
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -95,18 +96,18 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         Dim aa As Double = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim ll As Double = aa
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(ll, 2), 2)
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
                     End If
                     ' When the unit is unchanged and equal to Birim1, the price resets to the card
-                    ' price and Puan is still multiplied by Miktar.
+                    ' price and Puan is kept as it is.
                     If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
                         Dim ptn As Double
                         Dim pdegeri As Double
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
-                        ptn = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
+                        ptn = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value
                         pdegeri = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -193,12 +194,11 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         For i = 0 To DataGridKalemler.RowCount - 1
             ' Unlike the first loop, these sums do not check for DBNull.
             kdv = kdv + DataGridKalemler.Item("Kdv_Tutari", i).Value
-            eklavers = eklavers + DataGridKalemler.Item("Vergi_Tutari", i).Value
             netlertoplamı = netlertoplamı + DataGridKalemler.Item("NetTutar", i).Value
             ptntoplam = ptntoplam + DataGridKalemler.Item("Puan", i).Value
             ptndegeri = ptndegeri + DataGridKalemler.Item("Puan_Degeri", i).Value
             ' Indirim rows are skipped, so their Vergi_Tutari is left as it was but is still
-            ' included in the sum above.
+            ' included in the sum below.
             If DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
                 ' Vergi_Kodu 9015 means withholding: Vergi_Orani percent of the row's KDV is
                 ' withheld instead of an extra tax being added. Example: KDV 17.10 at Vergi_Orani
@@ -216,6 +216,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                 End If
                 toplamtevkifat = toplamtevkifat + kdvtoplam
             End If
+            eklavers = eklavers + DataGridKalemler.Item("Vergi_Tutari", i).Value
         Next
         ' Net total is lines plus extra taxes plus KDV minus withholding. For example, 85.50 + 0 +
         ' 17.10 - 8.55 = 94.05.

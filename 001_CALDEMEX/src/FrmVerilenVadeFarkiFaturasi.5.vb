@@ -22,9 +22,9 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
 
         ' Discount rows (Tur='Indirim') share the ID of the line they reduce. Each other line is
         ' copied into tblftkalem with its discounts applied. Example: Tutar 1000, discounts 100,
-        ' Miktar 2, Kdv 18, Vergi_Orani 50 gives unit price 900/2 = 450 and net unit price 450 +
-        ' 81 = 531. VAT is 162, the withheld share is 81, and NetTutar = 900 + 162 - 81 = 981. A
-        ' Miktar of 0 raises a divide-by-zero error.
+        ' Miktar 2, Kdv 18, Vergi_Kodu 9015, Vergi_Orani 50 gives unit price 900/2 = 450 and net
+        ' unit price 450 + 81 = 531. VAT is 162, the withheld share is 81, and NetTutar = 900 + 162
+        ' - 81 = 981. A Miktar of 0 gives unit price 0.
         strsql = " declare @primary as varchar(50)" _
             & " declare @kdv as tinyint" _
             & " declare @StokKodu as varchar(50)" _
@@ -53,10 +53,10 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
             & " WHILE @@FETCH_STATUS <> -1          " _
             & " begin " _
             & " set @iskontoorani=REPLACE(ISNULL((SELECT  Indirim as [data()] FROM TBL_SDFATURA where Tur='Indirim' AND ID=@primary FOR XML PATH('')),''),' ',' ' ) " _
-            & " set @BirimFiyatIndirimliKdvHaric =(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/@miktar" _
+            & " set @BirimFiyatIndirimliKdvHaric =ISNULL((@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))/NULLIF(@miktar,0),0)" _
             & " set @NetBirimFiyat=@BirimFiyatIndirimliKdvHaric+((@BirimFiyatIndirimliKdvHaric*@kdv)/100)" _
             & " set @TutarIndirimliKdvHaric=(@tutar-ISNULL((SELECT SUM(Tutar) FROM TBL_SDFATURA WHERE Tur='Indirim' AND ID=@primary ),0))" _
-            & " set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-((((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100))" _
+            & " set @NetTutar=@TutarIndirimliKdvHaric+(((@TutarIndirimliKdvHaric*@kdv)/100)-(CASE WHEN @vergikodu='9015' THEN (((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100 ELSE 0 END))" _
             & " if (@vergikodu='9015')  " _
             & "  begin " _
             & "  set @TevkifatTutari=(((@TutarIndirimliKdvHaric*@kdv)/100)*@vergiorani)/100  " _
@@ -84,17 +84,18 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
         PrintPreviewDialog1.PrintPreviewControl.Zoom = 1.0 '100% zoom
         PrintPreviewDialog1.Document = PrintDocument1
-        PrintDialog1.ShowDialog()
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then
         ' The printer picked in the dialog is copied to the document before the preview is shown.
         PrintDocument1.PrinterSettings.PrinterName = PrintDialog1.PrinterSettings.PrinterName
         PrintPreviewDialog1.ShowDialog()
+        End If
 
         Dim strsql1 As String
-        ' This deletes the staged rows by IslemNo only, so it removes every tblftkalem row with
-        ' this number.
-        strsql1 = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@IslemNo "
+        ' This deletes the staged rows of this IslemNo and company.
+        strsql1 = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@IslemNo AND SirketKodu=@SirketKodu "
         Dim kmt1 As New SqlClient.SqlCommand(strsql1, baglanti)
         kmt1.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
+        kmt1.Parameters.Add("@SirketKodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
         Dim Da As New SqlClient.SqlDataAdapter(kmt1)
         kmt1.ExecuteNonQuery()
         FrmFaturalar.Yenile()
@@ -164,15 +165,14 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         ' The due date is always the invoice date.
         kayitkomutu.Parameters.Add("@Vade_Tarihi", SqlDbType.DateTime).Value = Dtfaturatarihi.Value
 
-        ' Both branches post the whole amount as a debit. For any other customer type, the three
-        ' balance parameters are never added, and the INSERT fails on the undeclared names.
+        ' Both branches post the whole amount as a debit; any type other than Alıcı and Kefil,
+        ' including an empty one, takes the second.
         If TextBox32.Text = "Alıcı" Or TextBox32.Text = "Kefil" Then
             ' TextBox16.Text is passed as text and converted to money when the command runs.
             kayitkomutu.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = TextBox16.Text
             kayitkomutu.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
             kayitkomutu.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
-        End If
-        If TextBox32.Text = "Satıcı" Or TextBox32.Text = "Diger" Then
+        Else
             kayitkomutu.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = TextBox16.Text
             kayitkomutu.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = 0
             kayitkomutu.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
@@ -220,12 +220,11 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         Dim yenifatura As String
         ' The check runs only when the invoice number, customer code and customer name are all
         ' filled in.
-        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 And uyarildimi = False Then
+        If Len(txtfaturano.Text) > 0 And Len(txtcarikod.Text) > 0 And Len(txtcariadi.Text) > 0 Then
             ' When no matching row exists, "-1" comes back, so the comparison below fails and the
-            ' number is treated as new. Only the stored value is trimmed; the typed number is
-            ' compared as entered.
+            ' number is treated as new. Both the stored and the typed number are right-trimmed.
             strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_SGFATURA where RTRIM(Fatura_No)='" & Replace(txtfaturano.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", yenifatura)
-            If txtfaturano.Text = yenifatura Then
+            If RTrim(txtfaturano.Text) = yenifatura Then
                 ' 16 is the critical-error icon style.
                 MsgBox(txtfaturano.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", 16)
                 txtfaturano.BackColor = Color.Red

@@ -240,6 +240,30 @@ Public Class PurchaseTests
     End Sub
 
     <Fact>
+    Public Sub Alinan_iade_faturasinda_listeden_secilen_ek_vergi_toplama_ve_cariye_girer()
+        Dim ana = AnaPencere("314", "315", "316")
+        TestDb.Deger("INSERT INTO TBLVERGILER (Vergi_Kodu, Vergi_Aciklamasi, Vergi_Orani, Istisna_Zorunlulugu) VALUES ('0071', 'OTV 1', 10, 0)")
+        TestDb.Deger("UPDATE TBLKLLNC SET FaturaAlanlari=@p0", "Tur,Stok_Kodu,Stok_Adi,Miktar,Birim,Birim_Fiyat2,Kdv,Vergi_Kodu,Tutar")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        F.FrmFaturalar.ComboBox1.Text = "[03] ALINAN IADE FATURASI"
+        F.FrmFaturalar.EkleToolStripMenuItem1.PerformClick()
+        Dim fat = F.FrmAlinanIadeFaturasi
+        Dim islemNo = fat.TxtIslemNo.Text
+        CariSec(fat.Button1)
+        fat.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(fat.DataGridKalemler, AddressOf fat.StokKoduAra)
+        ' entering the first line's empty tax cell opens the tax list; its pick recalculates the totals
+        fat.DataGridKalemler.CurrentCell = fat.DataGridKalemler.Item("Vergi_Kodu", 0)
+        Dim vergi = F.FrmVergiListesi
+        vergi.DataGridView1.CurrentCell = vergi.DataGridView1.Item("Vergi_Kodu", 0)
+        vergi.Gonder()
+        ' 10 % of the first line's net 20
+        Assert.Equal(2.0, CDbl(fat.TxtToplamEkVergiler.Text))
+        fat.SfBtnKaydet.PerformClick()
+        Assert.Equal(62.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", islemNo))
+    End Sub
+
+    <Fact>
     Public Sub Alinan_hizmet_faturasi_hizmet_listesinden_kaydedilir_listelenir_ve_yeniden_acilir()
         Dim ana = AnaPencere("314", "315", "316")
         ana.FaturalarToolStripMenuItem1.PerformClick()
@@ -325,6 +349,31 @@ Public Class PurchaseTests
     End Sub
 
     <Fact>
+    Public Sub Yeniden_acilan_alim_irsaliyesi_kilitli_cariye_kaydedilmez_ve_eski_kaydi_kalir()
+        Dim ana = AnaPencere("311", "312")
+        Dim liste = IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
+        Dim irs = F.FrmAlimIrsaliyesi
+        Dim islemNo = irs.TxtIslemNo.Text
+        irs.txtirsaliyeno.Text = "A-0001"
+        CariSec(irs.Button1)
+        irs.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(irs.DataGridKalemler, AddressOf irs.StokKoduAra)
+        irs.BtnKaydet.PerformClick()
+        irs.Close()
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.YeniLoad()
+        liste.DataGridAlimIrsaliyeler.CurrentCell = liste.DataGridAlimIrsaliyeler.Rows(0).Cells("Irsaliye_No")
+        liste.InceleMenuItem.PerformClick()
+        ' the supplier is locked before the reopened waybill is saved again: nothing changes
+        TestDb.Deger("UPDATE TBLCARI SET Kilit='Etkin' WHERE Cari_Kod='S001'")
+        F.FrmAlimIrsaliyesi.BtnKaydet.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kilitlenmiştir"))
+        Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(5.0, Sayi("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo))
+    End Sub
+
+    <Fact>
     Public Sub Alinan_iade_irsaliyesi_kaydedilir_listelenir_ve_yeniden_acilir()
         Dim ana = AnaPencere("311", "312")
         Dim liste = IrsaliyeListesi(ana, "[22] ALINAN IADE IRSALIYESI")
@@ -386,6 +435,15 @@ Public Class PurchaseTests
     End Sub
 
     <Fact>
+    Public Sub Tipi_bos_tedarikciye_alim_faturasi_cari_hesaba_islenir()
+        Dim ana = AnaPencere("314", "315")
+        TestDb.Deger("UPDATE TBLCARI SET Cari_Tipi=NULL WHERE Cari_Kod='S001'")
+        Dim fat = YeniAlimFaturasi(ana)
+        fat.SfBtnKaydet.PerformClick()
+        Assert.Equal(60.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='S001' AND F=0", fat.TxtIslemNo.Text))
+    End Sub
+
+    <Fact>
     Public Sub Yeniden_acilip_kaydedilen_alim_faturasi_eski_kayitlarini_iptal_eder()
         Dim ana = AnaPencere("314", "315", "316")
         Dim fat = YeniAlimFaturasi(ana)
@@ -412,6 +470,13 @@ Public Class PurchaseTests
         Assert.Equal(84.0, Sayi("SELECT SUM(Alacak_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", islemNo))
         liste.Yenile()
         Assert.Equal(1, liste.DataGridAlimFaturalari.Rows.Count)
+
+        ' a locked supplier stops the next save and leaves the invoice live
+        liste.DataGridAlimFaturalari.CurrentCell = liste.DataGridAlimFaturalari.Rows(0).Cells("Fatura_No")
+        liste.Incelemenuitem.PerformClick()
+        TestDb.Deger("UPDATE TBLCARI SET Kilit='Etkin' WHERE Cari_Kod='S001'")
+        F.FrmAlimFaturasi.SfBtnKaydet.PerformClick()
+        Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
     End Sub
 
     <Fact>
