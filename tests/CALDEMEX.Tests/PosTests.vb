@@ -285,13 +285,14 @@ Public Class PosTests
         Assert.Equal(-2D, CDec(TestDb.Deger("SELECT SUM(Giris_Miktari - Cikis_Miktari) FROM TBLSTHARK")))
     End Sub
 
-    <Fact>
-    Public Sub Kayitli_musterinin_kodu_faturada_degisince_hareketleri_yeni_koda_gecer()
+    ''' <summary>A registered customer C1 (tax number 1234567890) of the given type, two items paid in cash,
+    ''' then the invoice panel's query by that tax number.</summary>
+    Private Shared Function KayitliMusteriyeFatura(cariTipi As String) As FrmSatisEkrani
         TestDb.Ac()
         TestOrtam.Basla()
         Yetkiler("801", "803", "806")
         SatisKayitlari()
-        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Vergi_Kimlik_No, Cari_Tipi, Kilit, Sirket_Kodu) VALUES ('C1', 'ESKI LTD.', '1234567890', 'Alıcı', 'Etkin Degil', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Vergi_Kimlik_No, Cari_Tipi, Kilit, Sirket_Kodu) VALUES ('C1', 'ESKI LTD.', '1234567890', @p0, 'Etkin Degil', @p1)", cariTipi, TestDb.SirketKodu)
         TestDb.Deger("INSERT INTO TBLCARIHAR (Cari_Kod, Cari_Adi, Borc_Bakiye, F, Sirket_Kodu) VALUES ('C1', 'ESKI LTD.', 10, 0, @p0)", TestDb.SirketKodu)
         Dim se = SatisEkraniAc()
         IkiUrunSat(se)
@@ -300,6 +301,12 @@ Public Class PosTests
         se.BtnFatura.PerformClick()
         se.Fat_TxtVKNTCKN.Text = "1234567890"
         se.Fat_Btn_Sorgula.PerformClick()
+        Return se
+    End Function
+
+    <Fact>
+    Public Sub Kayitli_musterinin_kodu_faturada_degisince_hareketleri_yeni_koda_gecer()
+        Dim se = KayitliMusteriyeFatura("Alıcı")
         Assert.Equal("C1", se.Fat_Txt_CariKod.Text)
         se.Fat_Txt_CariKod.Text = "C2" : se.Fat_Txt_CariAdi.Text = "YENI LTD."
         se.BtnHizliCariKaydet.PerformClick()
@@ -309,22 +316,12 @@ Public Class PosTests
 
     <Fact>
     Public Sub Tipi_bos_kayitli_musteriye_kesilen_fatura_cariye_borc_yazar()
-        TestDb.Ac()
-        TestOrtam.Basla()
-        Yetkiler("801", "803", "806")
-        SatisKayitlari()
-        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Vergi_Kimlik_No, Cari_Tipi, Kilit, Sirket_Kodu) VALUES ('C1', 'ESKI LTD.', '1234567890', '', 'Etkin Degil', @p0)", TestDb.SirketKodu)
-        Dim se = SatisEkraniAc()
-        IkiUrunSat(se)
-        se.BtnOdemeAl.PerformClick()
-        se.BtnOdemeAl_Nakit.PerformClick()
-        se.BtnFatura.PerformClick()
-        se.Fat_TxtVKNTCKN.Text = "1234567890"
-        se.Fat_Btn_Sorgula.PerformClick()
+        Dim se = KayitliMusteriyeFatura("")
         se.BtnHizliCariKaydet.PerformClick()
         se.BtnFisSonlandir.PerformClick()
         TestOrtam.Bekle(200)
-        Assert.Equal(42D, CDec(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='C1'")))
+        ' the earlier movement of 10 and this invoice's 42
+        Assert.Equal(52D, CDec(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='C1'")))
     End Sub
 
     ' ---- rules and branches the jobs rest on ----
