@@ -329,12 +329,14 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 DataGridKalemler.Item("Kdv_D_H", I).Value = Dr2("Kdv_D_H").ToString
                 I += 1
             Loop
+            Dr2.Close()
             ' Totals are computed once, after every line is in the grid.
             Satirtoplamlarial()
         Else
             ' Label30 shows 0 when no header matches the transaction number and company.
             Label30.Text = "0"
         End If
+        Dr.Close()
     End Sub
 
     Private Sub DataGridView11_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridKalemler.CellClick
