@@ -310,9 +310,9 @@ Partial Public Class FrmVerilenIadeFaturasi
                         Next
                     End If
                 Next
-                ' CDbl requires Label30 to hold a number. When it is 0, the first label is
-                ' preselected.
-                If CDbl(Label30.Text) = 0 Then
+                ' CDbl requires Label30 to hold a number. When it is 0 and a label exists, the
+                ' first label is preselected.
+                If CDbl(Label30.Text) = 0 AndAlso ComboEtiket.Items.Count > 0 Then
                     ComboEtiket.SelectedIndex = 0
                 End If
             Else
