@@ -499,7 +499,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                     MsgBox("Ulke Bilgisi Hatalı/Eksik", , "Cyletix Yazılım")
                 End If
 
-                TxtPostaKodu.Text = DataGridView5.Item("Posta_Kodu", 0).Value
+                TxtPostaKodu.Text = DataGridView5.Item("Posta_Kodu", 0).Value.ToString
 
                 If DataGridView5.Item("Telefon1", 0).Value.ToString.Length > 0 Then
                     TxtTelefon.Text = DataGridView5.Item("Telefon1", 0).Value
@@ -510,9 +510,9 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
 
                 TxtUnvan.Text = DataGridView5.Item("Cari_Adi", 0).Value
                 TxtAdres.Text = DataGridView5.Item("Adres", 0).Value
-                TxtFax.Text = DataGridView5.Item("Fax", 0).Value
-                TxtEPosta.Text = DataGridView5.Item("E_Posta", 0).Value
-                TxtWebsite.Text = DataGridView5.Item("Web_Sayfa", 0).Value
+                TxtFax.Text = DataGridView5.Item("Fax", 0).Value.ToString
+                TxtEPosta.Text = DataGridView5.Item("E_Posta", 0).Value.ToString
+                TxtWebsite.Text = DataGridView5.Item("Web_Sayfa", 0).Value.ToString
 
                 If DataGridView5.Item("Vergi_Dairesi", 0).Value.ToString.Length > 0 Then
                     TxtVergiDairesi.Text = DataGridView5.Item("Vergi_Dairesi", 0).Value
