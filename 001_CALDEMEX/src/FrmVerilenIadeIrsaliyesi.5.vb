@@ -461,7 +461,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                 PrintLines = DataGridView3.Item("ReasonCode", i4).Value & " : " & Microsoft.VisualBasic.Left(Aciklama, 90)
                 anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
                 anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
-                e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po1, New StringFormat())
+                e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po, New StringFormat())
                 po = po + 15
             End If
         Next
@@ -498,6 +498,9 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         Else
             e.HasMorePages = False
         End If
+        uf_font.Dispose()
+        af_font.Dispose()
+        myPen.Dispose()
     End Sub
 
 End Class
