@@ -68,7 +68,7 @@ Partial Public Class FrmVerilenProformaFatura
         Dim bdl3 As New BindingSource
         Dim das3 As New DataSet
         Dim sorgu3 As String
-        sorgu3 = "SELECT * FROM TBLFTKALEM WHERE  IslemNo=@IslemNo AND Kdv<>'0'"
+        sorgu3 = "SELECT * FROM TBLFTKALEM WHERE  IslemNo=@IslemNo"
 
         Dim bgl3 As New SqlCommand(sorgu3, baglanti)
         bgl3.Parameters.AddWithValue("@IslemNo", TxtIslemNo.Text)
@@ -434,7 +434,7 @@ Partial Public Class FrmVerilenProformaFatura
                 aciklama = DataGridView3.Item("ReasonCode", i).Value & " : " & Microsoft.VisualBasic.Left(aciklama1, 90)
                 anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
                 anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
-                e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + say2, New StringFormat) 'tevkifat nedeni
+                e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + toplam1, New StringFormat) 'tevkifat nedeni
 
                 toplam1 = toplam1 + 15
 
@@ -466,13 +466,17 @@ Partial Public Class FrmVerilenProformaFatura
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + say2, New StringFormat) 'genel toplam
 
 
-        If SatirSayisi < Sayp Then
+        If SatirSayisi < DataGridView2.RowCount Then
             e.HasMorePages = True
             pcount = pcount + 1
             cons = cons + Kdv_Artisi
         Else
             e.HasMorePages = False
         End If
+
+        transakalem.Dispose()
+        transakalem1.Dispose()
+        pen.Dispose()
 
     End Sub
 End Class
