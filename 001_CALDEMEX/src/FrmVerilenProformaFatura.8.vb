@@ -354,11 +354,13 @@ Partial Public Class FrmVerilenProformaFatura
                 DataGridKalemler("Kdv_D_H", Sayac).Value = Fokuma2.Item("Kdv_D_H").ToString
                 Sayac = Sayac + 1
             End While
+            Fokuma2.Close()
             Call Satirtoplamlarial()
         Else
             ' With no header found, the label is set to "0" and no line items are loaded.
             Me.Label30.Text = "0"
         End If
+        Fokuma.Close()
     End Sub
 
     ''' <summary>
