@@ -127,9 +127,11 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
             TextBox55.Text = sdr12("Tasiyici_VKN_TCKN").ToString()
             ' This runs after the header fields are filled, so a locked account clears the
             ' customer code and name just shown.
+            Dim iptal As Object = sdr12("Iptal")
+            sdr12.Close()
             Cari_Kontrol_Yap()
             ' A cancelled invoice stays viewable, but it can no longer be saved.
-            If sdr12("Iptal") = True Then
+            If iptal = True Then
                 BtnKaydet.Enabled = False
             End If
 
@@ -158,8 +160,10 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
                 DataGridKalemler.Item("Vergi_Tutari", counter).Value = sdr14("Vergi_Tutari").ToString()
                 counter = counter + 1
             End While
+            sdr14.Close()
             Satirtoplamial()
         Else
+            sdr12.Close()
             Label30.Text = "0"
         End If
     End Sub
@@ -203,12 +207,12 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
                     ' Tutar 1000 at Kdv 20 gives Kdv_Tutari 200, and Vergi_Orani 50 then gives 100
                     ' withheld. That row gets no extra tax, and the invoice type is forced to
                     ' TEVKIFAT.
-                    EkVergiler = Math.Round((DataGridKalemler.Item("Kdv_Tutari", rowCount).Value * DataGridKalemler.Item("Vergi_Orani", rowCount).Value) / 100, 4) 'kdv tutar kısmını vergi orana göre hesapladık
+                    EkVergiler = EkVergiler + Math.Round((DataGridKalemler.Item("Kdv_Tutari", rowCount).Value * DataGridKalemler.Item("Vergi_Orani", rowCount).Value) / 100, 4) 'kdv tutar kısmını vergi orana göre hesapladık
                     ComboBox6.Text = "TEVKIFAT"
                     DataGridKalemler.Item("Vergi_Tutari", rowCount).Value = 0
                 Else
-                    Vergitutar = Math.Round((DataGridKalemler.Item("Tutar", rowCount).Value * DataGridKalemler.Item("Vergi_Orani", rowCount).Value) / 100, 4)
-                    DataGridKalemler.Item("Vergi_Tutari", rowCount).Value = Vergitutar
+                    DataGridKalemler.Item("Vergi_Tutari", rowCount).Value = Math.Round((DataGridKalemler.Item("Tutar", rowCount).Value * DataGridKalemler.Item("Vergi_Orani", rowCount).Value) / 100, 4)
+                    Vergitutar = Vergitutar + DataGridKalemler.Item("Vergi_Tutari", rowCount).Value
                 End If
                 vergi_tutar = vergi_tutar + DataGridKalemler.Item("Tutar", rowCount).Value
                 kDV = kDV + DataGridKalemler.Item("Kdv_Tutari", rowCount).Value
