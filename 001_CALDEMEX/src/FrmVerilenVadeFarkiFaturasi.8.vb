@@ -167,7 +167,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
                     End If
                 Next
                 ' The first alias is preselected only when Label30 shows 0.
-                If Label30.Text = 0 Then
+                If Label30.Text = 0 AndAlso ComboEtiket.Items.Count > 0 Then
                     ComboEtiket.SelectedIndex = 0
                 End If
             Else
