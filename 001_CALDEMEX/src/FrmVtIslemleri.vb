@@ -21,8 +21,20 @@ Public Class FrmVtIslemleri
 
                     Dim MSSQL_SERVER_PASSWRD As String = InputBox("Password :", "MSSQL SERVER USER PASSWORD", "")
                     If MSSQL_SERVER_PASSWRD <> "" Then
-                        Dim sqlBaglanti As SqlConnection = New SqlConnection("Data Source='" + MSSQL_SERVER_NAME + "';Initial Catalog='" + MSSQL_SERVER_DATABASE + "';Persist Security Info=True;User ID='" + MSSQL_SERVER_USERNAME + "';Password='" + MSSQL_SERVER_PASSWRD + "'")
-                        sqlBaglanti.Open()
+                        Dim sqlCsb As New SqlConnectionStringBuilder()
+                        sqlCsb.DataSource = MSSQL_SERVER_NAME
+                        sqlCsb.InitialCatalog = MSSQL_SERVER_DATABASE
+                        sqlCsb.PersistSecurityInfo = True
+                        sqlCsb.UserID = MSSQL_SERVER_USERNAME
+                        sqlCsb.Password = MSSQL_SERVER_PASSWRD
+                        Dim sqlBaglanti As SqlConnection = New SqlConnection(sqlCsb.ConnectionString)
+                        Try
+                            sqlBaglanti.Open()
+                        Catch ex As Exception
+                            sqlBaglanti.Dispose()
+                            MsgBox(ex.Message)
+                            Exit Sub
+                        End Try
 
                         If sqlBaglanti.State = ConnectionState.Open Then
 
@@ -37,6 +49,7 @@ Public Class FrmVtIslemleri
                             My.Computer.FileSystem.WriteAllText(Application.StartupPath + "\Baglanti.txt", Btxt, True)
                             MsgBox("Baglantı Başarılı.")
                         End If
+                        sqlBaglanti.Dispose()
 
                     Else
 
