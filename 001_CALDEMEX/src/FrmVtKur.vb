@@ -117,11 +117,16 @@ Public Class FrmVtKur
             ' paths recorded in the backup.
             Dim vttanimla As String = "RESTORE DATABASE [" + txtfilename.Text.Replace("]", "]]") + "] FROM DISK = N'" + txtpath.Text.Replace("'", "''") + "' WITH REPLACE"
 
-            ' There is no Try here, so a failed restore raises out of the handler before
+            ' A failed restore shows its message and leaves the handler before
             ' Baglanti.txt is written.
-            Using bakrestore As New SqlCommand(vttanimla, baglanti)
-                bakrestore.ExecuteNonQuery()
-            End Using
+            Try
+                Using bakrestore As New SqlCommand(vttanimla, baglanti)
+                    bakrestore.ExecuteNonQuery()
+                End Using
+            Catch ex As Exception
+                MsgBox("Vt Yüklenemedi " + Chr(13) + ex.Message)
+                Exit Sub
+            End Try
 
             Dim rekonsentrasyon As String = TxtDatasource.Text + " " + txtfilename.Text + " " + txtuserid.Text + " " + txtpass.Text + " True"
 
@@ -202,7 +207,7 @@ Public Class FrmVtKur
         " where      dbo.Maliyet.Sirket_Kodu=  @sikodu")
 
         ' This returns items whose stock on hand is at or below Asgari_Miktar. The join matches on
-        ' Stok_Kodu alone, and the company filter applies to the view side.
+        ' Stok_Kodu and Sirket_Kodu, and the company filter applies to the view side.
         Sorgu_Calistir("CREATE FUNCTION [dbo].[fn_KritikSeviyeKontrol] " + Chr(13) +
 "(  @sikodu      varchar(50)) " + Chr(13) +
 "RETURNS table  " + Chr(13) +
@@ -214,7 +219,7 @@ Public Class FrmVtKur
 " FROM       dbo.vw_mevcutstok " + Chr(13) +
 " INNER Join " + Chr(13) +
 " dbo.TBLSTOK ON dbo.vw_mevcutstok.Stok_Kodu = dbo.TBLSTOK.Stok_Kodu  " + Chr(13) +
-"--And dbo.vw_mevcutstok.Sirket_Kodu = dbo.TBLSTOK.Sirket_Kodu  " + Chr(13) +
+"And dbo.vw_mevcutstok.Sirket_Kodu = dbo.TBLSTOK.Sirket_Kodu  " + Chr(13) +
 " where      dbo.vw_mevcutstok.Sirket_Kodu=  @sikodu    AND TBLSTOK.Asgari_Miktar>=dbo.vw_mevcutstok.Miktar")
 
 
@@ -229,7 +234,7 @@ Public Class FrmVtKur
 "FROM         dbo.vw_mevcutstok  " + Chr(13) +
 "                      RIGHT OUTER JOIN " + Chr(13) +
 "                      dbo.TBLSTOK ON dbo.vw_mevcutstok.Stok_Kodu = dbo.TBLSTOK.Stok_Kodu AND dbo.vw_mevcutstok.Sirket_Kodu = dbo.TBLSTOK.Sirket_Kodu " + Chr(13) +
-" WHERE     (dbo.TBLSTOK.Sirket_Kodu = @sikodu and dbo.vw_mevcutstok.Sirket_Kodu =@sikodu)")
+" WHERE     (dbo.TBLSTOK.Sirket_Kodu = @sikodu and (dbo.vw_mevcutstok.Sirket_Kodu =@sikodu OR dbo.vw_mevcutstok.Sirket_Kodu IS NULL))")
 
         Sorgu_Calistir("CREATE FUNCTION [dbo].[fn_HizliStokKartlari_Depo] " + Chr(13) +
 "    (  @sikodu      varchar(50)) " + Chr(13) +
