@@ -131,7 +131,7 @@ Module Module1
             ' be a plain SELECT, or its side effects happen twice. The same holds for every *_al
             ' helper below that calls ExecuteNonQuery first.
             cmd1.ExecuteNonQuery()
-            Dim dr1 As SqlDataReader = cmd1.ExecuteReader()
+            Using dr1 As SqlDataReader = cmd1.ExecuteReader()
             If dr1.Read Then
                 ' The value travels through ToString and an implicit conversion. A NULL column
                 ' becomes "" and fails to convert, and the catch leaves sonuc1 unchanged.
@@ -139,7 +139,7 @@ Module Module1
             Else
                 sonuc1 = bossa
             End If
-            dr1.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Function
@@ -150,7 +150,7 @@ Module Module1
             cmd1.Connection = baglanti
             cmd1.CommandText = sql_str
             cmd1.ExecuteNonQuery()
-            Dim dr1 As SqlDataReader = cmd1.ExecuteReader()
+            Using dr1 As SqlDataReader = cmd1.ExecuteReader()
             If dr1.Read Then
                 birimpuan = dr1.Item(alan_adi1).ToString()
                 puandeger = dr1.Item(alan_adi2).ToString()
@@ -158,7 +158,7 @@ Module Module1
                 birimpuan = bossa
                 puandeger = bossa
             End If
-            dr1.Close()
+            End Using
 
         Catch ex As Exception
 
@@ -175,13 +175,13 @@ Module Module1
             cmd1.Connection = baglanti
             cmd1.CommandText = sql_str
             cmd1.ExecuteNonQuery()
-            Dim dr1 As SqlDataReader = cmd1.ExecuteReader()
+            Using dr1 As SqlDataReader = cmd1.ExecuteReader()
             If dr1.Read Then
                 ftno = dr1.Item(alan_adi1).ToString()
             Else
                 ftno = bossa
             End If
-            dr1.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Function
@@ -192,13 +192,13 @@ Module Module1
             cmd1.Connection = baglanti
             cmd1.CommandText = sql_str
             cmd1.ExecuteNonQuery()
-            Dim dr1 As SqlDataReader = cmd1.ExecuteReader()
+            Using dr1 As SqlDataReader = cmd1.ExecuteReader()
             If dr1.Read Then
                 sonuc1 = dr1.Item(alan_adi1).ToString()
             Else
                 sonuc1 = bossa
             End If
-            dr1.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Function
@@ -209,13 +209,13 @@ Module Module1
             cmd1.Connection = baglanti
             cmd1.CommandText = sql_str
             cmd1.ExecuteNonQuery()
-            Dim dr1 As SqlDataReader = cmd1.ExecuteReader()
+            Using dr1 As SqlDataReader = cmd1.ExecuteReader()
             If dr1.Read Then
                 sonucdbl = dr1.Item(alan_adi1).ToString()
             Else
                 sonucdbl = bossa
             End If
-            dr1.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Function
@@ -227,7 +227,7 @@ Module Module1
             cmd1.Connection = baglanti
             cmd1.CommandText = sql_str
             cmd1.ExecuteNonQuery()
-            Dim dr1 As SqlDataReader = cmd1.ExecuteReader()
+            Using dr1 As SqlDataReader = cmd1.ExecuteReader()
             If dr1.Read Then
                 ' Dates round-trip through ToString, so they are parsed back under the current
                 ' culture.
@@ -235,7 +235,7 @@ Module Module1
             Else
                 sonucdbl = bossa
             End If
-            dr1.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Function
@@ -246,7 +246,7 @@ Module Module1
             cmd1.Connection = baglanti
             cmd1.CommandText = sql_str
             cmd1.ExecuteNonQuery()
-            Dim dr1 As SqlDataReader = cmd1.ExecuteReader()
+            Using dr1 As SqlDataReader = cmd1.ExecuteReader()
             If dr1.Read Then
                 ' CInt limits the readable value to the Integer range. Larger values overflow
                 ' inside the Try and leave sonuc1 unchanged.
@@ -254,7 +254,7 @@ Module Module1
             Else
                 sonuc1 = bossa
             End If
-            dr1.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Function
@@ -561,7 +561,7 @@ Module Module1
             Case 9
                 birlermilyar = "DOKUZMILYAR"
             Case 0
-                If Len(CStr(virgulsonrasi)) > 9 Then
+                If (virguloncesi \ 1000000000) Mod 1000 > 0 Then
                     birlermilyar = "MILYAR"
                 Else
                     birlermilyar = ""
@@ -640,7 +640,7 @@ Module Module1
             Case 9
                 birlermilyon = "DOKUZMILYON"
             Case 0
-                If Len(CStr(virgulsonrasi)) > 6 Then
+                If (virguloncesi \ 1000000) Mod 1000 > 0 Then
                     birlermilyon = "MILYON"
                 Else
                     birlermilyon = ""
@@ -725,9 +725,10 @@ Module Module1
             Case 9
                 birlerbinler = "DOKUZBIN"
             Case 0
-                ' A zero thousands digit still writes BIN when a higher place is set. Example:
+                ' A zero thousands digit still writes BIN when a higher place of the thousands
+                ' group is set. Example:
                 ' 20000 gives YIRMI from the ten-thousands place followed by BIN.
-                If virguloncesi \ 1000 > 0 Then
+                If (virguloncesi \ 1000) Mod 1000 > 0 Then
                     birlerbinler = "BIN"
                 Else
                     birlerbinler = ""
@@ -874,13 +875,13 @@ Module Module1
         cmd1.Connection = baglanti
         cmd1.CommandText = sql_str
         cmd1.ExecuteNonQuery()
-        Dim dr1 As SqlDataReader = cmd1.ExecuteReader()
+        Using dr1 As SqlDataReader = cmd1.ExecuteReader()
         If dr1.Read Then
             sonuc1 = dr1.Item(alan_adi1).ToString()
         Else
             sonuc1 = bossa
         End If
-        dr1.Close()
+        End Using
     End Function
     Function StoklariGetir(ByVal stokkodu As String) As DataTable
         Dim cmd As New SqlClient.SqlCommand("select * from TBLSTOK WHERE Stok_Kodu=@stokkodu AND Sirket_Kodu=@sirketkodu", baglanti)
@@ -1212,7 +1213,7 @@ Module Module1
             cmd.Parameters.AddWithValue("@ilktarih", If(ilktarih, ""))
             cmd.Parameters.AddWithValue("@sontarih", If(sontarih, ""))
             cmd.ExecuteNonQuery()
-            Dim dr As SqlDataReader = cmd.ExecuteReader()
+            Using dr As SqlDataReader = cmd.ExecuteReader()
             If dr.Read Then
                 ' With no matching invoices SUM returns NULL, which reads as "" and fails to
                 ' convert. The catch then leaves sonucdbl as the caller passed it.
@@ -1220,7 +1221,7 @@ Module Module1
             Else
                 sonucdbl = bossa
             End If
-            dr.Close()
+            End Using
         Catch ex As Exception
 
         End Try
@@ -1271,7 +1272,7 @@ Module Module1
         cmd.CommandText = Command
         ' Matches on the branch code typed on the login form, not on sirketkodu.
         cmd.Parameters.AddWithValue("@subekodu", If(FrmGiris.txtsubekodu.Text, ""))
-        Dim dr As SqlDataReader = cmd.ExecuteReader()
+        Using dr As SqlDataReader = cmd.ExecuteReader()
         If dr.Read Then
             ' Columns are cast implicitly to the port fields. A NULL column throws here, because
             ' this method has no Try.
@@ -1287,6 +1288,7 @@ Module Module1
         Else
             kayitvarmi = False
         End If
+        End Using
     End Sub
     Public portadi As String
     Public parity As Integer
@@ -1802,7 +1804,7 @@ Module Module1
         cmd1.CommandText = strfrmateorg
         cmd1.Parameters.AddWithValue("@tarih", If(tarih, ""))
         cmd1.Parameters.AddWithValue("@okcserino", If(okcserino, ""))
-        Dim dr1 As SqlDataReader = cmd1.ExecuteReader()
+        Using dr1 As SqlDataReader = cmd1.ExecuteReader()
         If dr1.Read Then
             ' The chosen series key is left in easeriid for later use. With no matching series,
             ' easeriid keeps its previous value and the function returns Nothing.
@@ -1820,6 +1822,7 @@ Module Module1
             normalstr = dr1.Item("Seri").ToString() & dr1.Item("Yil") & stuff
 
         End If
+        End Using
         Return normalstr
     End Function
     ''' <summary>
@@ -1842,7 +1845,7 @@ Module Module1
         cmd1.CommandText = strfrmateorg
         cmd1.Parameters.AddWithValue("@tarih", If(tarih, ""))
         cmd1.Parameters.AddWithValue("@okcserino", If(okcserino, ""))
-        Dim dr1 As SqlDataReader = cmd1.ExecuteReader()
+        Using dr1 As SqlDataReader = cmd1.ExecuteReader()
         If dr1.Read Then
             ' The chosen e-invoice series key is kept in efseriid. With no matching series it
             ' keeps its previous value.
@@ -1857,6 +1860,7 @@ Module Module1
             normalstr = dr1.Item("Seri").ToString() & dr1.Item("Yil") & stuff
 
         End If
+        End Using
         Return normalstr
     End Function
     Function Lisansdt() As DataTable
