@@ -64,7 +64,7 @@ Public Class SMSGondermeFormu
         For i = 0 To DataGridView1.Rows.Count - 1
 
             If DataGridView1.Item("StIrsSec", i).Value = Boolean.TrueString Then
-                If Trim(DataGridView1.Item("Cep_Telefonu", i).Value) <> "" Then
+                If Trim(Convert.ToString(DataGridView1.Item("Cep_Telefonu", i).Value)) <> "" Then
                     ' A leading 0 is dropped and spaces removed, so "0532 123 45 67" becomes
                     ' "5321234567".
                     If Strings.Left(Trim(DataGridView1.Item("Cep_Telefonu", i).Value), 1) = "0" Then
@@ -80,9 +80,9 @@ Public Class SMSGondermeFormu
             End If
         Next
         Try
-            ' Drops that first comma; with no numbers the string is empty, Remove throws and the
-            ' catch leaves the box as it was.
-            txtnumaralar.Text = numaralar.Remove(0, 1)
+            ' Drops that first comma; with no numbers the string is empty and the box is
+            ' cleared.
+            txtnumaralar.Text = If(numaralar.Length > 0, numaralar.Remove(0, 1), "")
         Catch ex As Exception
 
         End Try
