@@ -1,9 +1,11 @@
 Imports System.Data.OleDb
 Imports System.Data.SqlClient
 Public Class Satis_Ekrani_Parametreler
+    Private yukluKey As Object
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles BtnYeni.Click
         ' Only the account, till and warehouse fields are cleared. Scale, port and picture-size
         ' fields keep whatever they last showed, and that is what gets inserted.
+        yukluKey = Nothing
         TxtCariKod.Clear()
         TxtCariadi.Clear()
         TxtNKasaKodu.Clear()
@@ -267,9 +269,9 @@ Public Class Satis_Ekrani_Parametreler
             ' Update also rewrites Sirket_Kodu with the current branch, which moves the row to the
             ' logged-in branch.
             cmd2.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
-            ' The update targets the grid's current row. If the selection moved after the fields
-            ' were loaded, other field values are written onto that row.
-            cmd2.Parameters.AddWithValue("@Primary_Key", DataGridView1.Item("Primary_Key", DataGridView1.CurrentRow.Index).Value)
+            ' The update targets the row whose fields were last loaded by bilgilerigetir. If no row
+            ' was loaded, the grid's current row is used.
+            cmd2.Parameters.AddWithValue("@Primary_Key", If(yukluKey, DataGridView1.Item("Primary_Key", DataGridView1.CurrentRow.Index).Value))
             Dim adaptor As New SqlDataAdapter(cmd2)
             cmd2.ExecuteNonQuery()
             Goster()
@@ -366,6 +368,7 @@ Public Class Satis_Ekrani_Parametreler
     Sub bilgilerigetir()
         ' Guards against an empty grid. The reads below all take values from the current row.
         If DataGridView1.Rows.Count > 0 Then
+            yukluKey = DataGridView1.Item("Primary_Key", DataGridView1.CurrentRow.Index).Value
             TxtCariKod.Text = DataGridView1.Item("Cari_Kod", DataGridView1.CurrentRow.Index).Value
             TxtCariadi.Text = DataGridView1.Item("Cari_Adi", DataGridView1.CurrentRow.Index).Value
             TxtNKasaKodu.Text = DataGridView1.Item("Nakit_Kasa_Kodu", DataGridView1.CurrentRow.Index).Value
