@@ -19,6 +19,10 @@ Public Class EpostaAyarlari
         conn.Open()
         Call Goster()
     End Sub
+
+    Private Sub EpostaAyarlari_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        conn.Close()
+    End Sub
     Sub Goster()
         Dim bindsource As New BindingSource
         ' Only rows for the company code in Form70.txtsubekodu are listed.
@@ -39,6 +43,7 @@ Public Class EpostaAyarlari
     End Sub
 
     Private Sub BtnSil_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSil.Click
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         Dim Silmeonay As Integer
         ' DefaultButton2 makes No the default, so pressing Enter does not delete.
         Silmeonay = MsgBox("Secili Kayıt Silinecektir.Devam Edilsin Mi?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Kuzey Bilişim")
@@ -85,6 +90,7 @@ Public Class EpostaAyarlari
     End Sub
 
     Private Sub BtnDuzelt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDuzelt.Click
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         Dim Duzeltonay As Integer
         Duzeltonay = MsgBox("Secili Kayıt Duzeltilecektir.Devam Edilsin Mi?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Kuzey Bilişim")
 
