@@ -9,21 +9,21 @@ Partial Public Class Form1
         Dim msg As Integer = MsgBox("Sirket Bilgilerinin Silinmesi Önerilmez.Devam Edilsin Mi?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "Örnek Yazılım")
         ' 6 is the Yes result. DefaultButton2 makes No the default, so pressing Enter on the
         ' prompt does not go ahead.
-        If msg = 6 Then
+        If msg = 6 AndAlso DataGridView1.CurrentRow IsNot Nothing Then
             Dim b As New BindingSource
             Dim sorgu As SqlCommand
             Dim da As SqlDataAdapter
             Dim ds As New DataSet
             Dim cmd As String
             ' This is one batch: the TBLSRKT row is removed by its grid primary key, and every
-            ' other table is cleared by the company code typed in TxtSirket_Kodu. Both parameters
+            ' other table is cleared by the company code of the same grid row. Both parameters
             ' are declared once and shared by all the statements.
             cmd = ("DELETE FROM [TBLSRKT]  WHERE Primary_Key=@Primary_Key" & " DELETE FROM tblno WHERE Sirket_Kodu=@Sirket_Kodu " & " DELETE FROM tbldov WHERE Sirket_Kodu=@Sirket_Kodu " & " DELETE FROM tbldovkur WHERE Sirket_Kodu=@Sirket_Kodu " & " DELETE FROM TBLDZYNTXTSABIT WHERE Sirket_Kodu=@Sirket_Kodu " & " DELETE FROM TBLDZYNTXT WHERE Sirket_Kodu=@Sirket_Kodu " & " DELETE FROM TBLDZYN WHERE Sirket_Kodu=@Sirket_Kodu " & " DELETE FROM TBLPRMTR WHERE Sirket_Kodu=@Sirket_Kodu " & " DELETE FROM TBLKODLAR WHERE Sirket_Kodu=@Sirket_Kodu " & " DELETE FROM TBLKDVPRM WHERE Sirket_Kodu=@Sirket_Kodu " & " DELETE FROM TBLKLLNC WHERE Sirket_Kodu=@Sirket_Kodu ")
             sorgu = New SqlCommand(cmd, baglanti)
             ' A row must be current in DataGridView1. With an empty grid CurrentRow is Nothing and
-            ' this line throws before anything is deleted.
+            ' the batch is not run.
             sorgu.Parameters.Add("@Primary_Key", SqlDbType.Int).Value = DataGridView1.Item("Primary_Key", DataGridView1.CurrentRow.Index).Value
-            sorgu.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = TxtSirket_Kodu.Text
+            sorgu.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = DataGridView1.Item("Sirket_Kodu", DataGridView1.CurrentRow.Index).Value
             da = New SqlDataAdapter(sorgu)
             sorgu.ExecuteNonQuery()
             Goster()
@@ -163,16 +163,18 @@ Partial Public Class Form1
             Checksipfiskalem.Checked = DataGridView1.Item("SpFisKalemleriDahil", DataGridView1.CurrentRow.Index).Value
             CheckSHOtoServisFisleri.Checked = DataGridView1.Item("OtoServFisKalemleriDahil", DataGridView1.CurrentRow.Index).Value
             CheckStokKoduBilgisiGonderilsin.Checked = DataGridView1.Item("StokKoduGonder", DataGridView1.CurrentRow.Index).Value
-            ' When a backup address is NULL the box is not written, and the user is asked to
+            ' When a backup address is NULL the box is cleared, and the user is asked to
             ' define one.
             If Not IsDBNull(DataGridView1.Item("YedekAdresi1", DataGridView1.CurrentRow.Index).Value) Then
                 TxtYedekAdresi1.Text = DataGridView1.Item("YedekAdresi1", DataGridView1.CurrentRow.Index).Value
             Else
+                TxtYedekAdresi1.Text = ""
                 MsgBox("Yedek Adresi 1 Tanımlayınız", , "Sirket Kartı")
             End If
             If Not IsDBNull(DataGridView1.Item("YedekAdresi2", DataGridView1.CurrentRow.Index).Value) Then
                 TxtYedekAdresi2.Text = DataGridView1.Item("YedekAdresi2", DataGridView1.CurrentRow.Index).Value
             Else
+                TxtYedekAdresi2.Text = ""
                 MsgBox("Yedek Adresi 2 Tanımlayınız", , "Sirket Kartı")
             End If
             Checkstharfaturalar.Checked = DataGridView1.Item("FatKalemleriDahil", DataGridView1.CurrentRow.Index).Value
@@ -190,6 +192,7 @@ Partial Public Class Form1
 
 
     Private Sub TxtSirket_Kodu_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSirket_Kodu.TextChanged
+        uyarildimi = False
 
     End Sub
     Public Sub Sirket_Kodukontrol()
