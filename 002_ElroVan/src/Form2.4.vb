@@ -24,11 +24,11 @@ Partial Public Class Form2
         ' below it. For example, inserting 531 and then 530 leaves 530 directly above 531.
         DataGridYetkiler.Rows.Insert(0, 1)
         DataGridYetkiler.Item("Kod", 0).Value = "530"
-        DataGridYetkiler.Item("Aciklama", 0).Value = " (Ekle) Gider Ekle"
+        DataGridYetkiler.Item("Aciklama", 0).Value = "  (Ekle) Gider Ekle"
         DataGridYetkiler.Rows(0).DefaultCellStyle.ForeColor = Color.DarkGreen
         DataGridYetkiler.Rows.Insert(0, 1)
         DataGridYetkiler.Item("Kod", 0).Value = "529"
-        DataGridYetkiler.Item("Aciklama", 0).Value = " (Ekle) Gelir Ekle"
+        DataGridYetkiler.Item("Aciklama", 0).Value = "  (Ekle) Gelir Ekle"
         DataGridYetkiler.Rows(0).DefaultCellStyle.ForeColor = Color.DarkGreen
         DataGridYetkiler.Rows.Insert(0, 1)
         DataGridYetkiler.Item("Kod", 0).Value = "528"
