@@ -265,8 +265,8 @@ Partial Public Class Form2
                 Dim ds4 As New DataSet : Dim kullanici, sorguk As String
                 kullanici = "DELETE FROM [TBLYETKI] WHERE Kod NOT IN ('3','2') AND Kullanici_Kodu=@Kullanici_Kodu AND Kullanici_Adi=@Kullanici_Adi "
                 Dim komut_sayac11 As SqlCommand = New SqlCommand(kullanici, baglanti)
-                komut_sayac11.Parameters.AddWithValue("@Kullanici_Kodu", TextBox1.Text)
-                komut_sayac11.Parameters.AddWithValue("@Kullanici_Adi", TextBox2.Text)
+                komut_sayac11.Parameters.AddWithValue("@Kullanici_Kodu", Convert.ToString(DataGridView1.Item("Kullanici_kodu", DataGridView1.CurrentCell.RowIndex).Value))
+                komut_sayac11.Parameters.AddWithValue("@Kullanici_Adi", Convert.ToString(DataGridView1.Item("Kullanici_Adi", DataGridView1.CurrentCell.RowIndex).Value))
                 Dim adabit_sayac11 As SqlDataAdapter = New SqlDataAdapter(komut_sayac11) : komut_sayac11.ExecuteNonQuery()
                 sorguk = "DELETE FROM TBLKLLNC WHERE Primary_Key=@Primary_Key"
                 Komut4 = New SqlCommand(sorguk, baglanti)
