@@ -49,6 +49,7 @@ Public Class FrmParametreler
 
             komut = New SqlClient.SqlCommand(sorgu, baglanti)
             ' The key comes from the grid's current row, so a row must be current when this runs.
+            If DatagridParametreler.CurrentRow Is Nothing Then Exit Sub
             komut.Parameters.AddWithValue("@anahtar", DatagridParametreler.Item("Primary_Key", DatagridParametreler.CurrentRow.Index).Value)
             adaptor = New SqlClient.SqlDataAdapter(komut)
             komut.ExecuteNonQuery()
@@ -104,6 +105,7 @@ Public Class FrmParametreler
             komut.Parameters.AddWithValue("@deger", txtdeger.Text)
             ' The key comes from the selected grid row, but the new values come from the text
             ' boxes, so both must refer to the same record.
+            If DatagridParametreler.CurrentRow Is Nothing Then Exit Sub
             komut.Parameters.AddWithValue("@anahtar", DatagridParametreler.Item("Primary_Key", DatagridParametreler.CurrentRow.Index).Value)
             adaptor = New SqlClient.SqlDataAdapter(komut)
             komut.ExecuteNonQuery()
