@@ -7,6 +7,7 @@ Public Class FrmYazicilar
         For Each printer As String In PrinterSettings.InstalledPrinters
             CBoxYazici.Items.Add(printer)
         Next
+        Goster()
     End Sub
 
 
@@ -48,6 +49,7 @@ Public Class FrmYazicilar
     End Sub
 
     Private Sub BtnSil_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSil.Click
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         Dim cevap As Integer
         cevap = MsgBox("Secili Kayıt Silinecektir.Devam Edilsin Mi?", vbQuestion + vbYesNo + vbDefaultButton2, "Örnek Bilişim")
         If cevap = vbYes Then
@@ -63,8 +65,8 @@ Public Class FrmYazicilar
 
 
             Komut = New SqlCommand(Sorgu, baglanti)
-            ' CurrentRow is Nothing when the grid has no rows, so this line throws unless a row is
-            ' selected.
+            ' CurrentRow is Nothing when the grid has no rows, so the handler returns early unless a
+            ' row is selected.
             Komut.Parameters.AddWithValue("@Primary_Key", DataGridView1.Item("Primary_Key", DataGridView1.CurrentRow.Index).Value)
             VeriAdaptor = New SqlDataAdapter(Komut)
             Komut.ExecuteNonQuery()
@@ -74,6 +76,7 @@ Public Class FrmYazicilar
     End Sub
 
     Private Sub BtnDuzelt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDuzelt.Click
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         Dim cevap As Integer
         cevap = MsgBox("Secili Kayıt Duzeltilecektir.Devam Edilsin Mi?", vbQuestion + vbYesNo + vbDefaultButton2, "Örnek Bilişim")
         If cevap = vbYes Then
@@ -109,7 +112,7 @@ Public Class FrmYazicilar
 
     End Sub
     ''' <summary>
-    ''' Called only after a write, so the grid stays empty until the first save, delete or edit.
+    ''' Called at load and after each write, so the grid shows the saved entries.
     ''' </summary>
     Sub Goster()
         Dim bilgi As New BindingSource
