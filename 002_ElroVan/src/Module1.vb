@@ -43,15 +43,15 @@ Module Module1
             Komut.Connection = baglanti
             Komut.CommandText = (sql_str)
             Komut.ExecuteNonQuery()
-            Dim reader As SqlDataReader
-            reader = Komut.ExecuteReader
-            If reader.Read() Then
-                sonuc1 = CInt(reader.Item(alan_adi1).ToString()) 'row 1
-            Else
-                sonuc1 = bossa
-            End If
-            reader.Close()
+            Using reader As SqlDataReader = Komut.ExecuteReader
+                If reader.Read() Then
+                    sonuc1 = CInt(reader.Item(alan_adi1).ToString()) 'row 1
+                Else
+                    sonuc1 = bossa
+                End If
+            End Using
         Catch ex As Exception
+            sonuc1 = bossa
         End Try
 
 
@@ -78,6 +78,7 @@ Module Module1
             reader.Close()
 
         Catch ex As Exception
+            sonuc1 = bossa
         End Try
 
     End Function
@@ -100,6 +101,7 @@ Module Module1
             End If
             reader.Close()
         Catch ex As Exception
+            sonucdbl = bossa
 
             If baglanti.State = ConnectionState.Open Then
             End If
@@ -122,6 +124,7 @@ Module Module1
             End If
             reader.Close()
         Catch ex As Exception
+            sonucdbl = bossa
         End Try
     End Function
 
@@ -137,7 +140,7 @@ Module Module1
             Dim reader As SqlDataReader
             reader = Komut.ExecuteReader
             If reader.Read() Then
-                sonuc1 = CInt(reader.Item(alan_adi1).ToString()) 'row 1
+                sonuc1 = CLng(reader.Item(alan_adi1).ToString()) 'row 1
             Else
                 sonuc1 = bossa
             End If
