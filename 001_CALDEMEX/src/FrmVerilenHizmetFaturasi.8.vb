@@ -129,8 +129,8 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 Next x
 
                 ' Text is compared with the number 0, so the first alias is preselected only when
-                ' the text converts to zero.
-                If Label30.Text = 0 Then
+                ' the text converts to zero and an alias was found.
+                If Label30.Text = 0 AndAlso ComboEtiket.Items.Count > 0 Then
                     ComboEtiket.SelectedIndex = 0
                 End If
             End If
