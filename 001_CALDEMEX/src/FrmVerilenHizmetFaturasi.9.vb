@@ -49,10 +49,11 @@ Partial Public Class FrmVerilenHizmetFaturasi
         BindingSourcegenelgenel.DataSource = DataSetgenelgenel.Tables("TBLalttop")
         DataGridView5.DataSource = BindingSourcegenelgenel
         DataGridView5.Refresh()
+        If DataGridView5.RowCount = 0 Then Exit Sub
 
         Dim BindingSourcecar As New BindingSource()
         Dim DataSetcar As New DataSet
-        Dim qrcar As String = "SELECT * FROM TBLFTKALEM WHERE  IslemNo=@IslemNo AND Kdv<>'0'"
+        Dim qrcar As String = "SELECT * FROM TBLFTKALEM WHERE  IslemNo=@IslemNo"
         Dim cmdcar As New SqlCommand(qrcar, baglanti)
         cmdcar.Parameters.AddWithValue("@IslemNo", TxtIslemNo.Text)
         Dim daskar As New SqlDataAdapter(cmdcar)
