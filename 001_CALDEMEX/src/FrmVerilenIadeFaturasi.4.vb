@@ -189,7 +189,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                     hcmd.Parameters.Add("@Depo_Kodu", SqlDbType.VarChar, 50).Value = DataGridKalemler.Item("Depo_Kodu", satir).Value '*
                     hcmd.Parameters.Add("@Depo_Adi", SqlDbType.VarChar, 250).Value = DataGridKalemler.Item("Depo_Adi", satir).Value '*
                     hcmd.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0 '*
-                    hcmd.Parameters.Add("@Alis_Fiyat", SqlDbType.Money).Value = 0 '*
+                    hcmd.Parameters.Add("@Alis_Fiyat", SqlDbType.Money).Value = hmaliyet '*
                     hcmd.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text '*
                     hcmd.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now '*
                     hcmd.CommandType = CommandType.Text
