@@ -96,9 +96,9 @@ Partial Public Class FrmSatisFaturasi
                         Next
                     End If
                 Next
-                ' Label30.Text is compared to the number 0, so the text "0" matches. Index 0 needs
-                ' at least one alias from the loop above; on an empty list it throws.
-                If Label30.Text = 0 Then
+                ' Label30.Text is compared to the number 0, so the text "0" matches. Index 0 is
+                ' set only when the loop above found an alias.
+                If Label30.Text = 0 AndAlso ComboEtiket.Items.Count > 0 Then
                     ComboEtiket.SelectedIndex = 0
                 End If
             Else
