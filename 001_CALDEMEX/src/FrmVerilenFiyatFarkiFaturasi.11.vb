@@ -166,8 +166,8 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 Next
 
 
-                ' The first alias is selected only when Label30 holds 0.
-                If Label30.Text = 0 Then
+                ' The first alias is selected only when Label30 holds 0 and an alias was found.
+                If Label30.Text = 0 AndAlso ComboEtiket.Items.Count > 0 Then
                     ComboEtiket.SelectedIndex = 0
                 End If
 
