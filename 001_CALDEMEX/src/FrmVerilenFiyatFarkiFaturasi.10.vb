@@ -42,11 +42,12 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         bs5.DataSource = ds5.Tables("TBLalttop")
         DataGridView5.DataSource = bs5
         DataGridView5.Refresh()
+        If DataGridView5.RowCount = 0 Then Exit Sub
 
 
         Dim bs3 As New BindingSource
         Dim ds3 As New DataSet
-        Dim Sorgu3 As String = "SELECT * FROM TBLFTKALEM WHERE  IslemNo=@IslemNo AND Kdv<>'0'"
+        Dim Sorgu3 As String = "SELECT * FROM TBLFTKALEM WHERE  IslemNo=@IslemNo"
 
         Dim ara3 As New SqlCommand(Sorgu3, baglanti)
         ara3.Parameters.AddWithValue("@IslemNo", TxtIslemNo.Text)
