@@ -67,8 +67,9 @@ Public Class Sales2Tests
         TestOrtam.Bekle(100)
         Assert.Equal("S0-001", TestDb.Deger("SELECT Fatura_No FROM TBL_SGFATURA WHERE IslemNo=@p0 AND Fatura_Turu='06' AND F=0", islemNo))
         Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
-        ' The goods returned leave the stock and the account is debited.
+        ' The goods returned leave the stock at their purchase cost and the account is debited.
         Assert.Equal(5.0, Sayi("SELECT SUM(Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo), 2)
+        Assert.Equal(5.0, Sayi("SELECT MIN(Alis_Fiyat) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo), 2)
         Assert.Equal(94.4, Sayi("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo), 2)
         f.Close()
         SalesTests.Yeniden_ac(liste, islemNo)
