@@ -192,11 +192,11 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         Next
         Dim kdvtoplam As Double = 0
         For i = 0 To DataGridKalemler.RowCount - 1
-            ' Unlike the first loop, these sums do not check for DBNull.
-            kdv = kdv + DataGridKalemler.Item("Kdv_Tutari", i).Value
-            netlertoplamı = netlertoplamı + DataGridKalemler.Item("NetTutar", i).Value
-            ptntoplam = ptntoplam + DataGridKalemler.Item("Puan", i).Value
-            ptndegeri = ptndegeri + DataGridKalemler.Item("Puan_Degeri", i).Value
+            ' DBNull cells count as zero in these sums.
+            kdv = kdv + If(IsDBNull(DataGridKalemler.Item("Kdv_Tutari", i).Value), 0, DataGridKalemler.Item("Kdv_Tutari", i).Value)
+            netlertoplamı = netlertoplamı + If(IsDBNull(DataGridKalemler.Item("NetTutar", i).Value), 0, DataGridKalemler.Item("NetTutar", i).Value)
+            ptntoplam = ptntoplam + If(IsDBNull(DataGridKalemler.Item("Puan", i).Value), 0, DataGridKalemler.Item("Puan", i).Value)
+            ptndegeri = ptndegeri + If(IsDBNull(DataGridKalemler.Item("Puan_Degeri", i).Value), 0, DataGridKalemler.Item("Puan_Degeri", i).Value)
             ' Indirim rows are skipped, so their Vergi_Tutari is left as it was but is still
             ' included in the sum below.
             If DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
@@ -216,7 +216,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                 End If
                 toplamtevkifat = toplamtevkifat + kdvtoplam
             End If
-            eklavers = eklavers + DataGridKalemler.Item("Vergi_Tutari", i).Value
+            eklavers = eklavers + If(IsDBNull(DataGridKalemler.Item("Vergi_Tutari", i).Value), 0, DataGridKalemler.Item("Vergi_Tutari", i).Value)
         Next
         ' Net total is lines plus extra taxes plus KDV minus withholding. For example, 85.50 + 0 +
         ' 17.10 - 8.55 = 94.05.
