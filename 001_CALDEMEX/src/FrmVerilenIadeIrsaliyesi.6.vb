@@ -69,6 +69,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         duzelt.Parameters.AddWithValue("@prmIslemNoFiltre", TxtIslemNo.Text)
         duzelt.Parameters.AddWithValue("@prmSirketKoduFiltre", FrmGiris.txtsubekodu.Text)
         Dim da As New SqlDataAdapter(duzelt)
+        Try
         duzelt.ExecuteNonQuery()
 
 
@@ -83,8 +84,9 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         End If
 
 
-        ' Runs only after the dialogs close, so the rows inserted above (this IslemNo and
-        ' company) are removed once printing is done or cancelled.
+        Finally
+        ' Runs after the dialogs close, or when filling or printing fails, so the rows inserted
+        ' above (this IslemNo and company) are always removed.
         Dim sqlsil As String = "DELETE  FROM TBLIRSKALEM WHERE IslemNo=@prmIslemNoFiltre AND SirketKodu=@prmSirketKoduFiltre "
 
         Dim sil As New SqlCommand(sqlsil, baglanti)
@@ -92,6 +94,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         sil.Parameters.AddWithValue("@prmSirketKoduFiltre", FrmGiris.txtsubekodu.Text)
         Dim da3 As New SqlDataAdapter(sil)
         sil.ExecuteNonQuery()
+        End Try
 
         FrmIrsaliyeler.YeniLoad()
 
@@ -148,6 +151,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
             ' Resetting v lets the next print or preview start again at the first character.
             v = 0
         End If
+        font.Dispose()
     End Sub
 
     Private Sub TextBox1_GotFocus(sender As Object, e As EventArgs) Handles txtirsaliyeno.GotFocus
