@@ -40,8 +40,8 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
             ' (F=0), the header, its lines, and the matching account and stock movements are set
             ' to F=1 before new rows are inserted below. Account and stock rows are flagged only
             ' when the TBLSRKT settings read at the posting step are 1. The GETDATE call is split
-            ' over two string pieces but joins into GETDATE(). Only this batch runs inside BEGIN
-            ' TRAN; the inserts and updates that follow are separate commands.
+            ' over two string pieces but joins into GETDATE(). This batch and the header and line
+            ' inserts share one transaction; the later steps are separate commands.
             Dim sorgu As String = "SET XACT_ABORT ON declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from TBL_SGIRSALIYE where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 begin" & vbCr & "  UPDATE TBL_SGIRSALIYE SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0  AND Sirket_Kodu=@Sirket_Kodu  " _
                 & " UPDATE TBL_SDIRSALIYE SET F='1' WHERE IslemNo=@IslemNo AND F=0  AND Sirket_Kodu=@Sirket_Kodu  " _
                 & "declare @izin bit " _
@@ -88,6 +88,9 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                 cevaplama = MsgBox("Uyarı : " & vbCr & "Hata Oluştu.Lütfen Cari Seçiniz" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Irsaliye\Satış Irsaliyesi", 64 + 16384, "© Cyletix Yazılım")
                 Exit Sub
             End Try
+            Dim tran As SqlClient.SqlTransaction = baglanti.BeginTransaction()
+            Try
+            komut.Transaction = tran
             komut.ExecuteNonQuery()
             Dim sorgu4 As String = "INSERT INTO [TBL_SGIRSALIYE] ([Irsaliye_Turu] " _
                 & ",[IslemNo] " _
@@ -242,6 +245,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
             ' the server's GETDATE().
             komut4.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
             komut4.CommandType = Data.CommandType.Text
+            komut4.Transaction = tran
             komut4.ExecuteNonQuery()
             For k = 0 To DataGridKalemler.RowCount - 1
                 ' And binds tighter than Or. A row is saved when it has both a stock code and a
@@ -462,9 +466,15 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                     komut5.Parameters.Add("@Cari_Adi", SqlDbType.VarChar, 250).Value = txtcariadi.Text
                     komut5.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
                     komut5.CommandType = Data.CommandType.Text
+                    komut5.Transaction = tran
                     komut5.ExecuteNonQuery()
                 End If
             Next
+                tran.Commit()
+            Catch
+                If tran.Connection IsNot Nothing Then tran.Rollback()
+                Throw
+            End Try
 
             Dim ustkontrol As Boolean
             ' These two settings are the same columns the flagging batch checks. A document posted
