@@ -32,6 +32,7 @@ Partial Public Class FrmSatisIrsaliyesi
         mykomut.Parameters.AddWithValue("@pIslemNo", TxtIslemNo.Text)
         mykomut.Parameters.AddWithValue("@pSirketKodu", FrmGiris.txtsubekodu.Text)
         Dim adp3 As New SqlDataAdapter(mykomut)
+        Try
         mykomut.ExecuteNonQuery()
 
 
@@ -45,6 +46,8 @@ Partial Public Class FrmSatisIrsaliyesi
         ' The preview is modal, so the temporary rows are deleted only after it is closed.
         PrintPreviewDialog1.ShowDialog()
         End If
+        Finally
+        ' Also runs when filling or printing fails, so the rows inserted above are always removed.
         Dim satir2 As String
         satir2 = "DELETE  FROM TBLIRSKALEM WHERE IslemNo=@pIslemNo AND SirketKodu=@pSirketKodu "
         Dim mykomut2 As New SqlCommand(satir2, baglanti)
@@ -52,6 +55,7 @@ Partial Public Class FrmSatisIrsaliyesi
         mykomut2.Parameters.AddWithValue("@pSirketKodu", FrmGiris.txtsubekodu.Text)
         Dim adp2 As New SqlDataAdapter(mykomut2)
         mykomut2.ExecuteNonQuery()
+        End Try
         FrmIrsaliyeler.YeniLoad()
     End Sub
     Private Sub pdoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
