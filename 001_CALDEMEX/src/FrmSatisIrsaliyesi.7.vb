@@ -116,6 +116,10 @@ Partial Public Class FrmSatisIrsaliyesi
                                   "Gecerli Modul : Irsaliye\Satış Irsaliyesi", 16448, "© Cyletix Yazılım")
                 Exit Sub
             End Try
+            ' The closing batch and the header and line inserts share one transaction.
+            Dim tran As SqlTransaction = baglanti.BeginTransaction()
+            Try
+            tbl_irsaliye_update.Transaction = tran
             tbl_irsaliye_update.ExecuteNonQuery()
 
             Dim ekle_sgirsaliye As String
@@ -318,6 +322,7 @@ Partial Public Class FrmSatisIrsaliyesi
             tbl_sgirsaliye.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
             tbl_sgirsaliye.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
             tbl_sgirsaliye.CommandType = CommandType.Text
+            tbl_sgirsaliye.Transaction = tran
             tbl_sgirsaliye.ExecuteNonQuery()
 
 
@@ -589,10 +594,16 @@ Partial Public Class FrmSatisIrsaliyesi
                     tbl_sdirsaliye_kalem1.Parameters.Add("@Cari_Adi", SqlDbType.VarChar, 250).Value = txtcariadi.Text
                     tbl_sdirsaliye_kalem1.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
                     tbl_sdirsaliye_kalem1.CommandType = CommandType.Text
+                    tbl_sdirsaliye_kalem1.Transaction = tran
                     tbl_sdirsaliye_kalem1.ExecuteNonQuery()
                 End If
 
             Next
+                tran.Commit()
+            Catch
+                If tran.Connection IsNot Nothing Then tran.Rollback()
+                Throw
+            End Try
             ' Posting follows the same company flags that the closing batch used. A missing
             ' company row or a NULL flag reads as False, and then nothing is posted.
             Dim izin As Boolean
