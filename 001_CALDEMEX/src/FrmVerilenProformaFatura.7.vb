@@ -105,8 +105,8 @@ Partial Public Class FrmVerilenProformaFatura
             " end " &
             " COMMIT TRAN "
 
-        ' The connection must already be open. Only this void script runs inside a transaction.
-        ' The header and line inserts below each run on their own.
+        ' The connection must already be open. The void script, the header and the line inserts
+        ' below run in one transaction.
         Dim varsakstok As New SqlCommand(silsgstok, baglanti)
         ' The same IslemNo scopes both the void and the inserts below, so saving again under one
         ' IslemNo replaces the earlier copy.
@@ -138,6 +138,9 @@ Partial Public Class FrmVerilenProformaFatura
         Else
             MsgBox("Uyarı : " & vbCr & "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Verilen Proforma Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
         End If
+        Dim islem As SqlTransaction = baglanti.BeginTransaction()
+        Try
+        varsakstok.Transaction = islem
         varsakstok.ExecuteNonQuery()
 
 
@@ -170,8 +173,8 @@ Partial Public Class FrmVerilenProformaFatura
         varsasgstok.Parameters.Add("@Kdv_Muafiyet_Kodu", SqlDbType.VarChar, 50).Value = TextBox8.Text       'Kdv_Muafiyet_Kodu
         varsasgstok.Parameters.Add("@Otv_Muafiyet_Kodu", SqlDbType.VarChar, 50).Value = TextBox25.Text    'Otv_Muafiyet_Kodu
         ' The totals are passed as text and converted to Money when the command runs. A box that
-        ' does not parse as a number makes ExecuteNonQuery throw at that point, after the void
-        ' script has already committed.
+        ' does not parse as a number makes ExecuteNonQuery throw at that point, and the whole save
+        ' is rolled back.
         varsasgstok.Parameters.Add("@T_Masraf", SqlDbType.Money).Value = TxtToplamMasraf.Text          'T_Masraf
         varsasgstok.Parameters.Add("@T_Indirim", SqlDbType.Money).Value = txtToplamIndirim.Text           'T_Indirim
         varsasgstok.Parameters.Add("@T_Tutar", SqlDbType.Money).Value = TxtToplam.Text                'T_Tutar
@@ -237,6 +240,7 @@ Partial Public Class FrmVerilenProformaFatura
         ' GETDATE().
         varsasgstok.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now 'KayitTarihi
         varsasgstok.CommandType = CommandType.Text
+        varsasgstok.Transaction = islem
         varsasgstok.ExecuteNonQuery()
 
         Dim y As Integer = 0
@@ -437,9 +441,15 @@ Partial Public Class FrmVerilenProformaFatura
                 varsadfatura.Parameters.Add("@Cari_Adi", SqlDbType.VarChar, 250).Value = txtcariadi.Text 'Cari_Adi
                 varsadfatura.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0 'F
                 varsadfatura.CommandType = CommandType.Text
+                varsadfatura.Transaction = islem
                 varsadfatura.ExecuteNonQuery()
             End If
         Next
+            islem.Commit()
+        Catch
+            If islem.Connection IsNot Nothing Then islem.Rollback()
+            Throw
+        End Try
         ' The invoice list is refreshed only after every line is inserted.
         FrmFaturalar.Yenile()
 
