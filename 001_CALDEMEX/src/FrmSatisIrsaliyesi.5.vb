@@ -66,9 +66,7 @@ Partial Public Class FrmSatisIrsaliyesi
 
         Dim DataBinding3 As New BindingSource
         Dim DataSet3 As New DataSet
-        ' Only lines whose Kdv is not '0' are fetched, so zero-VAT lines are neither printed nor
-        ' counted in the item loop.
-        Dim Sorgu3 As String = "SELECT * FROM TBLIRSKALEM WHERE  IslemNo=@IslemNo AND Kdv<>'0'"
+        Dim Sorgu3 As String = "SELECT * FROM TBLIRSKALEM WHERE  IslemNo=@IslemNo"
         Dim command3 As New SqlCommand(Sorgu3, baglanti)
         command3.Parameters.AddWithValue("@IslemNo", TxtIslemNo.Text)
         Dim adapter3 As New SqlDataAdapter(command3)
