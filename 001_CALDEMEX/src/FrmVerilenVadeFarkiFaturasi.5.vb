@@ -78,7 +78,8 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
 
         Dim Da1 As New SqlClient.SqlDataAdapter(kmt)
         ' The rows are staged before the preview opens and are removed by the DELETE below after
-        ' it closes. baglanti must already be open.
+        ' it closes, or when staging or printing fails. baglanti must already be open.
+        Try
         kmt.ExecuteNonQuery()
 
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
@@ -90,6 +91,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         PrintPreviewDialog1.ShowDialog()
         End If
 
+        Finally
         Dim strsql1 As String
         ' This deletes the staged rows of this IslemNo and company.
         strsql1 = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@IslemNo AND SirketKodu=@SirketKodu "
@@ -98,6 +100,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         kmt1.Parameters.Add("@SirketKodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
         Dim Da As New SqlClient.SqlDataAdapter(kmt1)
         kmt1.ExecuteNonQuery()
+        End Try
         FrmFaturalar.Yenile()
     End Sub
     Private Sub pdoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
@@ -135,6 +138,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
             ' character.
             aa = 0
         End If
+        printFont.Dispose()
     End Sub
     ''' <summary>
     ''' Posts the invoice to the customer's account as one TBLCARIHAR row, with the balance columns
