@@ -725,17 +725,15 @@ Public Class FrmAlinanVadeFarkiFaturasi
             If DataGridkalemler.Item("Vergi_Kodu", i).Value = "9015" Then
                 ' Only 9015 rows add to the withholding, and their own Vergi_Tutari is forced to
                 ' 0. This keeps the withheld amount out of the extra-tax total.
-                tevkifattutar = (DataGridkalemler.Item("Kdv_Tutari", i).Value * DataGridkalemler.Item("Vergi_Orani", i).Value / 100)
+                tevkifattutar = tevkifattutar + (DataGridkalemler.Item("Kdv_Tutari", i).Value * DataGridkalemler.Item("Vergi_Orani", i).Value / 100)
                 ' Setting the type here fires ComboBox6_TextChanged, which shows the withholding
                 ' row and moves the Net row down.
                 ComboBox6.Text = "TEVKIFAT"
                 DataGridkalemler.Item("Vergi_Tutari", i).Value = 0
             Else
                 If DataGridkalemler.Item("Tutar", i).Value <> Nothing And DataGridkalemler.Item("Vergi_Orani", i).Value <> Nothing Then
-                    ' tkdvtoplam and tevkifattutar are overwritten per row, not summed. The totals
-                    ' below hold the value from the last row that set them.
-                    tkdvtoplam = (DataGridkalemler.Item("Tutar", i).Value * DataGridkalemler.Item("Vergi_Orani", i).Value / 100)
-                    DataGridkalemler.Item("Vergi_Tutari", i).Value = tkdvtoplam
+                    DataGridkalemler.Item("Vergi_Tutari", i).Value = (DataGridkalemler.Item("Tutar", i).Value * DataGridkalemler.Item("Vergi_Orani", i).Value / 100)
+                    tkdvtoplam = tkdvtoplam + DataGridkalemler.Item("Vergi_Tutari", i).Value
                 Else
                     DataGridkalemler.Item("Vergi_Tutari", i).Value = 0
                 End If
