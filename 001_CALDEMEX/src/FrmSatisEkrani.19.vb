@@ -506,14 +506,13 @@ Partial Public Class FrmSatisEkrani
                     End If
                     For i As Integer = 0 To sonuck.Count - 1
                         ' Only aliases with role PK and document type Invoice are listed.
-                        ' SelectedIndex 0 below needs at least one of them.
                         If sonuck(i).role = "PK" And sonuck(i).document_type = "Invoice" Then
                             For j As Integer = 0 To sonuck(i).aliases.Count - 1
                                 CboxEtiket.Items.Add(sonuck(i).aliases(j).name.ToString)
                             Next
                         End If
                     Next
-                    CboxEtiket.SelectedIndex = 0
+                    If CboxEtiket.Items.Count > 0 Then CboxEtiket.SelectedIndex = 0
                 Else
                     ' A customer without an e-invoice account falls back to e-archive when that
                     ' module is active. Otherwise all invoice-type controls are hidden.
