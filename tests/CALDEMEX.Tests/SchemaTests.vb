@@ -103,7 +103,8 @@ Public Class SchemaTests
             vt.TxtDatasource.Text = TestDb.Sunucu : vt.txtinitialcatalog.Text = "master"
             vt.txtuserid.Text = TestDb.Kullanici : vt.txtpass.Text = TestDb.Parola
             vt.txtpath.Text = bak : vt.txtfilename.Text = TestDb.Ad & "R"
-            Assert.Throws(Of SqlException)(Sub() vt.BtnTamam.PerformClick())
+            vt.BtnTamam.PerformClick()
+            Assert.Contains(TestOrtam.Mesajlar, Function(m) m.StartsWith("Vt Yüklenemedi"))
             Assert.False(File.Exists(Baglantitxt))
         End Using
         ' FrmVtKur left the shared connection on master: back to the fixture's database for what follows.
