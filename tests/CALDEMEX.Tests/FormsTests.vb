@@ -26,7 +26,7 @@ Public Class FormsTests
     Private Shared Sub Stok(kod As String, Optional barkod As String = "")
         TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_adi, Barkod, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES (@p0, @p1, @p2, 'ADET', 6, 10, 20, @p3)",
                      kod, kod & " ADI", barkod, TestDb.SirketKodu)
-        ' the stock list shows the stocks that have movements: an empty opening one, as the stock card writes
+        ' an empty opening movement, as the stock card writes
         Hareket(kod, "", Today.AddYears(-1), "Acılıs", 0, 0, 0)
     End Sub
 

@@ -144,6 +144,21 @@ Public Class SalesTests
         Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenVadeFarkiFaturasi
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal(100.0, CDbl(g.DataGridKalemler.Item("Tutar", 1).Value), 2)
+        ' every line's tax adds up: an extra tax of 10 % gives 5 + 10, withholding half the VAT 4.5 + 9
+        For i = 0 To 1
+            g.DataGridKalemler.Item("Vergi_Orani", i).Value = "10"
+        Next
+        g.Satirtoplamial()
+        Assert.Equal(15.0, CDbl(g.TxtToplamEkVergiler.Text), 2)
+        For i = 0 To 1
+            g.DataGridKalemler.Item("Vergi_Kodu", i).Value = "9015"
+            g.DataGridKalemler.Item("Vergi_Orani", i).Value = "50"
+        Next
+        g.Satirtoplamial()
+        g.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(100)
+        Assert.Equal(-13.5, CDbl(TestDb.Deger("SELECT T_Tevkifat FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)), 2)
+        Assert.Equal(163.5, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo)), 2)
     End Sub
 
     <Fact>

@@ -780,6 +780,8 @@ Public Class StockTests
         TestDb.Yetkiler("143", "144", "149")
         Urun("A1", "SUT", 2)
         TestDb.Deger("UPDATE TBLSTOK SET Asgari_Miktar=5, Terazi=1, TETT='2000-01-01'")
+        ' another company's card of the same code, below its own level
+        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Asgari_Miktar, Sirket_Kodu) VALUES ('A1', 'SUT', 5, '02')")
         ' each report from a fresh main window, where no other report has run before it
         For Each r In {({"KritikSvyStok", "KritikSeviyeUrunBilgileri"}), ({"TETTRpr", "TETT_SKT_GecenUrunBilgileri"}), ({"TeraziUrnlr", "UrunBilgileri"})}
             TestDb.Deger("INSERT INTO TBLDZYN (Dizayn_Adi, Dizayn_Modul, Sirket_Kodu) VALUES (@p0, 'STOK', @p1)", r(0), TestDb.SirketKodu)
@@ -795,7 +797,7 @@ Public Class StockTests
                 Dim metin = rapor.Controls("TxtRapor").Text
                 rapor.Close()
                 Assert.Contains(r(0) & ".frx", metin)
-                Assert.Contains("A1" & vbTab & "SUT", metin.Substring(metin.IndexOf("[" & r(1) & "]")))
+                Assert.Single(System.Text.RegularExpressions.Regex.Matches(metin.Substring(metin.IndexOf("[" & r(1) & "]")), "A1" & vbTab & "SUT"))
             Finally
                 TestDb.AnaPencereleriKapat()
             End Try
