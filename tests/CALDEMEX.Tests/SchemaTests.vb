@@ -24,6 +24,13 @@ Public Class SchemaTests
         If File.Exists(Baglantitxt) Then File.Delete(Baglantitxt)
         Dim islem As FrmVtIslemleri = CALDEMEX.My.MyProject.Forms.FrmVtIslemleri
         islem.Show()
+        ' a database name the server doesn't have: its message, and no Baglanti.txt
+        For Each girdi In {TestDb.Sunucu, "YOKVT", TestDb.Kullanici, TestDb.Parola}
+            TestOrtam.Girdiler.Enqueue(girdi)
+        Next
+        islem.BtnBaglantiGoster.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("YOKVT"))
+        Assert.False(File.Exists(Baglantitxt))
         For Each girdi In {TestDb.Sunucu, "master", TestDb.Kullanici, TestDb.Parola}
             TestOrtam.Girdiler.Enqueue(girdi)
         Next
