@@ -6,6 +6,13 @@ Public Class Module1Tests
         CALDEMEX.Module1.SayıyıYazıyaCevir("1234,50", yaziyla)
         Assert.Contains("BINIKIYUZOTUZDORT", yaziyla.Replace(" ", ""))
         Assert.Contains("ELLI", yaziyla)
+        ' a zero ones digit still names its group, and an empty group names none
+        CALDEMEX.Module1.SayıyıYazıyaCevir("20000000", yaziyla)
+        Assert.StartsWith("YIRMIMILYONTL", yaziyla)
+        CALDEMEX.Module1.SayıyıYazıyaCevir("1000000", yaziyla)
+        Assert.StartsWith("BIRMILYONTL", yaziyla)
+        CALDEMEX.Module1.SayıyıYazıyaCevir("10000000000", yaziyla)
+        Assert.StartsWith("ONMILYARTL", yaziyla)
     End Sub
 
 End Class
