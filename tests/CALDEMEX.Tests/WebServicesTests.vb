@@ -173,6 +173,18 @@ Public Class WebServicesTests
         Dim f As New SMSGondermeFormu
         f.Show()
         Assert.Contains("Gönderilen SMS: 0", Kontrol(f, "txtBakiye").Text)
+        ' ticked customers give the numbers, one with no mobile number is passed over, and
+        ' unticking them all empties the box
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Cep_Telefonu, Sirket_Kodu) VALUES ('S1', 'AHMET', '0532 123 45 67', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLCARI (Cari_Kod, Cari_Adi, Sirket_Kodu) VALUES ('S2', 'BEKIR', @p0)", TestDb.SirketKodu)
+        f.Carileri_Getir("*")
+        Dim g = CType(Kontrol(f, "DataGridView1"), DataGridView)
+        g.Item("StIrsSec", 0).Value = "True" : g.Item("StIrsSec", 1).Value = "True"
+        f.NumaralariGetir()
+        Assert.Equal("5321234567", Kontrol(f, "txtnumaralar").Text)
+        g.Item("StIrsSec", 0).Value = "False" : g.Item("StIrsSec", 1).Value = "False"
+        f.NumaralariGetir()
+        Assert.Equal("", Kontrol(f, "txtnumaralar").Text)
         Kontrol(f, "txtnumaralar").Text = "5321234567,5331112233"
         Kontrol(f, "mesaj").Text = "Kampanya başladı"
         CType(Kontrol(f, "gonder"), Button).PerformClick()
