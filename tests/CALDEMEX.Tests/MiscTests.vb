@@ -211,6 +211,21 @@ Public Class MiscTests
         p.DataGridView1.CurrentCell = p.DataGridView1.Item("Cari_Kod", 0)
         p.BtnSil.PerformClick()
         Assert.Null(TestDb.Deger("SELECT Primary_Key FROM TBL_HSSABIT WHERE Sirket_Kodu=@p0", TestDb.SirketKodu))
+
+        ' the update goes to the row whose fields were loaded, though the selection moved on since
+        For Each kod In {"C001", "C002"}
+            p.BtnYeni.PerformClick()
+            p.TxtCariKod.Text = kod
+            p.BtnKaydet.PerformClick()
+        Next
+        Dim yuklenen = CStr(p.DataGridView1.Item("Cari_Kod", 0).Value), secilen = CStr(p.DataGridView1.Item("Cari_Kod", 1).Value)
+        p.DataGridView1.CurrentCell = p.DataGridView1.Item("Cari_Kod", 0)
+        p.bilgilerigetir()
+        p.DataGridView1.CurrentCell = p.DataGridView1.Item("Cari_Kod", 1)
+        p.TxtDepoKodu.Text = "D03"
+        p.BtnDuzelt.PerformClick()
+        Assert.Equal("D03", TestDb.Deger("SELECT Depo_Kodu FROM TBL_HSSABIT WHERE Cari_Kod=@p0", yuklenen))
+        Assert.Equal("", TestDb.Deger("SELECT Depo_Kodu FROM TBL_HSSABIT WHERE Cari_Kod=@p0", secilen))
     End Sub
 
     <Fact>
