@@ -33,6 +33,7 @@ Public Class FrmSmmSeri
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSil.Click
         If MsgBox("Secili Kayıt Silinecektir.Devam Edilsin Mi?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "Örnek Bilişim") = 6 Then
+            If DataGridView1.CurrentRow Is Nothing Then Exit Sub
 
             Dim bindingsource As New BindingSource
             Dim komut As SqlClient.SqlCommand
@@ -53,6 +54,7 @@ Public Class FrmSmmSeri
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDuzelt.Click
         If MsgBox("Secili Kayıt Duzeltilecektir.Devam Edilsin Mi?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "Örnek Bilişim") = 6 Then
+            If DataGridView1.CurrentRow Is Nothing Then Exit Sub
             Dim bindingsource As New BindingSource
             Dim komut As SqlClient.SqlCommand
             Dim adapter As SqlClient.SqlDataAdapter
