@@ -59,6 +59,7 @@ Public Class Form8
         cevap = MsgBox("Secili Kayıt Silinecektir.Devam Edilsin Mi?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Nova Bilişim")
 
         If cevap = 6 Then
+            If DataGridView1.CurrentRow Is Nothing Then Exit Sub
             Dim cmd As SqlCommand
             Dim query As String
             Dim adp As SqlDataAdapter
@@ -79,6 +80,7 @@ Public Class Form8
         cevap = MsgBox("Secili Kayıt Duzeltilecektir.Devam Edilsin Mi?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Nova Bilişim")
 
         If cevap = 6 Then
+            If DataGridView1.CurrentRow Is Nothing Then Exit Sub
             Dim sifrelixIskonto As String
             sifrelixIskonto = sifre.EncryptString128Bit(txtkullaniciadi.Text, "-")
             Dim sifrelixTutar As String
