@@ -188,6 +188,7 @@ Public Class FrmIlilce
     Sub Sil()
         mesaj = MsgBox("Uyarı : " & Chr(13) & "Secili Kaydı Silmek Istediginizden Emin Misiniz?" & Chr(13) & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & Chr(13) & "Gecerli Modul : Cari\Il - Ilce Parametreleri", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Örnek Yazılım")
         If mesaj = vbYes Then
+            If DataGridView1.CurrentCell Is Nothing Then Exit Sub
             Dim cmd0 As SqlClient.SqlCommand
             Dim da0 As SqlClient.SqlDataAdapter
             Dim ds0 As New DataSet
