@@ -82,6 +82,12 @@ Public Class ElroVanTests
         Dim alanlar = Function(tur As String) CInt(Deger("SELECT COUNT(*) FROM TBLDZYNTXT WHERE Dizayn_Turu=@p0 AND Sirket_Kodu='02'", tur))
         Assert.Equal({44, 44, 45}, {alanlar("FATURA"), alanlar("IRSALIYE"), alanlar("SIPARIS FISI")})
         Assert.Equal(KullaniciAdi, Deger("SELECT Kullanici_Adi FROM TBLKLLNC WHERE Sirket_Kodu='02'"))
+
+        ' Yeni empties the code box; the company deleted is the grid's current row, with all its tables.
+        f.BtnYeni.PerformClick()
+        f.DataGridView1.CurrentCell = f.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) Trim(CStr(r.Cells("Sirket_Kodu").Value)) = "02").Cells("Sirket_Kodu")
+        f.BtnSil.PerformClick()
+        Assert.Equal({0, 0, 1}, {CInt(Deger("SELECT COUNT(*) FROM TBLSRKT WHERE Sirket_Kodu='02'")), CInt(Deger("SELECT COUNT(*) FROM TBLKLLNC WHERE Sirket_Kodu='02'")), CInt(Deger("SELECT COUNT(*) FROM TBLKLLNC WHERE Sirket_Kodu='01'"))})
         f.Close()
     End Sub
 
@@ -115,6 +121,12 @@ Public Class ElroVanTests
         Assert.Equal("2", Formlar.Form12.TextBox1.Text)
         Assert.Equal("KASIYER", Formlar.Form12.TextBox2.Text)
         Formlar.Form12.Close()
+
+        ' Yeni empties the boxes; deleting removes the selected user and that user's rights.
+        f.Button1.PerformClick()
+        f.Button3.PerformClick()
+        Assert.Null(Deger("SELECT Kullanici_Adi FROM TBLKLLNC WHERE Kullanici_kodu='2'"))
+        Assert.Equal(0, CInt(Deger("SELECT COUNT(*) FROM TBLYETKI WHERE Kullanici_Kodu='2'")))
         f.Close()
     End Sub
 
@@ -141,6 +153,7 @@ Public Class ElroVanTests
         Ac()
         Dim f As New EpostaAyarlari
         f.Show()
+        f.BtnSil.PerformClick()
         f.TextBox1.Text = "127.0.0.1" : f.TextBox2.Text = "fatura@test" : f.TextBox3.Text = "gizli" : f.TextBox4.Text = "25"
         f.CheckBox1.Checked = True
         f.BtnKaydet.PerformClick()
@@ -264,14 +277,13 @@ Public Class ElroVanTests
     End Sub
 
     <Fact>
-    Public Sub Yazicilar_kaydeder_ve_kayittan_sonra_listeler()
+    Public Sub Yazicilar_acilista_listeler_ve_kaydeder()
         TestOrtam.Basla()
         Ac()
         Deger("INSERT INTO TBLPRNTR (Tur, Yazıcı, Sirket_Kodu) VALUES ('FATURA', 'PDF', @p0)", SirketKodu)
         Dim f As New FrmYazicilar
         f.Show()
-        ' the list is filled only after a write
-        Assert.Equal(0, f.DataGridView1.RowCount)
+        Assert.Equal(1, f.DataGridView1.RowCount)
         f.BtnYeni.PerformClick()
         f.CBoxBelgeTur.Text = "IRSALIYE" : f.CBoxYazici.Text = "PDF"
         f.BtnKaydet.PerformClick()
