@@ -249,7 +249,8 @@ End Module
 Class Session
     Implements IDisposable
     Public DbName As String, Db As SqliteConnection, Cur As Ctx
-    Dim TranCount As Integer, Language As String = "us_english", RowCount As Long, FetchStatus As Long = -1
+    Public TranCount As Integer
+    Dim Language As String = "us_english", RowCount As Long, FetchStatus As Long = -1
     Dim Objects As Dictionary(Of String, UserObj)
     Dim Types As New Dictionary(Of String, Dictionary(Of String, String))(StringComparer.OrdinalIgnoreCase)
 

@@ -1,5 +1,5 @@
 ' SQL Server stand-in: the wire side. Speaks the part of TDS 7.4 (with SMP framing for MARS) that
-' Mono's System.Data.SqlClient uses: PRELOGIN, LOGIN7, SQL batches, RPC sp_executesql, attention.
+' Mono's System.Data.SqlClient uses: PRELOGIN, LOGIN7, SQL batches, RPC sp_executesql, transaction requests, attention.
 ' Each request is run to the end by Session (Engine.vb) and its whole answer is sent at once.
 Imports System.IO
 Imports System.Net.Sockets
@@ -282,6 +282,18 @@ Class Conn
                     Exit Select
                 End Try
                 Sess.Run(stmt, pars, o)
+            Case &HE ' transaction manager (SqlTransaction): begin, commit, rollback on the session's transaction count
+                Dim req = BitConverter.ToUInt16(m, BitConverter.ToInt32(m, 0))
+                If req = 5 OrElse req = 7 OrElse req = 8 Then ' ENVCHANGE 8/9/10 with the transaction's 8-byte descriptor
+                    o.U8(&HE3) : o.U16(11) : o.U8(If(req = 5, 8, req + 2))
+                    If req = 5 Then o.U8(8) : o.I64(1) : o.U8(0) Else o.U8(0) : o.U8(8) : o.I64(1)
+                End If
+                Select Case req
+                    Case 5 : Sess.Run("BEGIN TRAN", Nothing, o)
+                    Case 7 : Sess.Run("COMMIT TRAN", Nothing, o)
+                    Case 8 : Sess.Run(If(Sess.TranCount > 0, "ROLLBACK TRAN", ""), Nothing, o) ' an error has already rolled it back
+                    Case Else : o.Done(0, 0, 0)
+                End Select
             Case &H6 ' attention: the request has already been answered in full
                 o.Done(&H20, 0, 0)
             Case Else
