@@ -42,10 +42,11 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         bindingSource3.DataSource = DS3.Tables("TBLalttop")
         DataGridView5.DataSource = bindingSource3
         DataGridView5.Refresh()
+        If DataGridView5.RowCount = 0 Then Exit Sub
 
         Dim bs As New BindingSource()
         Dim ds1 As New DataSet()
-        Sorgu = "SELECT * FROM TBLFTKALEM WHERE  IslemNo=@IslemNo AND Kdv<>'0'"
+        Sorgu = "SELECT * FROM TBLFTKALEM WHERE  IslemNo=@IslemNo"
         Komut = New SqlCommand(Sorgu, baglanti)
         Komut.Parameters.AddWithValue("@IslemNo", TxtIslemNo.Text)
         Da = New SqlDataAdapter(Komut)
