@@ -63,6 +63,7 @@ Partial Public Class FrmVerilenProformaFatura
         bdl2.DataSource = das2.Tables("TBLalttop")
         DataGridView5.DataSource = bdl2
         DataGridView5.Refresh()
+        If DataGridView5.RowCount = 0 Then Exit Sub
 
 
         Dim bdl3 As New BindingSource
