@@ -63,7 +63,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         Dim BindingSource5 As New BindingSource
         Dim DataSet5 As New DataSet
         Dim Query5 As String
-        Query5 = "SELECT * FROM TBLIRSKALEM WHERE  IslemNo=@IslemNo AND Kdv<>'0'"
+        Query5 = "SELECT * FROM TBLIRSKALEM WHERE  IslemNo=@IslemNo"
         Dim cmdx5 As New SqlClient.SqlCommand(Query5, baglanti)
         cmdx5.Parameters.AddWithValue("@IslemNo", TxtIslemNo.Text)
         Dim adp5 As New SqlClient.SqlDataAdapter(cmdx5)
