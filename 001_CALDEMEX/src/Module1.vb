@@ -111,7 +111,7 @@ Module Module1
             ' while a reader on it is still open.
             baglanti.ConnectionString = "Data Source='" & datasource & "';AttachDbFilename='|DataDirectory|\vt\" & initialcatalog & ".mdf';Integrated Security=True;MultipleActiveResultSets=True"
         Else
-            baglanti.ConnectionString = "Data Source='" & datasource & "';Initial Catalog='" & initialcatalog & "';Persist Security Info=True;MultipleActiveResultSets=True;User ID='" & userid & "';Password='" & password & "'"
+            baglanti.ConnectionString = "Data Source='" & datasource & "';Initial Catalog='" & initialcatalog & "';Persist Security Info=True;MultipleActiveResultSets=True;User ID='" & Replace(userid, "'", "''") & "';Password='" & Replace(password, "'", "''") & "'"
 
         End If
         baglanti.Open()
