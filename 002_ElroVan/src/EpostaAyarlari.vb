@@ -5,7 +5,7 @@ Public Class EpostaAyarlari
     ''' This is built when the form is constructed, so Form70's connection values must already be
     ''' set by then.
     ''' </summary>
-    Dim conn As New SqlConnection("Data Source='" + Form70.datasource + "';Initial Catalog='" + Form70.initialcatalog + "';Persist Security Info=True;User ID='" + Form70.userid + "';Password='" + Form70.password + "'")
+    Dim conn As New SqlConnection("Data Source='" + Form70.datasource + "';Initial Catalog='" + Form70.initialcatalog + "';Persist Security Info=True;User ID='" + Replace(Form70.userid, "'", "''") + "';Password='" + Replace(Form70.password, "'", "''") + "'")
 
     Private Sub BtnYeni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnYeni.Click
         TextBox1.Clear()
