@@ -183,6 +183,11 @@ Public Class SalesTests
         Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenProformaFatura
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+        ' a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        g.DataGridKalemler.Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() g.Button9.PerformClick())
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
     End Sub
 
     ''' <summary>Enters a waybill of the given type from FrmIrsaliyeler for the customer with two lines, saves it,
@@ -216,6 +221,11 @@ Public Class SalesTests
         Dim g = Acik(kod)
         Assert.Equal("M001", Bul(g, "txtcarikod").Text)
         Assert.Equal("ST2", CType(Bul(g, "DataGridKalemler"), DataGridView).Item("Stok_Kodu", 1).Value)
+        ' a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        CType(Bul(g, "DataGridKalemler"), DataGridView).Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() CType(Bul(g, "BtnKaydet"), Button).PerformClick())
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo)))
     End Sub
 
     Private Shared Function Acik(kod As String) As Form
