@@ -130,8 +130,8 @@ Partial Public Class FrmVerilenHizmetFaturasi
             ' set to F='1', and every line row in TBL_SDFATURA is set to F='1' whatever its flag.
             ' The new header and lines are inserted with F=0 under the same IslemNo, so this must
             ' run before those inserts or it would void them too. The cash table keys on Islem_No,
-            ' not IslemNo. The transaction covers only these updates; the inserts below run as
-            ' separate commands.
+            ' not IslemNo. These updates and the header and line inserts below share one
+            ' transaction.
             GuncelleSorgu = "SET XACT_ABORT ON declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from tbl_sgfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 begin" & vbCr & " UPDATE TBLCARIHAR    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SGFATURA  SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SDFATURA  SET F='1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLSTHARK     SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLKASAISL    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu" & vbCr & " END COMMIT TRAN"
             GuncelleSayi = New SqlCommand(GuncelleSorgu, baglanti)
             GuncelleSayi.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
@@ -141,7 +141,8 @@ Partial Public Class FrmVerilenHizmetFaturasi
             ' The balance query below counts only F='0' rows, so after this runs the earlier
             ' version of this invoice no longer adds to the customer balance. Example: a balance
             ' of 12000 that includes 2000 from the old version is read as 10000. It runs after the
-            ' lock check, so a locked customer leaves the earlier version as it is.
+            ' lock check, so a locked customer leaves the earlier version as it is; a refusal at
+            ' the limit check rolls it back.
 
             Dim cari_kilidi As String
             cari_kilidi = CStr(SirketDegeriAl("SELECT Kilit FROM TBLCARI WHERE Cari_Kod=@Cari_Kod And Sirket_Kodu=@Sirket_Kodu", txtcarikod.Text, ""))
@@ -159,15 +160,18 @@ Partial Public Class FrmVerilenHizmetFaturasi
             Else
                 MsgBox("Uyarı : " & vbCr & "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Verilen Hizmet Faturası", vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
             End If
+            Dim tran As SqlTransaction = baglanti.BeginTransaction()
+            Try
+            GuncelleSayi.Transaction = tran
             GuncelleSayi.ExecuteNonQuery()
 
             Dim kalanbakiye As Double
             ' Sums only current rows (F='0'). The result is positive when debits exceed credits. A
             ' customer with no rows gets 0.
-            kalanbakiye = CDbl(SirketDegeriAl("SELECT Sum(Borc_Bakiye)-Sum(Alacak_Bakiye) as Kalan_Bakiye FROM TBLCARIHAR WHERE Cari_Kod=@Cari_Kod And Sirket_Kodu=@Sirket_Kodu AND F='0'", txtcarikod.Text, "0"))
+            kalanbakiye = CDbl(SirketDegeriAl("SELECT Sum(Borc_Bakiye)-Sum(Alacak_Bakiye) as Kalan_Bakiye FROM TBLCARIHAR WHERE Cari_Kod=@Cari_Kod And Sirket_Kodu=@Sirket_Kodu AND F='0'", txtcarikod.Text, "0", tran))
 
             Dim hesaplimiti As Double
-            hesaplimiti = CDbl(SirketDegeriAl("SELECT Hesap_Limiti FROM TBLCARI WHERE Cari_Kod=@Cari_Kod And Sirket_Kodu=@Sirket_Kodu", txtcarikod.Text, "0"))
+            hesaplimiti = CDbl(SirketDegeriAl("SELECT Hesap_Limiti FROM TBLCARI WHERE Cari_Kod=@Cari_Kod And Sirket_Kodu=@Sirket_Kodu", txtcarikod.Text, "0", tran))
 
             ' The limit applies only when both the open balance and the limit are non-zero, and a
             ' limit of 0 means no limit. Example: a balance of 8000 plus a net of 3000 gives
@@ -179,6 +183,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
 
                 If kalanlimit > hesaplimiti Then
                     MsgBox("Uyarı : " & vbCr & "Bu Fatura ile Birlikte Hesap Limiti Aşılmaktadır.Bu Satış Yapılamaz" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Verilen Hizmet Faturası", vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
+                    tran.Rollback()
                     Exit Sub
                 End If
 
@@ -438,6 +443,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
             FaturaEkle.Parameters.Add("@IrsaliyeYerineGecer", SqlDbType.Bit).Value = Checkirsaliyeyerinegecer.Checked
 
             FaturaEkle.CommandType = CommandType.Text
+            FaturaEkle.Transaction = tran
             FaturaEkle.ExecuteNonQuery()
 
 
@@ -720,10 +726,16 @@ Partial Public Class FrmVerilenHizmetFaturasi
                     FaturaEkle.Parameters.Add("@Cari_Adi", SqlDbType.VarChar, 250).Value = txtcariadi.Text
                     FaturaEkle.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
                     FaturaEkle.CommandType = CommandType.Text
+                    FaturaEkle.Transaction = tran
                     FaturaEkle.ExecuteNonQuery()
 
                 End If
             Next
+                tran.Commit()
+            Catch
+                If tran.Connection IsNot Nothing Then tran.Rollback()
+                Throw
+            End Try
 
             Dim FatKalemleriDahilEtsin As Boolean
             ' A missing company row or a NULL flag defaults to True, so stock is posted unless the
@@ -750,8 +762,8 @@ Partial Public Class FrmVerilenHizmetFaturasi
         End If
     End Sub
 
-    Private Function SirketDegeriAl(sorgu As String, cariKod As String, varsayilan As Object) As Object
-        Using komut As New SqlCommand(sorgu, baglanti)
+    Private Function SirketDegeriAl(sorgu As String, cariKod As String, varsayilan As Object, Optional tran As SqlTransaction = Nothing) As Object
+        Using komut As New SqlCommand(sorgu, baglanti, tran)
             komut.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
             If cariKod IsNot Nothing Then
                 komut.Parameters.Add("@Cari_Kod", SqlDbType.VarChar, 50).Value = cariKod
