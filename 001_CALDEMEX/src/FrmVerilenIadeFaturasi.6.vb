@@ -99,9 +99,10 @@ nerde:          For i = 0 To DataGridKalemler.Rows.Count - 2 Step 1
 ek:             Dim sorgu As String
                 Dim sorgukomut As SqlCommand
                 ' Any earlier saved version with this IslemNo and company is voided by setting F
-                ' to '1'. The update runs only when a live header (F=0) exists, and it is wrapped
-                ' in its own transaction. Afterwards, only the rows written below carry F=0 for
-                ' this IslemNo. TBL_IADEFAT names its company column SirketKodu, not Sirket_Kodu.
+                ' to '1'. The update runs only when a live header (F=0) exists, and it shares one
+                ' transaction with the header, return-reference and line inserts below. Afterwards,
+                ' only the rows written below carry F=0 for this IslemNo. TBL_IADEFAT names its
+                ' company column SirketKodu, not Sirket_Kodu.
                 sorgu = "SET XACT_ABORT ON declare @sayi as int" + Chr(13) + "BEGIN TRAN " + Chr(13) + "set @sayi=(select count(IslemNo) from tbl_sgfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " + Chr(13) + "if @sayi>0 begin" + Chr(13) +
                     " UPDATE TBLCARIHAR    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0    AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SGFATURA  SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SDFATURA  SET F='1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_IADEFAT   SET F='1' WHERE IslemNo=@IslemNo AND SirketKodu=@Sirket_Kodu  UPDATE TBLSTHARK     SET F='1' ,Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo    AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLKASAISL   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu" + Chr(13) +
                     " END COMMIT TRAN"
@@ -124,6 +125,9 @@ ek:             Dim sorgu As String
                 Else
                     MsgBox("Uyarı : " + Chr(13) + "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." + Chr(13) + "Dizin : " + Chr(13) + Application.ExecutablePath & Chr(13) & "Gecerli Modul : Fatura\Verilen Iade Faturası", MsgBoxStyle.Information + vbMsgBoxHelpButton, "© Cyletix Yazılım")
                 End If
+                Dim tran As SqlTransaction = baglanti.BeginTransaction()
+                Try
+                sorgukomut.Transaction = tran
                 sorgukomut.ExecuteNonQuery()
 
                 Dim bs As New BindingSource()
@@ -242,6 +246,7 @@ ek:             Dim sorgu As String
                 ' This bit is taken straight from the checkbox state.
                 sorgu1.Parameters.Add("@IrsaliyeYerineGecer", SqlDbType.Bit).Value = Checkirsaliyeyerinegecer.Checked
                 sorgu1.CommandType = CommandType.Text
+                sorgu1.Transaction = tran
                 sorgu1.ExecuteNonQuery()
 
                 Dim n As Integer
@@ -254,7 +259,7 @@ ek:             Dim sorgu As String
                     ' (Substring 0,2). Text shorter than 10 characters throws. The rebuilt Date is
                     ' joined into the SQL in the current culture's format, and CONVERT style 103
                     ' reads it as dd/mm/yyyy.
-                    Sorgu_Calistir(" INSERT INTO [TBL_IADEFAT] ([IadeFaturaNo],[IadeFaturaTarihi],[FaturaNo],[IslemNo],[SirketKodu],[F])  VALUES('" & Replace(DataGridIadeFaturalar.Item("IadeFaturaNo", n).Value & "", "'", "''") & "',CONVERT (DATETIME ,'" & New Date(CInt(DataGridIadeFaturalar.Item("IadeFaturaTarihi", n).Value.ToString.Substring(6, 4)), CInt(DataGridIadeFaturalar.Item("IadeFaturaTarihi", n).Value.ToString.Substring(3, 2)), CInt(DataGridIadeFaturalar.Item("IadeFaturaTarihi", n).Value.ToString.Substring(0, 2)), 0, 0, 0, DateTimeKind.Utc) & "',103),'" & txtfaturano.Text.Replace("'", "''") & "','" & TxtIslemNo.Text.Replace("'", "''") & "','" & FrmGiris.txtsubekodu.Text.Replace("'", "''") & "','0') ")
+                    Call New SqlCommand(" INSERT INTO [TBL_IADEFAT] ([IadeFaturaNo],[IadeFaturaTarihi],[FaturaNo],[IslemNo],[SirketKodu],[F])  VALUES('" & Replace(DataGridIadeFaturalar.Item("IadeFaturaNo", n).Value & "", "'", "''") & "',CONVERT (DATETIME ,'" & New Date(CInt(DataGridIadeFaturalar.Item("IadeFaturaTarihi", n).Value.ToString.Substring(6, 4)), CInt(DataGridIadeFaturalar.Item("IadeFaturaTarihi", n).Value.ToString.Substring(3, 2)), CInt(DataGridIadeFaturalar.Item("IadeFaturaTarihi", n).Value.ToString.Substring(0, 2)), 0, 0, 0, DateTimeKind.Utc) & "',103),'" & txtfaturano.Text.Replace("'", "''") & "','" & TxtIslemNo.Text.Replace("'", "''") & "','" & FrmGiris.txtsubekodu.Text.Replace("'", "''") & "','0') ", baglanti, tran).ExecuteNonQuery()
                 Next
 
                 Dim sg_fat_kalem As String
@@ -416,10 +421,16 @@ ek:             Dim sorgu As String
 
 
                         sorgukomut1.CommandType = CommandType.Text
+                        sorgukomut1.Transaction = tran
                         sorgukomut1.ExecuteNonQuery()
 
                     End If
                 Next
+                    tran.Commit()
+                Catch
+                    If tran.Connection IsNot Nothing Then tran.Rollback()
+                    Throw
+                End Try
 
                 Dim ekstok As Boolean
                 ' True is passed with the FatKalemleriDahil query. Stock posting runs only when
