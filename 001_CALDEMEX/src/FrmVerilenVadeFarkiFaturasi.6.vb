@@ -83,9 +83,8 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         sorgu1.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
         sorgu1.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
         sorgu1.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
-        ' This void is committed after the lock check and before the new header is written. An
-        ' error further down leaves the earlier records marked F=1 with nothing saved in their
-        ' place.
+        ' This void runs after the lock check and shares one transaction with the header and
+        ' line inserts, so an error further down leaves the earlier records as they were.
         Using kilitSorgu As New SqlCommand("SELECT Kilit FROM TBLCARI WHERE Cari_Kod=@Cari_Kod And Sirket_Kodu=@Sirket_Kodu", baglanti)
             kilitSorgu.Parameters.Add("@Cari_Kod", SqlDbType.VarChar, 50).Value = txtcarikod.Text
             kilitSorgu.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
@@ -110,6 +109,9 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         Else
             MsgBox("Uyarı : " + vbCr + "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." + vbCr + "Dizin : " + vbCr + Application.ExecutablePath + vbCr + "Gecerli Modul : Fatura\Verilen Vade Farkı Faturası", vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
         End If
+        Dim tran As SqlTransaction = baglanti.BeginTransaction()
+        Try
+        sorgu1.Transaction = tran
         sorgu1.ExecuteNonQuery()
         Dim bind As New BindingSource
         Dim tbl As New DataSet
@@ -282,8 +284,8 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         sorgu1.Parameters.Add("@T_Masraf", SqlDbType.Money).Value = 0
         sorgu1.Parameters.Add("@T_Indirim", SqlDbType.Money).Value = 0
         ' These Money parameters take the text boxes as strings, and the conversion happens when
-        ' the command runs. Text that is not a number fails at ExecuteNonQuery, after the void has
-        ' already been committed.
+        ' the command runs. Text that is not a number fails at ExecuteNonQuery, and the void is
+        ' rolled back.
         sorgu1.Parameters.Add("@T_Tutar", SqlDbType.Money).Value = txtutar.Text
         sorgu1.Parameters.Add("@T_Ek_Vergiler", SqlDbType.Money).Value = 0
         sorgu1.Parameters.Add("@T_Kdv", SqlDbType.Money).Value = TextBox13.Text
@@ -351,6 +353,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         sorgu1.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
         sorgu1.Parameters.Add("@IrsaliyeYerineGecer", SqlDbType.Bit).Value = Checkirsaliyeyerinegecer.Checked
         sorgu1.CommandType = CommandType.Text
+        sorgu1.Transaction = tran
         sorgu1.ExecuteNonQuery()
         ' The loop stops one short of RowCount, so the last grid row is never saved. With one row
         ' or none, no lines are written and only the header exists.
@@ -511,10 +514,16 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
             sorgu.Parameters.Add("@Cari_Adi", SqlDbType.VarChar, 250).Value = txtcariadi.Text
             sorgu.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
             sorgu.CommandType = CommandType.Text
+            sorgu.Transaction = tran
             sorgu.ExecuteNonQuery()
         Next
-        ' Posting to the ledger comes last, after the header and all lines are saved. None of the
-        ' commands here share a transaction, so each insert is committed as it completes.
+            tran.Commit()
+        Catch
+            If tran.Connection IsNot Nothing Then tran.Rollback()
+            Throw
+        End Try
+        ' Posting to the ledger comes last, after the header and all lines are committed. It runs
+        ' as commands of its own.
         Call FATURAYI_CARIYE_ISLE()
         ' The button is disabled so a second click cannot start another save before the form
         ' closes. Me.Close does not end this method, so the counters below are still reset.
