@@ -76,6 +76,11 @@ Public Class Sales2Tests
         Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenIadeFaturasi
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+        ' a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        g.DataGridKalemler.Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() g.SfBtnKaydet.PerformClick())
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
     End Sub
     <Fact>
     Public Sub Ana_penceredeki_satis_faturasi_dugmesi_numarali_fatura_acar_ve_veresiye_kaydeder()

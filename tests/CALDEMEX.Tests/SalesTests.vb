@@ -90,6 +90,11 @@ Public Class SalesTests
         Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+        ' a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        g.DataGridKalemler.Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() g.BtnKaydet.PerformClick())
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
     End Sub
 
     <Fact>
@@ -159,6 +164,13 @@ Public Class SalesTests
         TestOrtam.Bekle(100)
         Assert.Equal(-13.5, CDbl(TestDb.Deger("SELECT T_Tevkifat FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)), 2)
         Assert.Equal(163.5, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo)), 2)
+        ' a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        Yeniden_ac(liste, islemNo)
+        Dim h = CALDEMEX.My.MyProject.Forms.FrmVerilenVadeFarkiFaturasi
+        h.DataGridKalemler.Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() h.BtnKaydet.PerformClick())
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
     End Sub
 
     <Fact>
