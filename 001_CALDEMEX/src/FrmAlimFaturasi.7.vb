@@ -4,8 +4,9 @@ Partial Public Class FrmAlimFaturasi
     ''' <summary>
     ''' Saves the purchase invoice shown on the form. It checks the lines, asks for confirmation,
     ''' checks the supplier lock, flags any earlier live copy with the same IslemNo, then writes the
-    ''' header and lines, updates stock prices, and posts to stock, account and cash. Each statement
-    ''' runs as its own command on baglanti. Only the flagging batch is wrapped in a transaction.
+    ''' header and lines, updates stock prices, and posts to stock, account and cash. The flagging
+    ''' batch, the header, the lines and the stock price updates share one transaction; the
+    ''' postings after them run as their own commands on baglanti.
     ''' </summary>
     Public Sub kaydet()
         If Len(txtcarikod.Text) = 0 Then
@@ -73,8 +74,8 @@ Partial Public Class FrmAlimFaturasi
                 ' When a live header exists (F=0), this flags the earlier copy's account, header,
                 ' line, stock and cash rows with F=1 instead of deleting them. Only the header
                 ' count decides whether anything is flagged. The line and cash updates carry no
-                ' F=0 filter. The batch is run after the supplier lock check and commits on its
-                ' own, before any new row is written.
+                ' F=0 filter. The batch is run after the supplier lock check and commits together
+                ' with the header and lines written below, or not at all.
                 Dim sorg As String =
                             "SET XACT_ABORT ON declare @sayi as int" & vbCr &
                             "BEGIN TRAN " & vbCr &
@@ -119,6 +120,9 @@ Partial Public Class FrmAlimFaturasi
                 Else
                     MsgBox("Uyarı : " & vbCr & "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alım Faturası", 64 + 16384, "© Cyletix Yazılım")
                 End If
+                Dim tran As SqlClient.SqlTransaction = baglanti.BeginTransaction()
+                Try
+                CMD.Transaction = tran
                 CMD.ExecuteNonQuery()
 
                 Dim bs As New BindingSource
@@ -196,6 +200,7 @@ Partial Public Class FrmAlimFaturasi
                 stcmd.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
                 stcmd.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
                 stcmd.CommandType = CommandType.Text
+                stcmd.Transaction = tran
                 stcmd.ExecuteNonQuery()
                 '---Fatura Kalemlerini Ekle---
                 For i As Integer = 0 To DataGridKalemler.RowCount - 2
@@ -340,6 +345,7 @@ Partial Public Class FrmAlimFaturasi
                         kalcmd.Parameters.Add("@Cari_Adi", SqlDbType.VarChar, 250).Value = txtcariadi.Text
                         kalcmd.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
                         kalcmd.CommandType = CommandType.Text
+                        kalcmd.Transaction = tran
                         kalcmd.ExecuteNonQuery()
 
                         ' Only "Malzeme" rows touch the stock card. The purchase price is written
@@ -359,6 +365,7 @@ Partial Public Class FrmAlimFaturasi
                                 alisstcmd.Parameters.Add("@Stok_Adi", SqlDbType.VarChar, 250).Value = Convert.ToString(DataGridKalemler.Item("Stok_Adi", i).Value)
                                 alisstcmd.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
                                 alisstcmd.CommandType = CommandType.Text
+                                alisstcmd.Transaction = tran
                                 alisstcmd.ExecuteNonQuery()
 
                             End If
@@ -378,10 +385,16 @@ Partial Public Class FrmAlimFaturasi
                             stcmdd.Parameters.Add("@Stok_Adi", SqlDbType.VarChar, 250).Value = Convert.ToString(DataGridKalemler.Item("Stok_Adi", i).Value)
                             stcmdd.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
                             stcmdd.CommandType = CommandType.Text
+                            stcmdd.Transaction = tran
                             stcmdd.ExecuteNonQuery()
                         End If
                     End If
                 Next
+                    tran.Commit()
+                Catch
+                    If tran.Connection IsNot Nothing Then tran.Rollback()
+                    Throw
+                End Try
                 ' FatKalemleriDahil decides whether lines are posted to stock movements. A missing
                 ' company row or a NULL value counts as True. Account and cash posting below run
                 ' in every case.
