@@ -107,8 +107,8 @@ Partial Public Class FrmAlinanIadeFaturasi
         ' Voids the earlier saved version of this transaction number before the new one is
         ' written. Header, account and stock rows are flagged only while they are still live
         ' (F=0). Line and cash rows are flagged whatever their current F is. Nothing is flagged
-        ' when no live header exists, so a first save does nothing here. The batch commits on its
-        ' own, apart from the inserts that follow.
+        ' when no live header exists, so a first save does nothing here. The batch commits
+        ' together with the header and line inserts that follow, or not at all.
         stnh = "SET XACT_ABORT ON declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from tbl_agfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 " & _
                "begin" & vbCr & " UPDATE TBLCARIHAR   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu " & _
                " UPDATE TBL_AGFATURA SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu " & _
@@ -122,6 +122,9 @@ Partial Public Class FrmAlinanIadeFaturasi
         sqlnh.Parameters.Add("@IslemNo", SqlDbType.VarChar, 50).Value = TxtIslemNo.Text
         sqlnh.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
         sqlnh.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
+        Dim tran As SqlTransaction = baglanti.BeginTransaction()
+        Try
+        sqlnh.Transaction = tran
         sqlnh.ExecuteNonQuery()
 
         Dim bindingSource1 As New BindingSource
@@ -249,6 +252,7 @@ Partial Public Class FrmAlinanIadeFaturasi
 
         sqlCmd1.CommandType = CommandType.Text
 
+        sqlCmd1.Transaction = tran
         sqlCmd1.ExecuteNonQuery()
 
         For i = 0 To DataGridKalemler.RowCount - 2
@@ -440,6 +444,7 @@ Partial Public Class FrmAlinanIadeFaturasi
                 sqlCmd3.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
 
                 sqlCmd3.CommandType = CommandType.Text
+                sqlCmd3.Transaction = tran
                 sqlCmd3.ExecuteNonQuery()
 
                 ' Only "Malzeme" rows touch the stock card. The purchase price changes only when
@@ -464,6 +469,7 @@ Partial Public Class FrmAlinanIadeFaturasi
 
                         kmt.CommandType = CommandType.Text
 
+                        kmt.Transaction = tran
                         kmt.ExecuteNonQuery()
                     End If
 
@@ -509,6 +515,7 @@ Partial Public Class FrmAlinanIadeFaturasi
 
                     kgm.CommandType = CommandType.Text
 
+                    kgm.Transaction = tran
                     kgm.ExecuteNonQuery()
 
                 End If
@@ -516,6 +523,11 @@ Partial Public Class FrmAlinanIadeFaturasi
 
             End If
         Next
+            tran.Commit()
+        Catch
+            If tran.Connection IsNot Nothing Then tran.Rollback()
+            Throw
+        End Try
 
         ' The company setting decides whether invoice lines also create stock movements. A missing
         ' company row or a NULL value counts as True, so stock is posted unless the setting is
