@@ -248,6 +248,10 @@ Public Class FrmAlinanVadeFarkiFaturasi
             Else
                 MsgBox("Uyarı : " + vbCr + "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." + vbCr + "Dizin : " + vbCr + System.Windows.Forms.Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alınan Vade Farkı Faturası", MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım") 'Bilgi Mesajı Information
             End If
+            ' The void, the header and the lines share one transaction.
+            Dim tran As SqlTransaction = baglanti.BeginTransaction()
+            Try
+            tcomutrd.Transaction = tran
             tcomutrd.ExecuteNonQuery()
 
             'FATURA ANA BILGILER
@@ -360,6 +364,7 @@ Public Class FrmAlinanVadeFarkiFaturasi
 
             cmd.CommandType = CommandType.Text
 
+            cmd.Transaction = tran
             cmd.ExecuteNonQuery()
 
             Try
@@ -451,12 +456,18 @@ Public Class FrmAlinanVadeFarkiFaturasi
 
                 comutr.CommandType = CommandType.Text
 
+                comutr.Transaction = tran
                 comutr.ExecuteNonQuery()
                 Next
 
             Catch er As ArgumentOutOfRangeException
 
                 Exit Try
+            End Try
+                tran.Commit()
+            Catch
+                If tran.Connection IsNot Nothing Then tran.Rollback()
+                Throw
             End Try
             ' The ledger entry is written last, after header and line, and uses the Net amount
             ' from TextBox16.
