@@ -125,11 +125,16 @@ Public Class PurchaseTests
         Assert.Equal(faturaNo, fat.txtfaturano.Text)
         Assert.Equal("S001", fat.txtcarikod.Text)
         Assert.Equal("ST2", fat.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+        ' a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        fat.DataGridKalemler.Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() fat.SfBtnKaydet.PerformClick())
+        Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
     End Sub
 
     <Fact>
     Public Sub Alinan_vade_farki_faturasi_her_satiri_kaydeder()
-        Dim ana = AnaPencere("314", "315")
+        Dim ana = AnaPencere("314", "315", "316")
         ana.FaturalarToolStripMenuItem1.PerformClick()
         Dim liste = F.FrmFaturalar
         liste.ComboBox1.Text = "[08] ALINAN VADE FARKI FATURASI"
@@ -152,6 +157,16 @@ Public Class PurchaseTests
         Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
         Assert.Equal(100.0, Sayi("SELECT SUM(Tutar) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
         Assert.Equal(20.0, Sayi("SELECT SUM(Kdv_Tutari) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        ' reopened from the list, a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        CType(liste.Controls.Find("TabControl1", True)(0), TabControl).SelectedIndex = 0
+        liste.Yenile()
+        liste.DataGridAlimFaturalari.CurrentCell = liste.DataGridAlimFaturalari.Rows(0).Cells("Fatura_No")
+        liste.Incelemenuitem.PerformClick()
+        fat = F.FrmAlinanVadeFarkiFaturasi
+        fat.DataGridkalemler.Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() fat.Button9.PerformClick())
+        Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
     End Sub
 
     <Fact>
@@ -237,6 +252,11 @@ Public Class PurchaseTests
         liste.Incelemenuitem.PerformClick()
         Assert.Equal("S001", F.FrmAlinanIadeFaturasi.txtcarikod.Text)
         Assert.Equal("ST1", F.FrmAlinanIadeFaturasi.DataGridKalemler.Item("Stok_Kodu", 0).Value)
+        ' a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        F.FrmAlinanIadeFaturasi.DataGridKalemler.Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() F.FrmAlinanIadeFaturasi.SfBtnKaydet.PerformClick())
+        Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADFATURA WHERE IslemNo=@p0 AND F=0", islemNo))
     End Sub
 
     <Fact>
