@@ -9,8 +9,8 @@ Partial Public Class FrmAlimIrsaliyesi
     ''' Saves in this order: checks the customer lock, finalizes earlier drafts of this IslemNo,
     ''' inserts the header, inserts each line, posts according to company settings, refreshes the
     ''' list and closes. Every statement runs on the shared connection baglanti, which must already
-    ''' be open. Only the draft batch below runs inside a transaction; the header and line inserts
-    ''' are separate statements.
+    ''' be open. The draft batch and the header and line inserts share one transaction; the
+    ''' postings that follow are separate statements.
     ''' </summary>
     Private Sub BtnKaydet_Click(sender As Object, e As EventArgs) Handles BtnKaydet.Click
         ' The batch flips F from 0 to 1 on the earlier records of this IslemNo and company. It
@@ -62,6 +62,9 @@ Partial Public Class FrmAlimIrsaliyesi
             yanit1 = MsgBox("Uyarı : " & vbCr & "Hata Oluştu.Lütfen Cari Seçiniz" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Irsaliye\Alım Irsaliyesi", MsgBoxStyle.MsgBoxHelp Or MsgBoxStyle.Information, "© Cyletix Yazılım")
             Exit Sub
         End Try
+        Dim tran As SqlTransaction = baglanti.BeginTransaction()
+        Try
+        komut61.Transaction = tran
         komut61.ExecuteNonQuery()
 
 #Region "Insert"
@@ -149,6 +152,7 @@ Partial Public Class FrmAlimIrsaliyesi
         Komut.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
 #End Region
         Komut.CommandType = CommandType.Text
+        Komut.Transaction = tran
         Komut.ExecuteNonQuery()
 #End Region
 #Region "Kalemler"
@@ -420,9 +424,15 @@ Partial Public Class FrmAlimIrsaliyesi
                 Komut2.Parameters.Add("@Cari_Adi", SqlDbType.VarChar, 250).Value = Txtcariadi.Text
                 Komut2.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
                 Komut2.CommandType = CommandType.Text
+                Komut2.Transaction = tran
                 Komut2.ExecuteNonQuery()
             End If
         Next
+            tran.Commit()
+        Catch
+            If tran.Connection IsNot Nothing Then tran.Rollback()
+            Throw
+        End Try
 #End Region
         ' The same two company flags that gate the finalization batch decide whether the new note
         ' is posted to the customer account and to stock movements. They are read only after all
