@@ -18,7 +18,8 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         ' this IslemNo and company does it flip F to 1 on the header, the lines and the account
         ' and stock movements. @izin is read twice: first Ch_Irs_Degeri gates TBLCARIHAR, then
         ' IrsKalemleriDahil gates TBLSTHARK. A NULL flag or a missing TBLSRKT row makes "@izin=1"
-        ' false, so those movements stay untouched.
+        ' false, so those movements stay untouched. This batch and the header and line inserts
+        ' share one client transaction; the postings after them are separate commands.
         Dim sqlirsdurum As String = "SET XACT_ABORT ON declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from TBL_AGIRSALIYE where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 begin" & vbCr & _
         "  UPDATE TBL_AGIRSALIYE SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo " & _
         " AND F=0 " & _
@@ -80,6 +81,9 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                                  "Gecerli Modul : Irsaliye\Alım Irsaliyesi", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
             Exit Sub
         End Try
+        Dim tran As SqlTransaction = baglanti.BeginTransaction()
+        Try
+        cmdirsdurum.Transaction = tran
         cmdirsdurum.ExecuteNonQuery()
 
         '----------------------Ayırma--------------------------
@@ -154,6 +158,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
         ' GETDATE().
         sorgu.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
         sorgu.CommandType = CommandType.Text
+        sorgu.Transaction = tran
         sorgu.ExecuteNonQuery()
 
         ' ID lives outside the loop on purpose. Every non-discount row gets a new GUID, and an
@@ -347,11 +352,17 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                 ' Line items start as pending (F=0), the same as the header.
                 sorgu2.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
                 sorgu2.CommandType = CommandType.Text
+                sorgu2.Transaction = tran
                 sorgu2.ExecuteNonQuery()
 
             End If
 
         Next
+            tran.Commit()
+        Catch
+            If tran.Connection IsNot Nothing Then tran.Rollback()
+            Throw
+        End Try
         Dim bool As Boolean
         ' This reads the same company flag the batch above used for TBLCARIHAR. A missing row or
         ' NULL counts as False.
