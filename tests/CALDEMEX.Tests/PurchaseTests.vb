@@ -354,6 +354,11 @@ Public Class PurchaseTests
         liste.InceleMenuItem.PerformClick()
         Assert.Equal("A-0001", F.FrmAlimIrsaliyesi.txtirsaliyeno.Text)
         Assert.Equal("ST2", F.FrmAlimIrsaliyesi.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+        ' a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        F.FrmAlimIrsaliyesi.DataGridKalemler.Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() F.FrmAlimIrsaliyesi.BtnKaydet.PerformClick())
+        Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
         F.FrmAlimIrsaliyesi.Close()
 
         ' the ticked waybill becomes a purchase invoice of its supplier and lines
@@ -419,6 +424,11 @@ Public Class PurchaseTests
         liste.InceleMenuItem.PerformClick()
         Assert.Equal("R-0001", F.FrmAlinanIadeIrsaliyesi.txtirsaliyeno.Text)
         Assert.Equal("ST1", F.FrmAlinanIadeIrsaliyesi.DataGridKalemler.Item("Stok_Kodu", 0).Value)
+        ' a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        F.FrmAlinanIadeIrsaliyesi.DataGridKalemler.Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() F.FrmAlinanIadeIrsaliyesi.BtnKaydet.PerformClick())
+        Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
+        Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
     End Sub
 
     ''' <summary>Opens a new purchase invoice from the list, for supplier S001 with the two lines.</summary>
