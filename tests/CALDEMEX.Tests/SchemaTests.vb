@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Data.SqlClient
 Imports System.Text.RegularExpressions
 
 ''' <summary>
@@ -31,6 +30,18 @@ Public Class SchemaTests
         islem.BtnBaglantiGoster.PerformClick()
         Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("YOKVT"))
         Assert.False(File.Exists(Baglantitxt))
+        ' a password with an apostrophe: the test connects, and the login connects with what it wrote
+        For Each girdi In {TestDb.Sunucu, "master", TestDb.Kullanici, "s'a"}
+            TestOrtam.Girdiler.Enqueue(girdi)
+        Next
+        islem.BtnBaglantiGoster.PerformClick()
+        Assert.Equal("127.0.0.1 master sa s'a True", File.ReadAllText(Baglantitxt))
+        Module1.Baglanti_Kapat()
+        Using giris As New FrmGiris
+            giris.Show()
+            Assert.Equal(ConnectionState.Open, Module1.baglanti.State)
+        End Using
+        File.Delete(Baglantitxt)
         For Each girdi In {TestDb.Sunucu, "master", TestDb.Kullanici, TestDb.Parola}
             TestOrtam.Girdiler.Enqueue(girdi)
         Next
