@@ -147,8 +147,8 @@ Partial Public Class FrmSatisFaturasi
         Next
         ' This batch voids any earlier saved copy of the same IslemNo for this branch, so
         ' re-saving an invoice replaces it. Rows are never deleted. They are flagged F='1', and
-        ' every reader below counts only F=0. The BEGIN/COMMIT covers only this batch. The header,
-        ' lines and postings after it are separate commands outside any transaction.
+        ' every reader below counts only F=0. This batch, the waybill links, the header and the
+        ' lines share one transaction. The postings after them are separate commands.
         Dim strkomut = "SET XACT_ABORT ON declare @sayi as int" & vbCr & "BEGIN TRAN " & vbCr & "set @sayi=(select count(IslemNo) from tbl_sgfatura where IslemNo=@IslemNo and F=0 and Sirket_Kodu=@Sirket_Kodu) " & vbCr & "if @sayi>0 begin" & vbCr & " UPDATE TBLCARIHAR   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SGFATURA SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_SDFATURA SET F='1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLSTHARK    SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_FATIRSHAR    SET F='1' WHERE Fat_IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_FATSIPHAR    SET F='1' WHERE Fat_IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBL_FATTEKHAR    SET F='1' WHERE Fat_IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLSERILOTHARK    SET F='1' WHERE IslemNo=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu  UPDATE TBLKASAISL   SET F='1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@IslemNo AND F=0 AND Sirket_Kodu=@Sirket_Kodu" & vbCr & "end  COMMIT TRAN"
 
         Dim sqlkomut2 As New SqlClient.SqlCommand(strkomut, baglanti)
@@ -158,8 +158,8 @@ Partial Public Class FrmSatisFaturasi
         sqlkomut2.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
         sqlkomut2.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
 
-        ' The voiding above runs after the lock check below and before the limit check, so only a
-        ' limit refusal leaves the earlier copy flagged F='1' with no new copy written.
+        ' The voiding above runs after the lock check below and before the limit check, and a
+        ' limit refusal rolls it back.
         Dim strLocation As String
         Dim dblcariborc As Double, dblcarihesaplimiti As Double
         strdeger_al("SELECT Kilit FROM TBLCARI WHERE Cari_Kod='" & txtcarikod.Text.Replace("'", "''") & "' ", "Kilit", "", strLocation)
@@ -180,14 +180,17 @@ Partial Public Class FrmSatisFaturasi
             ' An empty lock value only shows a message. The save still continues.
             MsgBox("Uyarı : " & vbCr & "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." & vbCr & "Dizin : " & vbCr & "" & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Satış Faturası", MsgBoxStyle.MsgBoxHelp Or MsgBoxStyle.Information, "© Cyletix Yazılım")
         End If
+        Dim tran As SqlClient.SqlTransaction = baglanti.BeginTransaction()
+        Try
+        sqlkomut2.Transaction = tran
         sqlkomut2.ExecuteNonQuery()
 
         ' The balance is debit minus credit over active (F='0') movements of this customer in the
         ' current branch only.
-        dbldeger_al("SELECT Sum(Borc_Bakiye)-Sum(Alacak_Bakiye) as Kalan_Bakiye FROM TBLCARIHAR WHERE Cari_Kod='" & txtcarikod.Text.Replace("'", "''") & "' And Sirket_Kodu='" & FrmGiris.txtsubekodu.Text.Replace("'", "''") & "' AND F='0'", "Kalan_Bakiye", "0", dblcariborc)
+        dbldeger_al("SELECT Sum(Borc_Bakiye)-Sum(Alacak_Bakiye) as Kalan_Bakiye FROM TBLCARIHAR WHERE Cari_Kod='" & txtcarikod.Text.Replace("'", "''") & "' And Sirket_Kodu='" & FrmGiris.txtsubekodu.Text.Replace("'", "''") & "' AND F='0'", "Kalan_Bakiye", "0", dblcariborc, tran)
 
         ' The limit is read without a branch filter, so one limit applies across branches.
-        dbldeger_al("SELECT Hesap_Limiti FROM TBLCARI WHERE Cari_Kod='" & txtcarikod.Text.Replace("'", "''") & "' ", "Hesap_Limiti", "0", dblcarihesaplimiti)
+        dbldeger_al("SELECT Hesap_Limiti FROM TBLCARI WHERE Cari_Kod='" & txtcarikod.Text.Replace("'", "''") & "' ", "Hesap_Limiti", "0", dblcarihesaplimiti, tran)
 
         ' The credit check runs only when both the balance and the limit are non-zero. A zero
         ' limit means no check at all. A customer with no active movements is not checked either,
@@ -201,6 +204,7 @@ Partial Public Class FrmSatisFaturasi
 
             If toplamtutar > dblcarihesaplimiti Then
                 MsgBox("Uyarı : " & vbCr & "Bu Fatura ile Birlikte Hesap Limiti Aşılmaktadır.Bu Satış Yapılamaz" & vbCr & "Dizin : " & vbCr & "" & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Satış Faturası", MsgBoxStyle.MsgBoxHelp Or MsgBoxStyle.Information, "© Cyletix Yazılım")
+                tran.Rollback()
                 Return False
             End If
         End If
@@ -213,7 +217,7 @@ Partial Public Class FrmSatisFaturasi
         Dim Dokuman As String = "YALNIZ : " & Yazilitutar
 
         ' This runs before the header insert, after all checks have passed.
-        Call IrsaliyeleriKaydet()
+        Call IrsaliyeleriKaydet(tran)
 
         Dim sorgu3 As String = "INSERT INTO [TBL_SGFATURA]    ([Fatura_Turu]   ,[Fatura_No]   ,[IslemNo]   ,[Siparis_No]   ,[Siparis_IslemNo]   ,[ServisFis_No]  ,[ServisFis_IslemNo]  ,[Teklif_No]  ,[Teklif_IslemNo]  ,[Tarih]   ,[Irsaliye_Tarihi]   ,[Siparis_Tarihi]   ,[Zaman]   ,[Cari_Kodu]   ,[Cari_Adi]   ,[Odemeler]    ,[Ticari_Islem_G]   ,[Kdv_Muafiyet_Kodu]  ,[Otv_Muafiyet_Kodu]   ,[T_Masraf]   ,[T_Indirim]    ,[T_Tutar]    ,[T_Ek_Vergiler]    ,[T_Kdv]   ,[T_Tevkifat]   ,[Net_Tutar]    ,[Kasa_Kodu]    ,[Kasa_Adi]    ,[Plasiyer_Kodu]  ,[Plasiyer_Adi]   ,[Cevap_Durum_Kodu]  ,[Cevap_Durum_Aciklamasi]  ,[Cevap_Durum_Aciklamasi_Detay]  ,[Fatura_Cevabi]  ,[Fatura_Cevap_Notu]  ,[Fatura_Cevap_Tarihi]  ,[Fatura_Durum_Kodu]  ,[Fatura_Durum_Aciklamasi]  ,[Fatura_Durum_Aciklamasi_Detay]  ,[Zarf_No]  ,[Zarf_Tarihi]  ,[Iptal]  ,[Senaryo]   ,[UUID]   ,[Fatura_Tipi]  ,[Etiket]  ,[Gonderim_Tipi]" &
                         "            ,[Sevk_Cari_Kodu]            ,[Sevk_Cari_Adi]            ,[Odeme_Tipi]            ,[Aciklama]            ,[Notlar1]            ,[Notlar2]            ,[Notlar3]            ,[Notlar4]            ,[Yaziyla_Tutar]            ,[Internet_Satis]            ,[Website]            ,[Odeme_Yontemi]            ,[Odeme_Yontemi_Aciklama]            ,[Odeme_Tarihi]            ,[Tasima_Tarihi]            ,[Tasiyici_Unvan]            ,[Tasiyici_VKN_TCKN]            ,[OzelMatrah]            ,[Oran]            ,[OMVergiTutari]            ,[OMKodu]        ,[Depo_Kodu]          ,[Depo_Adi]   ,[Sirket_Kodu]   ,[F]   ,[Kullanici]   ,[KayitTarihi],[IrsaliyeYerineGecer],[Odeme_Sekli_Kodu]  ,[Odeme_Kanal_Kodu]  ,[Son_Odeme_Tarihi]  ,[Iban]  ,[Para_Birimi]  ,[Banka_Adi]  ,[Sube_Adi]  ,[Harcama_Birim_Cari_Kodu]  ,[Harcama_Birim_Cari_Adi])  VALUES      (@Fatura_Turu    ,@Fatura_No    ,@IslemNo   ,@Siparis_No   ,@Siparis_IslemNo   ,@ServisFis_No  ,@ServisFis_IslemNo  ,@Teklif_No  ,@Teklif_IslemNo ,@Tarih  ,@Irsaliye_Tarihi  ,@Siparis_Tarihi        ,@Zaman       ,@Cari_Kodu      ,@Cari_Adi     ,@Odemeler    ,@Ticari_Islem_G   ,@Kdv_Muafiyet_Kodu  ,@Otv_Muafiyet_Kodu  ,@T_Masraf  ,@T_Indirim       ,@T_Tutar      ,@T_Ek_Vergiler     ,@T_Kdv   ,@T_Tevkifat   ,@Net_Tutar   ,@Kasa_Kodu  ,@Kasa_Adi   ,@Plasiyer_Kodu   ,@Plasiyer_Adi   ,@Cevap_Durum_Kodu  ,@Cevap_Durum_Aciklamasi  ,@Cevap_Durum_Aciklamasi_Detay  ,@Fatura_Cevabi  ,@Fatura_Cevap_Notu  ,@Fatura_Cevap_Tarihi  ,@Fatura_Durum_Kodu  ,@Fatura_Durum_Aciklamasi  ,@Fatura_Durum_Aciklamasi_Detay  ,@Zarf_No  ,@Zarf_Tarihi  ,@Iptal  ,@Senaryo   ,@UUID   ,@Fatura_Tipi  ,@Etiket  ,@Gonderim_Tipi" &
@@ -337,6 +341,7 @@ Partial Public Class FrmSatisFaturasi
         sqlkomut3.Parameters.Add("@Harcama_Birim_Cari_Adi", SqlDbType.VarChar, 250).Value = txtharcamabirimicariad.Text
 
         sqlkomut3.CommandType = CommandType.Text
+        sqlkomut3.Transaction = tran
         sqlkomut3.ExecuteNonQuery()
 
         Dim id As String
@@ -496,6 +501,7 @@ Partial Public Class FrmSatisFaturasi
 
 
                 sqlkomut4.CommandType = CommandType.Text
+                sqlkomut4.Transaction = tran
                 sqlkomut4.ExecuteNonQuery()
 
 
@@ -515,12 +521,18 @@ Partial Public Class FrmSatisFaturasi
                     sqlkomut29.Parameters.Add("@FiyatBirimi", SqlDbType.VarChar, 50).Value = DataGridKalemler.Item("Birim", i).Value & ""
                     sqlkomut29.Parameters.Add("@SirketKodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
                     sqlkomut29.CommandType = CommandType.Text
+                    sqlkomut29.Transaction = tran
                     sqlkomut29.ExecuteNonQuery()
                 End If
 
             End If
 
         Next
+            tran.Commit()
+        Catch
+            If tran.Connection IsNot Nothing Then tran.Rollback()
+            Throw
+        End Try
 
         Dim FatKalemleriDahil As Boolean
         ' If the branch row has no value, this defaults to True. Stock movements are posted only

@@ -294,10 +294,9 @@ Partial Public Class FrmSatisFaturasi
 
     ''' <summary>
     ''' Writes one TBL_FATIRSHAR row per delivery note row, linking it to this invoice's IslemNo and
-    ''' number. Each insert commits on its own, so a failure mid-loop keeps the links already
-    ''' written.
+    ''' number. The inserts run in the caller's transaction.
     ''' </summary>
-    Sub IrsaliyeleriKaydet()
+    Sub IrsaliyeleriKaydet(tran As SqlClient.SqlTransaction)
 
         For a As Integer = 0 To DataGridIrsaliyeler.Rows.Count - 1
 
@@ -331,6 +330,7 @@ Partial Public Class FrmSatisFaturasi
             SQLCommandirskayit.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
 
             SQLCommandirskayit.CommandType = CommandType.Text
+            SQLCommandirskayit.Transaction = tran
             SQLCommandirskayit.ExecuteNonQuery()
 
         Next

@@ -202,10 +202,10 @@ Module Module1
         Catch ex As Exception
         End Try
     End Function
-    Function dbldeger_al(ByVal sql_str As String, ByVal alan_adi1 As String, ByVal bossa As Double, ByRef sonucdbl As Double)
+    Function dbldeger_al(ByVal sql_str As String, ByVal alan_adi1 As String, ByVal bossa As Double, ByRef sonucdbl As Double, Optional tran As SqlClient.SqlTransaction = Nothing)
         bossa = 0.0
         Try
-            Dim cmd1 As New SqlClient.SqlCommand(sql_str, baglanti)
+            Dim cmd1 As New SqlClient.SqlCommand(sql_str, baglanti, tran)
             cmd1.Connection = baglanti
             cmd1.CommandText = sql_str
             cmd1.ExecuteNonQuery()
