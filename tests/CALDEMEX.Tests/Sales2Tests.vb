@@ -50,6 +50,17 @@ Public Class Sales2Tests
         Dim g = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+        ' saved again: the earlier copy is voided, the new one is live
+        g.SfBtnKaydet.PerformClick()
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=1", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        ' a re-save that fails on the header (an empty special-base amount) keeps the earlier copy whole
+        SalesTests.Yeniden_ac(liste, islemNo)
+        g = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
+        g.txtozelmatrah.Text = ""
+        Assert.ThrowsAny(Of Exception)(Sub() g.SfBtnKaydet.PerformClick())
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
     End Sub
 
     <Fact>
