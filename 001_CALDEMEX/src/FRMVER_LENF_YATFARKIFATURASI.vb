@@ -70,6 +70,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         Dim kopayadap1 As New SqlDataAdapter(kopytab1)
         kopytab1.Parameters.AddWithValue("@prmIslemNo", TxtIslemNo.Text)
         kopytab1.Parameters.AddWithValue("@prmSirketKodu", FrmGiris.txtsubekodu.Text)
+        Try
         kopytab1.ExecuteNonQuery()
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
         PrintPreviewDialog1.PrintPreviewControl.Zoom = 1
@@ -80,8 +81,10 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         PrintDocument1.PrinterSettings.PrinterName = PrintDialog1.PrinterSettings.PrinterName
         PrintPreviewDialog1.ShowDialog()
         End If
-        ' Runs only after the dialogs close, so the rows written above exist only while
-        ' this invoice is being printed. The delete filters on IslemNo and company.
+        Finally
+        ' Runs after the dialogs close, or when staging or printing fails, so the rows written
+        ' above exist only while this invoice is being printed. The delete filters on IslemNo
+        ' and company.
         Dim sil As String
         sil = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@prmIslemNo AND SirketKodu=@prmSirketKodu "
         Dim silkmt As New SqlCommand(sil, baglanti)
@@ -89,6 +92,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         silkmt.Parameters.AddWithValue("@prmIslemNo", TxtIslemNo.Text)
         silkmt.Parameters.AddWithValue("@prmSirketKodu", FrmGiris.txtsubekodu.Text)
         silkmt.ExecuteNonQuery()
+        End Try
         FrmFaturalar.Yenile()
     End Sub
     Private charPosition As Integer
