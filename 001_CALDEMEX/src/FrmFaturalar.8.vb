@@ -68,6 +68,7 @@ Partial Public Class FrmFaturalar
         cmd2.Parameters.AddWithValue("@pIslemNo", DataGridSatisFaturalari.Item("IslemNo", DataGridSatisFaturalari.CurrentCell.RowIndex).Value & "")
         cmd2.Parameters.AddWithValue("@pSirketKodu", FrmGiris.txtsubekodu.Text)
         Dim tdad2 As New SqlDataAdapter(cmd2)
+        Try
         cmd2.ExecuteNonQuery()
         If PrintDialog1.ShowDialog() = DialogResult.OK Then
         PrintDocument1.PrinterSettings.PrinterName = PrintDialog1.PrinterSettings.PrinterName
@@ -77,9 +78,10 @@ Partial Public Class FrmFaturalar
         PrintPreviewDialog1.ShowDialog()
         End If
 
+        Finally
         Dim tsorgu3 As String
-        ' The rows are removed by IslemNo and SirketKodu once the dialogs have closed.
-        ' They last only while the dialogs are open.
+        ' The rows are removed by IslemNo and SirketKodu once the dialogs have closed, or when
+        ' staging or printing fails. They last only while the dialogs are open.
         tsorgu3 = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@pIslemNo AND SirketKodu=@pSirketKodu "
 
         Dim cmd3 As New SqlCommand(tsorgu3, baglanti)
@@ -87,6 +89,7 @@ Partial Public Class FrmFaturalar
         cmd3.Parameters.AddWithValue("@pSirketKodu", FrmGiris.txtsubekodu.Text)
         Dim tdad3 As New SqlDataAdapter(cmd3)
         cmd3.ExecuteNonQuery()
+        End Try
         Exit Sub
     End Sub
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
