@@ -51,6 +51,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
         kmdklt.Parameters.AddWithValue("@prmIslemNo", TxtIslemNo.Text)
         kmdklt.Parameters.AddWithValue("@prmSirketKodu", FrmGiris.txtsubekodu.Text)
         Dim adpkmdklt As New SqlDataAdapter(kmdklt)
+        Try
         kmdklt.ExecuteNonQuery()
 
         With PrintPreviewDialog1
@@ -66,9 +67,11 @@ Partial Public Class FrmVerilenHizmetFaturasi
         PrintPreviewDialog1.ShowDialog()
         End If
 
+        Finally
         Dim sql As String
 
-        ' This runs only after the dialogs close. It matches on IslemNo and company.
+        ' This runs after the dialogs close, or when staging or printing fails. It matches on
+        ' IslemNo and company.
         sql = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@IslemNo AND SirketKodu=@SirketKodu "
 
         Dim cmd As New SqlCommand(sql, baglanti)
@@ -77,6 +80,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
         Dim adp As New SqlDataAdapter(cmd)
 
         cmd.ExecuteNonQuery()
+        End Try
         FrmFaturalar.Yenile()
 
     End Sub
