@@ -22,6 +22,7 @@ Partial Public Class FrmVerilenProformaFatura
         komut.Parameters.AddWithValue("@prmSirketKodu", FrmGiris.txtsubekodu.Text)
         Dim da As New SqlDataAdapter(komut)
         ' The batch runs on the shared connection, which must already be open.
+        Try
         komut.ExecuteNonQuery()
         PrintPreviewDialog1.WindowState = FormWindowState.Maximized
         PrintPreviewDialog1.PrintPreviewControl.Zoom = 1
@@ -33,14 +34,17 @@ Partial Public Class FrmVerilenProformaFatura
         PrintPreviewDialog1.ShowDialog()
         End If
 
+        Finally
         ' The preview dialog is modal, so the temporary rows exist only while the preview is open.
-        ' This removes the rows with this IslemNo and company code.
+        ' This removes the rows with this IslemNo and company code, also when staging or printing
+        ' fails.
         Dim str1 As String = "DELETE  FROM TBLFTKALEM WHERE IslemNo=@prmIslemNo AND SirketKodu=@prmSirketKodu "
         Dim komut2 As New SqlCommand(str1, baglanti)
         komut2.Parameters.AddWithValue("@prmIslemNo", TxtIslemNo.Text)
         komut2.Parameters.AddWithValue("@prmSirketKodu", FrmGiris.txtsubekodu.Text)
         Dim da2 As New SqlDataAdapter(komut2)
         komut2.ExecuteNonQuery()
+        End Try
         FrmFaturalar.Yenile()
     End Sub
     ''' <summary>
