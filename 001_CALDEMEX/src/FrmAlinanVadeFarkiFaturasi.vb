@@ -248,6 +248,10 @@ Public Class FrmAlinanVadeFarkiFaturasi
             Else
                 MsgBox("Uyarı : " + vbCr + "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." + vbCr + "Dizin : " + vbCr + System.Windows.Forms.Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alınan Vade Farkı Faturası", MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım") 'Bilgi Mesajı Information
             End If
+            ' The void, the header and the lines share one transaction.
+            Dim tran As SqlTransaction = baglanti.BeginTransaction()
+            Try
+            tcomutrd.Transaction = tran
             tcomutrd.ExecuteNonQuery()
 
             'FATURA ANA BILGILER
@@ -360,6 +364,7 @@ Public Class FrmAlinanVadeFarkiFaturasi
 
             cmd.CommandType = CommandType.Text
 
+            cmd.Transaction = tran
             cmd.ExecuteNonQuery()
 
             Try
@@ -451,12 +456,18 @@ Public Class FrmAlinanVadeFarkiFaturasi
 
                 comutr.CommandType = CommandType.Text
 
+                comutr.Transaction = tran
                 comutr.ExecuteNonQuery()
                 Next
 
             Catch er As ArgumentOutOfRangeException
 
                 Exit Try
+            End Try
+                tran.Commit()
+            Catch
+                If tran.Connection IsNot Nothing Then tran.Rollback()
+                Throw
             End Try
             ' The ledger entry is written last, after header and line, and uses the Net amount
             ' from TextBox16.
@@ -725,17 +736,15 @@ Public Class FrmAlinanVadeFarkiFaturasi
             If DataGridkalemler.Item("Vergi_Kodu", i).Value = "9015" Then
                 ' Only 9015 rows add to the withholding, and their own Vergi_Tutari is forced to
                 ' 0. This keeps the withheld amount out of the extra-tax total.
-                tevkifattutar = (DataGridkalemler.Item("Kdv_Tutari", i).Value * DataGridkalemler.Item("Vergi_Orani", i).Value / 100)
+                tevkifattutar = tevkifattutar + (DataGridkalemler.Item("Kdv_Tutari", i).Value * DataGridkalemler.Item("Vergi_Orani", i).Value / 100)
                 ' Setting the type here fires ComboBox6_TextChanged, which shows the withholding
                 ' row and moves the Net row down.
                 ComboBox6.Text = "TEVKIFAT"
                 DataGridkalemler.Item("Vergi_Tutari", i).Value = 0
             Else
                 If DataGridkalemler.Item("Tutar", i).Value <> Nothing And DataGridkalemler.Item("Vergi_Orani", i).Value <> Nothing Then
-                    ' tkdvtoplam and tevkifattutar are overwritten per row, not summed. The totals
-                    ' below hold the value from the last row that set them.
-                    tkdvtoplam = (DataGridkalemler.Item("Tutar", i).Value * DataGridkalemler.Item("Vergi_Orani", i).Value / 100)
-                    DataGridkalemler.Item("Vergi_Tutari", i).Value = tkdvtoplam
+                    DataGridkalemler.Item("Vergi_Tutari", i).Value = (DataGridkalemler.Item("Tutar", i).Value * DataGridkalemler.Item("Vergi_Orani", i).Value / 100)
+                    tkdvtoplam = tkdvtoplam + DataGridkalemler.Item("Vergi_Tutari", i).Value
                 Else
                     DataGridkalemler.Item("Vergi_Tutari", i).Value = 0
                 End If

@@ -5,7 +5,7 @@ Public Class EpostaAyarlari
     ''' This is built when the form is constructed, so Form70's connection values must already be
     ''' set by then.
     ''' </summary>
-    Dim conn As New SqlConnection("Data Source='" + Form70.datasource + "';Initial Catalog='" + Form70.initialcatalog + "';Persist Security Info=True;User ID='" + Form70.userid + "';Password='" + Form70.password + "'")
+    Dim conn As New SqlConnection("Data Source='" + Form70.datasource + "';Initial Catalog='" + Form70.initialcatalog + "';Persist Security Info=True;User ID='" + Replace(Form70.userid, "'", "''") + "';Password='" + Replace(Form70.password, "'", "''") + "'")
 
     Private Sub BtnYeni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnYeni.Click
         TextBox1.Clear()
@@ -18,6 +18,10 @@ Public Class EpostaAyarlari
     Private Sub EpostaAyarlari_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         conn.Open()
         Call Goster()
+    End Sub
+
+    Private Sub EpostaAyarlari_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        conn.Close()
     End Sub
     Sub Goster()
         Dim bindsource As New BindingSource
@@ -39,6 +43,7 @@ Public Class EpostaAyarlari
     End Sub
 
     Private Sub BtnSil_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSil.Click
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         Dim Silmeonay As Integer
         ' DefaultButton2 makes No the default, so pressing Enter does not delete.
         Silmeonay = MsgBox("Secili Kayıt Silinecektir.Devam Edilsin Mi?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Kuzey Bilişim")
@@ -85,6 +90,7 @@ Public Class EpostaAyarlari
     End Sub
 
     Private Sub BtnDuzelt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDuzelt.Click
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         Dim Duzeltonay As Integer
         Duzeltonay = MsgBox("Secili Kayıt Duzeltilecektir.Devam Edilsin Mi?", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Kuzey Bilişim")
 

@@ -50,6 +50,17 @@ Public Class Sales2Tests
         Dim g = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+        ' saved again: the earlier copy is voided, the new one is live
+        g.SfBtnKaydet.PerformClick()
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=1", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        ' a re-save that fails on the header (an empty special-base amount) keeps the earlier copy whole
+        SalesTests.Yeniden_ac(liste, islemNo)
+        g = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
+        g.txtozelmatrah.Text = ""
+        Assert.ThrowsAny(Of Exception)(Sub() g.SfBtnKaydet.PerformClick())
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
     End Sub
 
     <Fact>
@@ -67,14 +78,20 @@ Public Class Sales2Tests
         TestOrtam.Bekle(100)
         Assert.Equal("S0-001", TestDb.Deger("SELECT Fatura_No FROM TBL_SGFATURA WHERE IslemNo=@p0 AND Fatura_Turu='06' AND F=0", islemNo))
         Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
-        ' The goods returned leave the stock and the account is debited.
+        ' The goods returned leave the stock at their purchase cost and the account is debited.
         Assert.Equal(5.0, Sayi("SELECT SUM(Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo), 2)
+        Assert.Equal(5.0, Sayi("SELECT MIN(Alis_Fiyat) FROM TBLSTHARK WHERE IslemNo=@p0 AND F=0", islemNo), 2)
         Assert.Equal(94.4, Sayi("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo), 2)
         f.Close()
         SalesTests.Yeniden_ac(liste, islemNo)
         Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenIadeFaturasi
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+        ' a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        g.DataGridKalemler.Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() g.SfBtnKaydet.PerformClick())
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
     End Sub
     <Fact>
     Public Sub Ana_penceredeki_satis_faturasi_dugmesi_numarali_fatura_acar_ve_veresiye_kaydeder()

@@ -90,6 +90,11 @@ Public Class SalesTests
         Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+        ' a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        g.DataGridKalemler.Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() g.BtnKaydet.PerformClick())
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
     End Sub
 
     <Fact>
@@ -144,6 +149,28 @@ Public Class SalesTests
         Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenVadeFarkiFaturasi
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal(100.0, CDbl(g.DataGridKalemler.Item("Tutar", 1).Value), 2)
+        ' every line's tax adds up: an extra tax of 10 % gives 5 + 10, withholding half the VAT 4.5 + 9
+        For i = 0 To 1
+            g.DataGridKalemler.Item("Vergi_Orani", i).Value = "10"
+        Next
+        g.Satirtoplamial()
+        Assert.Equal(15.0, CDbl(g.TxtToplamEkVergiler.Text), 2)
+        For i = 0 To 1
+            g.DataGridKalemler.Item("Vergi_Kodu", i).Value = "9015"
+            g.DataGridKalemler.Item("Vergi_Orani", i).Value = "50"
+        Next
+        g.Satirtoplamial()
+        g.BtnKaydet.PerformClick()
+        TestOrtam.Bekle(100)
+        Assert.Equal(-13.5, CDbl(TestDb.Deger("SELECT T_Tevkifat FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)), 2)
+        Assert.Equal(163.5, CDbl(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='M001' AND IslemNo=@p0 AND F=0", islemNo)), 2)
+        ' a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        Yeniden_ac(liste, islemNo)
+        Dim h = CALDEMEX.My.MyProject.Forms.FrmVerilenVadeFarkiFaturasi
+        h.DataGridKalemler.Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() h.BtnKaydet.PerformClick())
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
     End Sub
 
     <Fact>
@@ -168,6 +195,11 @@ Public Class SalesTests
         Dim g = CALDEMEX.My.MyProject.Forms.FrmVerilenProformaFatura
         Assert.Equal("M001", g.txtcarikod.Text)
         Assert.Equal("ST2", g.DataGridKalemler.Item("Stok_Kodu", 1).Value)
+        ' a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        g.DataGridKalemler.Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() g.Button9.PerformClick())
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDFATURA WHERE IslemNo=@p0 AND F=0", islemNo)))
     End Sub
 
     ''' <summary>Enters a waybill of the given type from FrmIrsaliyeler for the customer with two lines, saves it,
@@ -201,6 +233,11 @@ Public Class SalesTests
         Dim g = Acik(kod)
         Assert.Equal("M001", Bul(g, "txtcarikod").Text)
         Assert.Equal("ST2", CType(Bul(g, "DataGridKalemler"), DataGridView).Item("Stok_Kodu", 1).Value)
+        ' a re-save that fails on a line (no VAT rate) keeps the earlier copy whole
+        CType(Bul(g, "DataGridKalemler"), DataGridView).Item("Kdv", 1).Value = ""
+        Assert.ThrowsAny(Of Exception)(Sub() CType(Bul(g, "BtnKaydet"), Button).PerformClick())
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo)))
+        Assert.Equal(2, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SDIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo)))
     End Sub
 
     Private Shared Function Acik(kod As String) As Form

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Data.SqlClient
 Imports System.Text.RegularExpressions
 
 ''' <summary>
@@ -24,6 +23,25 @@ Public Class SchemaTests
         If File.Exists(Baglantitxt) Then File.Delete(Baglantitxt)
         Dim islem As FrmVtIslemleri = CALDEMEX.My.MyProject.Forms.FrmVtIslemleri
         islem.Show()
+        ' a database name the server doesn't have: its message, and no Baglanti.txt
+        For Each girdi In {TestDb.Sunucu, "YOKVT", TestDb.Kullanici, TestDb.Parola}
+            TestOrtam.Girdiler.Enqueue(girdi)
+        Next
+        islem.BtnBaglantiGoster.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("YOKVT"))
+        Assert.False(File.Exists(Baglantitxt))
+        ' a password with an apostrophe: the test connects, and the login connects with what it wrote
+        For Each girdi In {TestDb.Sunucu, "master", TestDb.Kullanici, "s'a"}
+            TestOrtam.Girdiler.Enqueue(girdi)
+        Next
+        islem.BtnBaglantiGoster.PerformClick()
+        Assert.Equal("127.0.0.1 master sa s'a True", File.ReadAllText(Baglantitxt))
+        Module1.Baglanti_Kapat()
+        Using giris As New FrmGiris
+            giris.Show()
+            Assert.Equal(ConnectionState.Open, Module1.baglanti.State)
+        End Using
+        File.Delete(Baglantitxt)
         For Each girdi In {TestDb.Sunucu, "master", TestDb.Kullanici, TestDb.Parola}
             TestOrtam.Girdiler.Enqueue(girdi)
         Next
@@ -103,7 +121,8 @@ Public Class SchemaTests
             vt.TxtDatasource.Text = TestDb.Sunucu : vt.txtinitialcatalog.Text = "master"
             vt.txtuserid.Text = TestDb.Kullanici : vt.txtpass.Text = TestDb.Parola
             vt.txtpath.Text = bak : vt.txtfilename.Text = TestDb.Ad & "R"
-            Assert.Throws(Of SqlException)(Sub() vt.BtnTamam.PerformClick())
+            vt.BtnTamam.PerformClick()
+            Assert.Contains(TestOrtam.Mesajlar, Function(m) m.StartsWith("Vt Yüklenemedi"))
             Assert.False(File.Exists(Baglantitxt))
         End Using
         ' FrmVtKur left the shared connection on master: back to the fixture's database for what follows.
