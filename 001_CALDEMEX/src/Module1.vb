@@ -347,8 +347,8 @@ Module Module1
         Catch ex As Exception
         End Try
     End Function
-    Function Sorgu_Calistir(ByVal sql_str As String)
-        Dim cmd As New SqlClient.SqlCommand(sql_str, baglanti)
+    Function Sorgu_Calistir(ByVal sql_str As String, Optional tran As SqlClient.SqlTransaction = Nothing)
+        Dim cmd As New SqlClient.SqlCommand(sql_str, baglanti, tran)
         cmd.Connection = baglanti
         cmd.CommandText = sql_str
         cmd.ExecuteNonQuery()
