@@ -1,3 +1,0 @@
-Partial Public Class FrmAlimFaturasi
-    Inherits System.Windows.Forms.Form
-End Class
