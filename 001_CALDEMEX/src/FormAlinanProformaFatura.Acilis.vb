@@ -9,7 +9,7 @@ Partial Public Class FormAlinanProformaFatura
     ''' Hides grid columns the user has not chosen, then loads the VAT mode, dates, units,
     ''' currencies and salespeople for the current company.
     ''' </summary>
-    Private Sub Form42_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormAlinanProformaFatura_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim strKolonSecilen As String
         Dim cmdKolon As New SqlCommand("SELECT FaturaAlanlari FROM TBLKLLNC WHERE Kullanici_kodu=@Kullanici_kodu AND Sirket_Kodu=@Sirket_Kodu", baglanti)
         cmdKolon.Parameters.AddWithValue("@Kullanici_kodu", FrmGiris.KullaniciKodu)

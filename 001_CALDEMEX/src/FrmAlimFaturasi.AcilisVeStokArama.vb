@@ -40,7 +40,7 @@ Partial Public Class FrmAlimFaturasi
         FrmKasaIslemleri.Yenile()
     End Sub
 
-    Private Sub Form36_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmAlimFaturasi_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' The special-base tab is always removed, and the serial/lot tab only when permission
         ' "2600" is missing.
         TabControl1.TabPages.Remove(TabOzelMatrah)

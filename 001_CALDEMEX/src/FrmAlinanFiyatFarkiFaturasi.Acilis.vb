@@ -5,7 +5,7 @@ Imports System.Data.SqlClient
 Partial Public Class FrmAlinanFiyatFarkiFaturasi
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form39_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmAlinanFiyatFarkiFaturasi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim fatgelenstr As String
 
         Dim alanKomut As New SqlCommand("SELECT FaturaAlanlari FROM TBLKLLNC WHERE Kullanici_kodu=@Kullanici_kodu AND Sirket_Kodu=@Sirket_Kodu", baglanti)

@@ -62,7 +62,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
             insertkomutu.ExecuteNonQuery()
         End If
     End Sub
-    Private Sub Form62_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmAlinanHizmetFaturasi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim sutunlar As String
         Dim kullanicikomut As New SqlCommand("SELECT FaturaAlanlari FROM TBLKLLNC WHERE Kullanici_kodu=@Kullanici_kodu AND Sirket_Kodu=@Sirket_Kodu", baglanti)
         kullanicikomut.Parameters.AddWithValue("@Kullanici_kodu", "" & FrmGiris.KullaniciKodu)

@@ -73,7 +73,7 @@ Partial Public Class FrmAlinanIadeFaturasi
         End If
     End Sub
 
-    Private Sub Form37_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmAlinanIadeFaturasi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         dt.Columns.Add("Id", GetType(Integer))
         dt.Columns.Add("KolonAdi", GetType(String))
         dt.Columns.Add("Gizli", GetType(Boolean))

@@ -11,7 +11,7 @@ Public Class FrmAlinanVadeFarkiFaturasi
     ''' <summary>
     ''' The time text is taken from the invoice date picker. No salesperson is preselected.
     ''' </summary>
-    Private Sub Form47_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmAlinanVadeFarkiFaturasi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         DtFaturaTarihi.Value = Now
         DtIrsaliyeTarihi.Value = Now
         TextBox2.Text = Format$(DtFaturaTarihi.Value, "HH:mm:ss")
