@@ -8,7 +8,7 @@ Partial Public Class FormAlinanProformaFatura
     ''' fiyatbirimi to the chosen unit and scaling Birim_Puan by the same factor.
     ''' </summary>
     Public Sub BirimHesapla()
-        Dim bskr832 As New BindingSource
+        Dim bs As New BindingSource
         Dim ds As New DataSet
         Dim sorgu8 As String
         ' This lookup runs on every call, even when the current cell is not Birim, and it sits
@@ -19,10 +19,10 @@ Partial Public Class FormAlinanProformaFatura
         sqlcomm.Parameters.AddWithValue("@Sirket_Kodu", Convert.ToString(FrmGiris.txtsubekodu.Text))
         Dim da As New SqlDataAdapter(sqlcomm)
         da.Fill(ds, "Ad_dsstara")
-        bskr832.DataSource = ds.Tables("Ad_dsstara")
+        bs.DataSource = ds.Tables("Ad_dsstara")
         ' DataGridView4 holds the fetched stock record, and only its row 0 is read below, so extra
         ' matching rows are ignored.
-        DataGridView4.DataSource = bskr832
+        DataGridView4.DataSource = bs
         Me.DataGridView4.Refresh()
 
         ' Any exception here is shown to the user. A value written before the failing line stays

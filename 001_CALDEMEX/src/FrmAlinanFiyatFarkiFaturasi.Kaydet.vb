@@ -95,13 +95,13 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                     cmd.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar).Value = FrmGiris.txtsubekodu.Text
                     cmd.Parameters.Add("@Kullanici", SqlDbType.VarChar).Value = FrmGiris.TxtKullaniciAdi.Text
 
-                    Dim kililtlu As String
+                    Dim carikilit As String
                     ' Single quotes are doubled so both values stay inside their SQL string
                     ' literals.
-                    strdeger_al("SELECT Kilit FROM TBLCARI WHERE Cari_Kod='" & Replace(txtcarikod.Text, "'", "''") & "' And Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Kilit", "", kililtlu)
+                    strdeger_al("SELECT Kilit FROM TBLCARI WHERE Cari_Kod='" & Replace(txtcarikod.Text, "'", "''") & "' And Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Kilit", "", carikilit)
 
                     ' An empty lock value only shows a warning; the save still goes on.
-                    If kililtlu = "" Then
+                    If carikilit = "" Then
 
                         MsgBox("Uyarı : " & vbCr & "CARIYE AIT KILIT BILGISINE ULASILAMADI. LUTFEN KONTROL EDINIZ." & vbCr & "Dizin : " & vbCr & _
                                  Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alınan Fiyat Farkı Faturası", vbInformation + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
@@ -109,7 +109,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
 
                         ' A locked account ("Etkin") clears the account fields and stops before
                         ' the header is written.
-                        If kililtlu = "Etkin" Then
+                        If carikilit = "Etkin" Then
                             MsgBox("Uyarı : " & vbCr & "Seçmiş Oldugunuz Cari Kilitlenmiştir.İşlem Yapılamamaktadır" & vbCr & "Dizin : " & vbCr & _
                                     Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alınan Fiyat Farkı Faturası", vbInformation + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
                             txtcarikod.Text = ""

@@ -87,15 +87,15 @@ Partial Public Class FrmAlinanHizmetFaturasi
             ' limits it to the selected supplier code. Both sort newest first.
             If RadioButton1.Checked = True Then
                 Dim Kayitlar As New BindingSource
-                Dim Tablommm As New DataSet
+                Dim hareketSet As New DataSet
                 Dim stlkhar2 As String = "SELECT [Tarih],[Fis_No],[Islem],[Cari_Kodu],[Cari_Adi],[Fiyat],[Birim],[Giris_Miktari],[Cikis_Miktari],[Aciklama] FROM TBLSTHARK WHERE Stok_Kodu=@Stok_Kodu And Stok_Adi=@Stok_Adi And Sirket_Kodu=@Sirket_Kodu AND F='0' ORDER BY Tarih DESC"
                 Dim Komut3 As New SqlClient.SqlCommand(stlkhar2, baglanti)
                 Komut3.Parameters.AddWithValue("@Stok_Kodu", Convert.ToString(DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value))
                 Komut3.Parameters.AddWithValue("@Stok_Adi", Convert.ToString(DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value))
                 Komut3.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
                 Dim Adaptor3 As New SqlClient.SqlDataAdapter(Komut3)
-                Adaptor3.Fill(Tablommm, "TBLSTOKhar")
-                Kayitlar.DataSource = Tablommm.Tables("TBLSTOKhar")
+                Adaptor3.Fill(hareketSet, "TBLSTOKhar")
+                Kayitlar.DataSource = hareketSet.Tables("TBLSTOKhar")
                 DataGridView12.DataSource = Kayitlar
                 DataGridView12.Refresh()
 
@@ -122,7 +122,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
 
             If RadioButton2.Checked = True Then
                 Dim Kayitlar As New BindingSource
-                Dim Tablommm As New DataSet
+                Dim hareketSet As New DataSet
                 Dim stlkhar2 As String = "SELECT [Tarih],[Fis_No],[Islem],[Cari_Kodu],[Cari_Adi],[Fiyat],[Birim],[Giris_Miktari],[Cikis_Miktari],[Aciklama] FROM TBLSTHARK WHERE Stok_Kodu=@Stok_Kodu And Stok_Adi=@Stok_Adi And Cari_Kodu=@Cari_Kodu AND Sirket_Kodu=@Sirket_Kodu AND F='0' ORDER BY Tarih DESC"
                 Dim Komut3 As New SqlClient.SqlCommand(stlkhar2, baglanti)
                 Komut3.Parameters.AddWithValue("@Stok_Kodu", Convert.ToString(DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value))
@@ -130,8 +130,8 @@ Partial Public Class FrmAlinanHizmetFaturasi
                 Komut3.Parameters.AddWithValue("@Cari_Kodu", txtcarikod.Text)
                 Komut3.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
                 Dim Adaptor3 As New SqlClient.SqlDataAdapter(Komut3)
-                Adaptor3.Fill(Tablommm, "TBLSTOKhar")
-                Kayitlar.DataSource = Tablommm.Tables("TBLSTOKhar")
+                Adaptor3.Fill(hareketSet, "TBLSTOKhar")
+                Kayitlar.DataSource = hareketSet.Tables("TBLSTOKhar")
                 DataGridView12.DataSource = Kayitlar
                 DataGridView12.Refresh()
 

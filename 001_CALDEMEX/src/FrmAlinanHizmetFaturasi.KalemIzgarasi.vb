@@ -394,9 +394,9 @@ Partial Public Class FrmAlinanHizmetFaturasi
             If kolonTablo.Rows.Count > 0 Then
                 FaturaKolonlar = Convert.ToString(kolonTablo.Rows(0)("FaturaAlanlari"))
             End If
-            Dim List_All_Tum As New ListBox
+            Dim tumListe As New ListBox
             For i As Integer = 0 To DataGridKalemler.Columns.Count - 1
-                List_All_Tum.Items.Add(DataGridKalemler.Columns(i).Name)
+                tumListe.Items.Add(DataGridKalemler.Columns(i).Name)
             Next
             ' If nothing is saved, splitting an empty string gives one empty element, which is not
             ' added, and every real column goes to KaldirilanList.
@@ -408,7 +408,7 @@ Partial Public Class FrmAlinanHizmetFaturasi
                 If Kolonlar(i) <> "" Then SecilenList.Items.Add(Kolonlar(i))
             Next
 
-            For Each myitem As Object In List_All_Tum.Items
+            For Each myitem As Object In tumListe.Items
                 If Not SecilenList.Items.Contains(myitem) Then
                     Me.KaldirilanList.Items.Add(myitem)
                 End If
