@@ -102,7 +102,7 @@ Partial Public Class FormAlinanProformaFatura
                 Dim command As New SqlCommand(Sorgu, baglanti)
                 command.Parameters.AddWithValue("@Stok_Kodu", Convert.ToString(DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value))
                 command.Parameters.AddWithValue("@Stok_Adi", Convert.ToString(DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value))
-                command.Parameters.AddWithValue("@Sirket_Kodu", Convert.ToString(FrmGiris.txtsubekodu.Text))
+                command.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
                 Dim dataAdapter As New SqlDataAdapter(command)
                 ' The table name passed to Fill must match the name read back on the next line.
                 dataAdapter.Fill(hareketSet, "TBLSTOKhar")
@@ -135,8 +135,8 @@ Partial Public Class FormAlinanProformaFatura
                 Dim command As New SqlCommand(Sorgu, baglanti)
                 command.Parameters.AddWithValue("@Stok_Kodu", Convert.ToString(DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value))
                 command.Parameters.AddWithValue("@Stok_Adi", Convert.ToString(DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value))
-                command.Parameters.AddWithValue("@Cari_Kodu", Convert.ToString(txtcarikod.Text))
-                command.Parameters.AddWithValue("@Sirket_Kodu", Convert.ToString(FrmGiris.txtsubekodu.Text))
+                command.Parameters.AddWithValue("@Cari_Kodu", txtcarikod.Text)
+                command.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
                 Dim dataAdapter As New SqlDataAdapter(command)
                 dataAdapter.Fill(hareketSet, "TBLSTOKhar")
                 bindinSource.DataSource = hareketSet.Tables("TBLSTOKhar")
@@ -202,12 +202,12 @@ Partial Public Class FormAlinanProformaFatura
         Dim carikilit As String
 
         fiyatturu = Convert.ToString(Sorgu_Deger_Al("SELECT Fiyat_Turu FROM TBLCARI WHERE Cari_Kod=@Cari_Kod And Sirket_Kodu=@Sirket_Kodu", "Fiyat_Turu", "",
-                                                    New SqlParameter("@Cari_Kod", Convert.ToString(txtcarikod.Text)),
-                                                    New SqlParameter("@Sirket_Kodu", Convert.ToString(FrmGiris.txtsubekodu.Text))))
+                                                    New SqlParameter("@Cari_Kod", txtcarikod.Text),
+                                                    New SqlParameter("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)))
 
         carikilit = Convert.ToString(Sorgu_Deger_Al("SELECT Kilit FROM TBLCARI WHERE Cari_Kod=@Cari_Kod And Sirket_Kodu=@Sirket_Kodu", "Kilit", "",
-                                                    New SqlParameter("@Cari_Kod", Convert.ToString(txtcarikod.Text)),
-                                                    New SqlParameter("@Sirket_Kodu", Convert.ToString(FrmGiris.txtsubekodu.Text))))
+                                                    New SqlParameter("@Cari_Kod", txtcarikod.Text),
+                                                    New SqlParameter("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)))
 
         ' A locked account is removed from the form by clearing its code and name, so no lines can
         ' be entered against it.
@@ -311,7 +311,7 @@ Partial Public Class FormAlinanProformaFatura
                             New SqlParameter("@Stok_Adi", Convert.ToString(DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value)),
                             New SqlParameter("@Stok_Kodu", Convert.ToString(DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value)),
                             New SqlParameter("@Fiyat_Birimi", Convert.ToString(DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value)),
-                            New SqlParameter("@Sirket_Kodu", Convert.ToString(FrmGiris.txtsubekodu.Text))))
+                            New SqlParameter("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)))
                 ' The warning does not clear or reject the unit, and the entered value stays in
                 ' the cell.
                 If RecordCount < 1 Then

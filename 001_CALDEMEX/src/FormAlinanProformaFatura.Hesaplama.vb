@@ -16,7 +16,7 @@ Partial Public Class FormAlinanProformaFatura
         sorgu8 = "SELECT * FROM TBLSTOK WHERE  Stok_Kodu=@Stok_Kodu AND Sirket_Kodu=@Sirket_Kodu"
         Dim sqlcomm As New SqlCommand(sorgu8, baglanti)
         sqlcomm.Parameters.AddWithValue("@Stok_Kodu", Convert.ToString(DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value))
-        sqlcomm.Parameters.AddWithValue("@Sirket_Kodu", Convert.ToString(FrmGiris.txtsubekodu.Text))
+        sqlcomm.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
         Dim da As New SqlDataAdapter(sqlcomm)
         da.Fill(ds, "Ad_dsstara")
         bs.DataSource = ds.Tables("Ad_dsstara")
