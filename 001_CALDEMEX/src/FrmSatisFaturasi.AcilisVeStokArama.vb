@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Partial Public Class FrmSatisFaturasi
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form25_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmSatisFaturasi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim str As String
         Dim ktp As Boolean
 

@@ -1,7 +1,7 @@
 Partial Public Class FrmVerilenFiyatFarkiFaturasi
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form40_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmVerilenFiyatFarkiFaturasi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
 
         Dim filtrelenebilir As String

@@ -61,7 +61,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
         CBoxSenaryo.Text = ""
     End Sub
 
-    Private Sub Form61_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmVerilenHizmetFaturasi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim secilen As String
         ' This is the user's comma-separated list of visible line columns for this company. It is
         ' empty when there is no row or it is NULL.

@@ -42,7 +42,7 @@ Partial Public Class FrmVerilenIadeFaturasi
         CBoxSenaryo.Text = ""
     End Sub
 
-    Private Sub Form38_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmVerilenIadeFaturasi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim ComboArray
         Dim stralanlar As String
         ' FaturaAlanlari holds a comma-separated list of the item column names this user wants

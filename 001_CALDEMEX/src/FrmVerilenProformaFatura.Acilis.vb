@@ -4,7 +4,7 @@ Imports System.Data.SqlClient
 Partial Public Class FrmVerilenProformaFatura
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form41_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmVerilenProformaFatura_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim stral As String
         Dim AlanCMD As New SqlCommand("SELECT FaturaAlanlari FROM TBLKLLNC WHERE Kullanici_kodu=@Kullanici_kodu AND Sirket_Kodu=@Sirket_Kodu", baglanti)
         AlanCMD.Parameters.AddWithValue("@Kullanici_kodu", FrmGiris.KullaniciKodu)

@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Partial Public Class FrmVerilenVadeFarkiFaturasi
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form46_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmVerilenVadeFarkiFaturasi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dtfaturatarihi.Value = Now
         DtIrsaliyeTarihi.Value = Now
         DtOdemeTarihi.Value = Now
