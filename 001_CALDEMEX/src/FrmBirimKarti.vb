@@ -327,9 +327,9 @@ Public Class FrmBirimKarti
         TextBox2.BackColor = Color.White
         Label2.ForeColor = Color.Black
     End Sub
-    Private Sub Form5_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub FrmBirimKarti_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
     End Sub
-    Private Sub Form5_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmBirimKarti_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Baglan()
         Zaman_Baglan()
         Hizala()

@@ -551,11 +551,11 @@ Public Class FrmCariHesapFisi
         Label10.ForeColor = Color.Black
     End Sub
 
-    Private Sub Form28_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmCariHesapFisi_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         FrmCariHesapFisleri.Yenile()
     End Sub
 
-    Private Sub Form28_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FrmCariHesapFisi_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dovizleri_Getir()
         ' The time is captured once at load; save writes this text, not the time of saving.
         TextBox1.Text = Format(DateTimePicker1.Value, "HH:mm:ss")

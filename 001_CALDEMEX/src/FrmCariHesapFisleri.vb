@@ -165,10 +165,10 @@ Public Class FrmCariHesapFisleri
         End If
     End Sub
 
-    Private Sub Form44_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmCariHesapFisleri_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
     End Sub
 
-    Private Sub Form38_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmCariHesapFisleri_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ComboBox1.SelectedIndex = 0
         Yenile()
     End Sub

@@ -115,7 +115,7 @@ Public Class FrmDepoKarti
     ''' Hizala must run after yenile_ve_baglan, because the grid columns it names exist only once
     ''' data is bound.
     ''' </summary>
-    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmDepoKarti_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Formu_Sifirla()
         yenile_ve_baglan()
         Hizala()

@@ -200,13 +200,13 @@ Public Class FrmDepoListesi
     ''' Closing the form also sends the current row to the caller, in the same way as Enter or a
     ''' double-click.
     ''' </summary>
-    Private Sub Form4_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmDepoListesi_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Gonder()
     End Sub
     ''' <summary>
     ''' Load fills dsdepo once, and Hizala needs the grid columns already created by that binding.
     ''' </summary>
-    Private Sub Form4_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmDepoListesi_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         baglan()
         Hizala()
     End Sub

@@ -6,7 +6,7 @@ Imports System.Xml.XPath
 Imports RestSharp
 Public Class FrmDovizKarti
     Dim uyari As Integer
-    Private Sub Form34_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmDovizKarti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' The combo source is set before Döviz_Getir, so stored Kasa_Kodu values can match an
         ' item.

@@ -116,10 +116,10 @@ Public Class FrmDovizTanimlama
         Sil()
     End Sub
 
-    Private Sub Form35_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmDovizTanimlama_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
     End Sub
 
-    Private Sub Form35_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmDovizTanimlama_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim bulundusk As New DataSet
 
         Dim selECTkomutusk As String = "SELECT * FROM TBLDOV WHERE Sirket_Kodu=@Sirket_Kodu"

@@ -29,11 +29,11 @@ Public Class FrmFaturaDizayn
         DataGridView1.Columns("Y").Width = 150
     End Sub
 
-    Private Sub Form111_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmFaturaDizayn_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
 
-    Private Sub Form111_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmFaturaDizayn_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ComboBox1.Items.Add("FATURA")
         ComboBox1.Items.Add("IRSALIYE")

@@ -22,7 +22,7 @@ Public Class FrmFaturaDizaynSabit
         DataGridView1.Columns("String_Deger").Width = 150
         DataGridView1.Columns("Artis_Orani").Width = 150
     End Sub
-    Private Sub Form112_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmFaturaDizaynSabit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Yenile()
     End Sub
 

@@ -135,7 +135,7 @@ Public Class FrmGrupKarti
         DataGridView1.Columns("Sirket_Kodu").Visible = False
 
     End Sub
-    Private Sub Form6_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmGrupKarti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' Every query on this form is limited to the branch code typed at login, so other
         ' branches' groups are never shown or changed.

@@ -25,7 +25,7 @@ Public Class FrmGrupListesi
         DataGridView1.Refresh()
         Hizala()
     End Sub
-    Private Sub Form7_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmGrupListesi_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Yenile()
     End Sub
     ''' <summary>

@@ -280,7 +280,7 @@ Public Class FrmGrupStokListesi
         Me.Close()
     End Sub
 
-    Private Sub Form20_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmGrupStokListesi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' This table holds the parsed layout entries. Id only gives each row a unique key.
         dt.Columns.Add("Id", GetType(Integer))

@@ -757,7 +757,7 @@ Public Class FrmHizliIslemFisi
         End If
     End Sub
 
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmHizliIslemFisi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Currencies load first so the CellEnter default has an item to use.
         Dovizleri_Getir()
         DataGridListe.AllowUserToAddRows = True

@@ -62,7 +62,7 @@ Public Class FrmHizmetKarti
     ''' Only the unit list is filled here. The grid stays empty until Yenile runs, so BilgileriGetir
     ''' does nothing until then.
     ''' </summary>
-    Private Sub Form29_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmHizmetKarti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim dt As DataTable = BirimGetir()
         CBoxBirim.DataSource = dt
         CBoxBirim.DisplayMember = "Birim"

@@ -26,7 +26,7 @@ Public Class FrmHizmetListesi
         DataGridView1.Refresh()
     End Sub
 
-    Private Sub Form31_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmHizmetListesi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Yenile()
     End Sub
     Private Sub EkleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EkleToolStripMenuItem.Click

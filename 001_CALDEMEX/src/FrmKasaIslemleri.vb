@@ -75,7 +75,7 @@ Public Class FrmKasaIslemleri
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub Form58_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmKasaIslemleri_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CBoxKasa.DataSource = Kasalar()
         CBoxKasa.DisplayMember = "Kasa_Adi"
         CBoxKasa.ValueMember = "Kasa_Kodu"

@@ -153,14 +153,14 @@ Public Class FrmKasaKarti
         Label4.ForeColor = Color.Black
         TextBox4.BackColor = Color.White
     End Sub
-    Private Sub Form56_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmKasaKarti_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
     Dim seri As String
     Dim kod1 As String
     Dim ayrac As String
     Dim kod2 As String
-    Private Sub Form56_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmKasaKarti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The box code is stored at load, so closing with Iptal still uses up that number. The
         ' currency list is bound only for a new box.
         If kasakodu = "" Then

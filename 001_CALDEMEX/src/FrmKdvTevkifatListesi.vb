@@ -6,7 +6,7 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class FrmKdvTevkifatListesi
 
-    Private Sub Form53_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmKdvTevkifatListesi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim MyDataSet As DataSet = New DataSet
         Dim bs As BindingSource = New BindingSource
         ' The column names used below (Primary_Key, Kod, Aciklama, and Oran in Gonder) must exist

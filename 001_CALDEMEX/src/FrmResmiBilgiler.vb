@@ -5,7 +5,7 @@ Public Class FrmResmiBilgiler
     ''' Only rows whose Sirket_Kodu matches the branch code entered at sign-in are listed, and that
     ''' code is passed as a query parameter.
     ''' </summary>
-    Private Sub Form65_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmResmiBilgiler_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim data As New DataSet
         Dim src As New BindingSource
 

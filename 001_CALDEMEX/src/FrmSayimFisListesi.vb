@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 Public Class FrmSayimFisListesi
     Dim binw As New BindingSource
-    Private Sub Form75_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmSayimFisListesi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim ds As New DataSet
         Dim sorgu5 As String
         ' DISTINCT returns one row per slip number. Only rows for the signed-in branch are listed.

@@ -17,10 +17,10 @@ Partial Public Class FrmSayimGirisi
     Dim ayrac As String
     Dim kod2 As String
 
-    Private Sub Form10_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmSayimGirisi_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
     End Sub
 
-    Private Sub Form10_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmSayimGirisi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         DateTimePicker1.Value = Now.Date
         ToolStripButton3.Enabled = True
         BindingNavigatorDeleteItem.Enabled = True

@@ -48,7 +48,7 @@ Public Class FrmSayimIptal
         FrmSayimFisListesi.Show()
     End Sub
 
-    Private Sub Form76_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmSayimIptal_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
 End Class

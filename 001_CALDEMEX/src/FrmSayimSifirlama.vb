@@ -17,7 +17,7 @@ Public Class FrmSayimSifirlama
         Me.Close()
     End Sub
 
-    Private Sub Form77_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub FrmSayimSifirlama_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         TextBox1.Clear()
         DateTimePicker1.Value = Now.Date

@@ -20,7 +20,7 @@ Public Class FrmStokListesi
         ComboBox1.Text = ""
     End Sub
     Dim depokod As String
-    Private Sub Form8_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmStokListesi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Every search below only filters this table in memory and never queries the database
         ' again.
         MiktarliStokListesi = HizliStoklariGetirGenel() 'TArajılı olarak tüm stokların miktarlarını veren komut satırı

@@ -30,7 +30,7 @@ Public Class FrmTigKarti
         Bilgileri_Getir()
     End Sub
 
-    Private Sub Form103_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmTigKarti_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Yenile()
     End Sub

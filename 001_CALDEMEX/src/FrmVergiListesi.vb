@@ -7,7 +7,7 @@ Public Class FrmVergiListesi
     ''' <summary>
     ''' Loads every row of TBLVERGILER into the grid each time the window opens.
     ''' </summary>
-    Private Sub Form22_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmVergiListesi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim Dataset10 As New DataSet
         Dim Bindingsource10 As New BindingSource
         ' SELECT * means the grid columns come from the table as it is. Every column name used

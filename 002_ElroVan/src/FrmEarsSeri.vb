@@ -123,7 +123,7 @@ Public Class FrmEarsSeri
             txtkarakter.Text = DataGridView1.Item("Karakter", index).Value
         End If
     End Sub
-    Private Sub Form10_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmEarsSeri_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Goster()
     End Sub
 End Class
