@@ -114,10 +114,10 @@ Public Class FrmGelenFatura
             FrmAlimFaturasi.Groupefatura.Visible = True
 
 
-            Dim aryaZa = "SELECT top 1 * FROM TBLCARI WHERE Vergi_Kimlik_No=@VergiNo "
-            Dim Thismd As New SqlClient.SqlCommand(aryaZa, baglanti)
+            Dim sorgu = "SELECT top 1 * FROM TBLCARI WHERE Vergi_Kimlik_No=@VergiNo "
+            Dim Thismd As New SqlClient.SqlCommand(sorgu, baglanti)
             Thismd.Connection = baglanti
-            Thismd.CommandText = aryaZa
+            Thismd.CommandText = sorgu
             ' A missing tax number is sent as an empty string, so the lookup still runs and ends
             ' in the not-registered message.
             Thismd.Parameters.AddWithValue("@VergiNo", If(itemm.sender.vkn_tckn, ""))
@@ -184,10 +184,10 @@ Public Class FrmGelenFatura
             FrmAlinanIadeFaturasi.txtfaturano.Text = itemm.id
             FrmAlinanIadeFaturasi.DtFaturaTarihi.Value = itemm.issue_date
 
-            Dim aryaZa = "SELECT top 1 * FROM TBLCARI WHERE Vergi_Kimlik_No=@VergiNo "
-            Dim Thismd As New SqlClient.SqlCommand(aryaZa, baglanti)
+            Dim sorgu = "SELECT top 1 * FROM TBLCARI WHERE Vergi_Kimlik_No=@VergiNo "
+            Dim Thismd As New SqlClient.SqlCommand(sorgu, baglanti)
             Thismd.Connection = baglanti
-            Thismd.CommandText = aryaZa
+            Thismd.CommandText = sorgu
             Thismd.Parameters.AddWithValue("@VergiNo", If(itemm.sender.vkn_tckn, ""))
             Dim RSi As SqlClient.SqlDataReader = Thismd.ExecuteReader
             If RSi.Read = True Then

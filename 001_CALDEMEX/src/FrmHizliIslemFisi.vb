@@ -128,11 +128,11 @@ Public Class FrmHizliIslemFisi
         ' Example: RowIndex 0 shows "1".
         If e.ColumnIndex = -1 AndAlso e.RowIndex > -1 AndAlso e.RowIndex < DataGridListe.Rows.Count - 1 Then
             Dim index As String = (e.RowIndex + 1).ToString
-            Dim ketchupultipass As SizeF = e.Graphics.MeasureString(index, DataGridListe.Font)
+            Dim textSize As SizeF = e.Graphics.MeasureString(index, DataGridListe.Font)
             ' Right-aligned: x is the header width minus the text width, and y centres the text
             ' vertically.
-            Dim location As New PointF(e.CellBounds.Width - ketchupultipass.Width, _
-                                       CSng(e.CellBounds.Y + (e.CellBounds.Height / 2 - ketchupultipass.Height / 2)))
+            Dim location As New PointF(e.CellBounds.Width - textSize.Width, _
+                                       CSng(e.CellBounds.Y + (e.CellBounds.Height / 2 - textSize.Height / 2)))
             ' The default header is painted first so borders and the selection glyph remain, then
             ' the number is drawn over it. Handled stops the grid from painting over the number.
             e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
@@ -272,11 +272,11 @@ Public Class FrmHizliIslemFisi
     ''' 0 and passes. The result comes back through the ByRef flag.
     ''' </summary>
     Sub Vardiyatutarkontrol(ByRef tutuyor As Boolean)
-        Dim sefir As Integer
+        Dim i As Integer
         Dim virmantutar As Decimal = 0
-        For sefir = 0 To DataGridListe.RowCount - 1
-            If Trim(CType(DataGridListe.Item("Fis_Turu", sefir).Value, String)) = "VIRMAN FISI" Then
-                virmantutar = virmantutar + DataGridListe.Rows(sefir).Cells("Tutar").Value
+        For i = 0 To DataGridListe.RowCount - 1
+            If Trim(CType(DataGridListe.Item("Fis_Turu", i).Value, String)) = "VIRMAN FISI" Then
+                virmantutar = virmantutar + DataGridListe.Rows(i).Cells("Tutar").Value
             End If
         Next
         If virmantutar = 0 Then

@@ -361,9 +361,9 @@ Public Class FrmKasaIslemleri
             Else
                 Durum = islem = "HIZLI SATIS FISI"
                 If Durum = True Then
-                    Dim nyaklasilacaksatis As Boolean = False
-                    TeraziPortBilgileriGetir(nyaklasilacaksatis)
-                    If nyaklasilacaksatis = False Then
+                    Dim parametreTamMi As Boolean = False
+                    TeraziPortBilgileriGetir(parametreTamMi)
+                    If parametreTamMi = False Then
                         MsgBox("Lütfen Hızlı Satış Parametrelerini Düzenleyiniz.", MsgBoxStyle.Exclamation, "Cyletix Yazılım")
                         Exit Sub
                     End If

@@ -88,7 +88,7 @@ Public Class FrmVtKur
 
             ' The fields are joined by single spaces, so a space inside any field cannot be told
             ' apart from a separator.
-            Dim konsentrasyon As String = TxtDatasource.Text + " " + txtfilename.Text + " " + txtuserid.Text + " " + txtpass.Text + " True"
+            Dim baglantiMetni As String = TxtDatasource.Text + " " + txtfilename.Text + " " + txtuserid.Text + " " + txtpass.Text + " True"
 
             ' The old file is removed first, because WriteAllText with append True would otherwise
             ' add to its contents. The error when no file exists is ignored.
@@ -98,7 +98,7 @@ Public Class FrmVtKur
             Catch ex1 As Exception
 
             End Try
-            My.Computer.FileSystem.WriteAllText(Application.StartupPath + "\Baglanti.txt", konsentrasyon, True)
+            My.Computer.FileSystem.WriteAllText(Application.StartupPath + "\Baglanti.txt", baglantiMetni, True)
             MsgBox("Veritabanı Basarıyla Kuruldu.Lütfen Adımları Takip Ediniz. ")
             ' The master connection is closed and reopened with the new database as catalog before
             ' the next form is shown.
@@ -128,7 +128,7 @@ Public Class FrmVtKur
                 Exit Sub
             End Try
 
-            Dim rekonsentrasyon As String = TxtDatasource.Text + " " + txtfilename.Text + " " + txtuserid.Text + " " + txtpass.Text + " True"
+            Dim baglantiMetni As String = TxtDatasource.Text + " " + txtfilename.Text + " " + txtuserid.Text + " " + txtpass.Text + " True"
 
             Try
                 My.Computer.FileSystem.DeleteFile(Application.StartupPath + "\Baglanti.txt")
@@ -136,7 +136,7 @@ Public Class FrmVtKur
             Catch ex1 As Exception
 
             End Try
-            My.Computer.FileSystem.WriteAllText(Application.StartupPath + "\Baglanti.txt", rekonsentrasyon, True)
+            My.Computer.FileSystem.WriteAllText(Application.StartupPath + "\Baglanti.txt", baglantiMetni, True)
             ' The program ends right after this message, and the next start reads the new
             ' Baglanti.txt.
             MsgBox("Veritabanı Basarıyla Yüklendi.Lütfen Programı Yeniden Başlatınız ")

@@ -1790,18 +1790,18 @@ Module Module1
     ''' </summary>
     Function EarsivNo_Olustur(ByVal tarih As String, ByVal okcserino As String)
         Dim normalstr As String
-        Dim strfrmateorg As String
+        Dim sorgu As String
 
         If okcserino = "" Then
-            strfrmateorg = "SELECT * FROM TBLEARSSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=0 order by Tarih desc"
+            sorgu = "SELECT * FROM TBLEARSSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=0 order by Tarih desc"
 
         Else
-            strfrmateorg = "SELECT * FROM TBLEARSSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=1 AND Okcserino=@okcserino order by Tarih desc"
+            sorgu = "SELECT * FROM TBLEARSSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=1 AND Okcserino=@okcserino order by Tarih desc"
         End If
 
-        Dim cmd1 As New SqlClient.SqlCommand(strfrmateorg, baglanti)
+        Dim cmd1 As New SqlClient.SqlCommand(sorgu, baglanti)
         cmd1.Connection = baglanti
-        cmd1.CommandText = strfrmateorg
+        cmd1.CommandText = sorgu
         cmd1.Parameters.AddWithValue("@tarih", If(tarih, ""))
         cmd1.Parameters.AddWithValue("@okcserino", If(okcserino, ""))
         Using dr1 As SqlDataReader = cmd1.ExecuteReader()
@@ -1831,18 +1831,18 @@ Module Module1
     ''' </summary>
     Function EFaturaNo_Olustur(ByVal tarih As String, ByVal okcserino As String)
         Dim normalstr As String
-        Dim strfrmateorg As String
+        Dim sorgu As String
 
         If okcserino = "" Then
-            strfrmateorg = "SELECT * FROM TBLEFATSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=0 order by Tarih desc"
+            sorgu = "SELECT * FROM TBLEFATSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=0 order by Tarih desc"
 
         Else
-            strfrmateorg = "SELECT * FROM TBLEFATSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=1 AND Okcserino=@okcserino order by Tarih desc"
+            sorgu = "SELECT * FROM TBLEFATSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=1 AND Okcserino=@okcserino order by Tarih desc"
         End If
 
-        Dim cmd1 As New SqlClient.SqlCommand(strfrmateorg, baglanti)
+        Dim cmd1 As New SqlClient.SqlCommand(sorgu, baglanti)
         cmd1.Connection = baglanti
-        cmd1.CommandText = strfrmateorg
+        cmd1.CommandText = sorgu
         cmd1.Parameters.AddWithValue("@tarih", If(tarih, ""))
         cmd1.Parameters.AddWithValue("@okcserino", If(okcserino, ""))
         Using dr1 As SqlDataReader = cmd1.ExecuteReader()

@@ -21,19 +21,19 @@ Public Class Form8
         Dim KayitliIrsaliyeGondericiEtiket As String
 
         If cevap = 6 Then
-            Dim sifrelixIskonto As String
+            Dim KayitliKullaniciAdi As String
 
-            sifrelixIskonto = sifre.EncryptString128Bit(txtkullaniciadi.Text, "-")
+            KayitliKullaniciAdi = sifre.EncryptString128Bit(txtkullaniciadi.Text, "-")
 
 
-            Dim sifrelixTutar As String
-            sifrelixTutar = sifre.EncryptString128Bit(txtsifre.Text, "-")
+            Dim KayitliSifre As String
+            KayitliSifre = sifre.EncryptString128Bit(txtsifre.Text, "-")
 
             KayitliEtiket = sifre.EncryptString128Bit(txtetiket.Text, "-")
 
             KayitliIrsaliyeGondericiEtiket = sifre.EncryptString128Bit(txtirsaliyegonderici.Text, "-")
-            Dim sifrelixStopaj As String
-            sifrelixStopaj = sifre.EncryptString128Bit(TxtDev.Text, "-")
+            Dim KayitliDev As String
+            KayitliDev = sifre.EncryptString128Bit(TxtDev.Text, "-")
 
             Dim cmd As SqlCommand
             Dim query As String
@@ -41,10 +41,10 @@ Public Class Form8
 
             query = "INSERT INTO [TBLEFAT] ([Kullanici_Adi],[Sifre],[Gonderici_Etiket],[Dev],[Irsaliye_Gonderici_Etiket]) VALUES (@Kullanici_Adi,@Sifre,@Gonderici_Etiket,@Dev,@Irsaliye_Gonderici_Etiket)"
             cmd = New SqlCommand(query, baglanti)
-            cmd.Parameters.AddWithValue("@Kullanici_Adi", sifrelixIskonto)
-            cmd.Parameters.AddWithValue("@Sifre", sifrelixTutar)
+            cmd.Parameters.AddWithValue("@Kullanici_Adi", KayitliKullaniciAdi)
+            cmd.Parameters.AddWithValue("@Sifre", KayitliSifre)
             cmd.Parameters.AddWithValue("@Gonderici_Etiket", KayitliEtiket)
-            cmd.Parameters.AddWithValue("@Dev", sifrelixStopaj)
+            cmd.Parameters.AddWithValue("@Dev", KayitliDev)
             cmd.Parameters.AddWithValue("@Irsaliye_Gonderici_Etiket", KayitliIrsaliyeGondericiEtiket)
             adp = New SqlDataAdapter(cmd)
             cmd.ExecuteNonQuery()
@@ -81,17 +81,17 @@ Public Class Form8
 
         If cevap = 6 Then
             If DataGridView1.CurrentRow Is Nothing Then Exit Sub
-            Dim sifrelixIskonto As String
-            sifrelixIskonto = sifre.EncryptString128Bit(txtkullaniciadi.Text, "-")
-            Dim sifrelixTutar As String
-            sifrelixTutar = sifre.EncryptString128Bit(txtsifre.Text, "-")
+            Dim KayitliKullaniciAdi As String
+            KayitliKullaniciAdi = sifre.EncryptString128Bit(txtkullaniciadi.Text, "-")
+            Dim KayitliSifre As String
+            KayitliSifre = sifre.EncryptString128Bit(txtsifre.Text, "-")
             Dim KayitliEtiket As String
             KayitliEtiket = sifre.EncryptString128Bit(txtetiket.Text, "-")
 
             Dim KayitliIrsaliyeGondericiEtiket As String
             KayitliIrsaliyeGondericiEtiket = sifre.EncryptString128Bit(txtirsaliyegonderici.Text, "-")
-            Dim sifrelixStopaj As String
-            sifrelixStopaj = sifre.EncryptString128Bit(TxtDev.Text, "-")
+            Dim KayitliDev As String
+            KayitliDev = sifre.EncryptString128Bit(TxtDev.Text, "-")
 
             Dim cmd As SqlCommand
             Dim query As String
@@ -100,10 +100,10 @@ Public Class Form8
 
             query = "UPDATE [TBLEFAT] SET [Kullanici_Adi] = @Kullanici_Adi,[Sifre] = @Sifre,[Gonderici_Etiket]=@Gonderici_Etiket,[Dev]=@Dev,[Irsaliye_Gonderici_Etiket]=@Irsaliye_Gonderici_Etiket WHERE Primary_Key=@Primary_Key"
             cmd = New SqlCommand(query, baglanti)
-            cmd.Parameters.AddWithValue("@Kullanici_Adi", sifrelixIskonto)
-            cmd.Parameters.AddWithValue("@Sifre", sifrelixTutar)
+            cmd.Parameters.AddWithValue("@Kullanici_Adi", KayitliKullaniciAdi)
+            cmd.Parameters.AddWithValue("@Sifre", KayitliSifre)
             cmd.Parameters.AddWithValue("@Gonderici_Etiket", KayitliEtiket)
-            cmd.Parameters.AddWithValue("@Dev", sifrelixStopaj)
+            cmd.Parameters.AddWithValue("@Dev", KayitliDev)
             cmd.Parameters.AddWithValue("@Irsaliye_Gonderici_Etiket", KayitliIrsaliyeGondericiEtiket)
             cmd.Parameters.AddWithValue("@Primary_Key", DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells("Primary_Key").Value)
             adp = New SqlDataAdapter(cmd)
