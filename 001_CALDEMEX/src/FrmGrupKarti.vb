@@ -161,9 +161,9 @@ Public Class FrmGrupKarti
     End Sub
 
     Sub Kaydet()
-        Dim sorki As String = "INSERT INTO [TBLSTGRUP] ([Grup_Kodu],[Grup_Adi],[Aciklama],[Sirket_Kodu]) VALUES(@Grup_Kodu, @Grup_Adi, @Aciklama, @Sirket_Kodu)"
+        Dim sorgu As String = "INSERT INTO [TBLSTGRUP] ([Grup_Kodu],[Grup_Adi],[Aciklama],[Sirket_Kodu]) VALUES(@Grup_Kodu, @Grup_Adi, @Aciklama, @Sirket_Kodu)"
 
-        Dim Komut As New SqlCommand(sorki, baglanti)
+        Dim Komut As New SqlCommand(sorgu, baglanti)
         Komut.Parameters.AddWithValue("@Grup_Kodu", TextBox1.Text)
         Komut.Parameters.AddWithValue("@Grup_Adi", TextBox2.Text)
         Komut.Parameters.AddWithValue("@Aciklama", TextBox3.Text)
@@ -208,8 +208,8 @@ Public Class FrmGrupKarti
         Dim dak As New SqlDataAdapter(kom)
         kom.ExecuteNonQuery()
 
-        Dim sorki As String = "UPDATE [TBLSTGRUP] SET [Grup_Kodu] = @Grup_Kodu,[Grup_Adi] = @Grup_Adi ,[Aciklama] =@Aciklama WHERE [Sirket_Kodu]=@Sirket_Kodu AND [Primary_Key]=@Primary_Key"
-        Dim Komut As New SqlCommand(sorki, baglanti)
+        Dim sorgu As String = "UPDATE [TBLSTGRUP] SET [Grup_Kodu] = @Grup_Kodu,[Grup_Adi] = @Grup_Adi ,[Aciklama] =@Aciklama WHERE [Sirket_Kodu]=@Sirket_Kodu AND [Primary_Key]=@Primary_Key"
+        Dim Komut As New SqlCommand(sorgu, baglanti)
         Komut.Parameters.AddWithValue("@Grup_Kodu", TextBox1.Text)
         Komut.Parameters.AddWithValue("@Grup_Adi", TextBox2.Text)
         Komut.Parameters.AddWithValue("@Aciklama", TextBox3.Text)
