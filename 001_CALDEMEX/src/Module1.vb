@@ -1458,8 +1458,7 @@ Module Module1
             MsgBox("Gelen Fatura Yok")
         Else
             Dim jiss As New JavaScriptSerializer
-            Dim faturalar As GelenFatura.GelenFaturalar = jiss.Deserialize(Of GelenFatura.GelenFaturalar)(response.Content)
-            Return faturalar
+            Return jiss.Deserialize(Of GelenFatura.GelenFaturalar)(response.Content)
         End If
 
 
@@ -1513,8 +1512,7 @@ Module Module1
         request.AddHeader("dev-code", developerCode)
 
         Dim response As IRestResponse = Client.Execute(request)
-        Dim cevap As ResponseModel.Mim_CustomerCheckResponse() = New JavaScriptSerializer().Deserialize(Of ResponseModel.Mim_CustomerCheckResponse())(response.Content)
-        Return cevap
+        Return New JavaScriptSerializer().Deserialize(Of ResponseModel.Mim_CustomerCheckResponse())(response.Content)
     End Function
 
     Public Function Mim_EFaturaDurumSorgula(Uuid As String) As ResponseModel.Mim_EFaturaDurumSonucu
@@ -1523,8 +1521,7 @@ Module Module1
         request.AddHeader("dev-code", developerCode)
 
         Dim response As IRestResponse = Client.Execute(request)
-        Dim cevap As ResponseModel.Mim_EFaturaDurumSonucu = New JavaScriptSerializer().Deserialize(Of ResponseModel.Mim_EFaturaDurumSonucu)(response.Content)
-        Return cevap
+        Return New JavaScriptSerializer().Deserialize(Of ResponseModel.Mim_EFaturaDurumSonucu)(response.Content)
     End Function
     Public Function Mim_EArsivDurumSorgula(Uuid As String) As ResponseModel.Mim_EFaturaDurumSonucu
         Dim request As RestRequest = SetHeaders(String.Format("/earchive/{0}/status", Uuid), "application/json")
@@ -1532,8 +1529,7 @@ Module Module1
         request.AddHeader("dev-code", developerCode)
 
         Dim response As IRestResponse = Client.Execute(request)
-        Dim cevap As ResponseModel.Mim_EFaturaDurumSonucu = New JavaScriptSerializer().Deserialize(Of ResponseModel.Mim_EFaturaDurumSonucu)(response.Content)
-        Return cevap
+        Return New JavaScriptSerializer().Deserialize(Of ResponseModel.Mim_EFaturaDurumSonucu)(response.Content)
     End Function
     Public Function KontorSorgula() As ResponseModel.KontorDurumu
         Dim request As RestRequest = SetHeaders("/invoicing/balance", "application/json")
@@ -1541,8 +1537,7 @@ Module Module1
         request.AddHeader("dev-code", developerCode)
 
         Dim response As IRestResponse = Client.Execute(request)
-        Dim cevap As ResponseModel.KontorDurumu = New JavaScriptSerializer().Deserialize(Of ResponseModel.KontorDurumu)(response.Content)
-        Return cevap
+        Return New JavaScriptSerializer().Deserialize(Of ResponseModel.KontorDurumu)(response.Content)
     End Function
 
 
