@@ -2,7 +2,7 @@ Imports System.IO
 
 ''' <summary>
 ''' The report, shift, receipt, label, outbox and feedback forms that MDIAna's menu and the stock
-''' list open (issue 12), each from its menu item behind the licence check, on data made for it.
+''' list open, each from its menu item behind the licence check, on data made for it.
 ''' </summary>
 Public Class FormsTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The remaining forms of issue 14 ("Others"): cash vouchers, account vouchers, POS parameters,
+''' Other forms: cash vouchers, account vouchers, POS parameters,
 ''' currencies, invoice layout, document cancel, tax lists, official info, company IBANs, picture
 ''' viewer, salespeople, cash account codes, parcel-service orders, TIG codes.
 ''' </summary>

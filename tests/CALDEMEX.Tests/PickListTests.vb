@@ -1,5 +1,5 @@
 ''' <summary>
-''' Pick lists of issue 11: the account list (FrmCariListe) writing into invoices and vouchers,
+''' Pick lists: the account list (FrmCariListe) writing into invoices and vouchers,
 ''' the cash box list (FrmKasalar) with its cash box card, and the account voucher list's save
 ''' showing in the account statement (FrmCariHesapHareketleri).
 ''' </summary>

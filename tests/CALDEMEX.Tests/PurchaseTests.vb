@@ -1,5 +1,5 @@
 ''' <summary>
-''' The purchase side (issue 9): the invoice list FrmFaturalar opened from MDIAna and the purchase
+''' The purchase side: the invoice list FrmFaturalar opened from MDIAna and the purchase
 ''' invoice, received return invoice and received service invoice it opens; the purchase and
 ''' received-return waybills listed in FrmIrsaliyeler, and a waybill made into a purchase invoice.
 ''' Each document is entered for a supplier picked from FrmCariListe with two lines picked from

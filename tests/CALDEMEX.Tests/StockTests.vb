@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Stock forms of issue 14: the stock card, the group-based bulk edit, the Excel import and price
+''' Stock forms: the stock card, the group-based bulk edit, the Excel import and price
 ''' update, the counting cycle and the best-seller report, on a fresh database each.
 ''' </summary>
 Public Class StockTests
