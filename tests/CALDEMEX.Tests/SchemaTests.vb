@@ -87,7 +87,7 @@ Public Class SchemaTests
         Assert.Equal("YENI SIRKET", adi)
         Assert.Equal("1", kod)
         Assert.Equal(False, TestDb.Deger("SELECT Kullanim_Disi FROM TBLKLLNC WHERE Kullanici_Adi='ADMIN'"))
-        Assert.Equal(CInt(Now.Year), CInt(TestDb.Deger("SELECT Calisma_Yili FROM TBLSRKT WHERE Sirket_Kodu='01'")))
+        Assert.Equal(Now.Year, CInt(TestDb.Deger("SELECT Calisma_Yili FROM TBLSRKT WHERE Sirket_Kodu='01'")))
         ' Closing FrmVtIslemleri ends the program (End in its FormClosing): disposed, it can't be closed by a later test.
         islem.Dispose()
     End Sub
