@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Partial Public Class FrmCariKart
     Inherits Form
 
-    Private Sub Form16_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmCariKart_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Yenile()
         BindingNavigator2.BindingSource = bin
         Hizala()

@@ -174,7 +174,7 @@ Partial Public Class FrmCariKart
     ''' <summary>
     ''' Record data loads once the form is first shown.
     ''' </summary>
-    Private Sub Form16_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub FrmCariKart_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Bilgileri_Getir()
     End Sub
 

@@ -470,7 +470,7 @@ Partial Public Class FrmFaturalar
     ''' <summary>
     ''' Shown fires only the first time the form is displayed, so the lists load once on opening.
     ''' </summary>
-    Private Sub Form87_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub FrmFaturalar_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Call Yenile()
     End Sub
 

@@ -3,7 +3,7 @@ Imports System.Drawing.Printing
 Partial Public Class FrmFaturalar
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form87_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmFaturalar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' These assignments do not raise TabControl1.Click, so no Yenile runs on load.
         TabControl1.SelectedIndex = 1

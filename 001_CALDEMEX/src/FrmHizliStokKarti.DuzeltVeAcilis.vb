@@ -463,7 +463,7 @@ Partial Public Class FrmHizliStokKarti
         End If
     End Sub
 
-    Private Sub Form73_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmHizliStokKarti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' This is a shared setting. It turns off the WinForms cross-thread control check for every
         ' form in the process, not only this one.
         Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
