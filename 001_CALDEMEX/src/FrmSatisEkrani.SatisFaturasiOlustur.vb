@@ -553,7 +553,7 @@ Partial Public Class FrmSatisEkrani
                 komutcarihar_odeme.ExecuteNonQuery()
             End If
         Next
-        ' This flag is set only when every step has finished. The early Return at 300 and any
+        ' This flag is set only when every step has finished. The early Return in the unit check and any
         ' exception leave it unchanged.
         satisfaturasiolusturuldumu = True
 
