@@ -10,7 +10,7 @@ Partial Public Class FrmAlimIrsaliyesi
     ''' Shows only the line columns listed in the user's saved IrsaliyeAlanlari for this company,
     ''' and hides every other column; with no saved list every column stays visible.
     ''' </summary>
-    Private Sub Form52_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmAlimIrsaliyesi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Kolonlar As String
         strdeger_al("SELECT IrsaliyeAlanlari FROM TBLKLLNC WHERE Kullanici_kodu='" & Replace(FrmGiris.KullaniciKodu, "'", "''") & "' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "IrsaliyeAlanlari", "", Kolonlar)
         cols.Items.Clear()

@@ -275,7 +275,7 @@ Partial Class FrmIrsaliyeler
 
     End Sub
 
-    Private Sub Form51_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmIrsaliyeler_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' The flags are handed to Yetki_Sorgula with permission codes 1300 and 1100. The rest of
         ' the form reads eirsaliyemodulaktif to decide which e-dispatch controls and columns

@@ -7,7 +7,7 @@ Partial Public Class FrmIrsaliyeler
     ''' <summary>
     ''' Loading on Shown rather than Load lets the form appear before the lists are filled.
     ''' </summary>
-    Private Sub Form51_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub FrmIrsaliyeler_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         YeniLoad()
     End Sub
 

@@ -5,7 +5,7 @@ Imports FastReport.Data
 Partial Public Class FrmVerilenIadeIrsaliyesi
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmV_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmVerilenIadeIrsaliyesi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim sonuc, strSeri, strGrupKodu, sonMusteriKodu, sonmusterikodu2 As String
         ' Reads this user's comma-separated list of item-grid column names for the current
         ' company. Quotes are doubled to keep the values inside the SQL literals. With no matching
