@@ -371,8 +371,8 @@ Partial Public Class FrmSatisIrsaliyesi
                     hmiktar = 0
                     brfiyat = 0
 
-                    Dim alis_faiyati1 As Double
-                    alis_faiyati1 = 0
+                    Dim alis_fiyati1 As Double
+                    alis_fiyati1 = 0
 
                     Try
 
@@ -408,24 +408,24 @@ Partial Public Class FrmSatisIrsaliyesi
                                     hmiktar = DataGridKalemler.Item("Miktar", i3a).Value
                                     brfiyat = donusum2a
 
-                                    alis_faiyati1 = DataGridView4.Item("Alis_Fiyati1", 0).Value
+                                    alis_fiyati1 = DataGridView4.Item("Alis_Fiyati1", 0).Value
                                 End If
 
                                 If DataGridKalemler("Birim", i3a).Value = DataGridView4.Item("Birim2", 0).Value Then
                                     hmiktar = DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridKalemler.Item("Miktar", i3a).Value
                                     brfiyat = donusum2a / DataGridView4.Item("Birim2_Miktar", 0).Value
 
-                                    alis_faiyati1 = DataGridView4.Item("Alis_Fiyati1", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
+                                    alis_fiyati1 = DataGridView4.Item("Alis_Fiyati1", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                                 End If
 
                                 If DataGridKalemler("Birim", i3a).Value = DataGridView4.Item("Birim3", 0).Value Then
                                     hmiktar = DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridKalemler.Item("Miktar", i3a).Value
                                     brfiyat = (donusum2a / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value
 
-                                    alis_faiyati1 = (DataGridView4.Item("Alis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value
+                                    alis_fiyati1 = (DataGridView4.Item("Alis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value
                                 End If
 
-                                If Double.IsInfinity(donusum2a) OrElse Double.IsNaN(donusum2a) OrElse Double.IsInfinity(alis_faiyati1) OrElse Double.IsNaN(alis_faiyati1) Then
+                                If Double.IsInfinity(donusum2a) OrElse Double.IsNaN(donusum2a) OrElse Double.IsInfinity(alis_fiyati1) OrElse Double.IsNaN(alis_fiyati1) Then
                                     Throw New DivideByZeroException()
                                 End If
 
@@ -488,7 +488,7 @@ Partial Public Class FrmSatisIrsaliyesi
                     komutveri_kalacak.Parameters.Add("@Depo_Adi", SqlDbType.VarChar, 250).Value = DataGridKalemler.Item("Depo_Adi", i3a).Value
 
                     komutveri_kalacak.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
-                    komutveri_kalacak.Parameters.Add("@Alis_Fiyat", SqlDbType.Money).Value = alis_faiyati1
+                    komutveri_kalacak.Parameters.Add("@Alis_Fiyat", SqlDbType.Money).Value = alis_fiyati1
                     komutveri_kalacak.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
                     komutveri_kalacak.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
 

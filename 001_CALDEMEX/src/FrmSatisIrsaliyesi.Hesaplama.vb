@@ -134,7 +134,7 @@ Partial Public Class FrmSatisIrsaliyesi
         Dim ToplamIndirim As Double
         Dim IndirimiOndiTop As Double
 
-        Dim nettutari_indirmsizzz As Double
+        Dim nettutari_indirimsiz As Double
         Dim toplamnet As Double = 0
         Dim indirimyuzdesig As Double = 0
         Dim indirimtutari As Double
@@ -169,14 +169,14 @@ Partial Public Class FrmSatisIrsaliyesi
                             ' goods row after earlier discounts in the same chain. Example: goods
                             ' 100, a first 10% discount gives 10 (net 90), a second 5% gives (100
                             ' - 10) * 5 / 100 = 4.5, leaving net 85.5.
-                            indirimtutari = Math.Round(((nettutari_indirmsizzz - toplamnet) * indirimyuzdesig) / 100, 2)
+                            indirimtutari = Math.Round(((nettutari_indirimsiz - toplamnet) * indirimyuzdesig) / 100, 2)
 
                             toplamnet = toplamnet + indirimtutari
                             DataGridKalemler.Item("Tutar", sat).Value = indirimtutari
                             ' The reduced net and its VAT are written into the goods row the
                             ' discounts belong to, not into the discount row, whose Tutar keeps
                             ' only the discount amount.
-                            DataGridKalemler.Item("NetTutar", indirimsetirnumarasi).Value = Math.Round(nettutari_indirmsizzz - toplamnet, 4)
+                            DataGridKalemler.Item("NetTutar", indirimsetirnumarasi).Value = Math.Round(nettutari_indirimsiz - toplamnet, 4)
 
                             DataGridKalemler.Item("Kdv_Tutari", indirimsetirnumarasi).Value = Math.Round(DataGridKalemler.Item("NetTutar", indirimsetirnumarasi).Value * (DataGridKalemler.Item("Kdv", indirimsetirnumarasi).Value / 100), 4)
 
@@ -184,7 +184,7 @@ Partial Public Class FrmSatisIrsaliyesi
 
 
                         Case Else
-                            nettutari_indirmsizzz = DataGridKalemler.Item("Tutar", sat).Value
+                            nettutari_indirimsiz = DataGridKalemler.Item("Tutar", sat).Value
                             DataGridKalemler.Item("NetTutar", sat).Value = Math.Round(DataGridKalemler.Item("Miktar", sat).Value * DataGridKalemler.Item("Birim_Fiyat", sat).Value, 4)
                             DataGridKalemler.Item("Kdv_Tutari", sat).Value = Math.Round(DataGridKalemler.Item("NetTutar", sat).Value * (DataGridKalemler.Item("Kdv", sat).Value / 100), 4)
 

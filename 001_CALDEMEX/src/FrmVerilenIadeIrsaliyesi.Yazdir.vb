@@ -92,44 +92,44 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", uf_font_boyut)
         Dim uf_font_stil As String
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", uf_font_stil)
-        Dim uf_zl_stil As System.Drawing.FontStyle
+        Dim uf_stil As System.Drawing.FontStyle
 
         Select Case uf_font_stil
             Case Is = "Kalın"
-                uf_zl_stil = FontStyle.Bold
+                uf_stil = FontStyle.Bold
             Case Is = "Italik"
-                uf_zl_stil = FontStyle.Italic
+                uf_stil = FontStyle.Italic
             Case Is = "Normal"
-                uf_zl_stil = FontStyle.Regular
+                uf_stil = FontStyle.Regular
             Case Is = "Ustu Cizili"
-                uf_zl_stil = FontStyle.Strikeout
+                uf_stil = FontStyle.Strikeout
             Case Is = "Altı Cizili"
-                uf_zl_stil = FontStyle.Underline
+                uf_stil = FontStyle.Underline
         End Select
 
-        Dim uf_font As New Font(uf_font_adi, uf_font_boyut, uf_zl_stil) '// MUSTERI
+        Dim uf_font As New Font(uf_font_adi, uf_font_boyut, uf_stil) '// MUSTERI
         Dim af_font_adi As String
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", af_font_adi)
         Dim af_font_boyut As Integer
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", af_font_boyut)
         Dim af_font_stil As String
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", af_font_stil)
-        Dim af_zl_stil As System.Drawing.FontStyle
+        Dim af_stil As System.Drawing.FontStyle
 
         Select Case af_font_stil
             Case Is = "Kalın"
-                af_zl_stil = FontStyle.Bold
+                af_stil = FontStyle.Bold
             Case Is = "Italik"
-                af_zl_stil = FontStyle.Italic
+                af_stil = FontStyle.Italic
             Case Is = "Normal"
-                af_zl_stil = FontStyle.Regular
+                af_stil = FontStyle.Regular
             Case Is = "Ustu Cizili"
-                af_zl_stil = FontStyle.Strikeout
+                af_stil = FontStyle.Strikeout
             Case Is = "Altı Cizili"
-                af_zl_stil = FontStyle.Underline
+                af_stil = FontStyle.Underline
         End Select
 
-        Dim af_font As New Font(af_font_adi, af_font_boyut, af_zl_stil) '// Adres
+        Dim af_font As New Font(af_font_adi, af_font_boyut, af_stil) '// Adres
 
         Dim unvandeger As Integer
         Dim adresdeger As Integer
