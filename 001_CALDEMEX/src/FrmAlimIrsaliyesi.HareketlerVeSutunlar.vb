@@ -173,7 +173,7 @@ Partial Public Class FrmAlimIrsaliyesi
             Dim KolonSiparis As String
             ' Column choices are stored per user and per company code as one comma-separated
             ' string.
-            strdeger_al("SELECT IrsaliyeAlanlari FROM TBLKLLNC WHERE Kullanici_kodu='" & Replace(CStr(FrmGiris.KullaniciKodu), "'", "''") & "' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "IrsaliyeAlanlari", "", KolonSiparis)
+            strdeger_al("SELECT IrsaliyeAlanlari FROM TBLKLLNC WHERE Kullanici_kodu='" & Replace(FrmGiris.KullaniciKodu, "'", "''") & "' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "IrsaliyeAlanlari", "", KolonSiparis)
             Dim DegerlerSiparis
             Dim BakLan As New ListBox()
             For SipIndex = 0 To DataGridKalemler.Columns.Count - 1
@@ -260,7 +260,7 @@ Partial Public Class FrmAlimIrsaliyesi
         ' Birim_Fiyat stays hidden whatever the user chose.
         DataGridKalemler.Columns("Birim_Fiyat").Visible = False
         ' Saves for the same user and company code that the panel loaded from.
-        Sorgu_Calistir("UPDATE [TBLKLLNC] SET [IrsaliyeAlanlari] = '" & Replace(secilenler, "'", "''") & "' WHERE Kullanici_kodu='" & Replace(CStr(FrmGiris.KullaniciKodu), "'", "''") & "' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'")
+        Sorgu_Calistir("UPDATE [TBLKLLNC] SET [IrsaliyeAlanlari] = '" & Replace(secilenler, "'", "''") & "' WHERE Kullanici_kodu='" & Replace(FrmGiris.KullaniciKodu, "'", "''") & "' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'")
         Me.PanelKolon.Visible = False
     End Sub
 
