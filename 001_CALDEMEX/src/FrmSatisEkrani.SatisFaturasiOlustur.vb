@@ -317,10 +317,11 @@ Partial Public Class FrmSatisEkrani
                             sqlDa_ozelurun.Fill(ds_ozelurun1, "Ad_dsstara3")
                             bs_ozelurun1.DataSource = ds_ozelurun1.Tables("Ad_dsstara3")
                             ' DataGridView7 only serves as a holder for the stock card that was
-                            ' read. Row 0 is read at 292 and again at 320. When the lookup returns
-                            ' no row, reading row 0 can throw ArgumentOutOfRangeException. The
-                            ' inner catch swallows it, but the read at 320 throws again, so the
-                            ' outer catch reports it and this row gets no stock movement. The loop
+                            ' read. Row 0 is read in the unit check and again for the movement's
+                            ' unit. When the lookup returns no row, reading row 0 can throw
+                            ' ArgumentOutOfRangeException. The inner catch swallows it, but the read
+                            ' for the movement's unit throws again, so the outer catch reports it and
+                            ' this row gets no stock movement. The loop
                             ' then goes on with the next row.
                             DataGridView7.DataSource = bs_ozelurun1
                             DataGridView7.Refresh()
@@ -358,8 +359,8 @@ Partial Public Class FrmSatisEkrani
                     urunhareket_kartı.Parameters.Add("@Cari_Kodu", SqlDbType.VarChar, 50).Value = Fat_Txt_CariKod.Text
                     urunhareket_kartı.Parameters.Add("@Cari_Adi", SqlDbType.VarChar, 250).Value = Fat_Txt_CariAdi.Text
                     urunhareket_kartı.Parameters.Add("@Fiyat", SqlDbType.Money).Value = brfiyat
-                    ' The unit comes from the stock card, not from the grid row, matching the rule
-                    ' at 292.
+                    ' The unit comes from the stock card, not from the grid row, matching the unit
+                    ' check above.
                     urunhareket_kartı.Parameters.Add("@Birim", SqlDbType.VarChar, 50).Value = DataGridView7.Item("Fiyat_Birimi", 0).Value
                     urunhareket_kartı.Parameters.Add("@Islem", SqlDbType.VarChar, 50).Value = "Satış Faturası"
                     urunhareket_kartı.Parameters.Add("@Giris_Miktari", SqlDbType.Real).Value = 0
@@ -536,8 +537,8 @@ Partial Public Class FrmSatisEkrani
                 komutcarihar_odeme.Parameters.Add("@Doviz_Turu", SqlDbType.VarChar, 50).Value = "TL"
                 komutcarihar_odeme.Parameters.Add("@Vade_Tarihi", SqlDbType.DateTime).Value = Now
                 komutcarihar_odeme.Parameters.Add("@Borc_Bakiye", SqlDbType.Money).Value = 0
-                ' The account always gets a credit here, whatever its type, to offset the debit
-                ' written at 361.
+                ' The account always gets a credit here, whatever its type, to offset the invoice's
+                ' debit written above.
                 komutcarihar_odeme.Parameters.Add("@Alacak_Bakiye", SqlDbType.Money).Value = Math.Abs(CDbl(DataGridOdemeler.Item("Alacak", I).Value))
                 komutcarihar_odeme.Parameters.Add("@Bakiye", SqlDbType.Money).Value = 0
                 komutcarihar_odeme.Parameters.Add("@Plasiyer_Kodu", SqlDbType.VarChar, 50).Value = ""
