@@ -18,8 +18,8 @@ Partial Public Class FrmAlimFaturasi
             onay = MsgBox("Uyarı : " & vbCr & "Fatura Kayıt Edilecektir. Devam Edilsin Mi?" & vbCr &
                           "Dizin : " & vbCr & Application.ExecutablePath & vbCr &
                           "Gecerli Modul : Fatura\Alım Faturası", 4 + 32 + 16384, "© Cyletix Yazılım")
-            ' The MsgBox flags are Yes/No, question icon and set-foreground. A return of 6 is Yes.
-            If onay = 6 Then
+            ' The MsgBox flags are Yes/No, question icon and set-foreground.
+            If onay = vbYes Then
                 ' Answering Yes moves on to the next row, so the rows after it are still checked for
                 ' a missing unit or stock code. Discount ("Indirim") rows are exempt. All loops stop
                 ' one row short of Rows.Count, so the last grid row is never checked or saved.
@@ -29,7 +29,7 @@ Partial Public Class FrmAlimFaturasi
                         uyari = MsgBox("Uyarı : " & vbCr & "Bos Birim Vardır. Devam Edilsin Mi?" & vbCr &
                                        "Dizin : " & vbCr & Application.ExecutablePath & vbCr &
                                        "Gecerli Modul : Fatura\Alım Faturası", 16 + 4 + 32 + 16384, "© Cyletix Yazılım")
-                        If uyari = 6 Then
+                        If uyari = vbYes Then
                             Continue For
                         Else
                             Exit Sub
@@ -50,7 +50,7 @@ Partial Public Class FrmAlimFaturasi
                         uyari = MsgBox("Uyarı : " & vbCr & "Miktar Girilmemis. Devam Edilsin Mi?" & vbCr &
                                        "Dizin : " & vbCr & Application.ExecutablePath & vbCr &
                                        "Gecerli Modul : Fatura\Alım Faturası", 16 + 4 + 32 + 16384, "© Cyletix Yazılım")
-                        If uyari = 6 Then
+                        If uyari = vbYes Then
                             Exit For
                         Else
                             Exit Sub
@@ -64,7 +64,7 @@ Partial Public Class FrmAlimFaturasi
                         uyari = MsgBox("Uyarı : " & vbCr & "Birim Fiyat Girilmemis. Devam Edilsin Mi?" & vbCr &
                                        "Dizin : " & vbCr & Application.ExecutablePath & vbCr &
                                        "Gecerli Modul : Fatura\Alım Faturası", 16 + 4 + 32 + 16384, "© Cyletix Yazılım")
-                        If uyari = 6 Then
+                        If uyari = vbYes Then
                             Exit For
                         Else
                             Exit Sub

@@ -130,8 +130,8 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
         Dim b As Integer
 
         b = MsgBox("Uyarı : " & vbCr & "Yaptığınız Değişiklikler Kaybolacaktır. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alınan Fiyat Farkı Faturası", MsgBoxStyle.MsgBoxHelp + MsgBoxStyle.Question + MsgBoxStyle.YesNo, "© Cyletix Yazılım")
-        ' 6 is the Yes result of MsgBox; any other answer keeps the form and its changes.
-        If b = 6 Then
+        ' Any answer but Yes keeps the form and its changes.
+        If b = vbYes Then
             Close()
         Else
             Exit Sub

@@ -181,7 +181,7 @@ Public Class FrmBirimKarti
             Exit Sub
         End If
         uyari = MsgBox("Uyarı : " & vbCr & "Birim Kartı Güncelleme İslemi Yapılacak.Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Stok\Birim Kartı", MsgBoxStyle.YesNo + MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-        If uyari = 6 Then
+        If uyari = vbYes Then
             Dim ds1 As New DataSet
             Dim cmd1 As String
             cmd1 = "UPDATE [TBLSTOK] SET [Birim1] = @yeni WHERE [Sirket_Kodu]=@sirket AND [Birim1]=@eski   UPDATE [TBLSTOK] SET [Birim2] = @yeni WHERE [Sirket_Kodu]=@sirket AND [Birim2]=@eski  UPDATE [TBLSTOK] SET [Birim3] = @yeni WHERE [Sirket_Kodu]=@sirket AND [Birim3]=@eski  UPDATE [TBLSTOK] SET [Fiyat_Birimi] = @yeni WHERE [Sirket_Kodu]=@sirket AND [Fiyat_Birimi]=@eski"
@@ -337,7 +337,7 @@ Public Class FrmBirimKarti
 
     Sub Sil()
         mesaj2 = MsgBox("Bu Kaydi Silmek Istediginizden Emin Misiniz ?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Stok\Birim Tanımlama Kartı", MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-        If mesaj2 = 6 Then
+        If mesaj2 = vbYes Then
             Dim cmd As String
             Dim anahtar As Object
             Dim baglantim As SqlCommand
@@ -373,7 +373,7 @@ Public Class FrmBirimKarti
     End Sub
     Sub Zm_Sil()
         mesaj2 = MsgBox("Bu Kaydi Silmek Istediginizden Emin Misiniz ?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Stok\Birim Tanımlama Kartı", MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-        If mesaj2 = 6 Then
+        If mesaj2 = vbYes Then
             Dim cmd As String
             Dim anahtar As Object
             Dim baglantim As SqlCommand

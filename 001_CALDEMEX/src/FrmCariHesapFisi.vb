@@ -246,8 +246,8 @@ Public Class FrmCariHesapFisi
             If TextBox12.Text = "" Or TextBox11.Text = "" Then
                 Dim cev As Integer
                 cev = MsgBox("Uyarı : " & Chr(13) & "Kasa Bilgisi Secilmedi. Yinede Devam Edilsin Mi?" & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Cari\Cari Hesap Fisleri", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1 + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-                ' 6 is the Yes result of MsgBox; any other answer stops the save.
-                If cev = 6 Then
+                ' Any answer but Yes stops the save.
+                If cev = vbYes Then
                 Else
                     Exit Sub
                 End If
@@ -260,7 +260,7 @@ Public Class FrmCariHesapFisi
                     If (CDbl(TextBox6.Text) <> CDbl(TextBox8.Text)) = True Then
                         Dim cev As Integer
                         cev = MsgBox("Uyarı : " & Chr(13) & "Tutar uyusmazlıgı vardır.Devam Etmek Istermisiniz?" & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Cari\Cari Hesap Fisleri", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1 + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-                        If cev = 6 Then
+                        If cev = vbYes Then
                         Else
                             Exit Sub
                         End If
@@ -277,7 +277,7 @@ Public Class FrmCariHesapFisi
             If Label8.Text = "1" Then
                 Dim cev As Integer
                 cev = MsgBox("Uyarı : " & Chr(13) & "Kayıtlı Fis Uzerinde Islem Yapılacaktır. Devam Edilsin Mi?" & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Kasa\Hızlı Islem Fisi", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1 + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-                If cev = 6 Then
+                If cev = vbYes Then
                     ' Editing a loaded voucher flags its old rows F='1' in all three tables
                     ' instead of deleting them; loads read only F='0' rows. The flags key on
                     ' islemno from the loaded row, while the inserts below use txtIslemNo.Text.
@@ -681,7 +681,7 @@ Public Class FrmCariHesapFisi
         If DataGridView3.RowCount - 1 > 0 Then
             Dim cev As Integer
             cev = MsgBox("Uyarı : " & Chr(13) & "Yaptığınız Değişiklikler Kaybolacaktır. Devam Edilsin Mi?" & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Kasa\Hızlı Islem Fisi", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1 + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-            If cev = 6 Then
+            If cev = vbYes Then
                 Me.Close()
             End If
         Else

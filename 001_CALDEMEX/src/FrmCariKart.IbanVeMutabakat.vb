@@ -383,8 +383,7 @@ Partial Public Class FrmCariKart
         mesaj = MsgBox("Uyarı : " & vbCr & "Secili Cari Kart Kopyalanacaktır. Devam Edilsin Mi ?" & vbCr & vbCr & _
                    "Dizin : " & vbCr & (Application.ExecutablePath) & vbCr & vbCr & _
                    "Gecerli Modul : Cari\Cari Kart", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxHelp, "© Kuzey Bilişim")
-        ' 6 is the value MsgBox returns for Yes.
-        If mesaj = 6 Then
+        If mesaj = vbYes Then
             ' anahtar is an Integer, so only a number is concatenated into the Primary_Key literal
             ' of the copy SQL.
             Dim anahtar As Integer = DataGridCariListe.Item("Primary_Key", DataGridCariListe.CurrentCell.RowIndex).Value

@@ -147,8 +147,8 @@ Partial Public Class FrmFaturalar
 
         Dim cevap As Integer
         cevap = MsgBox("E-Posta Gönderilecektir.Devam Edilsin Mi?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "E-Posta Gönderim Onayı")
-        ' 6 is MsgBoxResult.Yes. Any other answer sends nothing and leaves the panel open.
-        If cevap = 6 Then
+        ' Any answer but Yes sends nothing and leaves the panel open.
+        If cevap = vbYes Then
 
 
             ' Addresses are separated by semicolons. Empty pieces, such as one left by a trailing
@@ -194,7 +194,7 @@ Partial Public Class FrmFaturalar
             Dim cevap As Integer
 
             cevap = MsgBox("Durum Bilgileri Güncellensin Mi?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Durum Bilgileri Güncelleme")
-            If cevap = 6 Then
+            If cevap = vbYes Then
                 If DataGridSatisFaturalari.Item("Tip", i).Value = "EF" Then
 
                 End If
@@ -336,7 +336,7 @@ Partial Public Class FrmFaturalar
             Dim cevap As Integer
 
             cevap = MsgBox("Secili Fatura, Pdf Olarak Indirilsin Mi? ", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Fatura Indir")
-            If cevap = 6 Then
+            If cevap = vbYes Then
                 FaturaIndir()
             End If
         Else
@@ -378,7 +378,7 @@ Partial Public Class FrmFaturalar
             Dim islemcevap As Integer
 
             islemcevap = MsgBox("Secili Faturanın, Numara Bilgisi Alınsın Mı? ", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Fatura No Al")
-            If islemcevap = 6 Then
+            If islemcevap = vbYes Then
                 Dim uuid, islemno As String
 
                 If TabControl1.SelectedTab.Name = TabSatisFaturalari.Name Then

@@ -300,8 +300,7 @@ Public Class FrmHizliIslemFisi
             Else
                 uyari = MsgBox("Uyarı : " & vbCr & "Fiş Düzeltilecektir. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Cari-Kasa\Hızlı İşlem Fişi", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Örnek Bilişim")
             End If
-            ' 6 is the Yes result of MsgBox.
-            If uyari = 6 Then
+            If uyari = vbYes Then
 
                 If fis_duzelt = 1 Then
 
@@ -790,7 +789,7 @@ Public Class FrmHizliIslemFisi
         ' and the form closes without asking.
         If DataGridListe.RowCount - 1 > 0 Then
             Dim uyari As Integer = MsgBox("Uyarı : " & vbCr & "Yaptığınız Değişiklikler Kaybolacaktır. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Kasa\Hızlı Islem Fisi", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Örnek Bilişim")
-            If uyari = 6 Then
+            If uyari = vbYes Then
                 Me.Close()
             End If
         Else

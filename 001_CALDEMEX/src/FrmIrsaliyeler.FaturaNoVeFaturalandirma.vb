@@ -186,10 +186,10 @@ Partial Public Class FrmIrsaliyeler
                                vbCr & Application.ExecutablePath &
                                vbCr & "Gecerli Modul : Fatura\Irsaliyeler",
                                MsgBoxStyle.YesNo + MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-                            ' A result of 6 is Yes, which goes on to the next note. Any other
+                            ' Yes goes on to the next note. Any other
                             ' answer leaves before the purchase invoice form is opened, so nothing
                             ' is filled.
-                            If mesaj = 6 Then
+                            If mesaj = vbYes Then
                             Else
                                 Return
                             End If

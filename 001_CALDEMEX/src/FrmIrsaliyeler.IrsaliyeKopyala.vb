@@ -32,8 +32,8 @@ Partial Public Class FrmIrsaliyeler
                 Dim sor1 As Integer = MsgBox("Uyarı : " & vbCr & "Secili Irsaliye Kopyalanacaktır. Devam Edilsin Mi ?" & vbCr & _
                                                        vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & vbCr & "Gecerli Modul : Fatura\Irsaliyeler", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
 
-                ' 6 is the Yes result of MsgBox. Any other answer leaves the note uncopied.
-                If sor1 = 6 Then
+                ' Any answer but Yes leaves the note uncopied.
+                If sor1 = vbYes Then
 
                     If DataGridSatisIrsaliyeler.CurrentCell Is Nothing Then Exit Sub
 
@@ -117,7 +117,7 @@ Partial Public Class FrmIrsaliyeler
                 Dim sor1 As Integer = MsgBox("Uyarı : " & vbCr & "Secili Irsaliye Kopyalanacaktır. Devam Edilsin Mi ?" & vbCr & _
                                                vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & vbCr & "Gecerli Modul : Fatura\Irsaliyeler", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
 
-                If sor1 = 6 Then
+                If sor1 = vbYes Then
 
                     If DataGridAlimIrsaliyeler.CurrentCell Is Nothing Then Exit Sub
 

@@ -572,7 +572,7 @@ Public Class FrmKasaIslemleri
     Private Sub SilToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SilToolStripMenuItem.Click
         Dim sonuc As Integer
         sonuc = MsgBox("Uyarı : " & vbCr & "Seçili Kayıt Tüm Baglantıları ile Silinecektir. Devam Edilsin Mi ?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Kasa\Kasa İşlemleri", vbYesNo + vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
-        If sonuc = 6 Then
+        If sonuc = vbYes Then
             If DataGridKasaIslemler.CurrentCell Is Nothing Then Exit Sub
             Dim secilenfis As String = DataGridKasaIslemler.Item("Islem_No", DataGridKasaIslemler.CurrentCell.RowIndex).Value
             Dim deletekomutu As String = "SET XACT_ABORT ON BEGIN TRAN" & vbCr &

@@ -79,9 +79,8 @@ Public Class FrmKasaKarti
             komut2.ExecuteNonQuery()
             Numara_Kaydet(seri, kod1, ayrac, kod2, "KASA ISLEM NO", FrmGiris.txtsubekodu.Text)
         Else
-            ' MsgBox returns 6 for Yes.
             uyari = MsgBox("Kasa Bilgileri Düzeltilecektir. Devam Edilsin Mi?", vbYesNo, "Kasa Düzeltme")
-            If uyari = 6 Then
+            If uyari = vbYes Then
 
                 ' Two statements in one batch, both matched on the old code and the company, so a
                 ' rename also moves the ledger rows. Address and currency are not changed on edit.

@@ -14,8 +14,8 @@ Partial Public Class FrmSatisEkrani
 
         If onay = True Then
             Dim S As Integer = MsgBox("Fiş Bekletilsin Mi?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Fiş Beklet")
-            ' 6 is the value MsgBox returns for Yes; any other answer leaves the receipt as it is.
-            If S = 6 Then
+            ' Any answer but Yes leaves the receipt as it is.
+            If S = vbYes Then
                 Fisi_Beklet()
                 ' The customer display is refreshed only when a FrmMusteriEkrani is open, so the
                 ' held receipt also clears there.

@@ -40,12 +40,11 @@ Partial Public Class FrmSatisEkrani
             If len = "1" Then
                 mymsg = MsgBox("Uyarı : " & ControlChars.Cr & "TUM URUNLER SILINECEKTIR. DEVAM EDILSIN MI ?" & ControlChars.Cr & "Dizin : " & ControlChars.Cr & Application.ExecutablePath & ControlChars.Cr & "Gecerli Modul : Hızlı Satıs\Hızlı Satıs", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
             Else
-                ' 6 is the Yes answer of MsgBox, so without the prompt the clear goes ahead as if
-                ' confirmed.
-                mymsg = 6
+                ' Without the prompt the clear goes ahead as if confirmed.
+                mymsg = vbYes
             End If
 
-            If mymsg = 6 Then
+            If mymsg = vbYes Then
                 ' The file name is stamped to the second, so two clears within the same second
                 ' write to the same file and the later one replaces it. The log is written before
                 ' the grid is cleared. If the Dosya folder under the startup path is missing, the
@@ -181,7 +180,7 @@ Partial Public Class FrmSatisEkrani
             ' to '1'.
             If bekleyenfis = True Then
                 Dim mymsg3 As Integer = MsgBox("Uyarı : " & ControlChars.Cr & Me.TextBox7.Text & " Numaralı Fis Bulunamadı.Bekletme Listesinden Kaldırılsın Mı" & ControlChars.Cr & "Dizin : " & ControlChars.Cr & Application.ExecutablePath & ControlChars.Cr & "Gecerli Modul : Hızlı Satıs\Hızlı Satıs", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp + MsgBoxStyle.YesNo, "© Cyletix Yazılım")
-                If mymsg3 = 6 Then
+                If mymsg3 = vbYes Then
                     Dim a2 As String = " UPDATE TBLHSBLIST SET F='1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@SirketKodu "
                     Dim cmd_2 As New SqlClient.SqlCommand(a2, baglanti)
                     cmd_2.Parameters.AddWithValue("@IslemNo", Me.toollblislemno.Text)
@@ -288,11 +287,10 @@ Partial Public Class FrmSatisEkrani
             If len = "1" Then
                 mymsg = MsgBox("Uyarı : " & ControlChars.Cr & "SECILI URUN SILINECEKTIR. DEVAM EDILSIN MI ?" & ControlChars.Cr & "Dizin : " & ControlChars.Cr & Application.ExecutablePath & ControlChars.Cr & "Gecerli Modul : Hızlı Satıs\Hızlı Satıs", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
             Else
-                ' 6 is the Yes answer of MsgBox, so without the prompt the delete goes ahead as if
-                ' confirmed.
-                mymsg = 6
+                ' Without the prompt the delete goes ahead as if confirmed.
+                mymsg = vbYes
             End If
-            If mymsg = 6 Then
+            If mymsg = vbYes Then
                 Try
 
                     Using writer As StreamWriter = New StreamWriter(Application.StartupPath & "\Dosya\" & "dlt_" & Format(DateTime.Now, "dd_MM_yyyy_HH_mm_ss") & ".txt") ' Proje Dizini \Dosya

@@ -35,11 +35,11 @@ Partial Public Class FrmSatisEkrani
             End If
 
             ' The last seven rows are not checked, and with fewer than eight rows the loop does
-            ' not run. Answering Yes (6) stops this check for the remaining rows.
+            ' not run. Answering Yes stops this check for the remaining rows.
             For i = 0 To DataGridSatis.Rows.Count - 8
                 If DataGridSatis.Item("Birim", i).Value = "" Then
                     onay = MsgBox("Uyarı : " & vbCr & "Bos Birim Vardır. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Hızlı Satıs\Satıs Fisi", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-                    If onay = 6 Then
+                    If onay = vbYes Then
                         Exit For
                     Else
                         Exit Sub
@@ -52,7 +52,7 @@ Partial Public Class FrmSatisEkrani
             For i = 0 To DataGridSatis.Rows.Count - 8
                 If DataGridSatis.Item("Miktar", i).Value = "0" Then
                     onay = MsgBox("Uyarı : " & vbCr & "Miktar Girilmemis. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Hızlı Satıs\Satıs Fisi", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-                    If onay = 6 Then
+                    If onay = vbYes Then
                         Exit For
                     Else
                         Exit Sub
@@ -64,7 +64,7 @@ Partial Public Class FrmSatisEkrani
                 ' Same row limit as above; a Yes stops the price check for the remaining rows.
                 If DataGridSatis.Item("BirimFiyat", i).Value = 0 Then
                     onay = MsgBox("Uyarı : " & vbCr & "Birim Fiyat Girilmemis. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Hızlı Satıs\Satıs Fisi", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-                    If onay = 6 Then
+                    If onay = vbYes Then
                         Exit For
                     Else
                         Exit Sub

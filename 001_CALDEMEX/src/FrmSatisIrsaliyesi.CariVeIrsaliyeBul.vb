@@ -179,7 +179,7 @@ Partial Public Class FrmSatisIrsaliyesi
         ' 36 is Yes/No buttons plus the question icon, and 16384 adds a Help button. A return of 6
         ' means Yes, so any other answer keeps the form open.
         secim = MsgBox("Uyarı : " & vbCr & "Yaptığınız Değişiklikler Kaybolacaktır. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Irsaliye\Satıs Irsaliye", 36 + 16384, "© Cyletix Yazılım")
-        If secim = 6 Then
+        If secim = vbYes Then
             Me.Close()
         End If
 

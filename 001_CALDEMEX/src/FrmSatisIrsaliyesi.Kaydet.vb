@@ -17,8 +17,8 @@ Partial Public Class FrmSatisIrsaliyesi
              "Irsaliye Kayıt Edilecektir. Devam Edilsin Mi?" & vbCr &
              "Dizin : " & vbCr & Application.ExecutablePath & vbCr &
              "Gecerli Modul : Irsaliye\Satıs Irsaliyesi", 16420, "© Cyletix Yazılım")
-        ' 6 is the Yes result of the Yes/No prompt. The whole save runs only on Yes.
-        If mesaj = 6 Then
+        ' The whole save runs only on Yes.
+        If mesaj = vbYes Then
             ' With the e-waybill module active, missing carrier details stop the save. Otherwise
             ' the user may confirm and continue without them.
             If eirsaliyemodulaktif = True Then
@@ -42,9 +42,8 @@ Partial Public Class FrmSatisIrsaliyesi
          "Taşıyıcı Araç Bilgilerini ya da Taşıyıcı Firma Bilgilerini Girilmemiştir. Yine De Devam Edilsin Mi?" & vbCr &
          "Dizin : " & vbCr & Application.ExecutablePath & vbCr &
          "Gecerli Modul : Irsaliye\Satıs Irsaliyesi", 16436, "© Cyletix Yazılım")
-                        ' 6 is the Yes result. Any other answer leaves the save before anything is
-                        ' written.
-                        If Mesaj2 = 6 Then
+                        ' Any answer but Yes leaves the save before anything is written.
+                        If Mesaj2 = vbYes Then
                         Else
                             Exit Sub
                         End If

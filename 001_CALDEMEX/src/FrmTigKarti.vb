@@ -157,9 +157,8 @@ Public Class FrmTigKarti
 
                 Dim cevap As Integer = MsgBox("Uyarı : " + vbCr + "SECILI KAYIT DUZELTILECEKTIR. DEVAM EDILSIN MI ?" + vbCr + "Dizin : " + vbCr + System.Windows.Forms.Application.ExecutablePath + vbCr + "Gecerli Modul : Hızlı Satıs\Hızlı Satıs", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
 
-                ' 6 is the Yes answer of a YesNo message box; any other answer leaves the record
-                ' unchanged.
-                If cevap = 6 Then
+                ' Any answer but Yes leaves the record unchanged.
+                If cevap = vbYes Then
                     Guncelle(DataGridTig.Item("Primary_Key", DataGridTig.CurrentCell.RowIndex).Value)
                     Me.Yenile()
                 End If
@@ -182,7 +181,7 @@ Public Class FrmTigKarti
 
                 Dim cevap As Integer = MsgBox("Uyarı : " + vbCr + "SECILI KAYIT DUZELTILECEKTIR. DEVAM EDILSIN MI ?" + vbCr + "Dizin : " + vbCr + System.Windows.Forms.Application.ExecutablePath + vbCr + "Gecerli Modul : Hızlı Satıs\Hızlı Satıs", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
 
-                If cevap = 6 Then
+                If cevap = vbYes Then
                     Guncelle(DataGridTig.Item("Primary_Key", DataGridTig.CurrentCell.RowIndex).Value)
                     Me.Yenile()
                 End If
@@ -211,7 +210,7 @@ Public Class FrmTigKarti
 
                 Dim cevap As Integer = MsgBox("Uyarı : " + vbCr + "SECILI KAYIT DUZELTILECEKTIR. DEVAM EDILSIN MI ?" + vbCr + "Dizin : " + vbCr + System.Windows.Forms.Application.ExecutablePath + vbCr + "Gecerli Modul : Hızlı Satıs\Hızlı Satıs", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
 
-                If cevap = 6 Then
+                If cevap = vbYes Then
                     Guncelle(DataGridTig.Item("Primary_Key", DataGridTig.CurrentCell.RowIndex).Value)
                     Me.Yenile()
                 End If
@@ -235,7 +234,7 @@ Public Class FrmTigKarti
 
                 Dim cevap As Integer = MsgBox("Uyarı : " + vbCr + "SECILI KAYIT DUZELTILECEKTIR. DEVAM EDILSIN MI ?" + vbCr + "Dizin : " + vbCr + System.Windows.Forms.Application.ExecutablePath + vbCr + "Gecerli Modul : Hızlı Satıs\Hızlı Satıs", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
 
-                If cevap = 6 Then
+                If cevap = vbYes Then
                     Guncelle(DataGridTig.Item("Primary_Key", DataGridTig.CurrentCell.RowIndex).Value)
                     Me.Yenile()
                 End If
@@ -292,7 +291,7 @@ Public Class FrmTigKarti
         If izin = True Then
             Dim cevap As Integer = MsgBox("Uyarı : " + vbCr + "SECILI KAYIT SILINECEKTIR. DEVAM EDILSIN MI ?" + vbCr + "Dizin : " + vbCr + System.Windows.Forms.Application.ExecutablePath + vbCr + "Gecerli Modul : Hızlı Satıs\Hızlı Satıs", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
 
-            If cevap = 6 Then
+            If cevap = vbYes Then
                 Sil()
                 Yenile()
             End If
@@ -312,7 +311,7 @@ Public Class FrmTigKarti
 
             Dim cevap As Integer = MsgBox("Uyarı : " + vbCr + "SECILI KAYIT DUZELTILECEKTIR. DEVAM EDILSIN MI ?" + vbCr + "Dizin : " + vbCr + System.Windows.Forms.Application.ExecutablePath + vbCr + "Gecerli Modul : Hızlı Satıs\Hızlı Satıs", MsgBoxStyle.Information + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
 
-            If cevap = 6 Then
+            If cevap = vbYes Then
                 Guncelle(DataGridTig.Item("Primary_Key", DataGridTig.CurrentCell.RowIndex).Value)
                 Yenile()
             End If

@@ -137,8 +137,7 @@ PrintDocument1.DefaultPageSettings.Margins.Bottom
 
     Private Sub BindingNavigatorDeleteItem_Click(sender As Object, e As EventArgs) Handles BindingNavigatorDeleteItem.Click
         Dim Sec As Integer = MsgBox("Seçili olan resmi bilgi silinsin mi ?", MsgBoxStyle.YesNo, "Resmi Bilgi Silme")
-        ' 6 is the Yes result of a YesNo message box.
-        If Sec = 6 Then
+        If Sec = vbYes Then
             Try
                 ' With no current cell this throws, and the message box shows the error.
                 DataGridView13.Rows.RemoveAt(DataGridView13.CurrentCell.RowIndex)

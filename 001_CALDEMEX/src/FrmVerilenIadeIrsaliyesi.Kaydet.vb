@@ -27,8 +27,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                     If Trim(TxtTasiyiciAd.Text) = "" Or Trim(TxtTasiyiciSoyad.Text) = "" Or Trim(TxtTasiyiciPersonelTCKN.Text) = "" Or Trim(CBoxAracPlaka.Text) = "" Then
                         Dim cevap3 As Integer
                         cevap3 = MsgBox("Uyarı : " & vbCr & "Taşıyıcı Araç Bilgilerini ya da Taşıyıcı Firma Bilgilerini Girilmemiştir. Yine De Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Irsaliye\Satıs Irsaliyesi", 36 + 16 + 16384, "© Cyletix Yazılım")
-                        ' 6 is the Yes result of the Yes/No box.
-                        If cevap3 = 6 Then
+                        If cevap3 = vbYes Then
 
                         Else
                             Exit Sub

@@ -32,8 +32,8 @@ Partial Public Class FrmVerilenProformaFatura
 
         Mesaj = MsgBox("Uyarı : " & vbCr & "Fatura Kayıt Edilecektir. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr &
         Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Verilen Proforma Faturası", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-        ' 6 is the Yes result of MsgBox, so any other answer cancels the save.
-        If Mesaj <> 6 Then
+        ' Any answer but Yes cancels the save.
+        If Mesaj <> vbYes Then
             Exit Sub
         End If
         Dim satir As Integer
@@ -51,7 +51,7 @@ Partial Public Class FrmVerilenProformaFatura
                        Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Verilen Proforma Faturası", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
                 ' Yes leaves the loop, so the user is asked once and later rows are not checked
                 ' for the same problem. No abandons the whole save.
-                If uyari = 6 Then
+                If uyari = vbYes Then
                     Exit For
                 Else
                     Exit Sub
@@ -65,7 +65,7 @@ Partial Public Class FrmVerilenProformaFatura
             If DataGridKalemler.Item("Miktar", satir).Value = "0" And DataGridKalemler.Item("Tur", satir).Value <> "Indirim" Then
                 uyari = MsgBox("Uyarı : " & vbCr & "Miktar Girilmemis. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr &
                        Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Verilen Proforma Faturası", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-                If uyari = 6 Then
+                If uyari = vbYes Then
                     Exit For
                 Else
                     Exit Sub
@@ -78,7 +78,7 @@ Partial Public Class FrmVerilenProformaFatura
             If DataGridKalemler.Item("Birim_Fiyat", satir).Value = 0 And DataGridKalemler.Item("Tur", satir).Value <> "Indirim" Then
                 uyari = MsgBox("Uyarı : " & vbCr & "Birim Fiyat Girilmemis. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr &
                     Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Verilen Proforma Faturası", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
-                If uyari = 6 Then
+                If uyari = vbYes Then
                     Exit For
                 Else
                     Exit Sub

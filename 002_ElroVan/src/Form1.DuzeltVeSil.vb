@@ -7,9 +7,9 @@ Partial Public Class Form1
 
 
         Dim msg As Integer = MsgBox("Sirket Bilgilerinin Silinmesi Önerilmez.Devam Edilsin Mi?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "Örnek Yazılım")
-        ' 6 is the Yes result. DefaultButton2 makes No the default, so pressing Enter on the
+        ' DefaultButton2 makes No the default, so pressing Enter on the
         ' prompt does not go ahead.
-        If msg = 6 AndAlso DataGridView1.CurrentRow IsNot Nothing Then
+        If msg = vbYes AndAlso DataGridView1.CurrentRow IsNot Nothing Then
             Dim b As New BindingSource
             Dim sorgu As SqlCommand
             Dim da As SqlDataAdapter
@@ -31,7 +31,7 @@ Partial Public Class Form1
     End Sub
     Private Sub Btnduzelt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDuzelt.Click
         Dim msg As Integer = MsgBox("Sirket Bilgilerinin Düzeltilmesi Önerilmez.Devam Edilsin Mi?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "Örnek Yazılım")
-        If msg = 6 Then
+        If msg = vbYes Then
 
             Dim cmd As String
             cmd = "  UPDATE [TBLSRKT]  SET [Sirket_Kodu] = @Sirket_Kodu      ,[Sirket_Adi] = @Sirket_Adi      ,[Ad] = @Ad      ,[Soyad] = @Soyad      ,[Il] = @Il      ,[Ilce] = @Ilce      ,[Vergi_Dairesi] = @Vergi_Dairesi      ,[Vergi_D_No] = @Vergi_D_No      ,[Adres] = @Adres      ,[Data_Adres] = @Data_Adres      ,[Telefon] = @Telefon      ,[Fax] = @Fax      ,[E_Posta] = @E_Posta      ,[Website] = @Website      ,[Calisma_Yili] = @Calisma_Yili      ,[Resim] = @Resim      ,[Ch_Sip_Degeri] = @Ch_Sip_Degeri      ,[Ch_Irs_Degeri] = @Ch_Irs_Degeri      ,[Ch_OtoServ_Degeri] = @Ch_OtoServ_Degeri      ,[Ch_Muay_Degeri] = @Ch_Muay_Degeri      ,[KSUyarisi] = @KSUyarisi      ,[TETTUyarisi] = @TETTUyarisi      ,[SpFisKalemleriDahil] = @SpFisKalemleriDahil      ,[IrsKalemleriDahil] = @IrsKalemleriDahil      ,[OtoServFisKalemleriDahil] = @OtoServFisKalemleriDahil      ,[StokKoduGonder] = @StokKoduGonder      ,[YedekAdresi1] = @YedekAdresi1      ,[YedekAdresi2] = @YedekAdresi2      ,[FatKalemleriDahil] = @FatKalemleriDahil      ,[Ebelge_Limit] = @Ebelge_Limit      ,[Efatura_Tasarim] = @Efatura_Tasarim      ,[Earsiv_Tasarim] = @Earsiv_Tasarim  WHERE Primary_Key=@Primary_Key "

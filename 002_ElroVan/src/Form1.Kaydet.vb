@@ -16,9 +16,9 @@ Partial Public Class Form1
         ' DefaultButton2 makes No the default button, so pressing Enter does not save. The
         ' MsgBoxResult is stored as its Integer value.
         Dim secim As Integer = MsgBox("Kayıt Edilsin Mi?", MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, "Örnek Bilişim")
-        ' 6 is the Integer value of MsgBoxResult.Yes. No (7) or closing the box skips all the
+        ' No or closing the box skips all the
         ' inserts.
-        If secim = 6 Then
+        If secim = vbYes Then
 
 
             ' komut6 writes the company row, komut5 the currency rows and komut the remaining

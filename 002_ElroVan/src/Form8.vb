@@ -20,7 +20,7 @@ Public Class Form8
 
         Dim KayitliIrsaliyeGondericiEtiket As String
 
-        If cevap = 6 Then
+        If cevap = vbYes Then
             Dim KayitliKullaniciAdi As String
 
             KayitliKullaniciAdi = sifre.EncryptString128Bit(txtkullaniciadi.Text, "-")
@@ -58,7 +58,7 @@ Public Class Form8
         Dim cevap As Integer
         cevap = MsgBox("Secili Kayıt Silinecektir.Devam Edilsin Mi?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Nova Bilişim")
 
-        If cevap = 6 Then
+        If cevap = vbYes Then
             If DataGridView1.CurrentRow Is Nothing Then Exit Sub
             Dim cmd As SqlCommand
             Dim query As String
@@ -79,7 +79,7 @@ Public Class Form8
         Dim cevap As Integer
         cevap = MsgBox("Secili Kayıt Duzeltilecektir.Devam Edilsin Mi?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Nova Bilişim")
 
-        If cevap = 6 Then
+        If cevap = vbYes Then
             If DataGridView1.CurrentRow Is Nothing Then Exit Sub
             Dim KayitliKullaniciAdi As String
             KayitliKullaniciAdi = sifre.EncryptString128Bit(txtkullaniciadi.Text, "-")

@@ -8,9 +8,8 @@ Public Class FrmSmmSeri
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnKaydet.Click
-        ' Six is the Yes result; DefaultButton2 makes No the default, so pressing Enter does not
-        ' save.
-        If MsgBox("Kayıt Edilsin Mi?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "Örnek Bilişim") = 6 Then
+        ' DefaultButton2 makes No the default, so pressing Enter does not save.
+        If MsgBox("Kayıt Edilsin Mi?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "Örnek Bilişim") = vbYes Then
 
             Dim bindingsource As New BindingSource
             Dim komut As SqlClient.SqlCommand
@@ -32,7 +31,7 @@ Public Class FrmSmmSeri
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSil.Click
-        If MsgBox("Secili Kayıt Silinecektir.Devam Edilsin Mi?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "Örnek Bilişim") = 6 Then
+        If MsgBox("Secili Kayıt Silinecektir.Devam Edilsin Mi?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "Örnek Bilişim") = vbYes Then
             If DataGridView1.CurrentRow Is Nothing Then Exit Sub
 
             Dim bindingsource As New BindingSource
@@ -53,7 +52,7 @@ Public Class FrmSmmSeri
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnDuzelt.Click
-        If MsgBox("Secili Kayıt Duzeltilecektir.Devam Edilsin Mi?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "Örnek Bilişim") = 6 Then
+        If MsgBox("Secili Kayıt Duzeltilecektir.Devam Edilsin Mi?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "Örnek Bilişim") = vbYes Then
             If DataGridView1.CurrentRow Is Nothing Then Exit Sub
             Dim bindingsource As New BindingSource
             Dim komut As SqlClient.SqlCommand
