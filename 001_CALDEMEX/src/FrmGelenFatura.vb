@@ -115,13 +115,13 @@ Public Class FrmGelenFatura
 
 
             Dim sorgu = "SELECT top 1 * FROM TBLCARI WHERE Vergi_Kimlik_No=@VergiNo "
-            Dim Thismd As New SqlClient.SqlCommand(sorgu, baglanti)
-            Thismd.Connection = baglanti
-            Thismd.CommandText = sorgu
+            Dim komut As New SqlClient.SqlCommand(sorgu, baglanti)
+            komut.Connection = baglanti
+            komut.CommandText = sorgu
             ' A missing tax number is sent as an empty string, so the lookup still runs and ends
             ' in the not-registered message.
-            Thismd.Parameters.AddWithValue("@VergiNo", If(itemm.sender.vkn_tckn, ""))
-            Dim RSi As SqlClient.SqlDataReader = Thismd.ExecuteReader
+            komut.Parameters.AddWithValue("@VergiNo", If(itemm.sender.vkn_tckn, ""))
+            Dim RSi As SqlClient.SqlDataReader = komut.ExecuteReader
             If RSi.Read = True Then
                 'CariTipi
                 FrmAlimFaturasi.txtcarikod.Text = RSi("Cari_Kod").ToString
@@ -185,11 +185,11 @@ Public Class FrmGelenFatura
             FrmAlinanIadeFaturasi.DtFaturaTarihi.Value = itemm.issue_date
 
             Dim sorgu = "SELECT top 1 * FROM TBLCARI WHERE Vergi_Kimlik_No=@VergiNo "
-            Dim Thismd As New SqlClient.SqlCommand(sorgu, baglanti)
-            Thismd.Connection = baglanti
-            Thismd.CommandText = sorgu
-            Thismd.Parameters.AddWithValue("@VergiNo", If(itemm.sender.vkn_tckn, ""))
-            Dim RSi As SqlClient.SqlDataReader = Thismd.ExecuteReader
+            Dim komut As New SqlClient.SqlCommand(sorgu, baglanti)
+            komut.Connection = baglanti
+            komut.CommandText = sorgu
+            komut.Parameters.AddWithValue("@VergiNo", If(itemm.sender.vkn_tckn, ""))
+            Dim RSi As SqlClient.SqlDataReader = komut.ExecuteReader
             If RSi.Read = True Then
                 'CariTipi
                 FrmAlinanIadeFaturasi.txtcarikod.Text = RSi("Cari_Kod").ToString

@@ -702,12 +702,12 @@ Partial Public Class FrmSayimGirisi
         Panel3.Visible = False
     End Sub
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        Dim Dpskaytara As Integer
-        Dpskaytara = CInt(Sorgu_Degeri("SELECT COUNT(Depo_Kodu) AS ksayi FROM TBLDPSABIT WHERE Sirket_Kodu=@Sirket_Kodu", 0, _
+        Dim depoSayisi As Integer
+        depoSayisi = CInt(Sorgu_Degeri("SELECT COUNT(Depo_Kodu) AS ksayi FROM TBLDPSABIT WHERE Sirket_Kodu=@Sirket_Kodu", 0, _
                                         New SqlClient.SqlParameter("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)))
         ' The warehouse is filled in only when the company has exactly one. Otherwise the user
         ' picks it with Button20.
-        If Dpskaytara = 1 Then
+        If depoSayisi = 1 Then
             TextBox26.Text = CStr(Sorgu_Degeri("SELECT Depo_Kodu FROM TBLDPSABIT WHERE Sirket_Kodu=@Sirket_Kodu", "", _
                                                New SqlClient.SqlParameter("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)))
 

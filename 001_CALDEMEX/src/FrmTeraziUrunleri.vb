@@ -97,8 +97,8 @@ Public Class FrmTeraziUrunleri
                         ' PLU_Tipi outside 1 and 2 comes back NULL from the query, and CStr then
                         ' throws on that row.
                         Dim sonuc() As String = Veri.Split(New String() {"(", ")"}, StringSplitOptions.None)
-                        Dim didisi As Integer = Integer.Parse(sonuc(1))
-                        komut.Parameters.Add("@ID004", OleDbType.Integer).Value = didisi
+                        Dim pluTipi As Integer = Integer.Parse(sonuc(1))
+                        komut.Parameters.Add("@ID004", OleDbType.Integer).Value = pluTipi
                         komut.Parameters.Add("@ID005", OleDbType.Integer).Value = 0
                         ' The price is turned into an integer count of hundredths by multiplying
                         ' the decimal by 100, so 11.80 is sent as 1180 under any culture.

@@ -1457,8 +1457,7 @@ Module Module1
         If response.Content.Contains("Belirtilen koşullara uygun belge bulunamadı.") Then
             MsgBox("Gelen Fatura Yok")
         Else
-            Dim jiss As New JavaScriptSerializer
-            Return jiss.Deserialize(Of GelenFatura.GelenFaturalar)(response.Content)
+            Return New JavaScriptSerializer().Deserialize(Of GelenFatura.GelenFaturalar)(response.Content)
         End If
 
 

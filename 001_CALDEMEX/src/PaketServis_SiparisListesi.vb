@@ -392,21 +392,21 @@ Public Class PaketServis_SiparisListesi
         datedeger_al("SELECT Convert(datetime, convert(varchar, Tarih, 105)+' '+ convert(varchar, zaman, 24)) as Zaman FROM [TBL_HSGFIS]  with(nolock) WHERE Cari_Adi='" & tirnakDuzelt(cariadi) & "' AND Fis_No='" & tirnakDuzelt(fisno) & "' AND Sirket_Kodu='" & tirnakDuzelt(FrmGiris.txtsubekodu.Text) & "' ", "zaman", Now, nowZaman)
         MetroLabel1.Text = "Son Sip.Zamanı : " & nowZaman
         Dim TBLHSHR As New DataTable
-        Dim SQAA21 As String
+        Dim sorgu As String
         ' KdvliBirimFiyat adds Kdv percent to Birim_Fiyat, for example 50 + (50 × 18) / 100 = 59.
         ' Lines are joined on both Fis_No and transaction number, and only lines with F='0' are kept.
-        SQAA21 = " SELECT     dbo.TBL_HSDFIS.Kdv, dbo.TBL_HSDFIS.Barkod_Kodu, dbo.TBL_HSDFIS.Stok_Adi, dbo.TBL_HSDFIS.Miktar, dbo.TBL_HSDFIS.Birim, (dbo.TBL_HSDFIS.Birim_Fiyat+((dbo.TBL_HSDFIS.Birim_Fiyat*dbo.TBL_HSDFIS.Kdv)/100 )) as KdvliBirimFiyat, " &
+        sorgu = " SELECT     dbo.TBL_HSDFIS.Kdv, dbo.TBL_HSDFIS.Barkod_Kodu, dbo.TBL_HSDFIS.Stok_Adi, dbo.TBL_HSDFIS.Miktar, dbo.TBL_HSDFIS.Birim, (dbo.TBL_HSDFIS.Birim_Fiyat+((dbo.TBL_HSDFIS.Birim_Fiyat*dbo.TBL_HSDFIS.Kdv)/100 )) as KdvliBirimFiyat, " &
                  "                      dbo.TBL_HSDFIS.Kdvli_Tutar " &
                  " FROM         dbo.TBL_HSDFIS INNER JOIN " &
                  "                      dbo.TBLHSBLIST ON dbo.TBL_HSDFIS.Fis_No = dbo.TBLHSBLIST.Fis_No AND dbo.TBL_HSDFIS.IslemNo = dbo.TBLHSBLIST.IslemNo " &
                  " WHERE     (dbo.TBL_HSDFIS.F = '0') AND (dbo.TBLHSBLIST.Fis_No = @Fis_No) AND (dbo.TBLHSBLIST.Cari_Adi = @Cari_Adi) AND (dbo.TBLHSBLIST.Sirket_Kodu = @Sirket_Kodu) "
 
-        Dim DA44A As New SqlDataAdapter(SQAA21, baglanti)
-        DA44A.SelectCommand.Parameters.AddWithValue("@Fis_No", If(fisno, ""))
-        DA44A.SelectCommand.Parameters.AddWithValue("@Cari_Adi", If(cariadi, ""))
-        DA44A.SelectCommand.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
+        Dim da As New SqlDataAdapter(sorgu, baglanti)
+        da.SelectCommand.Parameters.AddWithValue("@Fis_No", If(fisno, ""))
+        da.SelectCommand.Parameters.AddWithValue("@Cari_Adi", If(cariadi, ""))
+        da.SelectCommand.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
 
-        DA44A.Fill(TBLHSHR)
+        da.Fill(TBLHSHR)
         DataGridView1.DataSource = TBLHSHR
         ' These names must match the SELECT aliases. An unknown name gives Nothing here, and
         ' setting a property on it throws.
