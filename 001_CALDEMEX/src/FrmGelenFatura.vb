@@ -114,14 +114,14 @@ Public Class FrmGelenFatura
             FrmAlimFaturasi.Groupefatura.Visible = True
 
 
-            Dim aryaZa = "SELECT top 1 * FROM TBLCARI WHERE Vergi_Kimlik_No=@VergiNo "
-            Dim Thismd As New SqlClient.SqlCommand(aryaZa, baglanti)
-            Thismd.Connection = baglanti
-            Thismd.CommandText = aryaZa
+            Dim sorgu = "SELECT top 1 * FROM TBLCARI WHERE Vergi_Kimlik_No=@VergiNo "
+            Dim komut As New SqlClient.SqlCommand(sorgu, baglanti)
+            komut.Connection = baglanti
+            komut.CommandText = sorgu
             ' A missing tax number is sent as an empty string, so the lookup still runs and ends
             ' in the not-registered message.
-            Thismd.Parameters.AddWithValue("@VergiNo", If(itemm.sender.vkn_tckn, ""))
-            Dim RSi As SqlClient.SqlDataReader = Thismd.ExecuteReader
+            komut.Parameters.AddWithValue("@VergiNo", If(itemm.sender.vkn_tckn, ""))
+            Dim RSi As SqlClient.SqlDataReader = komut.ExecuteReader
             If RSi.Read = True Then
                 'CariTipi
                 FrmAlimFaturasi.txtcarikod.Text = RSi("Cari_Kod").ToString
@@ -184,12 +184,12 @@ Public Class FrmGelenFatura
             FrmAlinanIadeFaturasi.txtfaturano.Text = itemm.id
             FrmAlinanIadeFaturasi.DtFaturaTarihi.Value = itemm.issue_date
 
-            Dim aryaZa = "SELECT top 1 * FROM TBLCARI WHERE Vergi_Kimlik_No=@VergiNo "
-            Dim Thismd As New SqlClient.SqlCommand(aryaZa, baglanti)
-            Thismd.Connection = baglanti
-            Thismd.CommandText = aryaZa
-            Thismd.Parameters.AddWithValue("@VergiNo", If(itemm.sender.vkn_tckn, ""))
-            Dim RSi As SqlClient.SqlDataReader = Thismd.ExecuteReader
+            Dim sorgu = "SELECT top 1 * FROM TBLCARI WHERE Vergi_Kimlik_No=@VergiNo "
+            Dim komut As New SqlClient.SqlCommand(sorgu, baglanti)
+            komut.Connection = baglanti
+            komut.CommandText = sorgu
+            komut.Parameters.AddWithValue("@VergiNo", If(itemm.sender.vkn_tckn, ""))
+            Dim RSi As SqlClient.SqlDataReader = komut.ExecuteReader
             If RSi.Read = True Then
                 'CariTipi
                 FrmAlinanIadeFaturasi.txtcarikod.Text = RSi("Cari_Kod").ToString

@@ -75,7 +75,7 @@ Public Class FrmKasaIslemleri
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub Form58_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmKasaIslemleri_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CBoxKasa.DataSource = Kasalar()
         CBoxKasa.DisplayMember = "Kasa_Adi"
         CBoxKasa.ValueMember = "Kasa_Kodu"
@@ -361,9 +361,9 @@ Public Class FrmKasaIslemleri
             Else
                 Durum = islem = "HIZLI SATIS FISI"
                 If Durum = True Then
-                    Dim nyaklasilacaksatis As Boolean = False
-                    TeraziPortBilgileriGetir(nyaklasilacaksatis)
-                    If nyaklasilacaksatis = False Then
+                    Dim parametreTamMi As Boolean = False
+                    TeraziPortBilgileriGetir(parametreTamMi)
+                    If parametreTamMi = False Then
                         MsgBox("Lütfen Hızlı Satış Parametrelerini Düzenleyiniz.", MsgBoxStyle.Exclamation, "Cyletix Yazılım")
                         Exit Sub
                     End If
@@ -572,7 +572,7 @@ Public Class FrmKasaIslemleri
     Private Sub SilToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SilToolStripMenuItem.Click
         Dim sonuc As Integer
         sonuc = MsgBox("Uyarı : " & vbCr & "Seçili Kayıt Tüm Baglantıları ile Silinecektir. Devam Edilsin Mi ?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Kasa\Kasa İşlemleri", vbYesNo + vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
-        If sonuc = 6 Then
+        If sonuc = vbYes Then
             If DataGridKasaIslemler.CurrentCell Is Nothing Then Exit Sub
             Dim secilenfis As String = DataGridKasaIslemler.Item("Islem_No", DataGridKasaIslemler.CurrentCell.RowIndex).Value
             Dim deletekomutu As String = "SET XACT_ABORT ON BEGIN TRAN" & vbCr &

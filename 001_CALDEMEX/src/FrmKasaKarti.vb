@@ -79,9 +79,8 @@ Public Class FrmKasaKarti
             komut2.ExecuteNonQuery()
             Numara_Kaydet(seri, kod1, ayrac, kod2, "KASA ISLEM NO", FrmGiris.txtsubekodu.Text)
         Else
-            ' MsgBox returns 6 for Yes.
             uyari = MsgBox("Kasa Bilgileri Düzeltilecektir. Devam Edilsin Mi?", vbYesNo, "Kasa Düzeltme")
-            If uyari = 6 Then
+            If uyari = vbYes Then
 
                 ' Two statements in one batch, both matched on the old code and the company, so a
                 ' rename also moves the ledger rows. Address and currency are not changed on edit.
@@ -153,14 +152,14 @@ Public Class FrmKasaKarti
         Label4.ForeColor = Color.Black
         TextBox4.BackColor = Color.White
     End Sub
-    Private Sub Form56_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmKasaKarti_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
     End Sub
     Dim seri As String
     Dim kod1 As String
     Dim ayrac As String
     Dim kod2 As String
-    Private Sub Form56_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmKasaKarti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The box code is stored at load, so closing with Iptal still uses up that number. The
         ' currency list is bound only for a new box.
         If kasakodu = "" Then

@@ -1457,9 +1457,7 @@ Module Module1
         If response.Content.Contains("Belirtilen koşullara uygun belge bulunamadı.") Then
             MsgBox("Gelen Fatura Yok")
         Else
-            Dim jiss As New JavaScriptSerializer
-            Dim faturalar As GelenFatura.GelenFaturalar = jiss.Deserialize(Of GelenFatura.GelenFaturalar)(response.Content)
-            Return faturalar
+            Return New JavaScriptSerializer().Deserialize(Of GelenFatura.GelenFaturalar)(response.Content)
         End If
 
 
@@ -1513,8 +1511,7 @@ Module Module1
         request.AddHeader("dev-code", developerCode)
 
         Dim response As IRestResponse = Client.Execute(request)
-        Dim cevap As ResponseModel.Mim_CustomerCheckResponse() = New JavaScriptSerializer().Deserialize(Of ResponseModel.Mim_CustomerCheckResponse())(response.Content)
-        Return cevap
+        Return New JavaScriptSerializer().Deserialize(Of ResponseModel.Mim_CustomerCheckResponse())(response.Content)
     End Function
 
     Public Function Mim_EFaturaDurumSorgula(Uuid As String) As ResponseModel.Mim_EFaturaDurumSonucu
@@ -1523,8 +1520,7 @@ Module Module1
         request.AddHeader("dev-code", developerCode)
 
         Dim response As IRestResponse = Client.Execute(request)
-        Dim cevap As ResponseModel.Mim_EFaturaDurumSonucu = New JavaScriptSerializer().Deserialize(Of ResponseModel.Mim_EFaturaDurumSonucu)(response.Content)
-        Return cevap
+        Return New JavaScriptSerializer().Deserialize(Of ResponseModel.Mim_EFaturaDurumSonucu)(response.Content)
     End Function
     Public Function Mim_EArsivDurumSorgula(Uuid As String) As ResponseModel.Mim_EFaturaDurumSonucu
         Dim request As RestRequest = SetHeaders(String.Format("/earchive/{0}/status", Uuid), "application/json")
@@ -1532,8 +1528,7 @@ Module Module1
         request.AddHeader("dev-code", developerCode)
 
         Dim response As IRestResponse = Client.Execute(request)
-        Dim cevap As ResponseModel.Mim_EFaturaDurumSonucu = New JavaScriptSerializer().Deserialize(Of ResponseModel.Mim_EFaturaDurumSonucu)(response.Content)
-        Return cevap
+        Return New JavaScriptSerializer().Deserialize(Of ResponseModel.Mim_EFaturaDurumSonucu)(response.Content)
     End Function
     Public Function KontorSorgula() As ResponseModel.KontorDurumu
         Dim request As RestRequest = SetHeaders("/invoicing/balance", "application/json")
@@ -1541,8 +1536,7 @@ Module Module1
         request.AddHeader("dev-code", developerCode)
 
         Dim response As IRestResponse = Client.Execute(request)
-        Dim cevap As ResponseModel.KontorDurumu = New JavaScriptSerializer().Deserialize(Of ResponseModel.KontorDurumu)(response.Content)
-        Return cevap
+        Return New JavaScriptSerializer().Deserialize(Of ResponseModel.KontorDurumu)(response.Content)
     End Function
 
 
@@ -1790,18 +1784,18 @@ Module Module1
     ''' </summary>
     Function EarsivNo_Olustur(ByVal tarih As String, ByVal okcserino As String)
         Dim normalstr As String
-        Dim strfrmateorg As String
+        Dim sorgu As String
 
         If okcserino = "" Then
-            strfrmateorg = "SELECT * FROM TBLEARSSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=0 order by Tarih desc"
+            sorgu = "SELECT * FROM TBLEARSSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=0 order by Tarih desc"
 
         Else
-            strfrmateorg = "SELECT * FROM TBLEARSSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=1 AND Okcserino=@okcserino order by Tarih desc"
+            sorgu = "SELECT * FROM TBLEARSSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=1 AND Okcserino=@okcserino order by Tarih desc"
         End If
 
-        Dim cmd1 As New SqlClient.SqlCommand(strfrmateorg, baglanti)
+        Dim cmd1 As New SqlClient.SqlCommand(sorgu, baglanti)
         cmd1.Connection = baglanti
-        cmd1.CommandText = strfrmateorg
+        cmd1.CommandText = sorgu
         cmd1.Parameters.AddWithValue("@tarih", If(tarih, ""))
         cmd1.Parameters.AddWithValue("@okcserino", If(okcserino, ""))
         Using dr1 As SqlDataReader = cmd1.ExecuteReader()
@@ -1831,18 +1825,18 @@ Module Module1
     ''' </summary>
     Function EFaturaNo_Olustur(ByVal tarih As String, ByVal okcserino As String)
         Dim normalstr As String
-        Dim strfrmateorg As String
+        Dim sorgu As String
 
         If okcserino = "" Then
-            strfrmateorg = "SELECT * FROM TBLEFATSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=0 order by Tarih desc"
+            sorgu = "SELECT * FROM TBLEFATSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=0 order by Tarih desc"
 
         Else
-            strfrmateorg = "SELECT * FROM TBLEFATSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=1 AND Okcserino=@okcserino order by Tarih desc"
+            sorgu = "SELECT * FROM TBLEFATSERI WHERE convert(datetime,@tarih,104) >=Tarih AND Yil=YEAR(convert(datetime,@tarih,104)) AND Okc=1 AND Okcserino=@okcserino order by Tarih desc"
         End If
 
-        Dim cmd1 As New SqlClient.SqlCommand(strfrmateorg, baglanti)
+        Dim cmd1 As New SqlClient.SqlCommand(sorgu, baglanti)
         cmd1.Connection = baglanti
-        cmd1.CommandText = strfrmateorg
+        cmd1.CommandText = sorgu
         cmd1.Parameters.AddWithValue("@tarih", If(tarih, ""))
         cmd1.Parameters.AddWithValue("@okcserino", If(okcserino, ""))
         Using dr1 As SqlDataReader = cmd1.ExecuteReader()
