@@ -10,9 +10,9 @@ Partial Public Class FrmAlimFaturasi
     ''' </summary>
     Public Sub kaydet()
         If Len(txtcarikod.Text) = 0 Then
-            MsgBox("Lütfen Cari Seçiniz...", 0, "Cyletix Yazılım")
+            MsgBox("Lütfen Cari Seçiniz...", MsgBoxStyle.OkOnly, "Cyletix Yazılım")
         ElseIf Len(txtfaturano.Text) = 0 Then
-            MsgBox("Lütfen Fatura No Giriniz...", 0, "Cyletix Yazılım")
+            MsgBox("Lütfen Fatura No Giriniz...", MsgBoxStyle.OkOnly, "Cyletix Yazılım")
         Else
             Dim onay As Integer
             onay = MsgBox("Uyarı : " & vbCr & "Fatura Kayıt Edilecektir. Devam Edilsin Mi?" & vbCr &
@@ -428,11 +428,11 @@ Partial Public Class FrmAlimFaturasi
                         Try
                             Dim UblStr As String = Mim_GetInvoicePdfRequest(txtETTN.Text, txtfaturano.Text, False, True)
                         Catch ex As Exception
-                            MsgBox("Fatura Indirilemedi. " & ex.Message, 0, "EFatura")
+                            MsgBox("Fatura Indirilemedi. " & ex.Message, MsgBoxStyle.OkOnly, "EFatura")
 
                         End Try
                     Else
-                        MsgBox("Fatura İçe Aktarıldı Olarak İşaretlenemdi!", 0, "Fatura İşaretle")
+                        MsgBox("Fatura İçe Aktarıldı Olarak İşaretlenemdi!", MsgBoxStyle.OkOnly, "Fatura İşaretle")
                     End If
 
                 End If

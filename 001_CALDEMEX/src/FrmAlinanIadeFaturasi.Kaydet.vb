@@ -567,11 +567,11 @@ Partial Public Class FrmAlinanIadeFaturasi
 
 
                 Catch ex As Exception
-                    MsgBox("Fatura Indirilemedi. " & ex.Message, 0, "EFatura")
+                    MsgBox("Fatura Indirilemedi. " & ex.Message, MsgBoxStyle.OkOnly, "EFatura")
                 End Try
 
             Else
-                MsgBox("Fatura İçe Aktarıldı Olarak İşaretlenemdi!", 0, "Fatura İşaretle")
+                MsgBox("Fatura İçe Aktarıldı Olarak İşaretlenemdi!", MsgBoxStyle.OkOnly, "Fatura İşaretle")
             End If
         End If
 

@@ -176,7 +176,7 @@ Public Class FrmGrupListesi
 
     Private Sub DataGridView1_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyDown
         ' 13 is the Enter key.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             Gonder()
         End If
     End Sub
@@ -249,7 +249,7 @@ Public Class FrmGrupListesi
                 Grup_KoduAra()
             End If
         End If
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             Gonder()
         End If
     End Sub
@@ -272,7 +272,7 @@ Public Class FrmGrupListesi
                 Grup_AdiAra()
             End If
         End If
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             Gonder()
         End If
     End Sub
@@ -295,7 +295,7 @@ Public Class FrmGrupListesi
                 Aciklama_Ara()
             End If
         End If
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             Gonder()
         End If
     End Sub

@@ -736,7 +736,7 @@ Public Sub Excel_Oku()
 
 
             Next
-            MsgBox("Güncelleme İşlemi Başarıyla Tamamlanmıştır", 64, "Cyletix Yazılım")
+            MsgBox("Güncelleme İşlemi Başarıyla Tamamlanmıştır", MsgBoxStyle.Information, "Cyletix Yazılım")
             ' Both grids are emptied, so the mappings must be typed again before the next run.
             DataGridAlanlarFiyat.Rows.Clear()
             DataGridStoklar.Rows.Clear()

@@ -46,7 +46,7 @@ Partial Public Class FrmVerilenProformaFatura
 
     Private Sub TextBox62_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox62.KeyDown
         ' Key code 13 is Enter, which ends a typed or scanned barcode.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             barkodkoduara(TextBox62.Text)
         End If
     End Sub

@@ -230,7 +230,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
             strdeger_al("Select RTRIM(Fatura_No) AS Fatura_No From TBL_SGFATURA where RTRIM(Fatura_No)='" & Replace(txtfaturano.Text, "'", "''") & "' AND Cari_Kodu='" & Replace(txtcarikod.Text, "'", "''") & "' AND F='0' AND Sirket_Kodu='" & Replace(FrmGiris.txtsubekodu.Text, "'", "''") & "'", "Fatura_No", "-1", yenifatura)
             If RTrim(txtfaturano.Text) = yenifatura Then
                 ' 16 is the critical-error icon style.
-                MsgBox(txtfaturano.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", 16)
+                MsgBox(txtfaturano.Text & " NO DAHA ONCE SECILI CARIYE KAYIT EDILMISTIR, LUTFEN DEGISTIRINIZ", MsgBoxStyle.Critical)
                 txtfaturano.BackColor = Color.Red
                 txtfaturano.ForeColor = Color.Black
                 uyarildimi = True
