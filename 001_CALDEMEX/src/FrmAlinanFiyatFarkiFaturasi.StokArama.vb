@@ -131,7 +131,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
                 For Each satirlar As DataGridViewRow In Me.DataGridkalemler.Rows
                     If Trim(satirlar.Cells("Barkod_Kodu").Value) = Trim(urunkodu) Then
                         satirlar.Cells("Miktar").Value = satirlar.Cells("Miktar").Value + carp
-                        TextBox63.Text = CInt(1)
+                        TextBox63.Text = 1
                         TextBox62.SelectionStart = 0
                         TextBox62.SelectionLength = 100
                         TextBox62.Focus()
@@ -193,7 +193,7 @@ Partial Public Class FrmAlinanFiyatFarkiFaturasi
 
                 ' Resets the quantity to 1 and selects the barcode box text, so the next scan
                 ' replaces it.
-                TextBox63.Text = CInt(1)
+                TextBox63.Text = 1
                 TextBox62.SelectionStart = 0
                 TextBox62.SelectionLength = 100
                 TextBox62.Focus()

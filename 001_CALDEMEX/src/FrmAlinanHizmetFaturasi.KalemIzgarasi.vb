@@ -323,10 +323,10 @@ Partial Public Class FrmAlinanHizmetFaturasi
         ' The icon is redrawn at (10, 5), 16 by 16, on every paint of the grid, over the top-left
         ' corner.
         e.Graphics.DrawIcon(System.Drawing.SystemIcons.Information,
-               New System.Drawing.Rectangle(CInt(10),
-                                            CInt(5),
-                                            CInt(16),
-                                            CInt(16)))
+               New System.Drawing.Rectangle(10,
+                                            5,
+                                            16,
+                                            16))
     End Sub
 
 

@@ -87,7 +87,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                 komut.Parameters.AddWithValue("@Stok_Kodu", Convert.ToString(DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value))
                 komut.Parameters.AddWithValue("@Stok_Adi", Convert.ToString(DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value))
                 ' Every query on this form is scoped to the company code from the login form.
-                komut.Parameters.AddWithValue("@Sirket_Kodu", Convert.ToString(FrmGiris.txtsubekodu.Text))
+                komut.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
 
                 Dim da As New SqlClient.SqlDataAdapter(komut)
                 ' The table name given to Fill must match the one read back on the next line.
@@ -124,8 +124,8 @@ Partial Public Class FrmVerilenIadeFaturasi
                 Dim komut As New SqlCommand(str, baglanti)
                 komut.Parameters.AddWithValue("@Stok_Kodu", Convert.ToString(DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value))
                 komut.Parameters.AddWithValue("@Stok_Adi", Convert.ToString(DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value))
-                komut.Parameters.AddWithValue("@Cari_Kodu", Convert.ToString(txtcarikod.Text))
-                komut.Parameters.AddWithValue("@Sirket_Kodu", Convert.ToString(FrmGiris.txtsubekodu.Text))
+                komut.Parameters.AddWithValue("@Cari_Kodu", txtcarikod.Text)
+                komut.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
 
                 Dim da As New SqlClient.SqlDataAdapter(komut)
                 da.Fill(dataset, "TBLSTOKhar")
@@ -181,8 +181,8 @@ Partial Public Class FrmVerilenIadeFaturasi
 
         Dim deger As String
         Dim carikomut As New SqlCommand("SELECT Fiyat_Turu, Kilit FROM TBLCARI WHERE Cari_Kod=@Cari_Kod And Sirket_Kodu=@Sirket_Kodu", baglanti)
-        carikomut.Parameters.AddWithValue("@Cari_Kod", Convert.ToString(txtcarikod.Text))
-        carikomut.Parameters.AddWithValue("@Sirket_Kodu", Convert.ToString(FrmGiris.txtsubekodu.Text))
+        carikomut.Parameters.AddWithValue("@Cari_Kod", txtcarikod.Text)
+        carikomut.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
         Dim caritablo As DataTable = Tablo_Al(carikomut)
         If caritablo.Rows.Count > 0 Then
             fiyatturu = Convert.ToString(caritablo.Rows(0)("Fiyat_Turu"))
@@ -336,7 +336,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                 sayikomut.Parameters.AddWithValue("@Stok_Adi", Convert.ToString(DataGridKalemler.Item("Stok_Adi", DataGridKalemler.CurrentCell.RowIndex).Value))
                 sayikomut.Parameters.AddWithValue("@Stok_Kodu", Convert.ToString(DataGridKalemler.Item("Stok_Kodu", DataGridKalemler.CurrentCell.RowIndex).Value))
                 sayikomut.Parameters.AddWithValue("@Fiyat_Birimi", Convert.ToString(DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value))
-                sayikomut.Parameters.AddWithValue("@Sirket_Kodu", Convert.ToString(FrmGiris.txtsubekodu.Text))
+                sayikomut.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
                 Dim sayitablo As DataTable = Tablo_Al(sayikomut)
                 If sayitablo.Rows.Count > 0 AndAlso Not IsDBNull(sayitablo.Rows(0)("Sayi")) Then
                     sonkayit = Convert.ToInt32(sayitablo.Rows(0)("Sayi"))
