@@ -77,9 +77,10 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         Dim UFontAdı As String
         Dim UStil As Drawing.FontStyle
 
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", UFontAdı)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", Udegisken63)
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", Udegisken64)
+        Dim SirketKodu As String = Replace(FrmGiris.txtsubekodu.Text, "'", "''")
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", UFontAdı)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", Udegisken63)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", Udegisken64)
 
         Select Case (Udegisken64)
             Case "Kalın"
@@ -107,9 +108,9 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         Dim aFont2 As Drawing.Font
         Dim AStil As Drawing.FontStyle
 
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", Udegisken65)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", Udegisken66)
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", Udegisken67)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", Udegisken65)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", Udegisken66)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", Udegisken67)
 
         Select Case (Udegisken67)
             Case "Kalın"
@@ -133,8 +134,8 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         Dim AdSinir, AdresSinir As Integer
         Dim SayfaSayisi As Integer = 1
 
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Cari Adı Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", AdSinir)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Adres Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", AdresSinir)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Cari Adı Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", AdSinir)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Adres Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", AdresSinir)
 
 
         Dim DizePara1 As Object
@@ -158,16 +159,16 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             yazi = DataGridView1.Item("Cari_Adi", 0).Value & " " & DataGridView1.Item("Ad", 0).Value & " " & DataGridView1.Item("Soyad", 0).Value
         End If
         If Len(yazi) > AdSinir Then
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
             e.Graphics.DrawString(Mid(UCase(yazi), 1, AdSinir), aFont1, Brushes.Black, i, i2, New StringFormat)
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
             e.Graphics.DrawString(Mid(UCase(yazi), AdSinir + 1, AdSinir), aFont1, Brushes.Black, i, i2, New StringFormat)
         Else
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
             e.Graphics.DrawString(UCase(yazi), aFont1, Brushes.Black, i, i2, New StringFormat)
 
         End If
@@ -176,16 +177,16 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             yazi = DataGridView1.Item("Adres", 0).Value
         End If
         If Len(yazi) > AdresSinir Then
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
             e.Graphics.DrawString(Mid(UCase(yazi), 1, AdresSinir), aFont1, Brushes.Black, i, i2, New StringFormat)
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
             e.Graphics.DrawString(Mid(UCase(yazi), AdresSinir + 1, AdresSinir), aFont1, Brushes.Black, i, i2, New StringFormat)
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
 
             If DataGridView1.RowCount > 0 Then
                 e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), aFont1, Brushes.Black, i, i2, New StringFormat)
@@ -193,12 +194,12 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
         Else
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
             e.Graphics.DrawString(UCase(yazi), aFont1, Brushes.Black, i, i2, New StringFormat)
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
             If DataGridView1.RowCount > 0 Then
                 e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), aFont1, Brushes.Black, i, i2, New StringFormat)
             End If
@@ -215,30 +216,30 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
         End If
         yazi = Vyazi
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont1, Brushes.Black, i, i2, New StringFormat)
         yazi = Vnyazi
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont1, Brushes.Black, i, i2, New StringFormat)
         yazi = CStr(DtFaturaTarihi.Value.Date)
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont1, Brushes.Black, i, i2, New StringFormat)
         yazi = CStr(DtIrsaliyeTarihi.Value.Date)
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont1, Brushes.Black, i, i2, New StringFormat)
 
 
         yazi = TextBox2.Text
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont1, Brushes.Black, i, i2, New StringFormat)
 
         Dim item As Integer
@@ -246,127 +247,127 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
         For item = 0 To y2
             YPoz = yxx + ychk * aFont1.GetHeight(e.Graphics)  'yeni satır
-            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='ypos' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Artis_Orani", Nothing, deger)
+            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='ypos' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Artis_Orani", Nothing, deger)
             YPoz = YPoz + deger
 
             yazi = DataGridView2.Item("Kdv", item).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
             e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz, New StringFormat)
 
             yazi = DataGridView2.Item("StokKodu", item).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Kodu' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Kodu' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
             e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz, New StringFormat)
 
             yazi = DataGridView2.Item("StokAdi", item).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
 
             e.Graphics.DrawString(UCase(yazi), aFont2, Brushes.Black, i, YPoz, New StringFormat)
 
             yazi = DataGridView2.Item("Miktar", item).Value
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Miktar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Miktar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
 
 
             e.Graphics.DrawString(UCase(yazi), aFont2, Brushes.Black, i, YPoz, New StringFormat)
 
 
             yazi = DataGridView2.Item("Birim", item).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
             e.Graphics.DrawString(UCase(yazi), aFont2, Brushes.Black, i, YPoz, New StringFormat)
 
 
             yazi = FormatNumber(DataGridView2.Item("BirimFiyat", item).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim Fiyatı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim Fiyatı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
             e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz, New StringFormat)
 
 
             yazi = DataGridView2.Item("IskontoOrani", item).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
             e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz, New StringFormat)
 
 
             yazi = FormatNumber(DataGridView2.Item("NetBirimFiyat", item).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Birim Fiyat' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Birim Fiyat' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
             e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz, New StringFormat)
 
 
             yazi = FormatNumber(DataGridView2.Item("BirimFiyatIndirimliKdvHaric", item).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='BirimFiyatIndirimliKdvHaric' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='BirimFiyatIndirimliKdvHaric' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
             e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz, New StringFormat)
 
 
             yazi = FormatNumber(DataGridView2.Item("Tutar", item).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
             e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz, New StringFormat)
 
 
             yazi = FormatNumber(DataGridView2.Item("NetTutar", item).Value, 2)
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
             e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz, New StringFormat)
 
-            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='count' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Artis_Orani", Nothing, deger)
+            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='count' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Artis_Orani", Nothing, deger)
             ychk = ychk + deger
             yazi = Nothing
 
         Next
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2, New StringFormat)
         yazi = Nothing
         e.Graphics.DrawLine(pen1, 370, YPoz + i2, i, YPoz + i2)
 
         '*BRuT Toplam */
         yazi = "BRÜT TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2, New StringFormat)
         yazi = FormatNumber(DataGridView5.Item("BrutToplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2, New StringFormat)
 
         '*Iskonto Toplamı  */
 
         yazi = "ISKONTO TOPLAMI : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2, New StringFormat)
 
         yazi = FormatNumber(DataGridView5.Item("Iskonto_Toplami", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2, New StringFormat)
 
         '*Ara Toplamı  */
 
         yazi = "ARA TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2, New StringFormat)
 
         yazi = FormatNumber(DataGridView5.Item("Ara_Toplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2, New StringFormat)
 
         SayıyıYazıyaCevir(DataGridView5.Item("Genel_Toplam", 0).Value, Yazilitutar)
 
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='pix' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", 0, deger)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='pix' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", 0, deger)
         Summary = deger
         Dim i22 As Integer
         Dim y22 As Integer = DataGridView9.RowCount - 1
         For i22 = 0 To y22
             yazi = "KDV %" & DataGridView9.Item("Kdv", i22).Value & " : "
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
             e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + Summary, New StringFormat)
             DizePara1 = Math.Round(DataGridView9.Item("Kdv_Tutari", i22).Value, 2)
             yazi = FormatNumber(DizePara1, 2)
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
             e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + Summary, New StringFormat)
             Summary = Summary + 15
         Next
@@ -379,15 +380,15 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             If DataGridView3.Item("TevkifatOrani", i21).Value > 0 Then
 
                 yazi = "% " & DataGridView3.Item("TevkifatOrani", i21).Value & " " & "TEVKIFAT : "
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
                 e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + Summary, New StringFormat)
 
                 DizePara1 = Math.Round(DataGridView3.Item("TevfikatToplami", i21).Value, 2)
                 yazi = FormatNumber(DizePara1, 2)
 
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
                 e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + Summary, New StringFormat)
                 Summary = Summary + 15
             End If
@@ -395,18 +396,18 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         '* Kdv Matrahlar Başlık  */
 
         yazi = "KDV %"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2, New StringFormat)
 
         yazi = "KDV TUTARI"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2, New StringFormat)
 
         yazi = "KDV MATRAHI"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2, New StringFormat)
         '* Kdv Matrahlar Baslık Bitis */
 
@@ -424,27 +425,27 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
             DizePara1 = Math.Round(DataGridView9.Item("Tutar", i24).Value, 2)
 
             yazi = yazi & FormatNumber(DizePara1, 2) & ""
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
 
             yazi = DataGridView9.Item("Kdv", i24).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
             e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + xSummary, New StringFormat)
 
 
             DizePara1 = Math.Round(DataGridView9.Item("Kdv_Tutari", i24).Value, 2)
             yazi = FormatNumber(DizePara1, 2)
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
             e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + xSummary, New StringFormat)
 
             DizePara1 = Math.Round(DataGridView9.Item("Tutar", i24).Value, 2)
             yazi = FormatNumber(DizePara1, 2)
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
             e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + xSummary, New StringFormat)
 
             xSummary = xSummary + 15
@@ -462,8 +463,8 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 strdeger_al(sql1, "Aciklama", "", Aciklama)
 
                 yazi = DataGridView3.Item("ReasonCode", i23).Value & " : " & Microsoft.VisualBasic.Left(Aciklama, 90)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
                 e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + xSummary, New StringFormat)
                 xSummary = xSummary + 15
 
@@ -475,8 +476,8 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
         yazi = "YALNIZ : " & Yazilitutar
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + xSummary, New StringFormat)
         Try
             yazi = ""
@@ -487,13 +488,13 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
         '* Genel Toplam */
         yazi = "GENEL TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + Summary, New StringFormat)
 
         yazi = FormatNumber(DataGridView5.Item("Genel_Toplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", Nothing, i)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", Nothing, i2)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", Nothing, i)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", Nothing, i2)
         e.Graphics.DrawString(yazi, aFont2, Brushes.Black, i, YPoz + i2 + Summary, New StringFormat)
 
         If y2 >= 0 AndAlso item < SayfaSayisi Then           ' sayfa bitmedi
