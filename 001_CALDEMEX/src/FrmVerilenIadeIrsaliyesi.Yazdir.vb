@@ -87,11 +87,12 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         DataGridView1.Refresh()
 
         Dim uf_font_adi As String
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", uf_font_adi)
+        Dim SirketKodu As String = Replace(FrmGiris.txtsubekodu.Text, "'", "''")
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", uf_font_adi)
         Dim uf_font_boyut As Integer
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", uf_font_boyut)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", uf_font_boyut)
         Dim uf_font_stil As String
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", uf_font_stil)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", uf_font_stil)
         Dim uf_stil As System.Drawing.FontStyle
 
         Select Case uf_font_stil
@@ -109,11 +110,11 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
 
         Dim uf_font As New Font(uf_font_adi, uf_font_boyut, uf_stil) '// MUSTERI
         Dim af_font_adi As String
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", af_font_adi)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", af_font_adi)
         Dim af_font_boyut As Integer
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", af_font_boyut)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", af_font_boyut)
         Dim af_font_stil As String
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", af_font_stil)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", af_font_stil)
         Dim af_stil As System.Drawing.FontStyle
 
         Select Case af_font_stil
@@ -134,8 +135,8 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         Dim unvandeger As Integer
         Dim adresdeger As Integer
 
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Cari Adı Karakter Sınırı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", unvandeger)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Adres Karakter Sınırı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", adresdeger)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Cari Adı Karakter Sınırı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", unvandeger)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Adres Karakter Sınırı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", adresdeger)
 
         Dim NoOfItems As Integer = 1
         PrintDocument1.DocumentName = "Irsaliye"
@@ -163,19 +164,19 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
 
         If Len(PrintLines) > unvandeger Then
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
 
             e.Graphics.DrawString(Mid(UCase(PrintLines), 1, unvandeger), uf_font, System.Drawing.Brushes.Black, X, Y, New StringFormat())
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
 
             e.Graphics.DrawString(Mid(UCase(PrintLines), unvandeger + 1, unvandeger), uf_font, System.Drawing.Brushes.Black, X, Y, New StringFormat())
         Else
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
 
             e.Graphics.DrawString(UCase(PrintLines), uf_font, System.Drawing.Brushes.Black, X, Y, New StringFormat())
         End If
@@ -186,29 +187,29 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
 
         If Len(PrintLines) > adresdeger Then
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
 
             e.Graphics.DrawString(Mid(UCase(PrintLines), 1, adresdeger), uf_font, System.Drawing.Brushes.Black, X, Y, New StringFormat())
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
 
             e.Graphics.DrawString(Mid(UCase(PrintLines), adresdeger + 1, adresdeger), uf_font, System.Drawing.Brushes.Black, X, Y, New StringFormat())
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
 
             e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), uf_font, System.Drawing.Brushes.Black, X, Y, New StringFormat())
         Else
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
 
             e.Graphics.DrawString(UCase(PrintLines), uf_font, System.Drawing.Brushes.Black, X, Y, New StringFormat())
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
 
             e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), uf_font, System.Drawing.Brushes.Black, X, Y, New StringFormat())
 
@@ -228,110 +229,110 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
 
         PrintLines = VergiDairesi
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
 
         e.Graphics.DrawString(PrintLines, uf_font, System.Drawing.Brushes.Black, X, Y, New StringFormat())
 
         PrintLines = vergikimlik
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, uf_font, System.Drawing.Brushes.Black, X, Y, New StringFormat())
 
         PrintLines = DtDTarih.Value.Date
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
 
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, uf_font, System.Drawing.Brushes.Black, X, Y, New StringFormat())
 
         PrintLines = DtFSTarih.Value.Date
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, uf_font, System.Drawing.Brushes.Black, X, Y, New StringFormat())
 
         PrintLines = TextBox2.Text
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, uf_font, System.Drawing.Brushes.Black, X, Y, New StringFormat())
 
         For Count = 0 To DataGridView2.RowCount - 1
             YPos = TopMargin + (LineCount * uf_font.GetHeight(e.Graphics))
 
-            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='ypos' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Artis_Orani", 0, Kalem_p)
+            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='ypos' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Artis_Orani", 0, Kalem_p)
 
             YPos = YPos + Kalem_p
 
             PrintLines = DataGridView2.Item("Kdv", Count).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
 
 
             e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos, New StringFormat())
 
             PrintLines = DataGridView2.Item("StokKodu", Count).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Kodu' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Kodu' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
 
 
             e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos, New StringFormat())
 
             PrintLines = DataGridView2.Item("StokAdi", Count).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
 
 
             e.Graphics.DrawString(UCase(PrintLines), af_font, System.Drawing.Brushes.Black, X, YPos, New StringFormat())
 
             PrintLines = DataGridView2.Item("Miktar", Count).Value
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Miktar' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Miktar' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
 
 
             e.Graphics.DrawString(UCase(PrintLines), af_font, System.Drawing.Brushes.Black, X, YPos, New StringFormat())
 
             PrintLines = DataGridView2.Item("Birim", Count).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
 
 
             e.Graphics.DrawString(UCase(PrintLines), af_font, System.Drawing.Brushes.Black, X, YPos, New StringFormat())
 
             PrintLines = FormatNumber(DataGridView2.Item("BirimFiyat", Count).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim Fiyatı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim Fiyatı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
 
 
             e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos, New StringFormat())
 
             PrintLines = DataGridView2.Item("IskontoOrani", Count).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Oranı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Oranı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
 
 
             e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos, New StringFormat())
 
             PrintLines = FormatNumber(DataGridView2.Item("NetBirimFiyat", Count).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Birim Fiyat' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Birim Fiyat' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
 
 
             e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos, New StringFormat())
 
             PrintLines = FormatNumber(DataGridView2.Item("BirimFiyatIndirimliKdvHaric", Count).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='BirimFiyatIndirimliKdvHaric' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='BirimFiyatIndirimliKdvHaric' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
 
 
             e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos, New StringFormat())
 
             PrintLines = FormatNumber(DataGridView2.Item("Tutar", Count).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tutar' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tutar' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
 
 
             e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos, New StringFormat())
 
             PrintLines = FormatNumber(DataGridView2.Item("NetTutar", Count).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Tutar' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Tutar' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
 
 
             e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos, New StringFormat())
 
-            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='count' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Artis_Orani", 0, Kalem_p)
+            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='count' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Artis_Orani", 0, Kalem_p)
 
             LineCount = LineCount + Kalem_p
             PrintLines = Nothing
@@ -339,51 +340,51 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         Next
 
         PrintLines = "BRÜT TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y, New StringFormat())
 
         PrintLines = FormatNumber(DataGridView5.Item("BrutToplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y, New StringFormat())
 
         PrintLines = "ISKONTO TOPLAMI : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y, New StringFormat())
 
         PrintLines = FormatNumber(DataGridView5.Item("Iskonto_Toplami", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y, New StringFormat())
 
         PrintLines = "ARA TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y, New StringFormat())
 
         PrintLines = FormatNumber(DataGridView5.Item("Ara_Toplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y, New StringFormat())
 
 
         SayıyıYazıyaCevir(DataGridView5.Item("Genel_Toplam", 0).Value, Yazilitutar)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='pix' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", 0, Kalem_p)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='pix' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", 0, Kalem_p)
         Dim po1 As Integer = Kalem_p
 
 
         For i = 0 To DataGridView9.RowCount - 1
 
             PrintLines = "KDV %" & DataGridView9.Item("Kdv", i).Value & " : "
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
             e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po1, New StringFormat())
 
             PrintLines = FormatNumber(Math.Round(DataGridView9.Item("Kdv_Tutari", i).Value, 2), 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
             e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po1, New StringFormat())
 
             po1 = po1 + 15
@@ -395,13 +396,13 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
 
 
                 PrintLines = "% " & DataGridView3.Item("TevkifatOrani", i2).Value & " TEVKIFAT : "
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
                 e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po1, New StringFormat())
 
                 PrintLines = FormatNumber(Math.Round(DataGridView3.Item("TevfikatToplami", i2).Value, 2), 2)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
                 e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po1, New StringFormat())
                 po1 = po1 + 15
             End If
@@ -409,16 +410,16 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
 
         PrintLines = "KDV %"
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y, New StringFormat())
         PrintLines = "KDV TUTARI"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y, New StringFormat())
         PrintLines = "KDV MATRAHI"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y, New StringFormat())
 
 
@@ -429,24 +430,24 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
 
             PrintLines = "MATRAH %" & DataGridView9.Item("Kdv", i0).Value & " : " & FormatNumber(Math.Round(DataGridView9.Item("Tutar", i0).Value, 2), 2) & ""
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
 
             PrintLines = DataGridView9.Item("Kdv", i0).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
 
             e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po, New StringFormat())
 
             PrintLines = FormatNumber(Math.Round(DataGridView9.Item("Kdv_Tutari", i0).Value, 2), 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
 
             e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po, New StringFormat())
 
             PrintLines = FormatNumber(Math.Round(DataGridView9.Item("Tutar", i0).Value, 2), 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
 
             e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po, New StringFormat())
             po = po + 15
@@ -459,8 +460,8 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                 Dim Aciklama As String
                 strdeger_al("SELECT Aciklama FROM TBLTVKFT WHERE Kod='" & DataGridView3.Item("ReasonCode", i4).Value & "'", "Aciklama", "", Aciklama)
                 PrintLines = DataGridView3.Item("ReasonCode", i4).Value & " : " & Microsoft.VisualBasic.Left(Aciklama, 90)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
                 e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po, New StringFormat())
                 po = po + 15
             End If
@@ -468,8 +469,8 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
 
         PrintLines = "YALNIZ : " & Yazilitutar
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po, New StringFormat())
 
         Try
@@ -482,13 +483,13 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
 
 
         PrintLines = "GENEL TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po1, New StringFormat())
 
         PrintLines = FormatNumber(DataGridView5.Item("Genel_Toplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, X)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, Y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, X)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, Y)
         e.Graphics.DrawString(PrintLines, af_font, System.Drawing.Brushes.Black, X, YPos + Y + po1, New StringFormat())
         ' With no line rows Count stays 0, so the empty grid must not ask for another page.
         If DataGridView2.RowCount > 0 AndAlso Count < NoOfItems Then
