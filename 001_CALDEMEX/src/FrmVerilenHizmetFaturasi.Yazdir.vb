@@ -79,9 +79,10 @@ Partial Public Class FrmVerilenHizmetFaturasi
         Dim Size1 As Integer
         Dim Style1 As FontStyle
         Dim strFont As String
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Ust Font Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", st1)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Ust Font Boyut" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", Size1)
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Ust Font Stil" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", strFont)
+        Dim SirketKodu As String = Replace(FrmGiris.txtsubekodu.Text, "'", "''")
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Ust Font Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", st1)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Ust Font Boyut" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", Size1)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Ust Font Stil" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", strFont)
         If strFont = "Kalın" Then
             Style1 = System.Drawing.FontStyle.Bold
         ElseIf strFont = "Italik" Then
@@ -100,9 +101,9 @@ Partial Public Class FrmVerilenHizmetFaturasi
         Dim Size As Integer
         Dim Style As FontStyle
         Dim strFont1 As String
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Alt Font Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", st)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Alt Font Boyut" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", Size)
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Alt Font Stil" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", strFont1)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Alt Font Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", st)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Alt Font Boyut" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", Size)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Alt Font Stil" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", strFont1)
         If strFont1 = "Kalın" Then
             Style = System.Drawing.FontStyle.Bold
         ElseIf strFont1 = "Italik" Then
@@ -119,8 +120,8 @@ Partial Public Class FrmVerilenHizmetFaturasi
         ''''''''''''' CARİ ve ADRES iki ayri sira olarak yazdirmasi için degiskenler
         Dim sirinci As Integer
         Dim yukkac As Integer
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Cari Adı Karakter Sınırı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", sirinci)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Adres Karakter Sınırı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", yukkac)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Cari Adı Karakter Sınırı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", sirinci)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Adres Karakter Sınırı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", yukkac)
         Dim i1 As Integer = 1
         PrintDocument1.DocumentName = "Fatura"
         Dim i3 As Integer
@@ -141,15 +142,15 @@ Partial Public Class FrmVerilenHizmetFaturasi
         If DataGridView1.RowCount > 0 Then ddr = DataGridView1.Item("Cari_Adi", 0).Value & " " & DataGridView1.Item("Ad", 0).Value & " " & DataGridView1.Item("Soyad", 0).Value
 
         If Len(ddr) > sirinci Then
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cari Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cari Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cari Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cari Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
             e.Graphics.DrawString(Mid(UCase(ddr), 1, sirinci), font11, Brushes.Black, uarisi, varisi, New StringFormat)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cari Adı 2" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cari Adı 2" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cari Adı 2" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cari Adı 2" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
             e.Graphics.DrawString(Mid(UCase(ddr), sirinci + 1, sirinci), font11, Brushes.Black, uarisi, varisi, New StringFormat)
         Else
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cari Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cari Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cari Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cari Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
             e.Graphics.DrawString(UCase(ddr), font11, Brushes.Black, uarisi, varisi, New StringFormat)
         End If
 
@@ -157,21 +158,21 @@ Partial Public Class FrmVerilenHizmetFaturasi
 
         'cari adres
         If Len(ddr) > yukkac Then
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
             e.Graphics.DrawString(Mid(UCase(ddr), 1, yukkac), font11, Brushes.Black, uarisi, varisi, New StringFormat)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres 2" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres 2" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres 2" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres 2" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
             e.Graphics.DrawString(Mid(UCase(ddr), yukkac + 1, yukkac), font11, Brushes.Black, uarisi, varisi, New StringFormat)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres 2 (Il/Ilce)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres 2 (Il/Ilce)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres 2 (Il/Ilce)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres 2 (Il/Ilce)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
             If DataGridView1.RowCount > 0 Then e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), font11, Brushes.Black, uarisi, varisi, New StringFormat)
         Else
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
             e.Graphics.DrawString(UCase(ddr), font11, Brushes.Black, uarisi, varisi, New StringFormat)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres (Il/Ilce)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres (Il/Ilce)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres (Il/Ilce)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Adres (Il/Ilce)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
             If DataGridView1.RowCount > 0 Then e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), font11, Brushes.Black, uarisi, varisi, New StringFormat)
         End If
 
@@ -186,188 +187,188 @@ Partial Public Class FrmVerilenHizmetFaturasi
         End If
         'sahis sirketse Tc_Kimlik_No ozel sirketse Vergi_Kimlik_No
         ddr = dur
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Vergi Dairesi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Vergi Dairesi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Vergi Dairesi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Vergi Dairesi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font11, Brushes.Black, uarisi, varisi, New StringFormat)
         ddr = esi
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Vergi No" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Vergi No" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Vergi No" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Vergi No" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font11, Brushes.Black, uarisi, varisi, New StringFormat)
         'düzenleme tarih
         ddr = Dtfaturatarihi.Value.Date
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Düzenleme Tarihi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Düzenleme Tarihi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Düzenleme Tarihi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Düzenleme Tarihi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font11, Brushes.Black, uarisi, varisi, New StringFormat)
         'Fiili seket Trİhİ
         ddr = DtIrsaliyeTarihi.Value.Date
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Fiili Sevk Tarihi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Fiili Sevk Tarihi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Fiili Sevk Tarihi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Fiili Sevk Tarihi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font11, Brushes.Black, uarisi, varisi, New StringFormat)
         'saat
         ddr = TextBox2.Text
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Düzenleme Saati" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Düzenleme Saati" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Düzenleme Saati" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Düzenleme Saati" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font11, Brushes.Black, uarisi, varisi, New StringFormat)
 
         For i3 = 0 To DataGridView2.RowCount - 1
             temp = tot + (Count * font11.GetHeight(e.Graphics))
-            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "ypos" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Artis_Orani", 0, artis)
+            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "ypos" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Artis_Orani", 0, artis)
             temp += artis
             'kdv oranları
             ddr = DataGridView2.Item("Kdv", i3).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Kdv Oranı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Kdv Oranı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
             e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp, New StringFormat)
             'stok kodu
             ddr = DataGridView2.Item("StokKodu", i3).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Ürün Kodu" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Ürün Kodu" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
             e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp, New StringFormat)
             ' Urun Adi
             ddr = DataGridView2.Item("StokAdi", i3).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Ürün Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Ürün Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
             e.Graphics.DrawString(UCase(ddr), font12, Brushes.Black, uarisi, temp, New StringFormat)
             'Miktar
             ddr = DataGridView2.Item("Miktar", i3).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Miktar" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Miktar" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
             e.Graphics.DrawString(UCase(ddr), font12, Brushes.Black, uarisi, temp, New StringFormat)
             'Birim
             ddr = DataGridView2.Item("Birim", i3).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Birim" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Birim" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
             e.Graphics.DrawString(UCase(ddr), font12, Brushes.Black, uarisi, temp, New StringFormat)
             'Birim Fiyat
             ddr = FormatNumber(DataGridView2.Item("BirimFiyat", i3).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Birim Fiyatı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Birim Fiyatı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
             e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp, New StringFormat)
             'iskonto oranı
             ddr = DataGridView2.Item("IskontoOrani", i3).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Iskonto Oranı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Iskonto Oranı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
             e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp, New StringFormat)
             'NET Birim fiyatı NetBirimFiyat
             ddr = FormatNumber(DataGridView2.Item("NetBirimFiyat", i3).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Net Birim Fiyat" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Net Birim Fiyat" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
             e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp, New StringFormat)
             'Indirimli KDV HariC BirimFiyat
             ddr = FormatNumber(DataGridView2.Item("BirimFiyatIndirimliKdvHaric", i3).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "BirimFiyatIndirimliKdvHaric" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "BirimFiyatIndirimliKdvHaric" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
             e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp, New StringFormat)
             'tutar
             ddr = DataGridView2.Item("Tutar", i3).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tutar" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tutar" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
             e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp, New StringFormat)
             'net tutar
             ddr = DataGridView2.Item("NetTutar", i3).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Net Tutar" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Net Tutar" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
             e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp, New StringFormat)
 
-            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "count" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Artis_Orani", 0, artis)
+            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "count" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Artis_Orani", 0, artis)
             Count += artis
             ddr = Nothing
         Next i3
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cizgi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cizgi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cizgi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Cizgi" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi, New StringFormat)
         ddr = Nothing
         e.Graphics.DrawLine(p, 370, temp + varisi, uarisi, temp + varisi)
 
         'Brüt toplam
         ddr = "BRÜT TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Brüt Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Brüt Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Brüt Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Brüt Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi, New StringFormat)
 
         ddr = FormatNumber(DataGridView5.Item("BrutToplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Brüt Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Brüt Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Brüt Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Brüt Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi, New StringFormat)
         ' iskonto toplamı
         ddr = "ISKONTO TOPLAMI : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Iskonto Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Iskonto Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Iskonto Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Iskonto Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi, New StringFormat)
 
         ddr = FormatNumber(DataGridView5.Item("Iskonto_Toplami", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Iskonto Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Iskonto Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Iskonto Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Iskonto Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi, New StringFormat)
         'ara toplam
 
         ddr = "ARA TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Ara Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Ara Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Ara Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Ara Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi, New StringFormat)
 
         ddr = FormatNumber(DataGridView5.Item("Ara_Toplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Ara Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Ara Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Ara Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Ara Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi, New StringFormat)
 
         SayıyıYazıyaCevir(DataGridView5.Item("Genel_Toplam", 0).Value, Yazilitutar)
         'sayı pixşeli ile oynuyoruz.
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "pix" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", 0, artis)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "pix" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", 0, artis)
         m = artis
         Dim digerp As Integer
 
         For g = 0 To DataGridView9.RowCount - 1
             'kdv oranları
             ddr = "KDV %" & DataGridView9.Item("Kdv", g).Value & " : "
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Kdv Oranı (Alt)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Kdv Oranı (Alt)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Kdv Oranı (Alt)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Kdv Oranı (Alt)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
             e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + m, New StringFormat)
             'kdv tutarı yüzdesi
             ddr = FormatNumber(Math.Round(DataGridView9.Item("Kdv_Tutari", g).Value, 2), 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Kdv Tutarı (Alt)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Kdv Tutarı (Alt)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Kdv Tutarı (Alt)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Kdv Tutarı (Alt)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
             e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + m, New StringFormat)
             m += 15
         Next g
         For digerp = 0 To DataGridView3.RowCount - 1
             If DataGridView3.Item("TevkifatOrani", digerp).Value > 0 Then
                 ddr = "% " & DataGridView3.Item("TevkifatOrani", digerp).Value & " TEVKIFAT : "
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Oranı (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Oranı (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Oranı (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Oranı (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
                 e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + m, New StringFormat)
 
                 'kdv tevkıfat oranı tutarı
                 ddr = FormatNumber(Math.Round(DataGridView3.Item("TevfikatToplami", digerp).Value, 2), 2)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Tutarı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Tutarı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Tutarı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Tutarı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
                 e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + m, New StringFormat)
                 m += 15
             End If
         Next
         ddr = "KDV %"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv % (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv % (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv % (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv % (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi, New StringFormat)
         ddr = "KDV TUTARI"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Tutarı (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Tutarı (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Tutarı (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Tutarı (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi, New StringFormat)
         ddr = "KDV MATRAHI"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Matrahı (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Matrahı (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Matrahı (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Matrahı (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi, New StringFormat)
 
         o = 15
         For i = 0 To DataGridView9.RowCount - 1
             ddr = "MATRAH %" & DataGridView9.Item("Kdv", i).Value & " : " & FormatNumber(Math.Round(DataGridView9.Item("Tutar", i).Value, 2), 2) & ""
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrah" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrah" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrah" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrah" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
 
             ddr = DataGridView9.Item("Kdv", i).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv %" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv %" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv %" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv %" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
             'kdv Oranı
             e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + o, New StringFormat)
             'kdv tutarı yüzdesi
             ddr = FormatNumber(Math.Round(DataGridView9.Item("Kdv_Tutari", i).Value, 2), 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Tutarı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Tutarı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Tutarı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Tutarı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
             e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + o, New StringFormat)
             'matrahlar yanındaki sayıları getirmek için yaptık.
             ddr = FormatNumber(Math.Round(DataGridView9.Item("Tutar", i).Value, 2), 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Matrahı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Matrahı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Matrahı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Matrahlar Kdv Matrahı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
             e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + o, New StringFormat)
 
             o += 15
@@ -380,16 +381,16 @@ Partial Public Class FrmVerilenHizmetFaturasi
                 o += 15
                 strdeger_al("SELECT Aciklama FROM TBLTVKFT WHERE Kod='" & DataGridView3.Item("ReasonCode", i).Value & "'", "Aciklama", "", sx)
                 ddr = DataGridView3.Item("ReasonCode", i).Value & " : " & Microsoft.VisualBasic.Strings.Left(sx, 90)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Nedeni" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Nedeni" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Nedeni" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Tevkifat Nedeni" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
                 e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + o, New StringFormat)
                 'bir satır boşlama
                 o += 15
             End If
         Next i
         ddr = "YALNIZ : " & Yazilitutar
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Yazıyla Tutar" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Yazıyla Tutar" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Yazıyla Tutar" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Yazıyla Tutar" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + o, New StringFormat)
         'Genel toplam
         Try
@@ -398,13 +399,13 @@ Partial Public Class FrmVerilenHizmetFaturasi
         End Try
         e.Graphics.DrawString(ddr, font12, Brushes.Black, 40, temp + 40 + o, New StringFormat)
         ddr = "GENEL TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Genel Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Genel Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Genel Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Genel Toplam (Etiket)" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + m, New StringFormat)
 
         ddr = FormatNumber(DataGridView5.Item("Genel_Toplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Genel Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, uarisi)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Genel Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, varisi)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='" & "Genel Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, uarisi)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='" & "Genel Toplam" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, varisi)
         e.Graphics.DrawString(ddr, font12, Brushes.Black, uarisi, temp + varisi + m, New StringFormat)
 
         If DataGridView2.RowCount > 0 AndAlso i3 < i1 Then
