@@ -94,9 +94,10 @@ Partial Public Class FrmVerilenProformaFatura
         Dim yazitip As String
         Dim ayaryazi As Integer
         Dim styleyazi As String
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", yazitip)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", ayaryazi)
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", styleyazi)
+        Dim SirketKodu As String = Replace(FrmGiris.txtsubekodu.Text, "'", "''")
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", yazitip)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", ayaryazi)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", styleyazi)
         If styleyazi = "Kalın" Then
             stil = FontStyle.Bold
         ElseIf styleyazi = "Italik" Then
@@ -116,9 +117,9 @@ Partial Public Class FrmVerilenProformaFatura
         Dim yazitip1 As String
         Dim ayaryazi1 As Integer
         Dim styleyazi1 As String
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", yazitip1)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", ayaryazi1)
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", styleyazi1)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", yazitip1)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", ayaryazi1)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", styleyazi1)
         If styleyazi1 = "Kalın" Then
             stil1 = FontStyle.Bold
         ElseIf styleyazi1 = "Italik" Then
@@ -137,8 +138,8 @@ Partial Public Class FrmVerilenProformaFatura
 
         Dim caradiboy As Integer
         Dim adresboy As Integer
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Cari Adı Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", caradiboy)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Adres Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", adresboy)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Cari Adı Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", caradiboy)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Adres Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", adresboy)
 
         Dim vergidaire, vergikimlik As String
         Dim aciklama, aciklama1 As String
@@ -170,15 +171,15 @@ Partial Public Class FrmVerilenProformaFatura
         aciklama = DataGridView1.Item("Cari_Adi", 0).Value & " " & DataGridView1.Item("Ad", 0).Value & " " & DataGridView1.Item("Soyad", 0).Value
 
         If Len(aciklama) > caradiboy Then
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(Mid(UCase(aciklama), 1, caradiboy), transakalem, Brushes.Black, x, y, New StringFormat)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(Mid(UCase(aciklama), caradiboy + 1, caradiboy), transakalem, Brushes.Black, x, y, New StringFormat)
         Else
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(UCase(aciklama), transakalem, Brushes.Black, x, y, New StringFormat)
         End If
 
@@ -187,21 +188,21 @@ Partial Public Class FrmVerilenProformaFatura
             aciklama = DataGridView1.Item("Adres", 0).Value
         End If
         If Len(aciklama) > adresboy Then
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(Mid(UCase(aciklama), 1, adresboy), transakalem, Brushes.Black, x, y, New StringFormat)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(Mid(UCase(aciklama), adresboy + 1, adresboy), transakalem, Brushes.Black, x, y, New StringFormat)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), transakalem, Brushes.Black, x, y, New StringFormat)
         Else
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(UCase(aciklama), transakalem, Brushes.Black, x, y, New StringFormat)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value), transakalem, Brushes.Black, x, y, New StringFormat)
         End If
         If DataGridView1.RowCount > 0 Then
@@ -217,83 +218,83 @@ Partial Public Class FrmVerilenProformaFatura
 
 
         aciklama = vergidaire
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem, Brushes.Black, x, y, New StringFormat) 'vergi dairesi
         aciklama = vergikimlik
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem, Brushes.Black, x, y, New StringFormat) 'vergi kimlik no
         aciklama = DtFaturaTarihi.Value.Date
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem, Brushes.Black, x, y, New StringFormat) 'düzenleme tarihi
 
         aciklama = DtIrsaliyeTarihi.Value.Date
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem, Brushes.Black, x, y, New StringFormat) 'irsaliye TARİHİ
 
         aciklama = TextBox2.Text
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem, Brushes.Black, x, y, New StringFormat) 'düzenleme saati
 
         For SatirSayisi = 0 To DataGridView2.RowCount - 1
             AraToplamArtmis = Ara_Toplam + (Kdv_Artisi * transakalem.GetHeight(e.Graphics))
-            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='ypos' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Artis_Orani", 0, sayt)
+            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='ypos' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Artis_Orani", 0, sayt)
             AraToplamArtmis = AraToplamArtmis + sayt
             aciklama = DataGridView2.Item("Kdv", SatirSayisi).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis, New StringFormat)
             aciklama = DataGridView2.Item("StokKodu", SatirSayisi).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Kodu' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Kodu' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis, New StringFormat)
             aciklama = DataGridView2.Item("StokAdi", SatirSayisi).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(UCase(aciklama), transakalem1, Brushes.Black, x, AraToplamArtmis, New StringFormat)
             aciklama = DataGridView2.Item("Miktar", SatirSayisi).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Miktar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Miktar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(UCase(aciklama), transakalem1, Brushes.Black, x, AraToplamArtmis, New StringFormat)
             aciklama = DataGridView2.Item("Birim", SatirSayisi).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(UCase(aciklama), transakalem1, Brushes.Black, x, AraToplamArtmis, New StringFormat)
             aciklama = FormatNumber(DataGridView2.Item("BirimFiyat", SatirSayisi).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim Fiyatı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim Fiyatı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis, New StringFormat)
             aciklama = DataGridView2.Item("IskontoOrani", SatirSayisi).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis, New StringFormat)
 
 
             aciklama = FormatNumber(DataGridView2.Item("NetBirimFiyat", SatirSayisi).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Birim Fiyat' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Birim Fiyat' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis, New StringFormat)
 
             aciklama = FormatNumber(DataGridView2.Item("BirimFiyatIndirimliKdvHaric", SatirSayisi).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='BirimFiyatIndirimliKdvHaric' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='BirimFiyatIndirimliKdvHaric' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis, New StringFormat)
 
 
             aciklama = FormatNumber(DataGridView2.Item("Tutar", SatirSayisi).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis, New StringFormat)
 
 
             aciklama = FormatNumber(DataGridView2.Item("NetTutar", SatirSayisi).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis, New StringFormat)
 
-            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='count' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Artis_Orani", 0, sayt)
+            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='count' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Artis_Orani", 0, sayt)
             Kdv_Artisi = Kdv_Artisi + sayt
 
             aciklama = Nothing
         Next SatirSayisi
 
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y, New StringFormat)
 
         aciklama = Nothing 'BRÜT TOPLAM : cizgi ustu
@@ -303,52 +304,52 @@ Partial Public Class FrmVerilenProformaFatura
         aciklama = "BRÜT TOPLAM : "
 
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y, New StringFormat)
 
         aciklama = FormatNumber(DataGridView5.Item("BrutToplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y, New StringFormat)
 
 
         aciklama = "ISKONTO TOPLAMI : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y, New StringFormat)
 
         aciklama = FormatNumber(DataGridView5.Item("Iskonto_Toplami", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y, New StringFormat)
 
 
         aciklama = "ARA TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y, New StringFormat)
 
         aciklama = FormatNumber(DataGridView5.Item("Ara_Toplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y, New StringFormat)
 
         SayıyıYazıyaCevir(DataGridView5.Item("Genel_Toplam", 0).Value, Yazilitutar)
 
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='pix' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", 0, sayt)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='pix' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", 0, sayt)
 
         say2 = sayt
         For liste = 0 To DataGridView9.RowCount - 1
 
             aciklama = "KDV %" & DataGridView9.Item("Kdv", liste).Value & " : "
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + say2, New StringFormat)
 
             aciklama = FormatNumber(Math.Round(DataGridView9.Item("Kdv_Tutari", liste).Value, 2), 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + say2, New StringFormat)
             say2 = say2 + 15
         Next
@@ -361,15 +362,15 @@ Partial Public Class FrmVerilenProformaFatura
 
 
                 aciklama = "% " & DataGridView3.Item("TevkifatOrani", say3).Value & " TEVKIFAT : "
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
                 e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + say2, New StringFormat)
 
 
                 aciklama = FormatNumber(Math.Round(DataGridView3.Item("TevfikatToplami", say3).Value, 2), 2)
 
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
                 e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + say2, New StringFormat)
                 say2 = say2 + 15
 
@@ -379,40 +380,40 @@ Partial Public Class FrmVerilenProformaFatura
         Next
 
         aciklama = "KDV %"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y, New StringFormat) 'MAKRAHLAR KDV %
 
         aciklama = "KDV TUTARI"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y, New StringFormat) 'MAKRAHLAR KDV TUTARI
 
         aciklama = "KDV MATRAHI"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y, New StringFormat) 'MAKRAHLAR KDV MATRAGI
 
         toplam1 = 15
         For i = 0 To DataGridView9.RowCount - 1
 
             aciklama = "MATRAH %" & DataGridView9.Item("Kdv", i).Value & " : " & FormatNumber(Math.Round(DataGridView9.Item("Tutar", i).Value, 2), 2) & ""
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
 
             aciklama = DataGridView9.Item("Kdv", i).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + toplam1, New StringFormat) 'MAKRAHLAR KDV %
 
             aciklama = FormatNumber(Math.Round(DataGridView9.Item("Kdv_Tutari", i).Value, 2), 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + toplam1, New StringFormat) 'MAKRAHLAR KDV TUTARI
 
             aciklama = FormatNumber(Math.Round(DataGridView9.Item("Tutar", i).Value, 2), 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + toplam1, New StringFormat) 'MAKRAHLAR KDV MATRAGI
 
 
@@ -433,8 +434,8 @@ Partial Public Class FrmVerilenProformaFatura
 
 
                 aciklama = DataGridView3.Item("ReasonCode", i).Value & " : " & Microsoft.VisualBasic.Left(aciklama1, 90)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
                 e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + toplam1, New StringFormat) 'tevkifat nedeni
 
                 toplam1 = toplam1 + 15
@@ -445,8 +446,8 @@ Partial Public Class FrmVerilenProformaFatura
 
 
         aciklama = "YALNIZ : " & Yazilitutar
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + toplam1, New StringFormat) 'yazıyla tutar
 
         Try
@@ -458,12 +459,12 @@ Partial Public Class FrmVerilenProformaFatura
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, 40, AraToplamArtmis + 40 + toplam1, New StringFormat)
 
         aciklama = "GENEL TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + say2, New StringFormat)
         aciklama = FormatNumber(DataGridView5.Item("Genel_Toplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x) 'genel toplam
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x) 'genel toplam
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(aciklama, transakalem1, Brushes.Black, x, AraToplamArtmis + y + say2, New StringFormat) 'genel toplam
 
 
