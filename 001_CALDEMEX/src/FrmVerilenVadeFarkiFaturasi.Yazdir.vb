@@ -71,12 +71,13 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         Dim i As Integer
 
         Dim ustfontadi As String
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", ustfontadi)
+        Dim SirketKodu As String = Replace(FrmGiris.txtsubekodu.Text, "'", "''")
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", ustfontadi)
         Dim ustfontboyutu As Integer
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", 0, ustfontboyutu)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", 0, ustfontboyutu)
         Dim ustfontstili As String
         Dim ustfontstil As FontStyle
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", ustfontstili)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", ustfontstili)
         Select Case ustfontstili
             Case "Kalın"
                 ustfontstil = FontStyle.Bold
@@ -93,12 +94,12 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
 
 
         Dim altfontadi As String
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", altfontadi)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", altfontadi)
         Dim altfontboyutu As Integer
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", 0, altfontboyutu)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", 0, altfontboyutu)
         Dim altfontstili As String
         Dim altfontstil As FontStyle
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", altfontstili)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", altfontstili)
         Select Case altfontstili
             Case "Kalın"
                 altfontstil = FontStyle.Bold
@@ -115,9 +116,9 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
 
 
         Dim carikarsa As Integer
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Cari Adı Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", 0, carikarsa)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Cari Adı Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", 0, carikarsa)
         Dim adreskarsa As Integer
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Adres Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", 0, adreskarsa)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Adres Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", 0, adreskarsa)
         Dim pagecount As Integer = 1
 
         PrintDocument1.DocumentName = "Fatura"
@@ -150,39 +151,39 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         If Not DataGridView1.RowCount <= 0 Then myText = DataGridView1.Item("Cari_Adi", 0).Value & " " & DataGridView1.Item("Ad", 0).Value & " " & DataGridView1.Item("Soyad", 0).Value
 
         If Len(myText) > carikarsa Then
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
             e.Graphics.DrawString(Mid(UCase(myText), 1, carikarsa), myfont1, Brushes.Black, x1, y1, New StringFormat)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
             e.Graphics.DrawString(Mid(UCase(myText), carikarsa + 1, carikarsa), myfont1, Brushes.Black, x1, y1, New StringFormat)
         Else
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
             e.Graphics.DrawString(UCase(myText), myfont1, Brushes.Black, x1, y1, New StringFormat)
         End If
 
         If Not DataGridView1.RowCount <= 0 Then myText = DataGridView1.Item("Adres", 0).Value
 
         If Len(myText) > adreskarsa Then
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
             e.Graphics.DrawString(Mid(UCase(myText), 1, adreskarsa), myfont1, Brushes.Black, x1, y1, New StringFormat)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
             e.Graphics.DrawString(Mid(UCase(myText), adreskarsa + 1, adreskarsa), myfont1, Brushes.Black, x1, y1, New StringFormat)
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
             If Not DataGridView1.RowCount <= 0 Then e.Graphics.DrawString((UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value)), myfont1, Brushes.Black, x1, y1, New StringFormat)
 
         Else
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
             e.Graphics.DrawString(UCase(myText), myfont1, Brushes.Black, x1, y1, New StringFormat)
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
             If Not DataGridView1.RowCount <= 0 Then e.Graphics.DrawString((UCase(DataGridView1.Item("Ilce", 0).Value & " \ " & DataGridView1.Item("Il", 0).Value)), myfont1, Brushes.Black, x1, y1, New StringFormat)
         End If
         'sahis sirketleri icin TC kimlik no basilir
@@ -196,29 +197,29 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
             End If
         End If
         myText = Kname2
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont1, Brushes.Black, x1, y1, New StringFormat)
 
         myText = Kname3
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont1, Brushes.Black, x1, y1, New StringFormat)
 
 
         myText = Dtfaturatarihi.Value.Date
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont1, Brushes.Black, x1, y1, New StringFormat)
 
         myText = DtIrsaliyeTarihi.Value.Date
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont1, Brushes.Black, x1, y1, New StringFormat)
 
         myText = TextBox2.Text
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont1, Brushes.Black, x1, y1, New StringFormat)
 
 
@@ -230,121 +231,121 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         For count = 0 To DataGridView2.RowCount - 1
             pos = y2 + (count1 * myfont1.GetHeight(e.Graphics))
 
-            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='ypos' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Artis_Orani", 0, ypos)
+            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='ypos' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Artis_Orani", 0, ypos)
             pos = pos + ypos
 
 
             myText = DataGridView2.Item("Kdv", count).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
             e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos, New StringFormat)
 
             myText = DataGridView2.Item("StokKodu", count).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Kodu' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Kodu' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
             e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos, New StringFormat)
 
             myText = DataGridView2.Item("StokAdi", count).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
             e.Graphics.DrawString(UCase(myText), myfont2, Brushes.Black, x1, pos, New StringFormat)
 
             myText = DataGridView2.Item("Miktar", count).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Miktar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Miktar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
             e.Graphics.DrawString(UCase(myText), myfont2, Brushes.Black, x1, pos, New StringFormat)
 
             myText = DataGridView2.Item("Birim", count).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
             e.Graphics.DrawString(UCase(myText), myfont2, Brushes.Black, x1, pos, New StringFormat)
 
             myText = FormatNumber(DataGridView2.Item("BirimFiyat", count).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim Fiyatı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim Fiyatı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
             e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos, New StringFormat)
 
             myText = DataGridView2.Item("IskontoOrani", count).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
             e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos, New StringFormat)
 
             myText = FormatNumber(DataGridView2.Item("NetBirimFiyat", count).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Birim Fiyat' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Birim Fiyat' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
             e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos, New StringFormat)
 
             myText = FormatNumber(DataGridView2.Item("BirimFiyatIndirimliKdvHaric", count).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='BirimFiyatIndirimliKdvHaric' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='BirimFiyatIndirimliKdvHaric' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
             e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos, New StringFormat)
 
             myText = FormatNumber(DataGridView2.Item("Tutar", count).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
             e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos, New StringFormat)
 
             myText = FormatNumber(DataGridView2.Item("NetTutar", count).Value, 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
             e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos, New StringFormat)
 
-            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='count' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Artis_Orani", 0, ypos)
+            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='count' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Artis_Orani", 0, ypos)
             count1 = count1 + ypos
             myText = Nothing
         Next
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1, New StringFormat)
         myText = Nothing
 
         e.Graphics.DrawLine(mypen, 370, pos + y1, x1, pos + y1)
         myText = "BRÜT TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1, New StringFormat)
 
         myText = FormatNumber(DataGridView5.Item("BrutToplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1, New StringFormat)
 
         myText = "ISKONTO TOPLAMI : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1, New StringFormat)
 
         myText = FormatNumber(DataGridView5.Item("Iskonto_Toplami", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1, New StringFormat)
 
         myText = "ARA TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1, New StringFormat)
 
         myText = FormatNumber(DataGridView5.Item("Ara_Toplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1, New StringFormat)
         SayıyıYazıyaCevir(DataGridView5.Item("Genel_Toplam", 0).Value, Yazilitutar)
 
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='pix' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", 0, ypos)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='pix' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", 0, ypos)
 
         m = ypos
         For i = 0 To DataGridView9.RowCount - 1
             myText = "KDV %" & DataGridView9.Item("Kdv", i).Value & " : "
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
             e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + m, New StringFormat)
 
             myText = FormatNumber(Math.Round(DataGridView9.Item("Kdv_Tutari", i).Value, 2), 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
             e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + m, New StringFormat)
             m = m + 15
         Next
         For cycount3 = 0 To DataGridView3.RowCount - 1
             If DataGridView3.Item("TevkifatOrani", cycount3).Value > 0 Then
                 myText = "% " & DataGridView3.Item("TevkifatOrani", cycount3).Value & " TEVKIFAT : "
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
                 e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + m, New StringFormat)
 
                 myText = FormatNumber(Math.Round(DataGridView3.Item("TevfikatToplami", cycount3).Value, 2), 2)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
                 e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + m, New StringFormat)
                 m = m + 15
             End If
@@ -352,40 +353,40 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         Next
 
         myText = "KDV %"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1, New StringFormat)
 
         myText = "KDV TUTARI"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1, New StringFormat)
 
         myText = "KDV MATRAHI"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1, New StringFormat)
 
         j = 15
         For i = 0 To DataGridView9.RowCount - 1
             myText = "MATRAH %" & DataGridView9.Item("Kdv", i).Value & " : " & FormatNumber(Math.Round(DataGridView9.Item("Tutar", i).Value, 2), 2) & ""
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
 
             myText = DataGridView9.Item("Kdv", i).Value
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
             e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + j, New StringFormat)
 
             myText = FormatNumber(Math.Round(DataGridView9.Item("Kdv_Tutari", i).Value, 2), 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
             e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + j, New StringFormat)
 
             myText = FormatNumber(Math.Round(DataGridView9.Item("Tutar", i).Value, 2), 2)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
             e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + j, New StringFormat)
             j = j + 15
         Next
@@ -397,8 +398,8 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
 
 
                 myText = DataGridView3.Item("ReasonCode", i).Value & " : " & Microsoft.VisualBasic.Left(tevkifatAciklama, 90)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
                 e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + j, New StringFormat)
                 j = j + 15
             End If
@@ -406,8 +407,8 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
 
         ' buraya tevkifat eklendi
         myText = "YALNIZ : " & Yazilitutar
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + j, New StringFormat)
 
         Try
@@ -418,15 +419,15 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, 40, pos + 40 + j, New StringFormat)
 
         myText = "GENEL TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + m, New StringFormat)
 
         'KDV tutarlari alta tasinsin diye genel toplam alta tasindi
 
         myText = FormatNumber(DataGridView5.Item("Genel_Toplam", 0).Value, 2)
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x1)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y1)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x1)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y1)
         e.Graphics.DrawString(myText, myfont2, Brushes.Black, x1, pos + y1 + m, New StringFormat)
         If DataGridView2.RowCount > 0 AndAlso count < pagecount Then
 
