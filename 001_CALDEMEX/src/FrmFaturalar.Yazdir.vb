@@ -16,10 +16,11 @@ Partial Public Class FrmFaturalar
         Dim Ana_Font_Boyut As Integer
         Dim ana_Font_Stil As FontStyle
 
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "String_Deger", "", biczgel)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Degeri", "0", Ana_Font_Boyut)
+        Dim SirketKodu As String = Replace(FrmGiris.txtsubekodu.Text, "'", "''")
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "String_Deger", "", biczgel)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Degeri", "0", Ana_Font_Boyut)
         Dim sk As String
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "String_Deger", "", sk)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "String_Deger", "", sk)
         Select Case sk
             Case "Kalın"
                 ana_Font_Stil = FontStyle.Bold
@@ -39,10 +40,10 @@ Partial Public Class FrmFaturalar
         Dim Sabit_Font_Boyut As Integer
         Dim Sabit_Font_Stil As FontStyle
 
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "String_Deger", "", biczgel1)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Degeri", "0", Sabit_Font_Boyut)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "String_Deger", "", biczgel1)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Degeri", "0", Sabit_Font_Boyut)
         Dim sk1 As String
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "String_Deger", "", sk1)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "String_Deger", "", sk1)
         Select Case sk1
             Case "Kalın"
                 Sabit_Font_Stil = FontStyle.Bold
@@ -59,9 +60,9 @@ Partial Public Class FrmFaturalar
         Dim sabit_font As New Font(biczgel1, Sabit_Font_Boyut, Sabit_Font_Stil)
 
         Dim cariadkarsiniri As Integer
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Cari Adı Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Degeri", "0", cariadkarsiniri)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Cari Adı Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Degeri", "0", cariadkarsiniri)
         Dim adreskarsiniri As Integer
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Adres Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Degeri", "0", adreskarsiniri)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Adres Karakter Sınırı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Degeri", "0", adreskarsiniri)
 
         Dim Total_Page As Integer = 1
 
@@ -99,38 +100,38 @@ Partial Public Class FrmFaturalar
             cari = dr.Item("Cari_Adi") & " " & dr.Item("Ad") & " " & dr.Item("Soyad")
 
             If Len(cari) > cariadkarsiniri Then
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(Mid(UCase(cari), 1, cariadkarsiniri), ana_font, Brushes.Black, x, y, New StringFormat())
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(Mid(UCase(cari), cariadkarsiniri + 1, cariadkarsiniri), ana_font, Brushes.Black, x, y, New StringFormat())
             Else
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(UCase(cari), ana_font, Brushes.Black, x, y, New StringFormat())
             End If
 
             cari = dr.Item("Adres")
 
             If Len(cari) > adreskarsiniri Then
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(Mid(UCase(cari), 1, adreskarsiniri), ana_font, Brushes.Black, x, y, New StringFormat())
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(Mid(UCase(cari), adreskarsiniri + 1, adreskarsiniri), ana_font, Brushes.Black, x, y, New StringFormat())
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
 
                 e.Graphics.DrawString(UCase(dr.Item("Ilce") & " \ " & dr.Item("Il")), ana_font, Brushes.Black, x, y, New StringFormat())
 
             Else
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(UCase(cari), ana_font, Brushes.Black, x, y, New StringFormat())
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(UCase(dr.Item("Ilce") & " \ " & dr.Item("Il")), ana_font, Brushes.Black, x, y, New StringFormat())
             End If
 
@@ -138,13 +139,13 @@ Partial Public Class FrmFaturalar
             vergino = dr.Item("Vergi_Kimlik_No")
 
             cari = vergidairesi
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
             e.Graphics.DrawString(cari, ana_font, Brushes.Black, x, y, New StringFormat())
 
             cari = vergino
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
             e.Graphics.DrawString(cari, ana_font, Brushes.Black, x, y, New StringFormat())
 
         End If
@@ -163,18 +164,18 @@ Partial Public Class FrmFaturalar
         If dr4.Read Then
 
             cari = Format(dr4.Item("Tarih"), "dd.MM.yyyy")
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
             e.Graphics.DrawString(cari, ana_font, Brushes.Black, x, y, New StringFormat())
 
             cari = Format(dr4.Item("Irsaliye_Tarihi"), "dd.MM.yyyy")
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
             e.Graphics.DrawString(cari, ana_font, Brushes.Black, x, y, New StringFormat())
 
             cari = dr4("Zaman").ToString
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
             e.Graphics.DrawString(cari, ana_font, Brushes.Black, x, y, New StringFormat())
 
             Dim sol2 As String
@@ -186,63 +187,63 @@ Partial Public Class FrmFaturalar
             While dr2.Read
                 ykeygem = xyuks + ykey1 * ana_font.GetHeight(e.Graphics)
 
-                anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='ypos' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Artis_Orani", 0, nums1)
+                anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='ypos' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Artis_Orani", 0, nums1)
                 ykeygem += nums1
 
                 cari = dr2.Item("Kdv")
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem, New StringFormat())
 
                 cari = dr2.Item("StokKodu")
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Kodu' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Kodu' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem, New StringFormat())
 
                 cari = dr2.Item("StokAdi")
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
                 e.Graphics.DrawString(UCase(cari), sabit_font, Brushes.Black, x, ykeygem, New StringFormat())
 
                 cari = dr2.Item("Miktar")
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Miktar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Miktar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
                 e.Graphics.DrawString(UCase(cari), sabit_font, Brushes.Black, x, ykeygem, New StringFormat())
 
                 cari = dr2.Item("Birim")
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
                 e.Graphics.DrawString(UCase(cari), sabit_font, Brushes.Black, x, ykeygem, New StringFormat())
 
                 cari = FormatNumber(dr2.Item("BirimFiyat"), 2)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim Fiyatı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim Fiyatı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem, New StringFormat())
 
                 cari = dr2.Item("IskontoOrani")
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Oranı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem, New StringFormat())
 
                 cari = FormatNumber(dr2.Item("NetBirimFiyat"), 2)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Birim Fiyat' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Birim Fiyat' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem, New StringFormat())
 
                 cari = FormatNumber(dr2.Item("BirimFiyatIndirimliKdvHaric"), 2)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='BirimFiyatIndirimliKdvHaric' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='BirimFiyatIndirimliKdvHaric' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem, New StringFormat())
 
 
 
                 cari = FormatNumber(dr2.Item("Tutar"), 2)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem, New StringFormat())
 
                 cari = FormatNumber(dr2.Item("NetTutar"), 2)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem, New StringFormat())
 
-                anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='count' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Artis_Orani", 0, nums1)
+                anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='count' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Artis_Orani", 0, nums1)
                 ykey1 = ykey1 + nums1
                 cari = Nothing
             End While
             dr2.Close()
             cmdsira2.Dispose()
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
             e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y, New StringFormat())
 
             cari = Nothing
@@ -262,33 +263,33 @@ Partial Public Class FrmFaturalar
                 Dim parc As Double = dr_.Item("Genel_Toplam")
                 Genel_Toplam = FormatNumber(parc, 2)
                 cari = "BRÜT TOPLAM : "
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y, New StringFormat())
 
                 cari = FormatNumber(dr_.Item("BrutToplam"), 2)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y, New StringFormat())
 
                 cari = "ISKONTO TOPLAMI : "
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y, New StringFormat())
 
                 cari = FormatNumber(dr_.Item("Iskonto_Toplami"), 2)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y, New StringFormat())
 
                 cari = "ARA TOPLAM : "
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y, New StringFormat())
 
                 cari = FormatNumber(dr_.Item("Ara_Toplam"), 2)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y, New StringFormat())
 
                 SayıyıYazıyaCevir(dr_.Item("Genel_Toplam"), Yazilitutar)
@@ -300,7 +301,7 @@ Partial Public Class FrmFaturalar
             dr_.Close()
             cmdsira_.Dispose()
 
-            anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='pix' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Degeri", 0, nums1)
+            anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='pix' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Degeri", 0, nums1)
             z = nums1
 
             Dim sqlEmir5 As String
@@ -315,13 +316,13 @@ Partial Public Class FrmFaturalar
 
 
                 cari = "KDV %" & dr5("Kdv") & " : "
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y + z, New StringFormat())
 
                 cari = FormatNumber(Math.Round(dr5("Kdv_Tutari"), 2), 2)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y + z, New StringFormat())
 
                 z = z + 15
@@ -341,13 +342,13 @@ Partial Public Class FrmFaturalar
                 If CDbl(dr51("TevkifatOrani")) > 0 Then
 
                     cari = "% " & dr51("TevkifatOrani") & " TEVKIFAT : "
-                    anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                    anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                    anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                    anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                     e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y + z, New StringFormat())
 
                     cari = FormatNumber(Math.Round(CDbl(dr51("Tevfikattoplami")), 2), 2)
-                    anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                    anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                    anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                    anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                     e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y + z, New StringFormat())
 
                     z = z + 15
@@ -357,18 +358,18 @@ Partial Public Class FrmFaturalar
             End While
 
             cari = "KDV %"
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
             e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y, New StringFormat())
 
             cari = "KDV TUTARI"
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
             e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y, New StringFormat())
 
             cari = "KDV MATRAHI"
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
             e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y, New StringFormat())
 
 
@@ -380,22 +381,22 @@ Partial Public Class FrmFaturalar
 
                 cari = "MATRAH %" & dr5("Kdv") & " : " & FormatNumber(Math.Round(CDbl(dr5("Tutar")), 2), 2) & ""
 
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrah' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
 
                 cari = dr5("Kdv")
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y + satirY, New StringFormat())
 
                 cari = FormatNumber(Math.Round(CDbl(dr5("Kdv_Tutari")), 2), 2)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y + satirY, New StringFormat())
 
                 cari = FormatNumber(Math.Round(CDbl(dr5("Tutar")), 2), 2)
-                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                 e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y + satirY, New StringFormat())
 
                 satirY = satirY + 15
@@ -413,8 +414,8 @@ Partial Public Class FrmFaturalar
                     strdeger_al("SELECT Aciklama FROM TBLTVKFT WHERE Kod='" & dr51("ReasonCode") & "'", "Aciklama", "", deger)
 
                     cari = dr51("ReasonCode") & " : " & Strings.Left(deger, 90)
-                    anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-                    anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+                    anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+                    anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
                     e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y + z, New StringFormat())
 
                     satirY = satirY + 15
@@ -426,8 +427,8 @@ Partial Public Class FrmFaturalar
             cmd51.Dispose()
 
             cari = "YALNIZ : " & Yazilitutar
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
             e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y + satirY, New StringFormat())
 
             Try
@@ -439,12 +440,12 @@ Partial Public Class FrmFaturalar
             e.Graphics.DrawString(cari, sabit_font, Brushes.Black, 40, (ykeygem + 40) + satirY, New StringFormat())
 
             cari = "GENEL TOPLAM : "
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
             e.Graphics.DrawString(cari, sabit_font, Brushes.Black, x, ykeygem + y + z, New StringFormat())
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + FrmGiris.txtsubekodu.Text + "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Y", 0, y)
             e.Graphics.DrawString(FormatNumber(Genel_Toplam, 2), sabit_font, Brushes.Black, x, ykeygem + y + z, New StringFormat())
 
         End If
