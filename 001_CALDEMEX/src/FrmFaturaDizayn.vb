@@ -89,7 +89,9 @@ Public Class FrmFaturaDizayn
         Dim Yazıcı As String
 
 
-        strdeger_al("SELECT Yazıcı FROM TBLPRNTR WHERE Tur='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Yazıcı", "", Yazıcı)
+        Dim SirketKodu As String = Replace(FrmGiris.txtsubekodu.Text, "'", "''")
+        Dim DizaynTuru As String = Replace(ComboBox1.Text, "'", "''")
+        strdeger_al("SELECT Yazıcı FROM TBLPRNTR WHERE Tur='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Yazıcı", "", Yazıcı)
         If Yazıcı = "" Then MsgBox("Lütfen Yazıcı Belirtiniz", MsgBoxStyle.OkOnly, "Yazıcı Ayarları") : Exit Sub
 
         Me.PrintPreviewDialog1.WindowState = FormWindowState.Maximized
@@ -180,9 +182,11 @@ Public Class FrmFaturaDizayn
         Dim Ustfontstil As String
         Dim ustfontfamilydeger As System.Drawing.FontStyle
 
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", Ustfontadı)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", Ustfontboyut)
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", Ustfontstil)
+        Dim SirketKodu As String = Replace(FrmGiris.txtsubekodu.Text, "'", "''")
+        Dim DizaynTuru As String = Replace(ComboBox1.Text, "'", "''")
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", Ustfontadı)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", Ustfontboyut)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", Ustfontstil)
         Select Case Ustfontstil
             Case "Kalın"
                 ustfontfamilydeger = FontStyle.Bold
@@ -203,9 +207,9 @@ Public Class FrmFaturaDizayn
         Dim Altfontstil As String
         Dim altfontfamilydeger As System.Drawing.FontStyle
 
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", Altfontadı)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", Altfontboyut)
-        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "String_Deger", "", Altfontstil)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", Altfontadı)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", Altfontboyut)
+        strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", Altfontstil)
         Select Case Altfontstil
             Case "Kalın"
                 altfontfamilydeger = FontStyle.Bold
@@ -222,8 +226,8 @@ Public Class FrmFaturaDizayn
         Dim Altfont As New Font(Altfontadı, Altfontboyut, altfontfamilydeger)
         Dim cariadikarakterlimit, adreskarakterlimit As Integer
 
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Cari Adı Karakter Sınırı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", cariadikarakterlimit)
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Adres Karakter Sınırı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", "0", adreskarakterlimit)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Cari Adı Karakter Sınırı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", cariadikarakterlimit)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Adres Karakter Sınırı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", adreskarakterlimit)
 
 
         Dim pageCount As Integer = 1
@@ -261,58 +265,58 @@ Public Class FrmFaturaDizayn
         string1 = "ÖRNEK TURIZM TICARET IHRACAT ITHALAT INSAAT SANAYI LTD STI."
 
         If Len(string1) > cariadikarakterlimit Then
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(Mid(UCase(string1), 1, cariadikarakterlimit), Ustfont, Brushes.Black, x, y, New StringFormat)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı 2' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(Mid(UCase(string1), cariadikarakterlimit + 1, cariadikarakterlimit), Ustfont, Brushes.Black, x, y, New StringFormat)
 
         Else
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(UCase(string1), Ustfont, Brushes.Black, x, y, New StringFormat)
         End If
         If DataGridView1.RowCount > 0 Then string1 = "ÖRNEK MAH. DENEME SK. NO:1 "
 
         If Len(string1) > adreskarakterlimit Then
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(Mid(UCase(string1), 1, adreskarakterlimit), Ustfont, Brushes.Black, x, y, New StringFormat)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(Mid(UCase(string1), adreskarakterlimit + 1, adreskarakterlimit), Ustfont, Brushes.Black, x, y, New StringFormat)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres 2 (Il/Ilce)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString("ALANYA/ANTALYA", Ustfont, Brushes.Black, x, y, New StringFormat)
         Else
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString(UCase(string1), Ustfont, Brushes.Black, x, y, New StringFormat)
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+            anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Adres (Il/Ilce)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
             e.Graphics.DrawString("ALANYA/ANTALYA", Ustfont, Brushes.Black, x, y, New StringFormat)
         End If
         If DataGridView1.RowCount > 0 Then string2 = "ALANYA" : string3 = "12345678910"
         string1 = string2
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi Dairesi' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Ustfont, Brushes.Black, x, y, New StringFormat)
         string1 = string3
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Vergi No' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Ustfont, Brushes.Black, x, y, New StringFormat)
         string1 = Now.Date
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Tarihi' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Ustfont, Brushes.Black, x, y, New StringFormat)
         string1 = Now.Date
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Fiili Sevk Tarihi' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Ustfont, Brushes.Black, x, y, New StringFormat)
         string1 = Now.Hour & ":" & Now.Minute & ":" & Now.Second
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Düzenleme Saati' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Ustfont, Brushes.Black, x, y, New StringFormat)
 
 
@@ -321,167 +325,167 @@ Public Class FrmFaturaDizayn
             xYPos = xstartY + (yValue * Altfont.GetHeight(e.Graphics))
 
 
-            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='ypos' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Artis_Orani", 0, count)
+            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='ypos' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Artis_Orani", 0, count)
             xYPos = xYPos + count
 
             string1 = "18"
 
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
 
             e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos, New StringFormat)
 
 
             string1 = "ÜRÜN KODU"
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Kodu' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Kodu' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos, New StringFormat)
 
             string1 = "ÜRÜN ADI 1"
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Adı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ürün Adı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(UCase(string1), Altfont, Brushes.Black, x, xYPos, New StringFormat)
 
             string1 = "1"
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Miktar' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Miktar' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(UCase(string1), Altfont, Brushes.Black, x, xYPos, New StringFormat)
 
             string1 = "ADET"
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(UCase(string1), Altfont, Brushes.Black, x, xYPos, New StringFormat)
 
             string1 = "100,00"
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim Fiyatı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Birim Fiyatı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos, New StringFormat)
 
             string1 = "10"
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Oranı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Oranı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos, New StringFormat)
 
             string1 = "106,20"
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Birim Fiyat' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Birim Fiyat' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos, New StringFormat)
 
             string1 = "90,00"
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='BirimFiyatIndirimliKdvHaric' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='BirimFiyatIndirimliKdvHaric' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos, New StringFormat)
 
             string1 = "100,00"
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tutar' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tutar' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos, New StringFormat)
 
             string1 = "106,20"
-            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Tutar' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
+            anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Net Tutar' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
             e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos, New StringFormat)
 
-            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='count' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Artis_Orani", 0, count)
+            anadeger_al("SELECT Artis_Orani FROM TBLDZYNTXTSABIT WHERE Deger_Adi='count' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Artis_Orani", 0, count)
             yValue = yValue + count
 
 
             string1 = Nothing
         Next
 
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Cizgi' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
 
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y, New StringFormat)
         string1 = Nothing
         e.Graphics.DrawLine(myPen, 370, xYPos + y, x, xYPos + y)
         string1 = "BRÜT TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y, New StringFormat)
 
         string1 = "100,00"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Brüt Toplam' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
 
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y, New StringFormat)
 
         string1 = "ISKONTO TOPLAMI : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y, New StringFormat)
 
         string1 = "10,00"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Iskonto Toplam' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y, New StringFormat)
 
         string1 = "ARA TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y, New StringFormat)
 
         string1 = "90,00"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Ara Toplam' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y, New StringFormat)
 
-        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='pix' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Degeri", 0, count)
+        anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='pix' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", 0, count)
         xstartY = count
 
         string1 = "KDV %18 : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Oranı (Alt)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y + xstartY, New StringFormat)
 
         string1 = "36,00"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Kdv Tutarı (Alt)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y + xstartY, New StringFormat)
 
         xstartY = xstartY + 15
 
         string1 = "% 50 TEVKIFAT : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Oranı (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y + xstartY, New StringFormat)
         string1 = "-8,10"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Tutarı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y + xstartY, New StringFormat)
 
         xstartY = xstartY + 15
 
 
         string1 = "KDV %"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv % (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y, New StringFormat)
 
         string1 = "KDV TUTARI"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y, New StringFormat)
 
         string1 = "KDV MATRAHI"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y, New StringFormat)
         doldur = 15
         string1 = "18"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv %' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y + doldur, New StringFormat)
         string1 = "36,00"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Tutarı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y + doldur, New StringFormat)
         string1 = "200,00"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Matrahlar Kdv Matrahı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y + doldur, New StringFormat)
         doldur = doldur + 15
 
 
         string1 = "Tevkifat Kodu : Acıklama"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Tevkifat Nedeni' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y + xstartY, New StringFormat)
 
         doldur = doldur + 15
 
         string1 = "YALNIZ : İKİYÜZOTUZALTI TL"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Yazıyla Tutar' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y + doldur, New StringFormat)
 
 
@@ -493,13 +497,13 @@ Public Class FrmFaturaDizayn
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, 40, xYPos + 40 + doldur, New StringFormat)
 
         string1 = "GENEL TOPLAM : "
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam (Etiket)' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y + xstartY, New StringFormat)
 
         string1 = "98,10"
-        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "X", 0, x)
-        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='" & ComboBox1.Text & "' AND Sirket_Kodu='" & FrmGiris.txtsubekodu.Text & "'", "Y", 0, y)
+        anadeger_al("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "X", 0, x)
+        anadeger_al("SELECT Y FROM TBLDZYNTXT WHERE Alan_Adi='Genel Toplam' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Y", 0, y)
         e.Graphics.DrawString(string1, Altfont, Brushes.Black, x, xYPos + y + xstartY, New StringFormat)
 
 

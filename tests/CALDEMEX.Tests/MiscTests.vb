@@ -271,6 +271,23 @@ Public Class MiscTests
         Assert.Equal("12", TestDb.Deger("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Sirket_Kodu=@p0", TestDb.SirketKodu))
     End Sub
 
+    <Fact>
+    Public Sub Tirnakli_sirket_kodunun_fatura_dizayni_yazdirilir()
+        Baslat()
+        F.FrmGiris.txtsubekodu.Text = "A'1"
+        For Each d In {"Ust", "Alt"}
+            TestDb.Deger("INSERT INTO TBLDZYNTXTSABIT (Dizayn_Turu, Deger_Adi, Degeri, String_Deger, Sirket_Kodu) VALUES ('FATURA', @p0, '10', '', 'A''1')", d & " Font Boyut")
+        Next
+        Dim dizayn = F.FrmFaturaDizayn
+        dizayn.Show()
+        ' the page as the preview prints it: an empty font size would stop it
+        Using resim As New Drawing.Bitmap(850, 1100), g = Drawing.Graphics.FromImage(resim)
+            Dim alan As New Drawing.Rectangle(0, 0, 850, 1100)
+            Isle(dizayn, "PrintDocument1_PrintPage", dizayn.PrintDocument1, New Drawing.Printing.PrintPageEventArgs(g, alan, alan, Nothing))
+        End Using
+        dizayn.Close()
+    End Sub
+
     ''' <summary>The main window as the login leaves it (the rights are already in FrmGiris).</summary>
     Private Shared Function AnaPencere() As CALDEMEX.MDIAna
         F.MDIAna.Show()
