@@ -570,6 +570,12 @@ Public Class FrmKasaIslemleri
     End Sub
 
     Private Sub SilToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SilToolStripMenuItem.Click
+        Dim durum As Boolean
+        Yetki_Sorgula("531", durum)
+        If durum = False Then
+            MsgBox("Uyarı : " & vbCr & "Yetkiniz Yoktur. Lütfen Yetkiliye Başvurunuz..." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Yönetim\Yetkilendirme", vbCritical + vbMsgBoxHelp, "© Cyletix Yazılım")
+            Exit Sub
+        End If
         Dim sonuc As Integer
         sonuc = MsgBox("Uyarı : " & vbCr & "Seçili Kayıt Tüm Baglantıları ile Silinecektir. Devam Edilsin Mi ?" & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Kasa\Kasa İşlemleri", vbYesNo + vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
         If sonuc = vbYes Then

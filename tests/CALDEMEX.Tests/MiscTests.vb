@@ -53,6 +53,11 @@ Public Class MiscTests
         islemler.Yenile()
         Assert.Equal(1, islemler.DataGridKasaIslemler.RowCount)
         islemler.DataGridKasaIslemler.CurrentCell = islemler.DataGridKasaIslemler.Item("Islem_No", 0)
+        ' without the delete right (531) the record stays
+        islemler.SilToolStripMenuItem.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Yetkiniz Yoktur"))
+        Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLKASAISL WHERE Islem_No=@p0 AND F=0", no))
+        TestDb.Yetkiler("531")
         islemler.SilToolStripMenuItem.PerformClick()
         Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLKASAISL WHERE Islem_No=@p0 AND F=0", no))
     End Sub
