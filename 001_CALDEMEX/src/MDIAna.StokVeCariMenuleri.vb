@@ -81,9 +81,15 @@ Partial Public Class MDIAna
     End Sub
 
     Private Sub TeraziÜrünleriToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeraziÜrünleriToolStripMenuItem.Click
-        FrmTeraziUrunleri.MdiParent = Me
-        FrmTeraziUrunleri.Show()
-        Me.LayoutMdi(MdiLayout.TileVertical)
+        Dim yetki As Boolean
+        Yetki_Sorgula("834", yetki)
+        If yetki = True Then
+            FrmTeraziUrunleri.MdiParent = Me
+            FrmTeraziUrunleri.Show()
+            Me.LayoutMdi(MdiLayout.TileVertical)
+        Else
+            MsgBox("Uyarı : " & Chr(13) & "Yetkiniz Yoktur. Lütfen Yetkiliye Başvurunuz..." & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Yönetim\Yetkilendirme", CType(vbCritical + vbMsgBoxHelp, MsgBoxStyle), "© Cyletix Yazılım") : Exit Sub
+        End If
     End Sub
 
     Private Sub StokMiktarRaporuToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles StokMiktarRaporuToolStripMenuItem.Click

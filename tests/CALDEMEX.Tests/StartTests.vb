@@ -127,7 +127,7 @@ Public Class StartTests
         TestDb.Ac()
         Yetkiler("1", "100", "101", "106", "111", "124", "130", "134", "135", "136", "142", "143", "144", "149", "150", "151", "152", "153",
                  "200", "201", "206", "207", "235", "300", "314", "318", "320", "321", "500", "501", "504", "506",
-                 "800", "801", "824", "830", "832", "833", "838", "839", "840")
+                 "800", "801", "824", "830", "832", "833", "834", "838", "839", "840")
         ' the voucher counter that ElroVan makes for a company
         TestDb.NoSerisi("CARI FIS NO", "CF")
         ' a unit, as ElroVan's company save makes them: the stock card needs one
