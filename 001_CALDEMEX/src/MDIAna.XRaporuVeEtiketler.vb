@@ -233,7 +233,14 @@ Partial Public Class MDIAna
     End Sub
 
     Private Sub DovizliRafEtiketiMenuItem_Click(sender As Object, e As EventArgs) Handles DovizliRafEtiketiMenuItem.Click
-        DovizliRafEtiketi_Hazırla("design")
+        Dim izin As Boolean
+        Yetki_Sorgula("152", izin)
+
+        If izin Then
+            DovizliRafEtiketi_Hazırla("design")
+        Else
+            Dim Result = MsgBox("Uyarı : " + vbCr + "Yetkiniz Yoktur. Lütfen Yetkiliye Başvurunuz..." + vbCr + "Dizin : " + vbCr + Application.ExecutablePath + vbCr + "Gecerli Modul : Yönetim\Yetkilendirme", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxHelp, "© Örnek Bilişim")
+        End If
     End Sub
 
     Public Sub UrunEtiketi_Hazırla(ByVal goruntu As String, ByVal kopyasayisi As Integer)

@@ -115,6 +115,24 @@ Public Class StartTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Terazi_urunleri_ve_dovizli_raf_etiketi_menuleri_yetkisiz_kullaniciyi_reddeder()
+        TestDb.Ac()
+        Yetkiler("100")
+        Dim ana = AnaPencere()
+        Try
+            Dim once = Application.OpenForms.Cast(Of Form)().ToList()
+            For Each oge In {ana.TeraziÜrünleriToolStripMenuItem, ana.DovizliRafEtiketiMenuItem}
+                TestOrtam.Basla()
+                oge.PerformClick()
+                Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Yetkiniz Yoktur"))
+            Next
+            Assert.Empty(Application.OpenForms.Cast(Of Form)().Where(Function(f) Not once.Contains(f)))
+        Finally
+            TestDb.AnaPencereyiKapat(ana)
+        End Try
+    End Sub
+
     ''' <summary>The menu item, the exception and the place in the program where it was thrown.</summary>
     Private Shared Function Hata(oge As ToolStripMenuItem, ex As Exception) As String
         Dim ic = ex.GetBaseException()
