@@ -331,7 +331,7 @@ Partial Public Class FrmSatisEkrani
                         ' Example: Kdvli_Tutar 120, NetTutar 90, Kdv 20 gives 90 × 1.2 = 108, so
                         ' 12. This ratio divides that amount by Kdvli_Tutar, and assigning it to
                         ' an Integer rounds it to a whole number.
-                        indirmeyuzde = ((DataGridSatis.Item("kdvli_tutar", i).Value - (DataGridSatis.Item("NetTutar", i).Value * ((100 + CDbl(DataGridSatis.Item("Kdv", i).Value)) / 100))) / DataGridSatis.Item("kdvli_tutar", i).Value)
+                        indirmeyuzde = If(DataGridSatis.Item("kdvli_tutar", i).Value = 0, 0, ((DataGridSatis.Item("kdvli_tutar", i).Value - (DataGridSatis.Item("NetTutar", i).Value * ((100 + CDbl(DataGridSatis.Item("Kdv", i).Value)) / 100))) / DataGridSatis.Item("kdvli_tutar", i).Value) * 100)
                         indirmetutari = (DataGridSatis.Item("kdvli_tutar", i).Value - (DataGridSatis.Item("NetTutar", i).Value * ((100 + CDbl(DataGridSatis.Item("Kdv", i).Value)) / 100)))
                         Dim okcki%
                         ' Register section for the stock item; -1 is passed as the fallback value.

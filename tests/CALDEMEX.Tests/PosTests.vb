@@ -478,6 +478,32 @@ Public Class PosTests
     End Sub
 
     <Fact>
+    Public Sub Yazarkasaya_yuzde_indirimli_satir_yuzdesiyle_fiyatsiz_satir_indirimsiz_gider()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806", "815", "841")
+        SatisKayitlari()
+        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES ('ST9', 'POSET', '8690009', 'Ticari Mal', 'ADET', 0, 0, 20, @p0)", TestDb.SirketKodu)
+        Module1.Yetki_Okc = True
+        Try
+            Dim se = SatisEkraniAc()
+            IkiUrunSat(se)
+            se.DataGridSatis.CurrentCell = se.DataGridSatis.Item("StokAdi", 0)
+            se.Txtindirim.Text = "%10"
+            se.BtnIndirim.PerformClick()
+            se.TxtBarkod.Text = "8690009"
+            Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
+            se.BtnOdemeAl.PerformClick()
+            se.BtnOdemeAl_Nakit.PerformClick()
+            se.BtnSatisiTamamla.PerformClick()
+            ' ELMA's 10 %, then ARMUT and POSET with none
+            Assert.Equal({10, 0, 0}, Okc_Inpos.Kalemler.Select(Function(k) CInt(k(3))).ToArray())
+        Finally
+            Module1.Yetki_Okc = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Vardiya_satis_raporu_guncellenmis_veritabaninda_vardiyanin_satisini_listeler()
         TestDb.Ac()
         Module1.Sorgu_Calistir(CALDEMEX.My.Resources.Updatedb)
