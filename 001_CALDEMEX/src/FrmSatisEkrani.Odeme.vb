@@ -228,11 +228,12 @@ Partial Public Class FrmSatisEkrani
 
 #Region "Verilen Paraüstü Ekranı"
     ''' <summary>
-    ''' Checks the card and credit payment rows first, then the completion permission. It then
-    ''' starts a register receipt and adds the sale lines to it.
+    ''' Checks the card and credit payment rows first, then the completion permission. A credit
+    ''' sale is then saved with its invoice; any other sale starts a register receipt and adds the
+    ''' sale lines to it.
     ''' </summary>
     Private Sub SatisiTamamla()
-        Dim i As Integer, yetki As Boolean
+        Dim i As Integer, yetki As Boolean, veresiye As Boolean
         Dim Degistir
         If Yetki_Okc = True Then
             ' A card payment needs the register. Nothing from EtkinBankalar is shown as the
@@ -285,25 +286,28 @@ Partial Public Class FrmSatisEkrani
                         Fat_TxtVKNTCKN.Focus()
                         Exit Sub
                     Else
-                        SatisFaturasiOlustur()
-                        SatisiKaydet()
-                        If CBoxSenaryo.Text = "EARSIVFATURA" Then
-                            ' Runs after the invoice is created and saved. The date string is
-                            ' dd.MM.yyyy, which matches SQL Server style 104, and its time part is
-                            ' always midnight.
-                            Sorgu_Calistir("UPDATE TBLEARSSERI SET No=No+1,[Tarih] = convert(datetime,'" & Now.ToString("dd.MM.yyyy 00:00:00.000") & "',104) where Primary_Key='" & Replace(Convert.ToString(easeriid), "'", "''") & "'")
-                        Else
-                            Sorgu_Calistir("UPDATE TBLEFATSERI SET No=No+1,[Tarih] = convert(datetime,'" & Now.ToString("dd.MM.yyyy 00:00:00.000") & "',104) where Primary_Key='" & Replace(Convert.ToString(efseriid), "'", "''") & "'")
-                        End If
-                        ' Returns here, so the permission check and the register steps below are
-                        ' not run for a credit sale.
-                        Exit Sub
+                        ' Completed after every row is checked and the permission is granted.
+                        veresiye = True
                     End If
                 End If
             Next
         End If
         Yetki_Sorgula("815", yetki)
         If yetki = True Then
+            If veresiye Then
+                SatisFaturasiOlustur()
+                SatisiKaydet()
+                If CBoxSenaryo.Text = "EARSIVFATURA" Then
+                    ' Runs after the invoice is created and saved. The date string is
+                    ' dd.MM.yyyy, which matches SQL Server style 104, and its time part is
+                    ' always midnight.
+                    Sorgu_Calistir("UPDATE TBLEARSSERI SET No=No+1,[Tarih] = convert(datetime,'" & Now.ToString("dd.MM.yyyy 00:00:00.000") & "',104) where Primary_Key='" & Replace(Convert.ToString(easeriid), "'", "''") & "'")
+                Else
+                    Sorgu_Calistir("UPDATE TBLEFATSERI SET No=No+1,[Tarih] = convert(datetime,'" & Now.ToString("dd.MM.yyyy 00:00:00.000") & "',104) where Primary_Key='" & Replace(Convert.ToString(efseriid), "'", "''") & "'")
+                End If
+                ' Returns here, so the register steps below are not run for a credit sale.
+                Exit Sub
+            End If
             ' Yes removes the held receipt; No continues the sale and keeps it.
             If bekleyenfis = True Then
                 i = MsgBox("Bekletilen Fiş Üzerinde İşlem Yapmaktasınız. Devam Edilsin Mi?", MsgBoxStyle.Question + vbYesNo, "Cyletix Yazılım")
@@ -329,8 +333,8 @@ Partial Public Class FrmSatisEkrani
                     If DataGridSatis.Item("Tur", i).Value.ToString.Contains("Ticari Mal") Then
                         ' The discount is Kdvli_Tutar minus NetTutar grossed up by the VAT rate.
                         ' Example: Kdvli_Tutar 120, NetTutar 90, Kdv 20 gives 90 × 1.2 = 108, so
-                        ' 12. This ratio divides that amount by Kdvli_Tutar, and assigning it to
-                        ' an Integer rounds it to a whole number.
+                        ' 12. The percent is that amount over Kdvli_Tutar times 100, here 10,
+                        ' rounded to a whole number; a line of no price sends 0.
                         indirmeyuzde = If(DataGridSatis.Item("kdvli_tutar", i).Value = 0, 0, ((DataGridSatis.Item("kdvli_tutar", i).Value - (DataGridSatis.Item("NetTutar", i).Value * ((100 + CDbl(DataGridSatis.Item("Kdv", i).Value)) / 100))) / DataGridSatis.Item("kdvli_tutar", i).Value) * 100)
                         indirmetutari = (DataGridSatis.Item("kdvli_tutar", i).Value - (DataGridSatis.Item("NetTutar", i).Value * ((100 + CDbl(DataGridSatis.Item("Kdv", i).Value)) / 100)))
                         Dim okcki%

@@ -324,6 +324,39 @@ Public Class PosTests
         Assert.Equal(52D, CDec(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='C1'")))
     End Sub
 
+    <Fact>
+    Public Sub Yazarkasada_veresiye_satis_kart_satirini_denetler_ve_tamamlama_yetkisiyle_kaydedilir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806")
+        SatisKayitlari()
+        Module1.Yetki_Okc = True
+        Try
+            Dim se = SatisEkraniAc()
+            IkiUrunSat(se)
+            se.BtnOdemeAl.PerformClick()
+            se.BtnVeresiye.PerformClick()
+            se.Fat_TxtVKNTCKN.Text = "1234567890"
+            se.Fat_Btn_Sorgula.PerformClick()
+            se.Fat_Txt_CariAdi.Text = "ALICI LTD." : se.Fat_Txt_VergiDairesi.Text = "MERKEZ" : se.Fat_Txt_Adres.Text = "CAD. 1"
+            se.BtnHizliCariKaydet.PerformClick()
+            ' 30 on credit, the rest by card
+            se.DataGridOdemeler.Item("Alacak", 0).Value = "30"
+            Olay(se, "DataGridOdemeler_CellEndEdit", se.DataGridOdemeler, New DataGridViewCellEventArgs(1, 0))
+            se.BtnOdemeAl_KK.PerformClick()
+            Okc_Inpos.Gonderilenler.Clear()
+            se.BtnSatisiTamamla.PerformClick()
+            Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Yetkiniz Yoktur"))
+            Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
+            Assert.Contains("EtkinBankalar()", Okc_Inpos.Gonderilenler) ' the card row after the credit row is checked
+            Yetkiler("801", "803", "806", "815")
+            se.BtnSatisiTamamla.PerformClick()
+            Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
+        Finally
+            Module1.Yetki_Okc = False
+        End Try
+    End Sub
+
     ' ---- rules and branches the jobs rest on ----
 
     <Fact>
