@@ -24,8 +24,12 @@ Partial Public Class FrmSatisEkrani
             Catch ex As OperationCanceledException
                 Return
             End Try
-            ' Runs only after completion, because the catch above returns on
-            ' cancellation.
+            ' Runs only after the register accepts the payment: the catch above returns on
+            ' cancellation, and an error code returns here.
+            If hata <> 0 Then
+                MsgBox("Ödeme Alınamadı. Yazarkasa Hata Kodu : " & hata)
+                Exit Sub
+            End If
             Dim btn As DataGridViewImageCell = DataGridOdemeler.Rows(e.RowIndex).Cells("BtnColumn")
             btn.Value = My.Resources.tick
         End If
