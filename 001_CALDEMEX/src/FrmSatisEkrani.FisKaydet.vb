@@ -56,11 +56,9 @@ Partial Public Class FrmSatisEkrani
         ' The limit check runs only when both the balance and the limit are nonzero. A limit of 0
         ' therefore never blocks a sale, and neither does a zero balance.
         If ceksenkarisikmi <> 0 And limit <> 0 Then
-            ' Only the Tutar of the last grid row is added to the balance. For example, balance
-            ' 900 plus a last-row Tutar of 150 gives 1050, which is over a limit of 1000, so the
-            ' sale is refused. An empty grid gives row index -1, and DataGridView throws on that
-            ' index.
-            Dim limitasilyormu As Double = ceksenkarisikmi + DataGridSatis.Item("Tutar", DataGridSatis.Rows.Count - 1).Value
+            ' The receipt total is added to the balance. For example, balance 900 plus a total of
+            ' 150 gives 1050, which is over a limit of 1000, so the sale is refused.
+            Dim limitasilyormu As Double = ceksenkarisikmi + toplamnet
 
             If limitasilyormu > limit Then
                 MsgBox("Uyarı : " & Chr(13) & "Bu Fatura ile Birlikte Hesap Limiti Aşılmaktadır.Bu Satış Yapılamaz" & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Fatura\Satış Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")

@@ -234,6 +234,24 @@ Public Class PosTests
     End Sub
 
     <Fact>
+    Public Sub Fis_toplami_hesap_limitini_asinca_satis_kaydedilmez()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806")
+        SatisKayitlari()
+        ' an open balance of 20 and a limit of 50: the receipt of 42 goes past it, its last line alone would not
+        TestDb.Deger("UPDATE TBLCARI SET Hesap_Limiti=50")
+        TestDb.Deger("INSERT INTO TBLCARIHAR (Cari_Kod, Borc_Bakiye, Alacak_Bakiye, F, Sirket_Kodu) VALUES ('P001', 20, 0, 0, @p0)", TestDb.SirketKodu)
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFisSonlandir.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti"))
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
+    End Sub
+
+    <Fact>
     Public Sub Fis_bekletilir_ve_geri_cagrilir()
         TestDb.Ac()
         TestOrtam.Basla()
