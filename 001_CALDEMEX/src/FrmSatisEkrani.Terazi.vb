@@ -345,9 +345,8 @@ Partial Public Class FrmSatisEkrani
                     " INNER JOIN   dbo.TBLSTMULT mult  ON mult.Stok_Kodu = st.Stok_Kodu  " & vbCr &
                     "            WHERE      (st.Terazi = 1) AND (st.Sirket_Kodu = @SirketKodu)", "1",
                     New SqlClient.SqlParameter("@SirketKodu", FrmGiris.txtsubekodu.Text)))
-        ' CInt rounds to the nearest whole number, with halves going to the even one. For example,
-        ' 45 / 20 = 2.25 gives 2 pages, 50 / 20 = 2.5 gives 2, and 70 / 20 = 3.5 gives 4.
-        recordcount = CInt(recordcount)
+        ' A part page counts as a whole one: 45 / 20 = 2.25 gives 3 pages.
+        recordcount = Math.Ceiling(recordcount)
         pagecount = CInt(recordcount)
         For x = 1 To pagecount
             btn = New Button

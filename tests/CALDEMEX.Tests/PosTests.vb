@@ -420,6 +420,24 @@ Public Class PosTests
     End Sub
 
     <Fact>
+    Public Sub Terazi_urunlerinin_son_yarim_sayfasinin_da_dugmesi_olur()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803")
+        SatisKayitlari()
+        TestDb.Deger("UPDATE TBL_HSSABIT SET TListelemeSayisi=2")
+        For k = 1 To 5
+            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Satis_Fiyati1, Kdv_Oran1, Terazi, Sirket_Kodu) VALUES (@p0, @p0, 10, 0, 1, @p1)", "T" & k, TestDb.SirketKodu)
+            TestDb.Deger("INSERT INTO TBLSTMULT (Stok_Kodu, Sirket_Kodu) VALUES (@p0, @p1)", "T" & k, TestDb.SirketKodu)
+        Next
+        Dim se = SatisEkraniAc()
+        ' the page buttons come first; then page 1 stops here, as Mono's grid makes no column for the pictures (Byte())
+        Record.Exception(Sub() Olay(se, "BtnTerazi_Click", se.BtnTerazi, EventArgs.Empty))
+        ' five products at two a page: the third page holds the fifth
+        Assert.Equal(3, se.FlowPanelTSayfalar.Controls.Count)
+    End Sub
+
+    <Fact>
     Public Sub Odeme_fiyatsiz_satiri_sorar_eksik_tahsilati_kaydetmez_limitte_fatura_ister()
         TestDb.Ac()
         TestOrtam.Basla()
