@@ -306,11 +306,12 @@ Partial Public Class FrmSatisEkrani
     ''' <summary>
     ''' Runs on the worker thread. e.Argument is the warehouse code, and Nothing becomes "". The
     ''' result goes to MiktarliStokListesi instead of e.Result, so it is complete only after the
-    ''' worker finishes.
+    ''' worker finishes. It reads on a connection of its own, as the screen goes on using baglanti
+    ''' meanwhile.
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         Dim depokodu As String = CStr(e.Argument)
-        Dim selectCommand As New SqlCommand("SELECT * FROM [dbo].[fn_HizliStokKartlari_Depo](@DepoKodu) order by Stok_Adi asc", baglanti)
+        Dim selectCommand As New SqlCommand("SELECT * FROM [dbo].[fn_HizliStokKartlari_Depo](@DepoKodu) order by Stok_Adi asc", New SqlConnection(baglanti.ConnectionString))
         selectCommand.Parameters.AddWithValue("@DepoKodu", If(depokodu, ""))
         Dim adapter As New SqlDataAdapter(selectCommand)
         Dim table As New DataTable
