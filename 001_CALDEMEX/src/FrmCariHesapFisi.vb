@@ -129,7 +129,7 @@ Public Class FrmCariHesapFisi
             TxtFisNo.Text = DataGridView1.Item("Fis_No", 0).Value
             ' Kept for save, which flags the old rows in all three tables by this number.
             islemno = DataGridView1.Item("IslemNo", 0).Value
-            DateTimePicker1.Text = DataGridView1.Item("Tarih", 0).Value
+            DateTimePicker1.Value = DataGridView1.Item("Tarih", 0).Value
             TextBox1.Text = DataGridView1.Item("Saat", 0).Value
             TextBox5.Text = DataGridView1.Item("Banka_Kodu", 0).Value
             TextBox2.Text = DataGridView1.Item("Banka_Adi", 0).Value
