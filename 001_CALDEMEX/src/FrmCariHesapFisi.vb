@@ -281,10 +281,12 @@ Public Class FrmCariHesapFisi
                     ' Editing a loaded voucher flags its old rows F='1' in all three tables
                     ' instead of deleting them; loads read only F='0' rows. The flags key on
                     ' islemno from the loaded row, while the inserts below use txtIslemNo.Text.
-                    ' Answering No skips only this flagging; the inserts still run.
+                    ' Answering No stops the save, so nothing is flagged or inserted.
                     Komut_Calistir("UPDATE [TBLNAKIT]  SET [F] = '1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu", Metin("@IslemNo", islemno), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
                     Komut_Calistir("UPDATE [TBLCARIHAR]  SET [F] = '1' ,Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu", Metin("@Kullanici", FrmGiris.TxtKullaniciAdi.Text), Metin("@IslemNo", islemno), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
                     Komut_Calistir("UPDATE [TBLKASAISL]  SET [F] = '1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@Islem_No AND Sirket_Kodu=@Sirket_Kodu", Metin("@Kullanici", FrmGiris.TxtKullaniciAdi.Text), Metin("@Islem_No", islemno), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
+                Else
+                    Exit Sub
                 End If
             End If
             Dim bind3 = New BindingSource

@@ -84,7 +84,7 @@ Public Class MiscTests
 
     <Fact>
     Public Sub Cari_fis_listesinden_nakit_tahsilat_kasaya_islenir_ve_listeden_silinir()
-        Baslat("213", "214")
+        Baslat("213", "214", "215")
         Dim liste = F.FrmCariHesapFisleri
         liste.Show()
         liste.ComboBox1.Text = "NAKIT TAHSILAT"
@@ -105,6 +105,14 @@ Public Class MiscTests
         Assert.Equal(300D, Sayi("SELECT Alacak FROM TBLNAKIT WHERE IslemNo=@p0 AND Fis_No=@p1 AND F=0", no, fisNo))
         Assert.Equal(300D, Sayi("SELECT Alacak_Bakiye FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='C001' AND F=0", no))
         Assert.Equal(300D, Sayi("SELECT Borc FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K01' AND F=0", no))
+
+        ' the voucher opened again and saved with No to the continue question stays as it was
+        liste.Yenile()
+        liste.DataGridView1.CurrentCell = liste.DataGridView1.Item("Fis_No", 0)
+        liste.InceleToolStripMenuItem.PerformClick()
+        TestOrtam.Cevaplar.Enqueue(DialogResult.No)
+        F.FrmCariHesapFisi.Button1.PerformClick()
+        Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
 
         ' deleting the voucher from the list takes its cash row with it
         liste.Yenile()
