@@ -41,9 +41,9 @@ Public Class FrmDovizKarti
                 DataGridView5.Rows.Insert(DataGridView5.Rows.Count)
                 DataGridView5("Sembol", DataGridView5.Rows.Count - 1).Value = DataGridView3("Sembol", i).Value
                 DataGridView5("ParaAdi", DataGridView5.Rows.Count - 1).Value = DataGridView3("Para_Adi", i).Value
-                ' Column3 holds the rate formatted to 2 decimals, and Button1 saves that text. A
-                ' stored 32.1234 comes back as 32.12 after loading and saving.
-                DataGridView5("Column3", DataGridView5.Rows.Count - 1).Value = FormatNumber(DataGridView3("Tur_1", i).Value, 2)
+                ' Column3 holds the rate formatted to 4 decimals, as many as the money column keeps,
+                ' and Button1 saves that text, so a stored 32.1234 is saved back unchanged.
+                DataGridView5("Column3", DataGridView5.Rows.Count - 1).Value = FormatNumber(DataGridView3("Tur_1", i).Value, 4)
                 DataGridView5("Hizli_Satis", DataGridView5.Rows.Count - 1).Value = DataGridView3("Hizli_Satis", i).Value
                 ' A stored Kasa_Kodu that is missing from Kasalar() makes the combo cell raise
                 ' DataError.

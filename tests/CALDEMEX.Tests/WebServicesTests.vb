@@ -163,6 +163,12 @@ Public Class WebServicesTests
         Assert.Equal(3, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLDOVKUR WHERE Sirket_Kodu=@p0", TestDb.SirketKodu)))
         Assert.Equal(32.1234D, CDec(TestDb.Deger("SELECT Tur_1 FROM TBLDOVKUR WHERE Sembol='USD'")))
         Assert.Equal("EURO", TestDb.Deger("SELECT Para_Adi FROM TBLDOVKUR WHERE Sembol='EUR'"))
+        ' opened again and saved unchanged, the rate keeps its four decimals
+        f.Dispose()
+        f = CALDEMEX.My.MyProject.Forms.FrmDovizKarti
+        f.Show()
+        f.Button1.PerformClick()
+        Assert.Equal(32.1234D, CDec(TestDb.Deger("SELECT Tur_1 FROM TBLDOVKUR WHERE Sembol='USD'")))
     End Sub
 
     <Fact>
