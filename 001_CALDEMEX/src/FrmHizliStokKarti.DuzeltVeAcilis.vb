@@ -85,7 +85,7 @@ Partial Public Class FrmHizliStokKarti
  " set @girismiktar=@miktar " & vbCr &
  " set @cikismiktar=0 " & vbCr &
  " end " & vbCr &
- " if (@stokkodu=NULL or @StokMiktar=NULL) " & vbCr &
+ " if (@stokkodu IS NULL or @StokMiktar IS NULL) " & vbCr &
  " begin " & vbCr &
  " set @miktar=@asilmiktar " & vbCr &
  " set @aciklama='DEVIR' " & vbCr &

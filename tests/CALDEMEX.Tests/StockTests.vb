@@ -161,6 +161,27 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Stok_karti_hareketsiz_depodaki_miktari_devir_olarak_yazar()
+        Baslat()
+        Urun("A3", "SUT", 10)
+        TestDb.Deger("INSERT INTO TBLDPSABIT (Depo_Kodu, Depo_Adi, Aciklama, Sirket_Kodu) VALUES ('D2', 'YAN DEPO', '', @p0)", TestDb.SirketKodu)
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        kart.DataGridStoklar.CurrentCell = kart.DataGridStoklar.Item("Stok_Adi", 0)
+        kart.BilgileriGetir()
+        ' a quantity given in a warehouse where the product never moved is written as a carry-over
+        kart.CBoxDepo.SelectedValue = "D2"
+        kart.TxtStMiktar.Text = "4"
+        kart.BtnDuzelt.PerformClick()
+        Yuklenir(kart)
+        Assert.Equal("DEVIR", TestDb.Deger("SELECT Aciklama FROM TBLSTHARK WHERE Islem='SAYIM' AND Depo_Kodu='D2'"))
+        Assert.Equal(4.0, CDbl(TestDb.Deger("SELECT Giris_Miktari FROM TBLSTHARK WHERE Islem='SAYIM' AND Depo_Kodu='D2'")))
+        kart.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Yazarkasa_kismi_secilen_stok_karti_kismin_numarasiyla_kaydedilir()
         Baslat()
         ' the till's sections, entered with SQL (README "Database"); a user with right 2700 picks one on the card
