@@ -51,7 +51,7 @@ Public Class FrmSayimHareketIsleme
  set @StokMiktar=NULL 
  SELECT   @StokMiktar= (SUM(TBLSTHARK.Giris_Miktari)- SUM(TBLSTHARK.Cikis_Miktari))   
  FROM         dbo.TBLSTOK RIGHT OUTER JOIN   
-              TBLSTHARK ON dbo.TBLSTOK.Stok_Kodu = TBLSTHARK.Stok_Kodu   
+              TBLSTHARK ON dbo.TBLSTOK.Stok_Kodu = TBLSTHARK.Stok_Kodu AND dbo.TBLSTOK.Sirket_Kodu = TBLSTHARK.Sirket_Kodu   
              GROUP BY dbo.TBLSTHARK.F, dbo.TBLSTOK.Stok_Turu, dbo.TBLSTOK.Stok_Kodu, dbo.TBLSTOK.Stok_Adi, dbo.TBLSTOK.Sirket_Kodu  
  ,TBLSTHARK.Depo_Kodu,dbo.TBLSTOK.Fiyat_Birimi  
  HAVING      (TBLSTOK.Sirket_Kodu=@pSirketKodu) AND   TBLSTHARK.F=0 AND 

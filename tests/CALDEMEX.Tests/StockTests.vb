@@ -608,6 +608,8 @@ Public Class StockTests
         TestDb.Deger("DELETE FROM TBLSTHARK WHERE Stok_Kodu='A3'")
         Dim fis = Say("A1", "SUT", 12)
         Say("A3", "YENI URUN", 4)
+        ' another branch's movement of the same code and warehouse is not this branch's stock
+        TestDb.Deger("INSERT INTO TBLSTHARK (Stok_Kodu, Stok_Adi, Birim, Giris_Miktari, Cikis_Miktari, Sirket_Kodu, Depo_Kodu, F) VALUES ('A1', 'SUT', 'ADET', 5, 0, '02', 'D1', 0)")
         Dim isle = F.FrmSayimHareketIsleme
         isle.Show()
         isle.TextBox1.Text = fis
