@@ -107,9 +107,15 @@ Partial Public Class FrmHizliStokKarti
     End Function
 
     Private Sub BtnRafOnizleme_Click(sender As Object, e As EventArgs) Handles BtnRafOnizleme.Click
-        DovizliRafEtiketi_Hazırla("show")
-        TxtBarkod.SelectAll()
-        TxtBarkod.Focus()
+        Dim yetki As Boolean
+        Yetki_Sorgula("152", yetki)
+        If yetki = True Then
+            DovizliRafEtiketi_Hazırla("show")
+            TxtBarkod.SelectAll()
+            TxtBarkod.Focus()
+        Else
+            MsgBox("Uyarı : " & Chr(13) & "Yetkiniz Yoktur. Lütfen Yetkiliye Başvurunuz..." & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Yönetim\Yetkilendirme", MsgBoxStyle.MsgBoxHelp + MsgBoxStyle.Critical, "© Örnek Firma")
+        End If
     End Sub
 
     Private Sub BtnRafEtiketiYazdir_Click(sender As Object, e As EventArgs) Handles BtnRafEtiketiYazdir.Click

@@ -309,12 +309,17 @@ Public Class StockTests
     <Fact>
     Public Sub Raf_ve_urun_etiketi_secili_urun_icin_yazdirilir()
         Baslat()
-        TestDb.Yetkiler("152", "153")
         Urun("A1", "SUT", 10, "8691111111111")
         Urun("A2", "PEYNIR", 10, "8692222222222")
+        TestDb.Deger("INSERT INTO TBLPRMTR (Parametre_Adi, Parametre_Degeri, Sirket_Kodu) VALUES ('Dovizli Raf Etiketi Kullanıma Acılsın', 'Evet', @p0)", TestDb.SirketKodu)
         Dim kart = F.FrmHizliStokKarti
         kart.Show()
         Yuklenir(kart)
+        ' the currency shelf label asks for the shelf label right too
+        kart.BtnRafOnizleme.PerformClick()
+        Assert.Contains("Yetkiniz Yoktur", TestOrtam.Mesajlar.Single())
+        TestOrtam.Mesajlar.Clear()
+        TestDb.Yetkiler("152", "153")
         Dim satir = kart.DataGridStoklar.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Stok_Kodu").Value) = "A2")
         kart.DataGridStoklar.CurrentCell = satir.Cells("Stok_Adi")
         Dim raf = IO.Path.Combine(Application.StartupPath, "raporlar", "RafEtiketi.frx.print.txt")
