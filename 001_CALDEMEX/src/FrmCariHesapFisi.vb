@@ -129,7 +129,7 @@ Public Class FrmCariHesapFisi
             TxtFisNo.Text = DataGridView1.Item("Fis_No", 0).Value
             ' Kept for save, which flags the old rows in all three tables by this number.
             islemno = DataGridView1.Item("IslemNo", 0).Value
-            DateTimePicker1.Text = DataGridView1.Item("Tarih", 0).Value
+            DateTimePicker1.Value = DataGridView1.Item("Tarih", 0).Value
             TextBox1.Text = DataGridView1.Item("Saat", 0).Value
             TextBox5.Text = DataGridView1.Item("Banka_Kodu", 0).Value
             TextBox2.Text = DataGridView1.Item("Banka_Adi", 0).Value
@@ -281,10 +281,12 @@ Public Class FrmCariHesapFisi
                     ' Editing a loaded voucher flags its old rows F='1' in all three tables
                     ' instead of deleting them; loads read only F='0' rows. The flags key on
                     ' islemno from the loaded row, while the inserts below use txtIslemNo.Text.
-                    ' Answering No skips only this flagging; the inserts still run.
+                    ' Answering No stops the save, so nothing is flagged or inserted.
                     Komut_Calistir("UPDATE [TBLNAKIT]  SET [F] = '1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu", Metin("@IslemNo", islemno), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
                     Komut_Calistir("UPDATE [TBLCARIHAR]  SET [F] = '1' ,Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu", Metin("@Kullanici", FrmGiris.TxtKullaniciAdi.Text), Metin("@IslemNo", islemno), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
                     Komut_Calistir("UPDATE [TBLKASAISL]  SET [F] = '1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@Islem_No AND Sirket_Kodu=@Sirket_Kodu", Metin("@Kullanici", FrmGiris.TxtKullaniciAdi.Text), Metin("@Islem_No", islemno), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
+                Else
+                    Exit Sub
                 End If
             End If
             Dim bind3 = New BindingSource

@@ -53,6 +53,11 @@ Public Class MiscTests
         islemler.Yenile()
         Assert.Equal(1, islemler.DataGridKasaIslemler.RowCount)
         islemler.DataGridKasaIslemler.CurrentCell = islemler.DataGridKasaIslemler.Item("Islem_No", 0)
+        ' without the delete right (531) the record stays
+        islemler.SilToolStripMenuItem.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Yetkiniz Yoktur"))
+        Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLKASAISL WHERE Islem_No=@p0 AND F=0", no))
+        TestDb.Yetkiler("531")
         islemler.SilToolStripMenuItem.PerformClick()
         Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLKASAISL WHERE Islem_No=@p0 AND F=0", no))
     End Sub
@@ -79,7 +84,7 @@ Public Class MiscTests
 
     <Fact>
     Public Sub Cari_fis_listesinden_nakit_tahsilat_kasaya_islenir_ve_listeden_silinir()
-        Baslat("213", "214")
+        Baslat("213", "214", "215")
         Dim liste = F.FrmCariHesapFisleri
         liste.Show()
         liste.ComboBox1.Text = "NAKIT TAHSILAT"
@@ -100,6 +105,14 @@ Public Class MiscTests
         Assert.Equal(300D, Sayi("SELECT Alacak FROM TBLNAKIT WHERE IslemNo=@p0 AND Fis_No=@p1 AND F=0", no, fisNo))
         Assert.Equal(300D, Sayi("SELECT Alacak_Bakiye FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='C001' AND F=0", no))
         Assert.Equal(300D, Sayi("SELECT Borc FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K01' AND F=0", no))
+
+        ' the voucher opened again and saved with No to the continue question stays as it was
+        liste.Yenile()
+        liste.DataGridView1.CurrentCell = liste.DataGridView1.Item("Fis_No", 0)
+        liste.InceleToolStripMenuItem.PerformClick()
+        TestOrtam.Cevaplar.Enqueue(DialogResult.No)
+        F.FrmCariHesapFisi.Button1.PerformClick()
+        Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
 
         ' deleting the voucher from the list takes its cash row with it
         liste.Yenile()
@@ -269,6 +282,23 @@ Public Class MiscTests
         s.DataGridView1.Item("Degeri", 0).Value = "12"
         s.Button1.PerformClick()
         Assert.Equal("12", TestDb.Deger("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Sirket_Kodu=@p0", TestDb.SirketKodu))
+    End Sub
+
+    <Fact>
+    Public Sub Tirnakli_sirket_kodunun_fatura_dizayni_yazdirilir()
+        Baslat()
+        F.FrmGiris.txtsubekodu.Text = "A'1"
+        For Each d In {"Ust", "Alt"}
+            TestDb.Deger("INSERT INTO TBLDZYNTXTSABIT (Dizayn_Turu, Deger_Adi, Degeri, String_Deger, Sirket_Kodu) VALUES ('FATURA', @p0, '10', '', 'A''1')", d & " Font Boyut")
+        Next
+        Dim dizayn = F.FrmFaturaDizayn
+        dizayn.Show()
+        ' the page as the preview prints it: an empty font size would stop it
+        Using resim As New Drawing.Bitmap(850, 1100), g = Drawing.Graphics.FromImage(resim)
+            Dim alan As New Drawing.Rectangle(0, 0, 850, 1100)
+            Isle(dizayn, "PrintDocument1_PrintPage", dizayn.PrintDocument1, New Drawing.Printing.PrintPageEventArgs(g, alan, alan, Nothing))
+        End Using
+        dizayn.Close()
     End Sub
 
     ''' <summary>The main window as the login leaves it (the rights are already in FrmGiris).</summary>

@@ -234,6 +234,24 @@ Public Class PosTests
     End Sub
 
     <Fact>
+    Public Sub Fis_toplami_hesap_limitini_asinca_satis_kaydedilmez()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806")
+        SatisKayitlari()
+        ' an open balance of 20 and a limit of 50: the receipt of 42 goes past it, its last line alone would not
+        TestDb.Deger("UPDATE TBLCARI SET Hesap_Limiti=50")
+        TestDb.Deger("INSERT INTO TBLCARIHAR (Cari_Kod, Borc_Bakiye, Alacak_Bakiye, F, Sirket_Kodu) VALUES ('P001', 20, 0, 0, @p0)", TestDb.SirketKodu)
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFisSonlandir.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti"))
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
+    End Sub
+
+    <Fact>
     Public Sub Fis_bekletilir_ve_geri_cagrilir()
         TestDb.Ac()
         TestOrtam.Basla()
@@ -324,6 +342,39 @@ Public Class PosTests
         Assert.Equal(52D, CDec(TestDb.Deger("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE Cari_Kod='C1'")))
     End Sub
 
+    <Fact>
+    Public Sub Yazarkasada_veresiye_satis_kart_satirini_denetler_ve_tamamlama_yetkisiyle_kaydedilir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806")
+        SatisKayitlari()
+        Module1.Yetki_Okc = True
+        Try
+            Dim se = SatisEkraniAc()
+            IkiUrunSat(se)
+            se.BtnOdemeAl.PerformClick()
+            se.BtnVeresiye.PerformClick()
+            se.Fat_TxtVKNTCKN.Text = "1234567890"
+            se.Fat_Btn_Sorgula.PerformClick()
+            se.Fat_Txt_CariAdi.Text = "ALICI LTD." : se.Fat_Txt_VergiDairesi.Text = "MERKEZ" : se.Fat_Txt_Adres.Text = "CAD. 1"
+            se.BtnHizliCariKaydet.PerformClick()
+            ' 30 on credit, the rest by card
+            se.DataGridOdemeler.Item("Alacak", 0).Value = "30"
+            Olay(se, "DataGridOdemeler_CellEndEdit", se.DataGridOdemeler, New DataGridViewCellEventArgs(1, 0))
+            se.BtnOdemeAl_KK.PerformClick()
+            Okc_Inpos.Gonderilenler.Clear()
+            se.BtnSatisiTamamla.PerformClick()
+            Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Yetkiniz Yoktur"))
+            Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
+            Assert.Contains("EtkinBankalar()", Okc_Inpos.Gonderilenler) ' the card row after the credit row is checked
+            Yetkiler("801", "803", "806", "815")
+            se.BtnSatisiTamamla.PerformClick()
+            Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
+        Finally
+            Module1.Yetki_Okc = False
+        End Try
+    End Sub
+
     ' ---- rules and branches the jobs rest on ----
 
     <Fact>
@@ -366,6 +417,24 @@ Public Class PosTests
         Assert.Equal("ST3", se.DataGridSatis.Item("StokKodu", 0).Value)
         Assert.Equal(1.25D, CDec(se.DataGridSatis.Item("Miktar", 0).Value))
         Assert.Equal("125,00", se.Label11.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Terazi_urunlerinin_son_yarim_sayfasinin_da_dugmesi_olur()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803")
+        SatisKayitlari()
+        TestDb.Deger("UPDATE TBL_HSSABIT SET TListelemeSayisi=2")
+        For k = 1 To 5
+            TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Satis_Fiyati1, Kdv_Oran1, Terazi, Sirket_Kodu) VALUES (@p0, @p0, 10, 0, 1, @p1)", "T" & k, TestDb.SirketKodu)
+            TestDb.Deger("INSERT INTO TBLSTMULT (Stok_Kodu, Sirket_Kodu) VALUES (@p0, @p1)", "T" & k, TestDb.SirketKodu)
+        Next
+        Dim se = SatisEkraniAc()
+        ' the page buttons come first; then page 1 stops here, as Mono's grid makes no column for the pictures (Byte())
+        Record.Exception(Sub() Olay(se, "BtnTerazi_Click", se.BtnTerazi, EventArgs.Empty))
+        ' five products at two a page: the third page holds the fifth
+        Assert.Equal(3, se.FlowPanelTSayfalar.Controls.Count)
     End Sub
 
     <Fact>
@@ -475,6 +544,32 @@ Public Class PosTests
         Assert.Equal(40.8D, CDec(TestDb.Deger("SELECT Net_Tutar FROM TBL_HSGFIS")))
         Assert.Equal(1D, CDec(TestDb.Deger("SELECT T_Indirim FROM TBL_HSGFIS"))) ' before VAT
         Assert.Equal(40.8D, CDec(TestDb.Deger("SELECT Borc FROM TBLKASAISL")))
+    End Sub
+
+    <Fact>
+    Public Sub Yazarkasaya_yuzde_indirimli_satir_yuzdesiyle_fiyatsiz_satir_indirimsiz_gider()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "806", "815", "841")
+        SatisKayitlari()
+        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Barkod, Stok_Turu, Fiyat_Birimi, Alis_Fiyati1, Satis_Fiyati1, Kdv_Oran1, Sirket_Kodu) VALUES ('ST9', 'POSET', '8690009', 'Ticari Mal', 'ADET', 0, 0, 20, @p0)", TestDb.SirketKodu)
+        Module1.Yetki_Okc = True
+        Try
+            Dim se = SatisEkraniAc()
+            IkiUrunSat(se)
+            se.DataGridSatis.CurrentCell = se.DataGridSatis.Item("StokAdi", 0)
+            se.Txtindirim.Text = "%10"
+            se.BtnIndirim.PerformClick()
+            se.TxtBarkod.Text = "8690009"
+            Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
+            se.BtnOdemeAl.PerformClick()
+            se.BtnOdemeAl_Nakit.PerformClick()
+            se.BtnSatisiTamamla.PerformClick()
+            ' ELMA's 10 %, then ARMUT and POSET with none
+            Assert.Equal({10, 0, 0}, Okc_Inpos.Kalemler.Select(Function(k) CInt(k(3))).ToArray())
+        Finally
+            Module1.Yetki_Okc = False
+        End Try
     End Sub
 
     <Fact>

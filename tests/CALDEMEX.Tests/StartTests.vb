@@ -115,6 +115,24 @@ Public Class StartTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Terazi_urunleri_ve_dovizli_raf_etiketi_menuleri_yetkisiz_kullaniciyi_reddeder()
+        TestDb.Ac()
+        Yetkiler("100")
+        Dim ana = AnaPencere()
+        Try
+            Dim once = Application.OpenForms.Cast(Of Form)().ToList()
+            For Each oge In {ana.TeraziÜrünleriToolStripMenuItem, ana.DovizliRafEtiketiMenuItem}
+                TestOrtam.Basla()
+                oge.PerformClick()
+                Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Yetkiniz Yoktur"))
+            Next
+            Assert.Empty(Application.OpenForms.Cast(Of Form)().Where(Function(f) Not once.Contains(f)))
+        Finally
+            TestDb.AnaPencereyiKapat(ana)
+        End Try
+    End Sub
+
     ''' <summary>The menu item, the exception and the place in the program where it was thrown.</summary>
     Private Shared Function Hata(oge As ToolStripMenuItem, ex As Exception) As String
         Dim ic = ex.GetBaseException()
@@ -127,7 +145,7 @@ Public Class StartTests
         TestDb.Ac()
         Yetkiler("1", "100", "101", "106", "111", "124", "130", "134", "135", "136", "142", "143", "144", "149", "150", "151", "152", "153",
                  "200", "201", "206", "207", "235", "300", "314", "318", "320", "321", "500", "501", "504", "506",
-                 "800", "801", "824", "830", "832", "833", "838", "839", "840")
+                 "800", "801", "824", "830", "832", "833", "834", "838", "839", "840")
         ' the voucher counter that ElroVan makes for a company
         TestDb.NoSerisi("CARI FIS NO", "CF")
         ' a unit, as ElroVan's company save makes them: the stock card needs one

@@ -161,6 +161,27 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Stok_karti_hareketsiz_depodaki_miktari_devir_olarak_yazar()
+        Baslat()
+        Urun("A3", "SUT", 10)
+        TestDb.Deger("INSERT INTO TBLDPSABIT (Depo_Kodu, Depo_Adi, Aciklama, Sirket_Kodu) VALUES ('D2', 'YAN DEPO', '', @p0)", TestDb.SirketKodu)
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        kart.DataGridStoklar.CurrentCell = kart.DataGridStoklar.Item("Stok_Adi", 0)
+        kart.BilgileriGetir()
+        ' a quantity given in a warehouse where the product never moved is written as a carry-over
+        kart.CBoxDepo.SelectedValue = "D2"
+        kart.TxtStMiktar.Text = "4"
+        kart.BtnDuzelt.PerformClick()
+        Yuklenir(kart)
+        Assert.Equal("DEVIR", TestDb.Deger("SELECT Aciklama FROM TBLSTHARK WHERE Islem='SAYIM' AND Depo_Kodu='D2'"))
+        Assert.Equal(4.0, CDbl(TestDb.Deger("SELECT Giris_Miktari FROM TBLSTHARK WHERE Islem='SAYIM' AND Depo_Kodu='D2'")))
+        kart.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Yazarkasa_kismi_secilen_stok_karti_kismin_numarasiyla_kaydedilir()
         Baslat()
         ' the till's sections, entered with SQL (README "Database"); a user with right 2700 picks one on the card
@@ -288,12 +309,17 @@ Public Class StockTests
     <Fact>
     Public Sub Raf_ve_urun_etiketi_secili_urun_icin_yazdirilir()
         Baslat()
-        TestDb.Yetkiler("152", "153")
         Urun("A1", "SUT", 10, "8691111111111")
         Urun("A2", "PEYNIR", 10, "8692222222222")
+        TestDb.Deger("INSERT INTO TBLPRMTR (Parametre_Adi, Parametre_Degeri, Sirket_Kodu) VALUES ('Dovizli Raf Etiketi Kullanıma Acılsın', 'Evet', @p0)", TestDb.SirketKodu)
         Dim kart = F.FrmHizliStokKarti
         kart.Show()
         Yuklenir(kart)
+        ' the currency shelf label asks for the shelf label right too
+        kart.BtnRafOnizleme.PerformClick()
+        Assert.Contains("Yetkiniz Yoktur", TestOrtam.Mesajlar.Single())
+        TestOrtam.Mesajlar.Clear()
+        TestDb.Yetkiler("152", "153")
         Dim satir = kart.DataGridStoklar.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Stok_Kodu").Value) = "A2")
         kart.DataGridStoklar.CurrentCell = satir.Cells("Stok_Adi")
         Dim raf = IO.Path.Combine(Application.StartupPath, "raporlar", "RafEtiketi.frx.print.txt")
@@ -587,6 +613,8 @@ Public Class StockTests
         TestDb.Deger("DELETE FROM TBLSTHARK WHERE Stok_Kodu='A3'")
         Dim fis = Say("A1", "SUT", 12)
         Say("A3", "YENI URUN", 4)
+        ' another branch's movement of the same code and warehouse is not this branch's stock
+        TestDb.Deger("INSERT INTO TBLSTHARK (Stok_Kodu, Stok_Adi, Birim, Giris_Miktari, Cikis_Miktari, Sirket_Kodu, Depo_Kodu, F) VALUES ('A1', 'SUT', 'ADET', 5, 0, '02', 'D1', 0)")
         Dim isle = F.FrmSayimHareketIsleme
         isle.Show()
         isle.TextBox1.Text = fis
