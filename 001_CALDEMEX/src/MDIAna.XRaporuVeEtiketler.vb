@@ -80,7 +80,7 @@ Partial Public Class MDIAna
             vbCr + "    And (hsd.Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' )  " +
             vbCr + "    AND hsd.F = 0" +
             vbCr + " LEFT JOIN dbo.TBLSTGRUP " +
-            vbCr + "    ON dbo.TBLSTGRUP.Grup_Kodu = (SELECT Grup_Kodu FROM TBLSTOK WHERE Stok_Kodu = hhh.Stok_Kodu)" +
+            vbCr + "    ON dbo.TBLSTGRUP.Grup_Kodu = (SELECT Grup_Kodu FROM TBLSTOK WHERE Stok_Kodu = hhh.Stok_Kodu AND Sirket_Kodu = hhh.Sirket_Kodu) AND dbo.TBLSTGRUP.Sirket_Kodu = hhh.Sirket_Kodu" +
             vbCr + " WHERE (hhh.Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' )   " +
             vbCr + " AND hhh.Tur = 'Ticari Mal' AND hhh.F = 0 " +
             vbCr + " GROUP BY dbo.TBLSTGRUP.Grup_Adi"

@@ -768,6 +768,26 @@ Public Class PosTests
     End Sub
 
     <Fact>
+    Public Sub X_ve_Z_raporu_grubu_bu_subenin_stok_ve_grup_kartindan_alir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        ' the same stock code (under another group) and group code under branch 02, entered first
+        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Grup_Kodu, Sirket_Kodu) VALUES ('S1', 'ELMA', 'G2', '02'), ('S1', 'ELMA', 'G1', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLSTGRUP (Grup_Kodu, Grup_Adi, Sirket_Kodu) VALUES ('G1', 'SEBZE', '02'), ('G1', 'MEYVE', @p0)", TestDb.SirketKodu)
+        ' one sale of 100 at 10% VAT with a discount of 10, in shift V1
+        TestDb.Deger("INSERT INTO TBL_HSDFIS (ID, Tarih, Stok_Kodu, Stok_Adi, Tur, Tutar, Kdv, Miktar, F, Vardiya_No, Sirket_Kodu) VALUES ('A', @p0, 'S1', 'ELMA', 'Ticari Mal', 100, 10, 1, 0, 'V1', @p1), ('A', @p0, 'S1', 'ELMA', 'Indirim', 10, 10, 1, 0, 'V1', @p1)", Now, TestDb.SirketKodu)
+        Dim ana As New MDIAna
+        ana.Show()
+        ana.XRaporu_Hazırla("show")
+        Assert.Equal({"MEYVE"}, RaporVerisi(ana, "Grup Bazlı Toplamlar").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Grup_Adi"))).ToArray())
+        Assert.Equal(99D, CDec(RaporVerisi(ana, "Grup Bazlı Toplamlar").Rows(0)("Grup_Toplami")))
+        ana.ZRaporu_Hazırla("show", "V1")
+        Assert.Equal({"MEYVE"}, RaporVerisi(ana, "Grup Bazlı Toplamlar").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Grup_Adi"))).ToArray())
+        Assert.Equal(99D, CDec(RaporVerisi(ana, "Grup Bazlı Toplamlar").Rows(0)("Grup_Toplami")))
+        TestDb.AnaPencereyiKapat(ana)
+    End Sub
+
+    <Fact>
     Public Sub Paket_serviste_ikinci_musteri_secimi_satisi_bekletirken_kur_tablosu_hatasiz_cizilir()
         TestDb.Ac()
         TestOrtam.Basla()
