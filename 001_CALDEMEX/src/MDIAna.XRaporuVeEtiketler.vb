@@ -44,7 +44,7 @@ Partial Public Class MDIAna
             vbCr + " JOIN TBL_HSDFIS hhh ON hhh.ID = hsd.ID And hhh.Tur = 'Ticari Mal' " +
             vbCr + " WHERE (hsd.Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' )   " +
             vbCr + "   And hsd.Tur = 'Indirim'  " +
-            vbCr + "  AND hsd.F = 0  )" +
+            vbCr + "  AND hsd.F = 0 AND hsd.Sirket_Kodu=@subekodu )" +
             vbCr + " SELECT * FROM #Toplamlar " +
             vbCr + " union select '0','Nakit Toplam :',round(@nakit,1) " +
             vbCr + " union select '1','Kredi Kartı Toplam :',round(@kk,1) " +
@@ -53,7 +53,7 @@ Partial Public Class MDIAna
             vbCr + " union select '4','Fatura Toplam :',round(@faturatoplami,1) " +
             vbCr + " DROP TABLE #Toplamlar ;"
         Dim Komut1 As New SqlCommand(sorgumiz, baglanti)
-        ' The branch code comes from the login form, and both queries that filter on branch use
+        ' The branch code comes from the login form, and every query that filters on branch uses
         ' the same value.
         Komut1.Parameters.AddWithValue("@subekodu", FrmGiris.txtsubekodu.Text)
         Dim Da1 As New SqlDataAdapter(Komut1)
@@ -82,11 +82,12 @@ Partial Public Class MDIAna
             vbCr + " LEFT JOIN dbo.TBLSTGRUP " +
             vbCr + "    ON dbo.TBLSTGRUP.Grup_Kodu = (SELECT Grup_Kodu FROM TBLSTOK WHERE Stok_Kodu = hhh.Stok_Kodu AND Sirket_Kodu = hhh.Sirket_Kodu) AND dbo.TBLSTGRUP.Sirket_Kodu = hhh.Sirket_Kodu" +
             vbCr + " WHERE (hhh.Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' )   " +
-            vbCr + " AND hhh.Tur = 'Ticari Mal' AND hhh.F = 0 " +
+            vbCr + " AND hhh.Tur = 'Ticari Mal' AND hhh.F = 0 AND hhh.Sirket_Kodu=@subekodu " +
             vbCr + " GROUP BY dbo.TBLSTGRUP.Grup_Adi"
 
 
         Dim Komut2 As New SqlCommand(sorgumiz2, baglanti)
+        Komut2.Parameters.AddWithValue("@subekodu", FrmGiris.txtsubekodu.Text)
         Dim Da2 As New SqlDataAdapter(Komut2)
         Komut2.ExecuteNonQuery()
         Dim Dt2 As New DataTable
@@ -111,9 +112,10 @@ Partial Public Class MDIAna
         Dim sorgumiz9 As String
         ' This yields one row with the first and last sale time in the range. Both values are NULL
         ' when no sales fall in it.
-        sorgumiz9 = "SELECT Min(Tarih) as ilktarih,Max(Tarih) as sontarih FROM TBL_HSGFIS WHERE (Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' ) AND f='0'"
+        sorgumiz9 = "SELECT Min(Tarih) as ilktarih,Max(Tarih) as sontarih FROM TBL_HSGFIS WHERE (Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' ) AND f='0' AND Sirket_Kodu=@subekodu"
 
         Dim Komut9 As New SqlCommand(sorgumiz9, baglanti)
+        Komut9.Parameters.AddWithValue("@subekodu", FrmGiris.txtsubekodu.Text)
         Dim Da9 As New SqlDataAdapter(Komut9)
         Komut9.ExecuteNonQuery()
         Dim Dt9 As New DataTable
@@ -133,9 +135,10 @@ Partial Public Class MDIAna
         "    And (hsd.Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' )   " + vbCr +
         "    AND hsd.F = 0 " + vbCr +
         " WHERE (hhh.Tarih BETWEEN '" & (Format(DtIlkTarih.Value, "yyyy-MM-dd 00:00:00.000")) & "' and '" & (Format(DtSonTarih.Value, "yyyy-MM-dd 23:59:59.000")) & "' )   " + vbCr +
-        " AND hhh.Tur = 'Ticari Mal' AND hhh.F = 0  " + vbCr +
+        " AND hhh.Tur = 'Ticari Mal' AND hhh.F = 0 AND hhh.Sirket_Kodu=@subekodu " + vbCr +
         " GROUP BY hhh.kdv "
         Dim Komut4 As New SqlCommand(sorgumiz4, baglanti)
+        Komut4.Parameters.AddWithValue("@subekodu", FrmGiris.txtsubekodu.Text)
         Dim Da4 As New SqlDataAdapter(Komut4)
         Komut4.ExecuteNonQuery()
         Dim Dt4 As New DataTable

@@ -768,7 +768,7 @@ Public Class PosTests
     End Sub
 
     <Fact>
-    Public Sub X_ve_Z_raporu_grubu_bu_subenin_stok_ve_grup_kartindan_alir()
+    Public Sub X_ve_Z_raporu_bu_subenin_satislarini_stok_ve_grup_kartlarindan_sayar()
         TestDb.Ac()
         TestOrtam.Basla()
         ' the same stock code (under another group) and group code under branch 02, entered first
@@ -776,11 +776,19 @@ Public Class PosTests
         TestDb.Deger("INSERT INTO TBLSTGRUP (Grup_Kodu, Grup_Adi, Sirket_Kodu) VALUES ('G1', 'SEBZE', '02'), ('G1', 'MEYVE', @p0)", TestDb.SirketKodu)
         ' one sale of 100 at 10% VAT with a discount of 10, in shift V1
         TestDb.Deger("INSERT INTO TBL_HSDFIS (ID, Tarih, Stok_Kodu, Stok_Adi, Tur, Tutar, Kdv, Miktar, F, Vardiya_No, Sirket_Kodu) VALUES ('A', @p0, 'S1', 'ELMA', 'Ticari Mal', 100, 10, 1, 0, 'V1', @p1), ('A', @p0, 'S1', 'ELMA', 'Indirim', 10, 10, 1, 0, 'V1', @p1)", Now, TestDb.SirketKodu)
+        ' branch 02 sells too, earlier the same day: 50 with a discount of 5
+        TestDb.Deger("INSERT INTO TBL_HSDFIS (ID, Tarih, Stok_Kodu, Stok_Adi, Tur, Tutar, Kdv, Miktar, F, Vardiya_No, Sirket_Kodu) VALUES ('B', @p0, 'S1', 'ELMA', 'Ticari Mal', 50, 10, 1, 0, 'V2', '02'), ('B', @p0, 'S1', 'ELMA', 'Indirim', 5, 10, 1, 0, 'V2', '02')", Today)
+        TestDb.Deger("INSERT INTO TBL_HSGFIS (Tarih, F, Sirket_Kodu) VALUES (@p0, 0, '02'), (@p1, 0, @p2)", Today, Now, TestDb.SirketKodu)
         Dim ana As New MDIAna
         ana.Show()
         ana.XRaporu_Hazırla("show")
         Assert.Equal({"MEYVE"}, RaporVerisi(ana, "Grup Bazlı Toplamlar").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Grup_Adi"))).ToArray())
         Assert.Equal(99D, CDec(RaporVerisi(ana, "Grup Bazlı Toplamlar").Rows(0)("Grup_Toplami")))
+        ' the discount, VAT base and sale times are this branch's alone, as the other totals
+        Assert.Equal(11D, CDec(RaporVerisi(ana, "Toplamlar").Select("ID=3")(0)("Toplam")))
+        Assert.Equal(90D, CDec(RaporVerisi(ana, "Kdv Matrah Bilgileri").Compute("SUM(Matrah)", "")))
+        Dim zaman = RaporVerisi(ana, "Satıs Tarihleri").Rows(0)
+        Assert.Equal(zaman("sontarih"), zaman("ilktarih"))
         ana.ZRaporu_Hazırla("show", "V1")
         Assert.Equal({"MEYVE"}, RaporVerisi(ana, "Grup Bazlı Toplamlar").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Grup_Adi"))).ToArray())
         Assert.Equal(99D, CDec(RaporVerisi(ana, "Grup Bazlı Toplamlar").Rows(0)("Grup_Toplami")))
