@@ -43,6 +43,7 @@ Partial Public Class MDIAna
             MsgBox("Yedekleme işlemi başarıyla tamamlanmıştır.", MsgBoxStyle.Information, "Cyletix Yazılım")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Cyletix Yazılım")
+            Exit Sub
         End Try
         ' Zipping and uploading sit outside the Try, so an exception from here on reaches the
         ' caller instead of a message box.

@@ -17,8 +17,8 @@ Public Class BackupTests
         TestDb.Deger("INSERT INTO TBLBLTYDKAYR (Ftp_Adres, Kullanici_Adi, Sifre, Sirket_Kodu) VALUES (@p0, 'caldemex', 'yedek', @p1)", FtpAdresi, ftpSirketKodu)
     End Sub
 
-    ''' <summary>Presses "Yedekleme İşlemi" in the main window, opened behind the login, then closes it without another backup.</summary>
-    Private Shared Sub Yedekle()
+    ''' <summary>Presses "Yedekleme İşlemi" in the main window, opened behind the login, then closes it without another backup; the messages shown.</summary>
+    Private Shared Function Yedekle() As String()
         Dim ana = CALDEMEX.My.MyProject.Forms.MDIAna
         ana.Show()
         Try
@@ -26,14 +26,14 @@ Public Class BackupTests
             ' the job rebuilds each file name from the clock's minute: start clear of a minute's end
             If Now.Second >= 50 Then Threading.Thread.Sleep((61 - Now.Second) * 1000)
             ana.YedeklemeIslemiToolStripMenuItem.PerformClick()
-            Assert.Equal({"Yedekleme işlemi başarıyla tamamlanmıştır."}, TestOrtam.Mesajlar)
+            Return TestOrtam.Mesajlar.ToArray()
         Finally
             TestOrtam.Basla()
             TestOrtam.Cevaplar.Enqueue(DialogResult.Yes)
             TestOrtam.Cevaplar.Enqueue(DialogResult.No)
             ana.Close()
         End Try
-    End Sub
+    End Function
 
     Private Shared Function Dosyalar(klasor As String) As String()
         Return Directory.GetFiles(klasor, "*" & TestDb.Ad & "*")
@@ -42,7 +42,7 @@ Public Class BackupTests
     <Fact>
     Public Sub Yedekleme_veritabanini_yedekler_zipler_ve_ftpye_yukler()
         Sirket(TestDb.SirketKodu)
-        Yedekle()
+        Assert.Equal({"Yedekleme işlemi başarıyla tamamlanmıştır."}, Yedekle())
         Dim bak = Directory.GetFiles(Application.StartupPath, TestDb.Ad & "-*.bak").Single()
         Dim zip = Path.ChangeExtension(bak, ".zip")
         Try
@@ -60,7 +60,7 @@ Public Class BackupTests
     <Fact>
     Public Sub Yedek_vt_yukle_ile_baska_adla_geri_yuklenir_ve_baglanilir()
         Sirket(TestDb.SirketKodu)
-        Yedekle()
+        Assert.Equal({"Yedekleme işlemi başarıyla tamamlanmıştır."}, Yedekle())
         Dim bak = Directory.GetFiles(Application.StartupPath, TestDb.Ad & "-*.bak").Single()
         Dim baglantiTxt = Path.Combine(Application.StartupPath, "Baglanti.txt")
         ' after its message the restore ends the program (End): a folder in the place of Baglanti.txt
@@ -85,9 +85,18 @@ Public Class BackupTests
     End Sub
 
     <Fact>
+    Public Sub Yedek_alinamazsa_hatayi_gosterir_ve_zip_ile_yukleme_yapmaz()
+        Sirket(TestDb.SirketKodu)
+        ' a backup folder that doesn't exist
+        TestDb.Deger("UPDATE TBLSRKT SET YedekAdresi1 = '\yok\' WHERE Sirket_Kodu = @p0", TestDb.SirketKodu)
+        Assert.Contains("Cannot open backup device", Yedekle().Single())
+        Assert.Empty(Dosyalar(FtpKlasoru))
+    End Sub
+
+    <Fact>
     Public Sub Baska_subenin_ftp_adresine_yedek_yuklenmez()
         Sirket("02")
-        Yedekle()
+        Assert.Equal({"Yedekleme işlemi başarıyla tamamlanmıştır."}, Yedekle())
         Try
             Assert.Equal(2, Dosyalar(Application.StartupPath).Length)
             Assert.Empty(Dosyalar(FtpKlasoru))
