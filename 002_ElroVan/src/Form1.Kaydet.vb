@@ -3,8 +3,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Handles BtnKaydet.Click. It asks for confirmation, then runs three separate commands on
-    ''' baglanti in a fixed order: the company row, the base currency, then one large batch of
-    ''' defaults and the user copy.
+    ''' baglanti in a fixed order, in one transaction: the company row, the base currency, then one
+    ''' large batch of defaults and the user copy.
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnKaydet.Click
         ' Runs before the prompt. This handler reads nothing back from it and goes on to the
@@ -154,8 +154,11 @@ Partial Public Class Form1
 
             ' Text is already the default command type, so this line only restates it.
             komut6.CommandType = CommandType.Text
+            Dim tran As SqlClient.SqlTransaction = baglanti.BeginTransaction()
+            Try
             ' The company row goes in before any default rows. If this throws, the handler stops
             ' here, and no currency, series or user rows are written.
+            komut6.Transaction = tran
             komut6.ExecuteNonQuery()
 
             Dim sorgu5 As String
@@ -171,6 +174,7 @@ Partial Public Class Form1
             ' linked to the company only through this value.
             komut5.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = txtsirket_Kodu.Text
             ' Runs only after the company row has been inserted.
+            komut5.Transaction = tran
             komut5.ExecuteNonQuery()
 
             ' sorgu2 is sent as one batch in one round trip, and its statements run in the order
@@ -583,7 +587,13 @@ Partial Public Class Form1
             komut.Parameters.Add("@Kullanici_Kodu", SqlDbType.VarChar).Value = If(Form70.Kullanicikodu, "")
             ' Writes the series, layouts, units, report designs, parameter, code types, VAT
             ' settings, rights and user in one execution.
+            komut.Transaction = tran
             komut.ExecuteNonQuery()
+                tran.Commit()
+            Catch
+                If tran.Connection IsNot Nothing Then tran.Rollback()
+                Throw
+            End Try
 
 
 

@@ -88,6 +88,15 @@ Public Class ElroVanTests
         f.DataGridView1.CurrentCell = f.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) Trim(CStr(r.Cells("Sirket_Kodu").Value)) = "02").Cells("Sirket_Kodu")
         f.BtnSil.PerformClick()
         Assert.Equal({0, 0, 1}, {CInt(Deger("SELECT COUNT(*) FROM TBLSRKT WHERE Sirket_Kodu='02'")), CInt(Deger("SELECT COUNT(*) FROM TBLKLLNC WHERE Sirket_Kodu='02'")), CInt(Deger("SELECT COUNT(*) FROM TBLKLLNC WHERE Sirket_Kodu='01'"))})
+
+        ' the server refuses a row of the default batch (a unique index on the code names): nothing of the company stays
+        Deger("CREATE UNIQUE INDEX IX_KodAdi ON TBLKODLAR (KodAdi)")
+        Deger("INSERT INTO TBLKODLAR (KodAdi, Degeri, Sirket_Kodu) VALUES ('HIZMETNO', '1', '01')")
+        f.BtnYeni.PerformClick()
+        f.TxtSirket_Kodu.Text = "03"
+        f.TxtSirketAdi.Text = "UCUNCU SIRKET"
+        Assert.Throws(Of SqlClient.SqlException)(Sub() f.BtnKaydet.PerformClick())
+        Assert.Equal({0, 0, 0}, {CInt(Deger("SELECT COUNT(*) FROM TBLSRKT WHERE Sirket_Kodu='03'")), CInt(Deger("SELECT COUNT(*) FROM TBLDOV WHERE Sirket_Kodu='03'")), CInt(Deger("SELECT COUNT(*) FROM TBLNO WHERE Sirket_Kodu='03'"))})
         f.Close()
     End Sub
 
