@@ -349,7 +349,9 @@ Public Class FrmDepoListesi
         aranan_kelime = "SELECT * FROM TBLSTDEPO WHERE Sirket_Kodu=@sirket AND Depo_Kodu=@depokodu"
         sorgu_kayit = New SqlCommand(aranan_kelime, baglanti)
         sorgu_kayit.Parameters.AddWithValue("@sirket", FrmGiris.txtsubekodu.Text)
-        sorgu_kayit.Parameters.AddWithValue("@depokodu", DataGridView1.Item(1, DataGridView1.CurrentCell.RowIndex).Value)
+        ' With no current cell (e.g. after a search with no hits) nothing is found here, and the delete
+        ' below ends with its notice.
+        sorgu_kayit.Parameters.AddWithValue("@depokodu", If(DataGridView1.CurrentCell Is Nothing, DBNull.Value, DataGridView1.Item(1, DataGridView1.CurrentCell.RowIndex).Value))
         sorgu_baglan = New SqlDataAdapter(sorgu_kayit)
         sorgu_baglan.Fill(ds, "TBLSTstokdepo")
         silbin.DataSource = ds.Tables("TBLSTstokdepo")

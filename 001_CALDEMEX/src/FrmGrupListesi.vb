@@ -52,7 +52,9 @@ Public Class FrmGrupListesi
         Dim sorgu As String = "SELECT * FROM TBLSTOK WHERE Sirket_Kodu=@Sirket_Kodu AND Grup_Kodu=@Grup_Kodu"
         Dim komut As New SqlClient.SqlCommand(sorgu, baglanti)
         komut.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
-        komut.Parameters.AddWithValue("@Grup_Kodu", Convert.ToString(DataGridView1.Item(1, DataGridView1.CurrentCell.RowIndex).Value))
+        ' With no current cell (e.g. after a search with no hits) nothing is found here, and the delete
+        ' below ends with its notice.
+        komut.Parameters.AddWithValue("@Grup_Kodu", If(DataGridView1.CurrentCell Is Nothing, DBNull.Value, Convert.ToString(DataGridView1.Item(1, DataGridView1.CurrentCell.RowIndex).Value)))
         Dim da As New SqlClient.SqlDataAdapter(komut)
         da.Fill(ds, "TBLSTstok")
         SILbin.DataSource = ds.Tables("TBLSTstok")

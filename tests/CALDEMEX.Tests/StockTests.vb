@@ -783,6 +783,29 @@ Public Class StockTests
         sec("G1")
         liste.Gonder()
         Assert.Equal("G1", F.FrmStokListesi.TextBox8.Text)
+        ' a search with no hits leaves no current row: the delete ends with its notice
+        liste.TextBox2.Text = "YOK"
+        liste.Sil()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kayıtlı Olmayan Bir Veriyi Silemezsiniz"))
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTGRUP")))
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Depo_listesi_bos_aramada_silmeyi_uyariyla_bitirir_secileni_siler()
+        Baslat()
+        Dim liste = F.FrmDepoListesi
+        liste.Show()
+        ' a search with no hits leaves no current row: the delete ends with its notice
+        liste.TextBox2.Text = "YOK"
+        liste.ToolStripButton8.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kayıtlı Olmayan Bir Veriyi Silemezsiniz"))
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLDPSABIT")))
+        liste.TextBox2.Text = ""
+        liste.DataGridView1.CurrentCell = liste.DataGridView1.Item(1, 0)
+        liste.ToolStripButton8.PerformClick()
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLDPSABIT")))
+        liste.Close()
         HataYok()
     End Sub
 
