@@ -67,12 +67,15 @@ Public Class FrmDovizKarti
             Dim bds As New BindingSource
             Dim sqlst As String
             ' All of this company's rows are deleted, then every grid row is inserted again.
-            ' Nothing wraps these commands, so if one insert fails, only the rows before it stay
-            ' saved. baglanti must already be open.
+            ' One transaction wraps these commands, so if one insert fails, the stored rows stay as
+            ' they were. baglanti must already be open.
             sqlst = "DELETE FROM [TBLDOVKUR] WHERE Sirket_Kodu=@Sirket_Kodu"
             Dim cmd As New SqlCommand(sqlst, baglanti)
             cmd.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
             Dim dta As New SqlDataAdapter(cmd)
+            Dim tran As SqlTransaction = baglanti.BeginTransaction()
+            Try
+            cmd.Transaction = tran
             cmd.ExecuteNonQuery()
 
             For i = 0 To DataGridView5.Rows.Count - 1
@@ -116,8 +119,14 @@ Public Class FrmDovizKarti
                 End If
                 komut.CommandType = CommandType.Text
 
+                komut.Transaction = tran
                 komut.ExecuteNonQuery()
             Next
+                tran.Commit()
+            Catch
+                If tran.Connection IsNot Nothing Then tran.Rollback()
+                Throw
+            End Try
             Me.Hide()
 
         Else

@@ -169,6 +169,12 @@ Public Class WebServicesTests
         f.Show()
         f.Button1.PerformClick()
         Assert.Equal(32.1234D, CDec(TestDb.Deger("SELECT Tur_1 FROM TBLDOVKUR WHERE Sembol='USD'")))
+        ' a rate that is no number stops the save, and the stored rates stay as they were
+        f.Show()
+        f.DataGridView5("Column3", 2).Value = "abc"
+        Assert.ThrowsAny(Of Exception)(Sub() f.Button1.PerformClick())
+        Assert.Equal(3, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLDOVKUR WHERE Sirket_Kodu=@p0", TestDb.SirketKodu)))
+        Assert.Equal(32.1234D, CDec(TestDb.Deger("SELECT Tur_1 FROM TBLDOVKUR WHERE Sembol='USD'")))
     End Sub
 
     <Fact>
