@@ -58,6 +58,10 @@ Public Class FrmFaturaDizayn
         komut.Parameters.AddWithValue("@tur", ComboBox1.Text)
         komut.Parameters.AddWithValue("@sirket", FrmGiris.txtsubekodu.Text)
         Dim veri As New SqlDataAdapter(komut)
+        ' The delete and the inserts share one transaction, so a failing insert keeps the stored rows.
+        Dim tran As SqlTransaction = baglanti.BeginTransaction()
+        Try
+        komut.Transaction = tran
         komut.ExecuteNonQuery()
 
         For i = 0 To DataGridView1.Rows.Count - 1
@@ -74,9 +78,15 @@ Public Class FrmFaturaDizayn
             cmdp.Parameters.AddWithValue("@y", DataGridView1.Item("Y", i).Value & "")
             cmdp.Parameters.AddWithValue("@sirket", DataGridView1.Item("Sirket_Kodu", i).Value & "")
             Dim vers As New SqlDataAdapter(cmdp)
+            cmdp.Transaction = tran
             cmdp.ExecuteNonQuery()
 
         Next
+            tran.Commit()
+        Catch
+            If tran.Connection IsNot Nothing Then tran.Rollback()
+            Throw
+        End Try
 
         MsgBox("Bilgi : " & Chr(13) & "Bilgiler Basarıyla Kaydedilmistir." & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Fatura\Fatura Dizayn", MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
         Yenile()
