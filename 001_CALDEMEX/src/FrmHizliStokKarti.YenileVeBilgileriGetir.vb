@@ -202,6 +202,7 @@ Partial Public Class FrmHizliStokKarti
         komut.Parameters.Add("@Stok_Kodu", SqlDbType.VarChar, 50).Value = Me.DataGridStoklar.Item("Stok_Kodu", Me.DataGridStoklar.CurrentCell.RowIndex).Value
         ' Only the first TBLSTMULT row is read. It is filtered by Stok_Kodu alone, not by company.
         Dim dataadaptor As SqlDataReader = komut.ExecuteReader()
+        Try
         If dataadaptor.Read Then
             Dim ms As New MemoryStream()
             Dim byteArray2 As Byte()
@@ -219,9 +220,15 @@ Partial Public Class FrmHizliStokKarti
         Else
             PicBoxResim.Image = Nothing
         End If
-        ' The reader is closed before any other command runs, because a SqlConnection allows only
-        ' one open reader unless MARS is enabled.
+        Catch ex As Exception
+            ' A NULL or unreadable picture shows as none, with its message, and the product still loads.
+            PicBoxResim.Image = Nothing
+            MsgBox(ex.Message)
+        Finally
+        ' The reader is closed before any other command runs, also when the picture fails, because a
+        ' SqlConnection allows only one open reader unless MARS is enabled.
         dataadaptor.Close()
+        End Try
 
         TxtBarkod.Text = Me.DataGridStoklar.Item("Barkod", DataGridStoklar.CurrentCell.RowIndex).Value
         TxtStokAdi.Text = Me.DataGridStoklar.Item("Stok_Adi", DataGridStoklar.CurrentCell.RowIndex).Value

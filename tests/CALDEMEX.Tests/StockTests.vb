@@ -182,6 +182,24 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Stok_karti_resmi_okunamayan_urunu_resimsiz_getirir()
+        Baslat()
+        Urun("A1", "SUT", 10)
+        TestDb.Deger("INSERT INTO TBLSTMULT (Stok_Kodu, Stok_Adi, Resim) VALUES ('A1', 'SUT', NULL)")
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        kart.DataGridStoklar.CurrentCell = kart.DataGridStoklar.Item("Stok_Adi", 0)
+        kart.BilgileriGetir()
+        Assert.Equal("SUT", kart.TxtStokAdi.Text)
+        Assert.Null(kart.PicBoxResim.Image)
+        ' the picture's reader is closed, so the next command on the connection runs
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTMULT")))
+        kart.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Yazarkasa_kismi_secilen_stok_karti_kismin_numarasiyla_kaydedilir()
         Baslat()
         ' the till's sections, entered with SQL (README "Database"); a user with right 2700 picks one on the card
