@@ -64,8 +64,10 @@ Public Class FrmDepoListesi
 
 
     Public Sub Gonder()
-        ' Gonder needs a current cell in the grid. Label1.Text names the calling screen, and only
-        ' an exact match on one of these strings sends data back.
+        ' Label1.Text names the calling screen, and only an exact match on one of these strings
+        ' sends data back. With no current cell (e.g. after a search with no hits) there is no row
+        ' to send, so only the "Stok Listesi" callers, which take no values, are served.
+        If DataGridView1.CurrentCell Is Nothing AndAlso Not Label1.Text.StartsWith("Stok Listesi") Then Exit Sub
         If Label1.Text = "Satıs Ekranı Parametreler" Then
             ' These branches read grid cells by column name. The branches below read by index: 1
             ' is Depo_Kodu and 2 is Depo_Adi, following the column order of TBLDPSABIT.

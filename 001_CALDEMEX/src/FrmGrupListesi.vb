@@ -99,11 +99,12 @@ Public Class FrmGrupListesi
         End If
     End Sub
     ''' <summary>
-    ''' Sends the code only when Label1 holds "Stok Listesi". Clearing it afterwards stops later
-    ''' double-clicks or Enter presses from sending again.
+    ''' Sends the code only when Label1 holds "Stok Listesi" and a row is current (a search with no
+    ''' hits leaves none). Clearing it afterwards stops later double-clicks or Enter presses from
+    ''' sending again.
     ''' </summary>
     Sub Gonder()
-        If Label1.Text = "Stok Listesi" Then
+        If Label1.Text = "Stok Listesi" AndAlso DataGridView1.CurrentCell IsNot Nothing Then
             FrmStokListesi.TextBox8.Text = DataGridView1.Item(1, DataGridView1.CurrentCell.RowIndex).Value
             Label1.Text = ""
             ' Hide, not Close, so the same instance can be shown again.

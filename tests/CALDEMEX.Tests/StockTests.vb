@@ -806,6 +806,10 @@ Public Class StockTests
         liste.Sil()
         Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kayıtlı Olmayan Bir Veriyi Silemezsiniz"))
         Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTGRUP")))
+        ' and Enter there sends nothing to the product list that opened it
+        liste.Label1.Text = "Stok Listesi"
+        liste.Gonder()
+        Assert.Equal("G1", F.FrmStokListesi.TextBox8.Text)
         HataYok()
     End Sub
 
@@ -823,7 +827,10 @@ Public Class StockTests
         liste.DataGridView1.CurrentCell = liste.DataGridView1.Item(1, 0)
         liste.ToolStripButton8.PerformClick()
         Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLDPSABIT")))
+        ' with nothing listed, the list opened from the count screen closes without sending a row
+        liste.Label1.Text = "Stok Sayım Islemi"
         liste.Close()
+        Assert.False(liste.Visible)
         HataYok()
     End Sub
 
