@@ -519,18 +519,18 @@ Public Class FrmCariHesapFisi
     End Sub
 
 
-    Private Sub TxtFisNo_GotFocus(sender As Object, e As EventArgs) Handles TxtFisNo.GotFocus, TxtFisNo.GotFocus
+    Private Sub TxtFisNo_GotFocus(sender As Object, e As EventArgs) Handles TxtFisNo.GotFocus
         TxtFisNo.BackColor = Color.LightYellow
         Label5.ForeColor = Color.Blue
     End Sub
-    Private Sub TxtFisNo_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtFisNo.KeyDown, TxtFisNo.KeyDown
+    Private Sub TxtFisNo_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtFisNo.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' The lookup in Bul_Goster filters on txtIslemNo.Text, not on the number typed in this
             ' box.
             Bul_Goster()
         End If
     End Sub
-    Private Sub TxtFisNo_LostFocus(sender As Object, e As EventArgs) Handles TxtFisNo.LostFocus, TxtFisNo.LostFocus
+    Private Sub TxtFisNo_LostFocus(sender As Object, e As EventArgs) Handles TxtFisNo.LostFocus
     End Sub
 
     Private Sub TextBox8_GotFocus(sender As Object, e As EventArgs) Handles TextBox8.GotFocus

@@ -110,6 +110,14 @@ Public Class MiscTests
         liste.Yenile()
         liste.DataGridView1.CurrentCell = liste.DataGridView1.Item("Fis_No", 0)
         liste.InceleToolStripMenuItem.PerformClick()
+        ' Enter in its voucher number box loads it once, as the list does
+        Dim eklenen = 0
+        AddHandler F.FrmCariHesapFisi.DataGridView3.RowsAdded, Sub() eklenen += 1
+        F.FrmCariHesapFisi.Bul_Goster()
+        Dim birKez = eklenen : eklenen = 0
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.FrmCariHesapFisi.TxtFisNo, {New KeyEventArgs(Keys.Enter)})
+        Assert.True(birKez > 0)
+        Assert.Equal(birKez, eklenen)
         TestOrtam.Cevaplar.Enqueue(DialogResult.No)
         F.FrmCariHesapFisi.Button1.PerformClick()
         Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
