@@ -60,7 +60,7 @@ Partial Public Class FrmSatisFaturasi
             End If
         End If
 
-
+        Dim bosBirimOnaylandi As Boolean = False
         For i = 0 To DataGridKalemler.Rows.Count - 2
             ' Exemption checks apply only to rows with stock code, name and type all filled.
             If DataGridKalemler.Item("Stok_Kodu", i).Value <> "" And DataGridKalemler.Item("Stok_Adi", i).Value <> "" And DataGridKalemler.Item("Tur", i).Value <> "" Then
@@ -110,11 +110,11 @@ Partial Public Class FrmSatisFaturasi
             End If
 
             ' Discount rows are exempt from the unit, quantity and price prompts. Answering Yes
-            ' leaves the whole loop, so later rows are not checked for the same problem.
-            If DataGridKalemler.Item("Birim", i).Value = "" And DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
+            ' covers the empty units of later rows too; their exemption checks above still run.
+            If Not bosBirimOnaylandi And DataGridKalemler.Item("Birim", i).Value = "" And DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
                 uyari = MsgBox("Uyarı : " & vbCr & "Bos Birim Vardır. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & "" & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Satıs Faturası", MsgBoxStyle.MsgBoxHelp Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "© Cyletix Yazılım")
                 If uyari = vbYes Then
-                    Exit For
+                    bosBirimOnaylandi = True
                 Else
                     Return False
                 End If

@@ -286,4 +286,27 @@ Public Class Sales2Tests
         f = Satis_faturasi_kaydet(DialogResult.Yes, DialogResult.Yes)
         Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE F=0")))
     End Sub
+
+    ''' <summary>An empty unit on the first line, confirmed, still leaves the zero-VAT second line needing its exemption code.</summary>
+    <Fact>
+    Public Sub Satis_faturasinda_onaylanan_bos_birimden_sonraki_satirin_kdv_muafiyeti_istenir()
+        Hazirla("315", "316")
+        Dim liste = SalesTests.ListeAc()
+        liste.ComboBox1.Text = "[02] SATIS FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
+        SalesTests.Doldur(f, AddressOf f.Satirtoplamlarial, fiyat2:=True)
+        f.ComboBox6.Text = "SATIS"
+        f.DataGridKalemler.Item("Birim", 0).Value = ""
+        f.DataGridKalemler.Item("Kdv", 1).Value = "0"
+        f.Satirtoplamlarial()
+        f.SfBtnKaydet.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Bos Birim"))
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kdv Muafiyet Kod"))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
+        ' with the exemption code the same invoice is saved
+        f.TextBox8.Text = "351"
+        f.SfBtnKaydet.PerformClick()
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE F=0")))
+    End Sub
 End Class
