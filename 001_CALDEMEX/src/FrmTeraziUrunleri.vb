@@ -107,9 +107,11 @@ Public Class FrmTeraziUrunleri
                         komut.Parameters.Add("@ID008", OleDbType.Integer).Value = 0
                         komut.Parameters.Add("@ID009", OleDbType.Integer).Value = 0
                         komut.Parameters.Add("@ID010", OleDbType.VarChar).Value = DataGridTeraziUrunleri.Item("Stok_Adi", c).Value
-                        ' Barkod must be numeric and fit in an Int32. A longer barcode, such as a
-                        ' 13-digit one, overflows, and the send stops at that row.
-                        komut.Parameters.Add("@ID011", OleDbType.Integer).Value = CInt(DataGridTeraziUrunleri.Item("Barkod", c).Value)
+                        ' The scale's item code is a number: a Barkod that is empty or does not fit
+                        ' in an Int32, such as a 13-digit one, is sent as 0 (no item code).
+                        Dim barkodNo As Integer
+                        Integer.TryParse(DataGridTeraziUrunleri.Item("Barkod", c).Value.ToString, barkodNo)
+                        komut.Parameters.Add("@ID011", OleDbType.Integer).Value = barkodNo
                         komut.Parameters.Add("@ID012", OleDbType.Integer).Value = 0
                         komut.Parameters.Add("@ID013", OleDbType.Integer).Value = 0
 
