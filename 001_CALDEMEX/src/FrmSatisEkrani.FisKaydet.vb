@@ -53,9 +53,9 @@ Partial Public Class FrmSatisEkrani
         Dim limit As Double
         dbldeger_al("SELECT Hesap_Limiti FROM TBLCARI WHERE Cari_Kod='" & carikodsql & "' And Sirket_Kodu='" & subekodsql & "'", "Hesap_Limiti", "0", limit)
 
-        ' The limit check runs only when both the balance and the limit are nonzero. A limit of 0
-        ' therefore never blocks a sale, and neither does a zero balance.
-        If ceksenkarisikmi <> 0 And limit <> 0 Then
+        ' The limit check runs whenever the limit is nonzero, also for a zero balance. A limit of
+        ' 0 therefore never blocks a sale.
+        If limit <> 0 Then
             ' The receipt total is added to the balance. For example, balance 900 plus a total of
             ' 150 gives 1050, which is over a limit of 1000, so the sale is refused.
             Dim limitasilyormu As Double = ceksenkarisikmi + toplamnet

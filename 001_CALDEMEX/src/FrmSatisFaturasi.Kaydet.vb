@@ -192,11 +192,11 @@ Partial Public Class FrmSatisFaturasi
         ' The limit is read without a branch filter, so one limit applies across branches.
         dbldeger_al("SELECT Hesap_Limiti FROM TBLCARI WHERE Cari_Kod='" & txtcarikod.Text.Replace("'", "''") & "' ", "Hesap_Limiti", "0", dblcarihesaplimiti, tran)
 
-        ' The credit check runs only when both the balance and the limit are non-zero. A zero
-        ' limit means no check at all. A customer with no active movements is not checked either,
-        ' even if this invoice alone exceeds the limit. Example: balance 4,000 + net 1,500 = 5,500
-        ' > limit 5,000, so the save is refused. Unlike the e-document limit, this is a hard stop.
-        If dblcariborc <> 0 And dblcarihesaplimiti <> 0 Then
+        ' The credit check runs whenever the limit is non-zero, also for a customer with no active
+        ' movements, whose invoice alone may exceed the limit. A zero limit means no check at all.
+        ' Example: balance 4,000 + net 1,500 = 5,500 > limit 5,000, so the save is refused. Unlike
+        ' the e-document limit, this is a hard stop.
+        If dblcarihesaplimiti <> 0 Then
             Dim toplamtutar As Double
             ' The net total text is converted to Double by late binding. A non-numeric value
             ' throws here.

@@ -173,11 +173,11 @@ Partial Public Class FrmVerilenHizmetFaturasi
             Dim hesaplimiti As Double
             hesaplimiti = CDbl(SirketDegeriAl("SELECT Hesap_Limiti FROM TBLCARI WHERE Cari_Kod=@Cari_Kod And Sirket_Kodu=@Sirket_Kodu", txtcarikod.Text, "0", tran))
 
-            ' The limit applies only when both the open balance and the limit are non-zero, and a
+            ' The limit applies whenever it is non-zero, also for a zero open balance, and a
             ' limit of 0 means no limit. Example: a balance of 8000 plus a net of 3000 gives
             ' 11000, which blocks the save against a limit of 10000. Exactly 10000 is allowed
             ' because the test is strictly greater.
-            If kalanbakiye <> 0 And hesaplimiti <> 0 Then
+            If hesaplimiti <> 0 Then
                 Dim kalanlimit As Double
                 kalanlimit = kalanbakiye + CDbl(txtnettutar.Text)
 

@@ -249,6 +249,16 @@ Public Class PosTests
         se.BtnFisSonlandir.PerformClick()
         Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti"))
         Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
+        ' no open balance and a limit of 40: the receipt of 42 alone goes past it
+        TestDb.Deger("DELETE FROM TBLCARIHAR")
+        TestDb.Deger("UPDATE TBLCARI SET Hesap_Limiti=40")
+        TestOrtam.Mesajlar.Clear()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFisSonlandir.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti"))
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
     End Sub
 
     <Fact>

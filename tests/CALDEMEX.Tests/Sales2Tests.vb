@@ -274,6 +274,14 @@ Public Class Sales2Tests
         Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti Aşılmaktadır"))
         Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
         f.Close()
+        ' No open balance and a limit of 90: this invoice alone passes it.
+        TestDb.Deger("DELETE FROM TBLCARIHAR")
+        TestDb.Deger("UPDATE TBLCARI SET Hesap_Limiti=90")
+        TestOrtam.Mesajlar.Clear()
+        f = Satis_faturasi_kaydet()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti Aşılmaktadır"))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
+        f.Close()
         ' Within the account limit but over the day's e-document limit: the user is asked, and No stops the save.
         TestDb.Deger("UPDATE TBLCARI SET Hesap_Limiti=0")
         TestDb.Deger("UPDATE TBLSRKT SET Ebelge_Limit=50")

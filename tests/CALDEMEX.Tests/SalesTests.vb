@@ -98,6 +98,22 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub Verilen_hizmet_faturasi_bakiyesiz_caride_hesap_limitinde_durur()
+        Hazirla("315", "316", "1700")
+        ' no open balance and a limit of 90: the invoice of 94,40 alone passes it
+        TestDb.Deger("UPDATE TBLCARI SET Hesap_Limiti=90")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[09] VERILEN HIZMET FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
+        Doldur(f, AddressOf f.Satirtoplamlarial)
+        f.BtnKaydet.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti Aşılmaktadır"))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Verilen_fiyat_farki_faturasi_kaydedilir_ve_listeden_acilir()
         Hazirla("315", "316")
         Dim liste = ListeAc()
