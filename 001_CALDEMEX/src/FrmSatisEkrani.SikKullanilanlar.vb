@@ -96,7 +96,15 @@ Partial Public Class FrmSatisEkrani
 
 
         ' Tiles are rebuilt on every click of the first tab, so old ones are removed first.
-        ' Otherwise each click would add another copy.
+        ' Otherwise each click would add another copy. The removed tiles are disposed with their
+        ' pictures and the labels' fonts, so their handles do not pile up.
+        For Each eski As Control In FLayoutSikKullanilanlar.Controls.Cast(Of Control)().ToArray()
+            Dim resmi As Image = If(TypeOf eski Is PictureBox, DirectCast(eski, PictureBox).Image, Nothing)
+            Dim yazitipi As Font = If(TypeOf eski Is Label, eski.Font, Nothing)
+            eski.Dispose()
+            resmi?.Dispose()
+            yazitipi?.Dispose()
+        Next
         FLayoutSikKullanilanlar.Controls.Clear()
 
         Dim i As Integer

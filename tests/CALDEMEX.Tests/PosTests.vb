@@ -448,6 +448,35 @@ Public Class PosTests
     End Sub
 
     <Fact>
+    Public Sub Sik_kullanilan_ve_terazi_kutucuklari_yenilenince_eskileri_birakilir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        TestDb.Deger("UPDATE TBLSTOK SET SKullanilan=1, Terazi=1")
+        TestDb.Deger("UPDATE TBL_HSSABIT SET TListelemeSayisi=10, TUrun_Genislik=100, TUrun_Yukseklik=100")
+        For Each k In {"ST1", "ST2"}
+            TestDb.Deger("INSERT INTO TBLSTMULT (Stok_Kodu, Resim, Sirket_Kodu) VALUES (@p0, @p1, @p2)", k, IO.File.ReadAllBytes(IO.Path.Combine(Application.StartupPath, "Dosya", "Resim.jpg")), TestDb.SirketKodu)
+        Next
+        ' the picture column that .NET's grid makes for Byte() and Mono's does not
+        se.DataGridView7.Columns.Add(New DataGridViewImageColumn With {.Name = "Resim", .DataPropertyName = "Resim"})
+        se.TabControl1.SelectedIndex = 0
+        ' each refill of a tile panel disposes the tiles it removes, with their pictures
+        Dim yenile = Sub(panel As Control, doldur As Action)
+                         doldur()
+                         Dim eskiler = panel.Controls.Cast(Of Control)().ToList()
+                         Dim resim = DirectCast(eskiler(0), PictureBox).Image
+                         doldur()
+                         Assert.Equal(4, panel.Controls.Count)
+                         Assert.All(eskiler, Sub(c) Assert.True(c.IsDisposed))
+                         Assert.ThrowsAny(Of ArgumentException)(Function() resim.Width)
+                     End Sub
+        yenile(se.FLayoutSikKullanilanlar, Sub() Tikla(se.TabControl1))
+        yenile(se.FLayoutTeraziUrunleri, Sub() se.TeraziUrunleriniGetir(1))
+    End Sub
+
+    <Fact>
     Public Sub Odeme_fiyatsiz_satiri_sorar_eksik_tahsilati_kaydetmez_limitte_fatura_ister()
         TestDb.Ac()
         TestOrtam.Basla()
