@@ -21,6 +21,10 @@ Partial Public Class FrmSatisEkrani
         ' This code is the shared key for the rows written to TBLSTMULT, TBLSTOK, TBLSTHARK and
         ' TBLSTDEPO.
         Dim stokkodu As String = seri + kod1 + ayrac + kod2
+        ' The four inserts below share one transaction: a failing one (e.g. a rate that is not a
+        ' whole number) rolls back those before it and is rethrown.
+        Dim tran As SqlTransaction = baglanti.BeginTransaction()
+        Try
         ' Any error while reading the image or inserting the TBLSTMULT row is caught and dropped,
         ' so the TBLSTOK, TBLSTHARK and TBLSTDEPO inserts still run.
         Try
@@ -52,6 +56,7 @@ Partial Public Class FrmSatisEkrani
             komut1.Parameters.Add("@Resim2", SqlDbType.VarBinary).Value = b
             komut1.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
             komut1.CommandType = CommandType.Text
+            komut1.Transaction = tran
             komut1.ExecuteNonQuery()
         Catch ex As Exception
         End Try
@@ -154,6 +159,7 @@ Partial Public Class FrmSatisEkrani
         komut11.Parameters.Add("@Sira", SqlDbType.Int).Value = -1
 
         komut11.CommandType = CommandType.Text
+        komut11.Transaction = tran
         komut11.ExecuteNonQuery()
 
         Dim sqlstring2 As String = " INSERT INTO [TBLSTHARK] " &
@@ -230,6 +236,7 @@ Partial Public Class FrmSatisEkrani
         komut2.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
         komut2.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
         komut2.CommandType = CommandType.Text
+        komut2.Transaction = tran
         komut2.ExecuteNonQuery()
 
         ' One stock-by-warehouse row is created per new product, with quantity '0' and empty shelf
@@ -257,7 +264,13 @@ Partial Public Class FrmSatisEkrani
         Dim ds3 As New DataSet
         Dim bs3 As New BindingSource()
 
+        komut3.Transaction = tran
         komut3.ExecuteNonQuery()
+            tran.Commit()
+        Catch
+            If tran.Connection IsNot Nothing Then tran.Rollback()
+            Throw
+        End Try
 
         ' The panel is hidden and success is shown only after the last three inserts complete. An
         ' exception in any of them leaves the panel open.

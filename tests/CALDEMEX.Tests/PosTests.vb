@@ -477,6 +477,30 @@ Public Class PosTests
     End Sub
 
     <Fact>
+    Public Sub Bulunamayan_barkoddan_acilan_stok_kaydi_gecersiz_kdvde_yarim_kalmaz()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "837")
+        SatisKayitlari()
+        TestDb.Sayaclar("STOK KODU")
+        Dim se = SatisEkraniAc()
+        ' an unknown barcode, Yes to adding it: the quick stock panel
+        TestOrtam.Cevaplar.Enqueue(DialogResult.Yes)
+        se.TxtBarkod.Text = "8690099"
+        Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
+        se.txtstokadihk.Text = "KIRAZ" : se.txtsatisfiyatiHK.Text = "10" : se.ComboBox4.Text = "Kdv Hariç"
+        ' a rate that is not whole fails the card and leaves nothing of it
+        se.txtkdvoranhk.Text = "8,5"
+        Assert.ThrowsAny(Of Exception)(Sub() se.BtnHizliStokKaydet.PerformClick())
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLSTMULT")))
+        Assert.True(se.Panel3.Visible)
+        se.txtkdvoranhk.Text = "8"
+        se.BtnHizliStokKaydet.PerformClick()
+        Assert.Equal({1L, 1L, 1L, 1L}, {"TBLSTMULT", "TBLSTOK WHERE Stok_Adi='KIRAZ'", "TBLSTHARK", "TBLSTDEPO"}.Select(Function(t) CLng(TestDb.Deger("SELECT COUNT(*) FROM " & t))).ToArray())
+        Assert.False(se.Panel3.Visible)
+    End Sub
+
+    <Fact>
     Public Sub Odeme_fiyatsiz_satiri_sorar_eksik_tahsilati_kaydetmez_limitte_fatura_ister()
         TestDb.Ac()
         TestOrtam.Basla()
