@@ -137,9 +137,9 @@ Partial Public Class FrmAlimIrsaliyesi
 
                     End If
 
-                    ' When the chosen unit is fiyatbirimi and that is Birim1, the card price is
-                    ' restored unconverted.
-                    If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
+                    ' When the chosen unit is fiyatbirimi, whichever of Birim1 to Birim3, the card
+                    ' price is restored unconverted.
+                    If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value Then
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
                         'puan
                         HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value

@@ -261,10 +261,10 @@ bitti:
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = (puanhesap1)
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = (puanhesap2)
                     End If
-                    ' When the unit is back to the base Birim1, the list price is restored
-                    ' unchanged. If no branch matches, the line keeps its current price and
-                    ' points.
-                    If (fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value) And (DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value) And (fiyatbirimi = DataGridView4.Item("Birim1", 0).Value) Then
+                    ' When the unit is back to fiyatbirimi, whichever of Birim1 to Birim3, the
+                    ' list price is restored unchanged. If no branch matches, the line keeps its
+                    ' current price and points.
+                    If (fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value) Then
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
                         Dim puanhesap1, puanhesap2 As Double
                         puanhesap1 = (DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value)

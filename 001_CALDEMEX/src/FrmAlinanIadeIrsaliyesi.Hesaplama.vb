@@ -98,9 +98,9 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri
                     End If
-                    ' Same unit, and it is Birim1: the price is reset to Satis_Fiyati1 and points
-                    ' are kept as they are.
-                    If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
+                    ' Same unit as fiyatbirimi, whichever of Birim1 to Birim3: the price is reset
+                    ' to Satis_Fiyati1 and points are kept as they are.
+                    If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value Then
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
                         Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value

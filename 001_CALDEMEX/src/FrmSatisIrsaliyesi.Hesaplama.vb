@@ -94,9 +94,9 @@ Partial Public Class FrmSatisIrsaliyesi
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri
                     End If
-                    ' Unit unchanged and equal to Birim1: the price is reset to the stock record's
-                    ' base price and points are kept as they are.
-                    If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = Me.DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
+                    ' Unit equal to fiyatbirimi, whichever of Birim1 to Birim3: the price is reset
+                    ' to the stock record's base price and points are kept as they are.
+                    If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value Then
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
                         Dim puan As Double = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value)
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value

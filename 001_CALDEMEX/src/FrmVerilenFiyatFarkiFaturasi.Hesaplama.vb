@@ -92,10 +92,10 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = brm_puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = brm_puandegeri
                     End If
-                    ' This branch fires only when the unit is unchanged and equals Birim1. It
-                    ' resets the price to Satis_Fiyati1 and computes points with no factor. An
-                    ' unchanged Birim2 or Birim3 leaves the row as it was.
-                    If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
+                    ' This branch fires when the unit is fiyatbirimi, whichever of Birim1 to
+                    ' Birim3 it is. It resets the price to Satis_Fiyati1 and computes points with
+                    ' no factor.
+                    If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value Then
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
                         Dim brm_puan As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
                         Dim brm_puandegeri As Double = brm_puan * DataGridKalemler.Item("Birim_deger", DataGridKalemler.CurrentCell.RowIndex).Value

@@ -101,9 +101,9 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
                     End If
-                    ' When the unit is unchanged and equal to Birim1, the price resets to the card
-                    ' price and Puan is kept as it is.
-                    If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
+                    ' When the unit is fiyatbirimi, whichever of Birim1 to Birim3, the price resets
+                    ' to the card price and Puan is kept as it is.
+                    If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value Then
                         Dim ptn As Double
                         Dim pdegeri As Double
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value

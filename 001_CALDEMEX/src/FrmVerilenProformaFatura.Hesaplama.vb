@@ -119,9 +119,9 @@ Partial Public Class FrmVerilenProformaFatura
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = iki1
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = iki2
                     End If
-                    ' When the unit is unchanged and still Birim1, the stock card price and plain
-                    ' points are restored.
-                    If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
+                    ' When the unit is fiyatbirimi, whichever of Birim1 to Birim3, the stock card
+                    ' price and plain points are restored.
+                    If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value Then
 
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
 

@@ -212,6 +212,24 @@ Public Class PurchaseTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub Birimi_degisip_fiyat_birimine_donen_satir_kartin_fiyatini_alir()
+        Dim ana = AnaPencere("311", "314", "315")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        F.FrmFaturalar.ComboBox1.Text = "[03] ALINAN IADE FATURASI"
+        F.FrmFaturalar.EkleToolStripMenuItem1.PerformClick()
+        IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
+        IrsaliyeListesi(ana, "[22] ALINAN IADE IRSALIYESI")
+        SalesTests.Birim_gidip_doner(F.FrmAlinanIadeFaturasi.DataGridKalemler, AddressOf F.FrmAlinanIadeFaturasi.BirimHesapla)
+        Assert.Equal(60.0, CDbl(F.FrmAlinanIadeFaturasi.DataGridKalemler.Item("Birim_Fiyat", 0).Value), 2)
+        ' the return invoice counts the points per KOLI again: 12 x 2
+        Assert.Equal(24.0, CDbl(F.FrmAlinanIadeFaturasi.DataGridKalemler.Item("Puan", 0).Value), 2)
+        SalesTests.Birim_gidip_doner(F.FrmAlimIrsaliyesi.DataGridKalemler, AddressOf F.FrmAlimIrsaliyesi.BirimHesapla)
+        Assert.Equal(60.0, CDbl(F.FrmAlimIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", 0).Value), 2)
+        SalesTests.Birim_gidip_doner(F.FrmAlinanIadeIrsaliyesi.DataGridKalemler, AddressOf F.FrmAlinanIadeIrsaliyesi.BirimHesapla)
+        Assert.Equal(60.0, CDbl(F.FrmAlinanIadeIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", 0).Value), 2)
+    End Sub
+
     ''' <summary>The waybill list in the main window (as FrmSatisFaturasi opens it), adding a waybill of this type.</summary>
     Private Shared Function IrsaliyeListesi(ana As MDIAna, tur As String) As FrmIrsaliyeler
         Dim liste = F.FrmIrsaliyeler

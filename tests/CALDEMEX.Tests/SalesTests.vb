@@ -308,6 +308,54 @@ Public Class SalesTests
         End With
     End Sub
 
+    ''' <summary>ST1 is priced per KOLI (60) and holds 12 ADET; line 0 of the grid gets it at 2 KOLI
+    ''' with 12 points a unit, then its unit is changed to ADET and back to KOLI, each change
+    ''' repriced by the form's birimHesapla as the Birim cell's end of edit does (PurchaseTests too).</summary>
+    Friend Shared Sub Birim_gidip_doner(g As DataGridView, birimHesapla As Action)
+        TestDb.Deger("UPDATE TBLSTOK SET Fiyat_Birimi='KOLI', Birim1='ADET', Birim2='KOLI', Birim2_Miktar=12, Satis_Fiyati1=60, Alis_Fiyati1=60 WHERE Stok_Kodu='ST1'")
+        If g.Rows.Count = 0 OrElse g.Rows(0).IsNewRow Then g.Rows.Insert(0, 1)
+        For Each h In {"Tur|Malzeme", "Stok_Kodu|ST1", "Stok_Adi|URUN ST1", "Miktar|2", "Birim|KOLI", "Birim_Fiyat|60", "Birim_Puan|12"}
+            g.Item(h.Split("|"c)(0), 0).Value = h.Split("|"c)(1)
+        Next
+        g.CurrentCell = g.Item("Birim", 0)
+        g.Item("Birim", 0).Value = "ADET"
+        birimHesapla()
+        Assert.Equal(5.0, CDbl(g.Item("Birim_Fiyat", 0).Value), 2) ' 60 / 12
+        g.Item("Birim", 0).Value = "KOLI"
+        birimHesapla()
+    End Sub
+
+    <Fact>
+    Public Sub Birimi_degisip_fiyat_birimine_donen_satir_kartin_fiyatini_alir()
+        Hazirla("311", "312", "315", "316")
+        Dim liste = ListeAc()
+        For Each tur In {"[06] VERILEN IADE FATURASI", "[10] VERILEN PROFORMA FATURA", "[14] VERILEN FIYAT FARKI FATURASI"}
+            liste.ComboBox1.Text = tur
+            liste.EkleToolStripMenuItem1.PerformClick()
+        Next
+        Dim irsaliyeler As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
+        irsaliyeler.Show()
+        For Each tur In {"[16] SATIS IRSALIYESI", "[23] VERILEN IADE IRSALIYESI"}
+            irsaliyeler.ComboBox1.Text = tur
+            irsaliyeler.Ekle()
+        Next
+        With CALDEMEX.My.MyProject.Forms
+            Dim belgeler = {Tuple.Create(Of DataGridView, Action)(.FrmVerilenIadeFaturasi.DataGridKalemler, AddressOf .FrmVerilenIadeFaturasi.BirimHesapla),
+                Tuple.Create(Of DataGridView, Action)(.FrmVerilenProformaFatura.DataGridKalemler, AddressOf .FrmVerilenProformaFatura.BirimHesapla),
+                Tuple.Create(Of DataGridView, Action)(.FrmVerilenFiyatFarkiFaturasi.DataGridKalemler, AddressOf .FrmVerilenFiyatFarkiFaturasi.BirimHesapla),
+                Tuple.Create(Of DataGridView, Action)(.FrmSatisIrsaliyesi.DataGridKalemler, AddressOf .FrmSatisIrsaliyesi.BirimHesapla),
+                Tuple.Create(Of DataGridView, Action)(.FrmVerilenIadeIrsaliyesi.DataGridKalemler, AddressOf .FrmVerilenIadeIrsaliyesi.BirimHesapla)}
+            For Each b In belgeler
+                Birim_gidip_doner(b.Item1, b.Item2)
+                Assert.Equal(60.0, CDbl(b.Item1.Item("Birim_Fiyat", 0).Value), 2)
+            Next
+            ' the invoices count the points per KOLI again: 12 x 2
+            For i = 0 To 2
+                Assert.Equal(24.0, CDbl(belgeler(i).Item1.Item("Puan", 0).Value), 2)
+            Next
+        End With
+    End Sub
+
     ''' <summary>Opens a new service invoice for the customer with two lines, ready to save.</summary>
     Private Shared Function Hizmet_faturasi(liste As FrmFaturalar) As FrmVerilenHizmetFaturasi
         liste.ComboBox1.Text = "[09] VERILEN HIZMET FATURASI"
