@@ -109,6 +109,8 @@ Partial Public Class FrmAlimIrsaliyesi
                                 hmiktar = (DataGridView4("Birim2_Miktar", 0).Value * DataGridView4("Birim3_Miktar", 0).Value) * DataGridKalemler("Miktar", I).Value
                                 brfiyat = (BirBirimFiyati / DataGridView4("Birim3_Miktar", 0).Value) / DataGridView4("Birim2_Miktar", 0).Value
                             End If
+                            ' A zero factor divides to an endless price, not an exception.
+                            If Double.IsInfinity(brfiyat) OrElse Double.IsNaN(brfiyat) Then Throw New System.DivideByZeroException()
                         Catch f As System.DivideByZeroException
                             ' This row gets no movement; later rows are still written and the
                             ' note is reloaded after the loop.

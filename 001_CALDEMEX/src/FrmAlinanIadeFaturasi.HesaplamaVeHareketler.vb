@@ -221,6 +221,8 @@ Partial Public Class FrmAlinanIadeFaturasi
                                     brfiyat = miktr / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                                     stritm = (DataGridView4.Item("Alis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value
                                 End If
+                                ' A zero factor (or quantity) divides to an endless price, not an exception.
+                                If Double.IsInfinity(brfiyat) OrElse Double.IsNaN(brfiyat) Then Throw New DivideByZeroException()
                             Catch ex As DivideByZeroException
                                 Dim kountr As Integer = MsgBox("Uyarı : " & Chr(13) & "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Fatura\Satış Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Nova Bilişim")
                                 birimHatasi = True

@@ -98,6 +98,8 @@ Partial Public Class FrmVerilenIadeFaturasi
 
                                     hmaliyet = DataGridView4.Item("Alis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                                 End If
+                                ' A zero factor (or quantity) divides to an endless price, not an exception.
+                                If Double.IsInfinity(brfiyat) OrElse Double.IsNaN(brfiyat) Then Throw New DivideByZeroException()
                             Catch ex As DivideByZeroException
 
                                 Dim Mesaj As Integer = MsgBox("Uyarı : " _

@@ -226,6 +226,8 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                                     brfiyat = (brt / DataGridView4("Birim3_Miktar", 0).Value) / DataGridView4("Birim2_Miktar", 0).Value
                                     bfiyati = (DataGridView4("Alis_Fiyati1", 0).Value / DataGridView4("Birim3_Miktar", 0).Value) / DataGridView4("Birim2_Miktar", 0).Value
                                 End If
+                                ' A zero factor (or quantity) divides to an endless price, not an exception.
+                                If Double.IsInfinity(brfiyat) OrElse Double.IsNaN(brfiyat) Then Throw New DivideByZeroException()
 
                             Catch myexp As DivideByZeroException
                                 MsgBox("Uyarı : " + vbCr + "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." + vbCr + "Dizin : " + vbCr + System.Windows.Forms.Application.ExecutablePath + vbCr + "Gecerli Modul : Fatura\Satış Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Vega Soft")

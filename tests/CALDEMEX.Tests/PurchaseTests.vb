@@ -449,6 +449,50 @@ Public Class PurchaseTests
         Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
     End Sub
 
+    ''' <summary>Picks a unit in a line's unit cell as the user does; the form reprices the line when the edit ends.</summary>
+    Private Shared Sub BirimSec(g As DataGridView, satir As Integer, birim As String)
+        g.CurrentCell = g.Item("Birim", satir)
+        g.BeginEdit(True)
+        CType(g.EditingControl, ComboBox).SelectedItem = birim
+        g.EndEdit()
+    End Sub
+
+    <Fact>
+    Public Sub Birim_katsayisi_sifir_olan_kalem_sonraki_kalemlerin_stok_hareketini_kesmez()
+        Dim ana = AnaPencere("311", "312", "314", "315")
+        For Each b In {"ADET", "KOLI"}
+            TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES (@p0, @p0, '', @p1)", b, TestDb.SirketKodu)
+        Next
+        ' ST1's box has no size entered on its card; each document takes ST1 in boxes, then ST2
+        TestDb.Deger("UPDATE TBLSTOK SET Birim2='KOLI', Birim2_Miktar=0 WHERE Stok_Kodu='ST1'")
+        IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
+        IrsaliyeListesi(ana, "[22] ALINAN IADE IRSALIYESI")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        F.FrmFaturalar.ComboBox1.Text = "[03] ALINAN IADE FATURASI"
+        F.FrmFaturalar.EkleToolStripMenuItem1.PerformClick()
+        F.FrmAlimIrsaliyesi.txtirsaliyeno.Text = "A-0001"
+        F.FrmAlinanIadeIrsaliyesi.txtirsaliyeno.Text = "R-0001"
+        F.FrmAlimIrsaliyesi.sbtdepoadi = "D1-ANA DEPO"
+        F.FrmAlinanIadeIrsaliyesi.sbtdepoadi = "D1-ANA DEPO"
+        F.FrmAlinanIadeFaturasi.sbtdepoadi = "D1-ANA DEPO"
+        Dim belgeler As New List(Of Tuple(Of TextBox, Button, DataGridView, Action, Button)) From {
+            Tuple.Create(Of TextBox, Button, DataGridView, Action, Button)(F.FrmAlimIrsaliyesi.TxtIslemNo, F.FrmAlimIrsaliyesi.Button1, F.FrmAlimIrsaliyesi.DataGridKalemler, AddressOf F.FrmAlimIrsaliyesi.StokKoduAra, F.FrmAlimIrsaliyesi.BtnKaydet),
+            Tuple.Create(Of TextBox, Button, DataGridView, Action, Button)(F.FrmAlinanIadeIrsaliyesi.TxtIslemNo, F.FrmAlinanIadeIrsaliyesi.Button1, F.FrmAlinanIadeIrsaliyesi.DataGridKalemler, AddressOf F.FrmAlinanIadeIrsaliyesi.StokKoduAra, F.FrmAlinanIadeIrsaliyesi.BtnKaydet),
+            Tuple.Create(Of TextBox, Button, DataGridView, Action, Button)(F.FrmAlinanIadeFaturasi.TxtIslemNo, F.FrmAlinanIadeFaturasi.Button1, F.FrmAlinanIadeFaturasi.DataGridKalemler, AddressOf F.FrmAlinanIadeFaturasi.StokKoduAra, F.FrmAlinanIadeFaturasi.SfBtnKaydet)}
+        For Each b In belgeler
+            Dim islemNo = b.Item1.Text
+            CariSec(b.Item2)
+            Kalemler(b.Item3, b.Item4)
+            BirimSec(b.Item3, 0, "KOLI")
+            TestOrtam.Mesajlar.Clear()
+            b.Item5.PerformClick()
+            ' the boxed line is refused with a message; the line after it still comes into stock
+            Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Birim Bilgilerini Guncelleyiniz"))
+            Assert.Equal(0.0, Sayi("SELECT COUNT(*) FROM TBLSTHARK WHERE IslemNo=@p0 AND Stok_Kodu='ST1' AND F=0", islemNo))
+            Assert.Equal(3.0, Sayi("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND Stok_Kodu='ST2' AND F=0", islemNo))
+        Next
+    End Sub
+
     ''' <summary>Opens a new purchase invoice from the list, for supplier S001 with the two lines.</summary>
     Private Shared Function YeniAlimFaturasi(ana As MDIAna) As FrmAlimFaturasi
         ana.FaturalarToolStripMenuItem1.PerformClick()

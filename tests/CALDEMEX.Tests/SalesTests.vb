@@ -281,6 +281,37 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub Iade_belgelerinde_birim_katsayisi_sifir_olan_kalem_sonraki_kalemlerin_stok_hareketini_kesmez()
+        Hazirla("311", "312", "315", "316")
+        TestDb.Deger("UPDATE TBLSRKT SET FatKalemleriDahil=1, IrsKalemleriDahil=1")
+        ' ST1's box has no size entered on its card; each return takes ST1 in boxes, then ST2
+        TestDb.Deger("UPDATE TBLSTOK SET Birim2_Miktar=0 WHERE Stok_Kodu='ST1'")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[06] VERILEN IADE FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim irsaliyeler As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
+        irsaliyeler.Show()
+        irsaliyeler.ComboBox1.Text = "[23] VERILEN IADE IRSALIYESI"
+        irsaliyeler.Ekle()
+        With CALDEMEX.My.MyProject.Forms
+            For Each b In {Tuple.Create(Of Form, Action, String)(.FrmVerilenIadeFaturasi, AddressOf .FrmVerilenIadeFaturasi.Satirtoplamlarial, "SfBtnKaydet"),
+                           Tuple.Create(Of Form, Action, String)(.FrmVerilenIadeIrsaliyesi, AddressOf .FrmVerilenIadeIrsaliyesi.Satirtoplamlarial, "BtnKaydet")}
+                Dim islemNo = Bul(b.Item1, "TxtIslemNo").Text
+                Doldur(b.Item1, b.Item2, fiyat2:=True)
+                CType(Bul(b.Item1, "DataGridKalemler"), DataGridView).Item("Birim", 0).Value = "KOLI"
+                b.Item2.Invoke()
+                TestOrtam.Mesajlar.Clear()
+                CType(Bul(b.Item1, b.Item3), Button).PerformClick()
+                TestOrtam.Bekle(100)
+                ' the boxed line is refused with a message; the line after it still leaves the stock
+                Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Birim Bilgilerini Guncelleyiniz"))
+                Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE IslemNo=@p0 AND Stok_Kodu='ST1' AND F=0", islemNo)))
+                Assert.Equal(3.0, CDbl(TestDb.Deger("SELECT SUM(Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND Stok_Kodu='ST2' AND F=0", islemNo)), 2)
+            Next
+        End With
+    End Sub
+
+    <Fact>
     Public Sub Barkod_okutulan_urun_satis_belgelerine_kalem_olarak_eklenir()
         Hazirla("311", "312", "315", "316")
         TestDb.Deger("UPDATE TBLSTOK SET Barkod='8690001', Stok_Turu='Ticari Mal', Kdv_Oran1=18, Satis_Fiyati1=10 WHERE Stok_Kodu='ST1'")
