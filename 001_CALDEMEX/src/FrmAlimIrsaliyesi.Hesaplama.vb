@@ -59,11 +59,11 @@ Partial Public Class FrmAlimIrsaliyesi
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakBirim
 
                         'puan
-                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value
+                        HesaplanacakPuan = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value
                         HesaplamaPuan = HesaplanacakPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
-                        ' The new Puan is scaled from the value already in this cell. Each run
-                        ' therefore scales whatever the cell holds at that moment. Puan_Degeri is
-                        ' that result times Birim_Deger.
+                        ' The new Puan is Birim_Puan times Miktar, scaled to the chosen unit, so
+                        ' picking a unit again gives the same points. Puan_Degeri is that result
+                        ' times Birim_Deger.
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplamaPuan
 
@@ -75,7 +75,7 @@ Partial Public Class FrmAlimIrsaliyesi
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakBirim
 
                         'puan
-                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value)
+                        HesaplanacakPuan = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value)
                         HesaplamaPuan = HesaplanacakPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplamaPuan
@@ -90,7 +90,7 @@ Partial Public Class FrmAlimIrsaliyesi
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DegerA8, 2), 2)
 
                         'puan
-                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
+                        HesaplanacakPuan = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         HesaplamaPuan = HesaplanacakPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplamaPuan
@@ -105,7 +105,7 @@ Partial Public Class FrmAlimIrsaliyesi
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DegerA77, 2), 2)
 
                         'puan
-                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
+                        HesaplanacakPuan = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         HesaplamaPuan = HesaplanacakPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplamaPuan
@@ -118,7 +118,7 @@ Partial Public Class FrmAlimIrsaliyesi
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DegerA7, 2), 2)
 
                         'puan
-                        HesaplanacakPuan = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value
+                        HesaplanacakPuan = (DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value
                         HesaplamaPuan = HesaplanacakPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplamaPuan
@@ -130,7 +130,7 @@ Partial Public Class FrmAlimIrsaliyesi
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(DegerA7, 2), 2)
 
                         'puan
-                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
+                        HesaplanacakPuan = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
                         HesaplamaPuan = HesaplanacakPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplamaPuan
@@ -142,7 +142,7 @@ Partial Public Class FrmAlimIrsaliyesi
                     If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value Then
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
                         'puan
-                        HesaplanacakPuan = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value
+                        HesaplanacakPuan = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
                         HesaplamaPuan = HesaplanacakPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplanacakPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = HesaplamaPuan

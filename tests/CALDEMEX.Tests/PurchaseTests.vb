@@ -450,11 +450,37 @@ Public Class PurchaseTests
     End Sub
 
     ''' <summary>Picks a unit in a line's unit cell as the user does; the form reprices the line when the edit ends.</summary>
-    Private Shared Sub BirimSec(g As DataGridView, satir As Integer, birim As String)
+    Friend Shared Sub BirimSec(g As DataGridView, satir As Integer, birim As String)
         g.CurrentCell = g.Item("Birim", satir)
         g.BeginEdit(True)
-        CType(g.EditingControl, ComboBox).SelectedItem = birim
+        Dim liste = CType(g.EditingControl, ComboBox)
+        liste.SelectedIndex = liste.FindStringExact(birim)
         g.EndEdit()
+    End Sub
+
+    <Fact>
+    Public Sub Alis_irsaliyelerinde_birim_yeniden_secilince_puan_bir_kez_secilmis_gibi_kalir()
+        Dim ana = AnaPencere("311", "312")
+        For Each b In {"ADET", "KOLI"}
+            TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES (@p0, @p0, '', @p1)", b, TestDb.SirketKodu)
+        Next
+        ' a box of ST1 holds 12; each piece earns 2 points worth 0.5 each
+        TestDb.Deger("UPDATE TBLSTOK SET Barkod='8690001', Stok_Turu='Ticari Mal', Birim2='KOLI', Birim2_Miktar=12, Birim_Puan=2, Puan_Degeri=0.5 WHERE Stok_Kodu='ST1'")
+        IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
+        Dim irs = F.FrmAlimIrsaliyesi
+        ' three pieces scanned: 6 points
+        irs.TextBox63.Text = "3"
+        irs.TextBox62.Text = "8690001"
+        irs.GetType().GetMethod("TextBox62_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(irs, {irs.TextBox62, New KeyEventArgs(Keys.Enter)})
+        Dim g = irs.DataGridKalemler
+        Assert.Equal(6.0, CDbl(g.Item("Puan", 0).Value))
+        ' three boxes are 36 pieces, 72 points worth 36, however often the unit is picked
+        For Each birim In {"KOLI", "ADET", "KOLI"}
+            BirimSec(g, 0, birim)
+            Dim puan = If(birim = "KOLI", 72.0, 6.0)
+            Assert.Equal(puan, CDbl(g.Item("Puan", 0).Value))
+            Assert.Equal(puan / 2, CDbl(g.Item("Puan_Degeri", 0).Value))
+        Next
     End Sub
 
     <Fact>
