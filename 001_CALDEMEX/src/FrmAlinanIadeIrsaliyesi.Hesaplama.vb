@@ -40,9 +40,9 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                         ' Birim2_Miktar 12 gives 60.
                         Satir_Butun = DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Satir_Butun
-                        ' Puan is overwritten with the converted points.
+                        ' Puan is overwritten with Birim_Puan times Miktar in the new unit.
                         ' Puan_Degeri is that result times Birim_Deger.
-                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value
+                        Dim ToplamPuan As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri
@@ -51,7 +51,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                         ' Birim1 to Birim3 chains both factors. With 5, 12 and 4 that gives 240.
                         Satir_Butun = DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = Satir_Butun
-                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value)
+                        Dim ToplamPuan As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value)
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri
@@ -63,7 +63,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                         Satir_Butun = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim xyz As Double = Satir_Butun
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(xyz, 2), 2)
-                        Dim ToplamPuan As Double = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value)
+                        Dim ToplamPuan As Double = (DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value)
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri
@@ -72,7 +72,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                         Satir_Butun = DataGridView4.Item("Satis_Fiyati1", 0).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim xyz As Double = Satir_Butun
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(xyz, 2), 2)
-                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
+                        Dim ToplamPuan As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri
@@ -84,7 +84,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                         Satir_Butun = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim xyz As Double = Satir_Butun
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(xyz, 2), 2)
-                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
+                        Dim ToplamPuan As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri
@@ -93,16 +93,16 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                         Satir_Butun = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim xyz As Double = Satir_Butun
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(xyz, 2), 2)
-                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
+                        Dim ToplamPuan As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri
                     End If
                     ' Same unit as fiyatbirimi, whichever of Birim1 to Birim3: the price is reset
-                    ' to Satis_Fiyati1 and points are kept as they are.
+                    ' to Satis_Fiyati1 and points to Birim_Puan times Miktar.
                     If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value Then
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
-                        Dim ToplamPuan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value
+                        Dim ToplamPuan As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
                         Dim ToplamPuanDegeri As Double = ToplamPuan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = ToplamPuanDegeri

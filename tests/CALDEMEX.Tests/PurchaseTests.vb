@@ -481,6 +481,20 @@ Public Class PurchaseTests
             Assert.Equal(puan, CDbl(g.Item("Puan", 0).Value))
             Assert.Equal(puan / 2, CDbl(g.Item("Puan_Degeri", 0).Value))
         Next
+
+        ' on the received-return waybill a line with points ends with the points one pick of the box gives
+        TestDb.Deger("UPDATE TBLSTOK SET Birim2='KOLI', Birim2_Miktar=12")
+        IrsaliyeListesi(ana, "[22] ALINAN IADE IRSALIYESI")
+        Dim iade = F.FrmAlinanIadeIrsaliyesi
+        iade.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(iade.DataGridKalemler, AddressOf iade.StokKoduAra)
+        g = iade.DataGridKalemler
+        g.Item("Puan", 0).Value = 4
+        BirimSec(g, 0, "KOLI")
+        Dim birKez = CDbl(g.Item("Puan", 0).Value)
+        BirimSec(g, 0, "ADET")
+        BirimSec(g, 0, "KOLI")
+        Assert.Equal(birKez, CDbl(g.Item("Puan", 0).Value))
     End Sub
 
     <Fact>
