@@ -42,10 +42,10 @@ Partial Public Class FrmSatisIrsaliyesi
                         ' quantity. Example: Satis_Fiyati1 5 and Birim2_Miktar 12 give 60.
                         a = DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = a
-                        ' Points are scaled by the same factor as the price, and the result
-                        ' overwrites the Puan cell it was read from.
+                        ' Points are Birim_Puan times Miktar, scaled by the same factor as the
+                        ' price, and the result overwrites the Puan cell.
                         ' Point value is points times Birim_Deger.
-                        Dim puan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value
+                        Dim puan As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri
@@ -55,7 +55,7 @@ Partial Public Class FrmSatisIrsaliyesi
                         ' 10, 5 * 12 * 10 = 600.
                         a = DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = a
-                        Dim puan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value)
+                        Dim puan As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value)
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri
@@ -65,7 +65,7 @@ Partial Public Class FrmSatisIrsaliyesi
                         ' FormatNumber puts a rounded text value in the cell here, while the
                         ' branches moving up from Birim1 store a Double.
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yenifiyat, 2), 2)
-                        Dim puan As Double = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / Me.DataGridView4.Item("Birim2_Miktar", 0).Value)
+                        Dim puan As Double = (DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value / Me.DataGridView4.Item("Birim2_Miktar", 0).Value)
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri
@@ -73,7 +73,7 @@ Partial Public Class FrmSatisIrsaliyesi
                     If fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = Me.DataGridView4.Item("Birim3", 0).Value And fiyatbirimi = DataGridView4.Item("Birim2", 0).Value Then
                         Dim yenifiyat As Double = DataGridView4.Item("Satis_Fiyati1", 0).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yenifiyat, 2), 2)
-                        Dim puan As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
+                        Dim puan As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri
@@ -81,7 +81,7 @@ Partial Public Class FrmSatisIrsaliyesi
                     If fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = Me.DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim3", 0).Value Then
                         Dim yenifiyat As Double = (DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yenifiyat, 2), 2)
-                        Dim puan As Double = ((DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value)
+                        Dim puan As Double = ((DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value)
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri
@@ -89,16 +89,16 @@ Partial Public Class FrmSatisIrsaliyesi
                     If fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = Me.DataGridView4.Item("Birim2", 0).Value And fiyatbirimi = DataGridView4.Item("Birim3", 0).Value Then
                         Dim yenifiyat As Double = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(yenifiyat, 2), 2)
-                        Dim puan As Double = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value)
+                        Dim puan As Double = (DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value)
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri
                     End If
                     ' Unit equal to fiyatbirimi, whichever of Birim1 to Birim3: the price is reset
-                    ' to the stock record's base price and points are kept as they are.
+                    ' to the stock record's base price and points to Birim_Puan times Miktar.
                     If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value Then
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
-                        Dim puan As Double = (DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value)
+                        Dim puan As Double = (DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value)
                         Dim puandegeri As Double = puan * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = puan
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = puandegeri

@@ -6,7 +6,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
 
     ''' <summary>
     ''' Re-prices the current row when the current cell is the Birim column. It converts the card's
-    ''' Birim1 price and the row's points into the row's unit.
+    ''' Birim1 price and the row's Birim_Puan times Miktar into the row's unit.
     ''' </summary>
     Sub BirimHesapla()
         Dim bs As BindingSource = New BindingSource()
@@ -29,7 +29,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
             Dim puan As Double = 0
             ' The branches below are separate Ifs, not ElseIf. If two unit names on the card are
             ' equal, more than one branch runs on the same row, the later one overwriting the
-            ' price and scaling Puan again.
+            ' price and Puan.
             If DataGridKalemler.CurrentCell.ColumnIndex = DataGridKalemler.Columns.Item("Birim").Index Then
                 ' Nothing is converted unless the grid has at least two rows.
                 If DataGridKalemler.RowCount - 1 > 0 Then
@@ -40,11 +40,11 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         ' Birim2_Miktar 12 gives 30.00 per Birim2.
                         indirimlubirim = DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = indirimlubirim
-                        ' Puan is multiplied by the conversion factor, then written back into
-                        ' Puan, so a later unit change starts from this scaled figure.
-                        ' Example: Puan 2 and Birim2_Miktar 12 give 24 points; with
-                        ' Birim_Deger 0.01, Puan_Degeri is 0.24.
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value
+                        ' Puan is Birim_Puan times Miktar, multiplied by the conversion factor,
+                        ' so a later unit change starts again from Birim_Puan.
+                        ' Example: Birim_Puan 2, Miktar 1 and Birim2_Miktar 12 give 24 points;
+                        ' with Birim_Deger 0.01, Puan_Degeri is 0.24.
+                        Dim ptn As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -55,7 +55,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         ' 300.00.
                         indirimlubirim = DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value * DataGridView4.Item("Satis_Fiyati1", 0).Value
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = indirimlubirim
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value)
+                        Dim ptn As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value * (DataGridView4.Item("Birim3_Miktar", 0).Value * DataGridView4.Item("Birim2_Miktar", 0).Value)
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -67,7 +67,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         ' From here on the price is stored as text rounded to two decimals, while
                         ' the first two branches store an unrounded Double.
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(ll, 2), 2)
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
+                        Dim ptn As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -77,7 +77,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         Dim aa As Double = DataGridView4.Item("Satis_Fiyati1", 0).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim ll As Double = aa
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(ll, 2), 2)
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
+                        Dim ptn As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -87,7 +87,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         Dim aa As Double = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim ll As Double = aa
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(ll, 2), 2)
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
+                        Dim ptn As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
@@ -96,18 +96,18 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                         Dim aa As Double = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim ll As Double = aa
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = FormatNumber(Math.Round(ll, 2), 2)
-                        Dim ptn As Double = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
+                        Dim ptn As Double = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value / DataGridView4.Item("Birim3_Miktar", 0).Value
                         Dim pdegeri As Double = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri
                     End If
                     ' When the unit is fiyatbirimi, whichever of Birim1 to Birim3, the price resets
-                    ' to the card price and Puan is kept as it is.
+                    ' to the card price and Puan to Birim_Puan times Miktar.
                     If fiyatbirimi = DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value Then
                         Dim ptn As Double
                         Dim pdegeri As Double
                         DataGridKalemler.Item("Birim_Fiyat", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Satis_Fiyati1", 0).Value
-                        ptn = DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value
+                        ptn = DataGridKalemler.Item("Birim_Puan", DataGridKalemler.CurrentCell.RowIndex).Value * DataGridKalemler.Item("Miktar", DataGridKalemler.CurrentCell.RowIndex).Value
                         pdegeri = ptn * DataGridKalemler.Item("Birim_Deger", DataGridKalemler.CurrentCell.RowIndex).Value
                         DataGridKalemler.Item("Puan", DataGridKalemler.CurrentCell.RowIndex).Value = ptn
                         DataGridKalemler.Item("Puan_Degeri", DataGridKalemler.CurrentCell.RowIndex).Value = pdegeri

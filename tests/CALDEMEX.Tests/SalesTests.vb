@@ -281,6 +281,34 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub Satis_irsaliyelerinde_birim_yeniden_secilince_puan_bir_kez_secilmis_gibi_kalir()
+        Hazirla("311", "312")
+        For Each b In {"ADET", "KOLI"}
+            TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES (@p0, @p0, '', @p1)", b, TestDb.SirketKodu)
+        Next
+        TestDb.Deger("UPDATE TBLSTOK SET Birim2_Miktar=12, Satis_Fiyati1=10")
+        Dim liste As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
+        liste.Show()
+        For Each tur In {"[16] SATIS IRSALIYESI", "[23] VERILEN IADE IRSALIYESI"}
+            liste.ComboBox1.Text = tur
+            liste.Ekle()
+        Next
+        With CALDEMEX.My.MyProject.Forms
+            For Each f As Form In {.FrmSatisIrsaliyesi, .FrmVerilenIadeIrsaliyesi}
+                ' a line with points ends with the points one pick of the box gives
+                Dim g = CType(Bul(f, "DataGridKalemler"), DataGridView)
+                Satirlar(g)
+                g.Item("Puan", 0).Value = 4
+                PurchaseTests.BirimSec(g, 0, "KOLI")
+                Dim birKez = CDbl(g.Item("Puan", 0).Value)
+                PurchaseTests.BirimSec(g, 0, "ADET")
+                PurchaseTests.BirimSec(g, 0, "KOLI")
+                Assert.Equal(birKez, CDbl(g.Item("Puan", 0).Value))
+            Next
+        End With
+    End Sub
+
+    <Fact>
     Public Sub Iade_belgelerinde_birim_katsayisi_sifir_olan_kalem_sonraki_kalemlerin_stok_hareketini_kesmez()
         Hazirla("311", "312", "315", "316")
         TestDb.Deger("UPDATE TBLSRKT SET FatKalemleriDahil=1, IrsKalemleriDahil=1")
