@@ -52,7 +52,9 @@ Public Class FrmGrupListesi
         Dim sorgu As String = "SELECT * FROM TBLSTOK WHERE Sirket_Kodu=@Sirket_Kodu AND Grup_Kodu=@Grup_Kodu"
         Dim komut As New SqlClient.SqlCommand(sorgu, baglanti)
         komut.Parameters.AddWithValue("@Sirket_Kodu", FrmGiris.txtsubekodu.Text)
-        komut.Parameters.AddWithValue("@Grup_Kodu", Convert.ToString(DataGridView1.Item(1, DataGridView1.CurrentCell.RowIndex).Value))
+        ' With no current cell (e.g. after a search with no hits) nothing is found here, and the delete
+        ' below ends with its notice.
+        komut.Parameters.AddWithValue("@Grup_Kodu", If(DataGridView1.CurrentCell Is Nothing, DBNull.Value, Convert.ToString(DataGridView1.Item(1, DataGridView1.CurrentCell.RowIndex).Value)))
         Dim da As New SqlClient.SqlDataAdapter(komut)
         da.Fill(ds, "TBLSTstok")
         SILbin.DataSource = ds.Tables("TBLSTstok")
@@ -97,11 +99,12 @@ Public Class FrmGrupListesi
         End If
     End Sub
     ''' <summary>
-    ''' Sends the code only when Label1 holds "Stok Listesi". Clearing it afterwards stops later
-    ''' double-clicks or Enter presses from sending again.
+    ''' Sends the code only when Label1 holds "Stok Listesi" and a row is current (a search with no
+    ''' hits leaves none). Clearing it afterwards stops later double-clicks or Enter presses from
+    ''' sending again.
     ''' </summary>
     Sub Gonder()
-        If Label1.Text = "Stok Listesi" Then
+        If Label1.Text = "Stok Listesi" AndAlso DataGridView1.CurrentCell IsNot Nothing Then
             FrmStokListesi.TextBox8.Text = DataGridView1.Item(1, DataGridView1.CurrentCell.RowIndex).Value
             Label1.Text = ""
             ' Hide, not Close, so the same instance can be shown again.

@@ -60,7 +60,7 @@ Partial Public Class FrmSatisFaturasi
             End If
         End If
 
-
+        Dim bosBirimOnaylandi As Boolean = False
         For i = 0 To DataGridKalemler.Rows.Count - 2
             ' Exemption checks apply only to rows with stock code, name and type all filled.
             If DataGridKalemler.Item("Stok_Kodu", i).Value <> "" And DataGridKalemler.Item("Stok_Adi", i).Value <> "" And DataGridKalemler.Item("Tur", i).Value <> "" Then
@@ -110,11 +110,11 @@ Partial Public Class FrmSatisFaturasi
             End If
 
             ' Discount rows are exempt from the unit, quantity and price prompts. Answering Yes
-            ' leaves the whole loop, so later rows are not checked for the same problem.
-            If DataGridKalemler.Item("Birim", i).Value = "" And DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
+            ' covers the empty units of later rows too; their exemption checks above still run.
+            If Not bosBirimOnaylandi And DataGridKalemler.Item("Birim", i).Value = "" And DataGridKalemler.Item("Tur", i).Value <> "Indirim" Then
                 uyari = MsgBox("Uyarı : " & vbCr & "Bos Birim Vardır. Devam Edilsin Mi?" & vbCr & "Dizin : " & vbCr & "" & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Satıs Faturası", MsgBoxStyle.MsgBoxHelp Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "© Cyletix Yazılım")
                 If uyari = vbYes Then
-                    Exit For
+                    bosBirimOnaylandi = True
                 Else
                     Return False
                 End If
@@ -192,11 +192,11 @@ Partial Public Class FrmSatisFaturasi
         ' The limit is read without a branch filter, so one limit applies across branches.
         dbldeger_al("SELECT Hesap_Limiti FROM TBLCARI WHERE Cari_Kod='" & txtcarikod.Text.Replace("'", "''") & "' ", "Hesap_Limiti", "0", dblcarihesaplimiti, tran)
 
-        ' The credit check runs only when both the balance and the limit are non-zero. A zero
-        ' limit means no check at all. A customer with no active movements is not checked either,
-        ' even if this invoice alone exceeds the limit. Example: balance 4,000 + net 1,500 = 5,500
-        ' > limit 5,000, so the save is refused. Unlike the e-document limit, this is a hard stop.
-        If dblcariborc <> 0 And dblcarihesaplimiti <> 0 Then
+        ' The credit check runs whenever the limit is non-zero, also for a customer with no active
+        ' movements, whose invoice alone may exceed the limit. A zero limit means no check at all.
+        ' Example: balance 4,000 + net 1,500 = 5,500 > limit 5,000, so the save is refused. Unlike
+        ' the e-document limit, this is a hard stop.
+        If dblcarihesaplimiti <> 0 Then
             Dim toplamtutar As Double
             ' The net total text is converted to Double by late binding. A non-numeric value
             ' throws here.

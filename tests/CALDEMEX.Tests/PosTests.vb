@@ -249,6 +249,16 @@ Public Class PosTests
         se.BtnFisSonlandir.PerformClick()
         Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti"))
         Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
+        ' no open balance and a limit of 40: the receipt of 42 alone goes past it
+        TestDb.Deger("DELETE FROM TBLCARIHAR")
+        TestDb.Deger("UPDATE TBLCARI SET Hesap_Limiti=40")
+        TestOrtam.Mesajlar.Clear()
+        IkiUrunSat(se)
+        se.BtnOdemeAl.PerformClick()
+        se.BtnOdemeAl_Nakit.PerformClick()
+        se.BtnFisSonlandir.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti"))
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
     End Sub
 
     <Fact>
@@ -435,6 +445,59 @@ Public Class PosTests
         Record.Exception(Sub() Olay(se, "BtnTerazi_Click", se.BtnTerazi, EventArgs.Empty))
         ' five products at two a page: the third page holds the fifth
         Assert.Equal(3, se.FlowPanelTSayfalar.Controls.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Sik_kullanilan_ve_terazi_kutucuklari_yenilenince_eskileri_birakilir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803")
+        SatisKayitlari()
+        Dim se = SatisEkraniAc()
+        TestDb.Deger("UPDATE TBLSTOK SET SKullanilan=1, Terazi=1")
+        TestDb.Deger("UPDATE TBL_HSSABIT SET TListelemeSayisi=10, TUrun_Genislik=100, TUrun_Yukseklik=100")
+        For Each k In {"ST1", "ST2"}
+            TestDb.Deger("INSERT INTO TBLSTMULT (Stok_Kodu, Resim, Sirket_Kodu) VALUES (@p0, @p1, @p2)", k, IO.File.ReadAllBytes(IO.Path.Combine(Application.StartupPath, "Dosya", "Resim.jpg")), TestDb.SirketKodu)
+        Next
+        ' the picture column that .NET's grid makes for Byte() and Mono's does not
+        se.DataGridView7.Columns.Add(New DataGridViewImageColumn With {.Name = "Resim", .DataPropertyName = "Resim"})
+        se.TabControl1.SelectedIndex = 0
+        ' each refill of a tile panel disposes the tiles it removes, with their pictures
+        Dim yenile = Sub(panel As Control, doldur As Action)
+                         doldur()
+                         Dim eskiler = panel.Controls.Cast(Of Control)().ToList()
+                         Dim resim = DirectCast(eskiler(0), PictureBox).Image
+                         doldur()
+                         Assert.Equal(4, panel.Controls.Count)
+                         Assert.All(eskiler, Sub(c) Assert.True(c.IsDisposed))
+                         Assert.ThrowsAny(Of ArgumentException)(Function() resim.Width)
+                     End Sub
+        yenile(se.FLayoutSikKullanilanlar, Sub() Tikla(se.TabControl1))
+        yenile(se.FLayoutTeraziUrunleri, Sub() se.TeraziUrunleriniGetir(1))
+    End Sub
+
+    <Fact>
+    Public Sub Bulunamayan_barkoddan_acilan_stok_kaydi_gecersiz_kdvde_yarim_kalmaz()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "837")
+        SatisKayitlari()
+        TestDb.Sayaclar("STOK KODU")
+        Dim se = SatisEkraniAc()
+        ' an unknown barcode, Yes to adding it: the quick stock panel
+        TestOrtam.Cevaplar.Enqueue(DialogResult.Yes)
+        se.TxtBarkod.Text = "8690099"
+        Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
+        se.txtstokadihk.Text = "KIRAZ" : se.txtsatisfiyatiHK.Text = "10" : se.ComboBox4.Text = "Kdv Hariç"
+        ' a rate that is not whole fails the card and leaves nothing of it
+        se.txtkdvoranhk.Text = "8,5"
+        Assert.ThrowsAny(Of Exception)(Sub() se.BtnHizliStokKaydet.PerformClick())
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLSTMULT")))
+        Assert.True(se.Panel3.Visible)
+        se.txtkdvoranhk.Text = "8"
+        se.BtnHizliStokKaydet.PerformClick()
+        Assert.Equal({1L, 1L, 1L, 1L}, {"TBLSTMULT", "TBLSTOK WHERE Stok_Adi='KIRAZ'", "TBLSTHARK", "TBLSTDEPO"}.Select(Function(t) CLng(TestDb.Deger("SELECT COUNT(*) FROM " & t))).ToArray())
+        Assert.False(se.Panel3.Visible)
     End Sub
 
     <Fact>
@@ -764,6 +827,34 @@ Public Class PosTests
         ana.CboxGrup.SelectedValue = "G1"
         ana.BtnOnizlemeGrupBazli.PerformClick()
         Assert.Equal(2, RaporVerisi(ana, "Grup Bazlı Satıs Listesi").Rows.Count)
+        TestDb.AnaPencereyiKapat(ana)
+    End Sub
+
+    <Fact>
+    Public Sub X_ve_Z_raporu_bu_subenin_satislarini_stok_ve_grup_kartlarindan_sayar()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        ' the same stock code (under another group) and group code under branch 02, entered first
+        TestDb.Deger("INSERT INTO TBLSTOK (Stok_Kodu, Stok_Adi, Grup_Kodu, Sirket_Kodu) VALUES ('S1', 'ELMA', 'G2', '02'), ('S1', 'ELMA', 'G1', @p0)", TestDb.SirketKodu)
+        TestDb.Deger("INSERT INTO TBLSTGRUP (Grup_Kodu, Grup_Adi, Sirket_Kodu) VALUES ('G1', 'SEBZE', '02'), ('G1', 'MEYVE', @p0)", TestDb.SirketKodu)
+        ' one sale of 100 at 10% VAT with a discount of 10, in shift V1
+        TestDb.Deger("INSERT INTO TBL_HSDFIS (ID, Tarih, Stok_Kodu, Stok_Adi, Tur, Tutar, Kdv, Miktar, F, Vardiya_No, Sirket_Kodu) VALUES ('A', @p0, 'S1', 'ELMA', 'Ticari Mal', 100, 10, 1, 0, 'V1', @p1), ('A', @p0, 'S1', 'ELMA', 'Indirim', 10, 10, 1, 0, 'V1', @p1)", Now, TestDb.SirketKodu)
+        ' branch 02 sells too, earlier the same day: 50 with a discount of 5
+        TestDb.Deger("INSERT INTO TBL_HSDFIS (ID, Tarih, Stok_Kodu, Stok_Adi, Tur, Tutar, Kdv, Miktar, F, Vardiya_No, Sirket_Kodu) VALUES ('B', @p0, 'S1', 'ELMA', 'Ticari Mal', 50, 10, 1, 0, 'V2', '02'), ('B', @p0, 'S1', 'ELMA', 'Indirim', 5, 10, 1, 0, 'V2', '02')", Today)
+        TestDb.Deger("INSERT INTO TBL_HSGFIS (Tarih, F, Sirket_Kodu) VALUES (@p0, 0, '02'), (@p1, 0, @p2)", Today, Now, TestDb.SirketKodu)
+        Dim ana As New MDIAna
+        ana.Show()
+        ana.XRaporu_Hazırla("show")
+        Assert.Equal({"MEYVE"}, RaporVerisi(ana, "Grup Bazlı Toplamlar").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Grup_Adi"))).ToArray())
+        Assert.Equal(99D, CDec(RaporVerisi(ana, "Grup Bazlı Toplamlar").Rows(0)("Grup_Toplami")))
+        ' the discount, VAT base and sale times are this branch's alone, as the other totals
+        Assert.Equal(11D, CDec(RaporVerisi(ana, "Toplamlar").Select("ID=3")(0)("Toplam")))
+        Assert.Equal(90D, CDec(RaporVerisi(ana, "Kdv Matrah Bilgileri").Compute("SUM(Matrah)", "")))
+        Dim zaman = RaporVerisi(ana, "Satıs Tarihleri").Rows(0)
+        Assert.Equal(zaman("sontarih"), zaman("ilktarih"))
+        ana.ZRaporu_Hazırla("show", "V1")
+        Assert.Equal({"MEYVE"}, RaporVerisi(ana, "Grup Bazlı Toplamlar").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Grup_Adi"))).ToArray())
+        Assert.Equal(99D, CDec(RaporVerisi(ana, "Grup Bazlı Toplamlar").Rows(0)("Grup_Toplami")))
         TestDb.AnaPencereyiKapat(ana)
     End Sub
 

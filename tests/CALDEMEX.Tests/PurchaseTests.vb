@@ -212,6 +212,24 @@ Public Class PurchaseTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub Birimi_degisip_fiyat_birimine_donen_satir_kartin_fiyatini_alir()
+        Dim ana = AnaPencere("311", "314", "315")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        F.FrmFaturalar.ComboBox1.Text = "[03] ALINAN IADE FATURASI"
+        F.FrmFaturalar.EkleToolStripMenuItem1.PerformClick()
+        IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
+        IrsaliyeListesi(ana, "[22] ALINAN IADE IRSALIYESI")
+        SalesTests.Birim_gidip_doner(F.FrmAlinanIadeFaturasi.DataGridKalemler, AddressOf F.FrmAlinanIadeFaturasi.BirimHesapla)
+        Assert.Equal(60.0, CDbl(F.FrmAlinanIadeFaturasi.DataGridKalemler.Item("Birim_Fiyat", 0).Value), 2)
+        ' the return invoice counts the points per KOLI again: 12 x 2
+        Assert.Equal(24.0, CDbl(F.FrmAlinanIadeFaturasi.DataGridKalemler.Item("Puan", 0).Value), 2)
+        SalesTests.Birim_gidip_doner(F.FrmAlimIrsaliyesi.DataGridKalemler, AddressOf F.FrmAlimIrsaliyesi.BirimHesapla)
+        Assert.Equal(60.0, CDbl(F.FrmAlimIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", 0).Value), 2)
+        SalesTests.Birim_gidip_doner(F.FrmAlinanIadeIrsaliyesi.DataGridKalemler, AddressOf F.FrmAlinanIadeIrsaliyesi.BirimHesapla)
+        Assert.Equal(60.0, CDbl(F.FrmAlinanIadeIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", 0).Value), 2)
+    End Sub
+
     ''' <summary>The waybill list in the main window (as FrmSatisFaturasi opens it), adding a waybill of this type.</summary>
     Private Shared Function IrsaliyeListesi(ana As MDIAna, tur As String) As FrmIrsaliyeler
         Dim liste = F.FrmIrsaliyeler
@@ -429,6 +447,90 @@ Public Class PurchaseTests
         Assert.ThrowsAny(Of Exception)(Sub() F.FrmAlinanIadeIrsaliyesi.BtnKaydet.PerformClick())
         Assert.Equal(1.0, Sayi("SELECT COUNT(*) FROM TBL_AGIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
         Assert.Equal(2.0, Sayi("SELECT COUNT(*) FROM TBL_ADIRSALIYE WHERE IslemNo=@p0 AND F=0", islemNo))
+    End Sub
+
+    ''' <summary>Picks a unit in a line's unit cell as the user does; the form reprices the line when the edit ends.</summary>
+    Friend Shared Sub BirimSec(g As DataGridView, satir As Integer, birim As String)
+        g.CurrentCell = g.Item("Birim", satir)
+        g.BeginEdit(True)
+        Dim liste = CType(g.EditingControl, ComboBox)
+        liste.SelectedIndex = liste.FindStringExact(birim)
+        g.EndEdit()
+    End Sub
+
+    <Fact>
+    Public Sub Alis_irsaliyelerinde_birim_yeniden_secilince_puan_bir_kez_secilmis_gibi_kalir()
+        Dim ana = AnaPencere("311", "312")
+        For Each b In {"ADET", "KOLI"}
+            TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES (@p0, @p0, '', @p1)", b, TestDb.SirketKodu)
+        Next
+        ' a box of ST1 holds 12; each piece earns 2 points worth 0.5 each
+        TestDb.Deger("UPDATE TBLSTOK SET Barkod='8690001', Stok_Turu='Ticari Mal', Birim2='KOLI', Birim2_Miktar=12, Birim_Puan=2, Puan_Degeri=0.5 WHERE Stok_Kodu='ST1'")
+        IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
+        Dim irs = F.FrmAlimIrsaliyesi
+        ' three pieces scanned: 6 points
+        irs.TextBox63.Text = "3"
+        irs.TextBox62.Text = "8690001"
+        irs.GetType().GetMethod("TextBox62_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(irs, {irs.TextBox62, New KeyEventArgs(Keys.Enter)})
+        Dim g = irs.DataGridKalemler
+        Assert.Equal(6.0, CDbl(g.Item("Puan", 0).Value))
+        ' three boxes are 36 pieces, 72 points worth 36, however often the unit is picked
+        For Each birim In {"KOLI", "ADET", "KOLI"}
+            BirimSec(g, 0, birim)
+            Dim puan = If(birim = "KOLI", 72.0, 6.0)
+            Assert.Equal(puan, CDbl(g.Item("Puan", 0).Value))
+            Assert.Equal(puan / 2, CDbl(g.Item("Puan_Degeri", 0).Value))
+        Next
+
+        ' on the received-return waybill a line with points ends with the points one pick of the box gives
+        TestDb.Deger("UPDATE TBLSTOK SET Birim2='KOLI', Birim2_Miktar=12")
+        IrsaliyeListesi(ana, "[22] ALINAN IADE IRSALIYESI")
+        Dim iade = F.FrmAlinanIadeIrsaliyesi
+        iade.sbtdepoadi = "D1-ANA DEPO"
+        Kalemler(iade.DataGridKalemler, AddressOf iade.StokKoduAra)
+        g = iade.DataGridKalemler
+        g.Item("Puan", 0).Value = 4
+        BirimSec(g, 0, "KOLI")
+        Dim birKez = CDbl(g.Item("Puan", 0).Value)
+        BirimSec(g, 0, "ADET")
+        BirimSec(g, 0, "KOLI")
+        Assert.Equal(birKez, CDbl(g.Item("Puan", 0).Value))
+    End Sub
+
+    <Fact>
+    Public Sub Birim_katsayisi_sifir_olan_kalem_sonraki_kalemlerin_stok_hareketini_kesmez()
+        Dim ana = AnaPencere("311", "312", "314", "315")
+        For Each b In {"ADET", "KOLI"}
+            TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES (@p0, @p0, '', @p1)", b, TestDb.SirketKodu)
+        Next
+        ' ST1's box has no size entered on its card; each document takes ST1 in boxes, then ST2
+        TestDb.Deger("UPDATE TBLSTOK SET Birim2='KOLI', Birim2_Miktar=0 WHERE Stok_Kodu='ST1'")
+        IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
+        IrsaliyeListesi(ana, "[22] ALINAN IADE IRSALIYESI")
+        ana.FaturalarToolStripMenuItem1.PerformClick()
+        F.FrmFaturalar.ComboBox1.Text = "[03] ALINAN IADE FATURASI"
+        F.FrmFaturalar.EkleToolStripMenuItem1.PerformClick()
+        F.FrmAlimIrsaliyesi.txtirsaliyeno.Text = "A-0001"
+        F.FrmAlinanIadeIrsaliyesi.txtirsaliyeno.Text = "R-0001"
+        F.FrmAlimIrsaliyesi.sbtdepoadi = "D1-ANA DEPO"
+        F.FrmAlinanIadeIrsaliyesi.sbtdepoadi = "D1-ANA DEPO"
+        F.FrmAlinanIadeFaturasi.sbtdepoadi = "D1-ANA DEPO"
+        Dim belgeler As New List(Of Tuple(Of TextBox, Button, DataGridView, Action, Button)) From {
+            Tuple.Create(Of TextBox, Button, DataGridView, Action, Button)(F.FrmAlimIrsaliyesi.TxtIslemNo, F.FrmAlimIrsaliyesi.Button1, F.FrmAlimIrsaliyesi.DataGridKalemler, AddressOf F.FrmAlimIrsaliyesi.StokKoduAra, F.FrmAlimIrsaliyesi.BtnKaydet),
+            Tuple.Create(Of TextBox, Button, DataGridView, Action, Button)(F.FrmAlinanIadeIrsaliyesi.TxtIslemNo, F.FrmAlinanIadeIrsaliyesi.Button1, F.FrmAlinanIadeIrsaliyesi.DataGridKalemler, AddressOf F.FrmAlinanIadeIrsaliyesi.StokKoduAra, F.FrmAlinanIadeIrsaliyesi.BtnKaydet),
+            Tuple.Create(Of TextBox, Button, DataGridView, Action, Button)(F.FrmAlinanIadeFaturasi.TxtIslemNo, F.FrmAlinanIadeFaturasi.Button1, F.FrmAlinanIadeFaturasi.DataGridKalemler, AddressOf F.FrmAlinanIadeFaturasi.StokKoduAra, F.FrmAlinanIadeFaturasi.SfBtnKaydet)}
+        For Each b In belgeler
+            Dim islemNo = b.Item1.Text
+            CariSec(b.Item2)
+            Kalemler(b.Item3, b.Item4)
+            BirimSec(b.Item3, 0, "KOLI")
+            TestOrtam.Mesajlar.Clear()
+            b.Item5.PerformClick()
+            ' the boxed line is refused with a message; the line after it still comes into stock
+            Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Birim Bilgilerini Guncelleyiniz"))
+            Assert.Equal(0.0, Sayi("SELECT COUNT(*) FROM TBLSTHARK WHERE IslemNo=@p0 AND Stok_Kodu='ST1' AND F=0", islemNo))
+            Assert.Equal(3.0, Sayi("SELECT SUM(Giris_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND Stok_Kodu='ST2' AND F=0", islemNo))
+        Next
     End Sub
 
     ''' <summary>Opens a new purchase invoice from the list, for supplier S001 with the two lines.</summary>

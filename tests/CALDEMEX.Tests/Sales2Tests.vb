@@ -274,6 +274,14 @@ Public Class Sales2Tests
         Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti Aşılmaktadır"))
         Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
         f.Close()
+        ' No open balance and a limit of 90: this invoice alone passes it.
+        TestDb.Deger("DELETE FROM TBLCARIHAR")
+        TestDb.Deger("UPDATE TBLCARI SET Hesap_Limiti=90")
+        TestOrtam.Mesajlar.Clear()
+        f = Satis_faturasi_kaydet()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti Aşılmaktadır"))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
+        f.Close()
         ' Within the account limit but over the day's e-document limit: the user is asked, and No stops the save.
         TestDb.Deger("UPDATE TBLCARI SET Hesap_Limiti=0")
         TestDb.Deger("UPDATE TBLSRKT SET Ebelge_Limit=50")
@@ -284,6 +292,29 @@ Public Class Sales2Tests
         f.Close()
         ' Yes goes on with the save.
         f = Satis_faturasi_kaydet(DialogResult.Yes, DialogResult.Yes)
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE F=0")))
+    End Sub
+
+    ''' <summary>An empty unit on the first line, confirmed, still leaves the zero-VAT second line needing its exemption code.</summary>
+    <Fact>
+    Public Sub Satis_faturasinda_onaylanan_bos_birimden_sonraki_satirin_kdv_muafiyeti_istenir()
+        Hazirla("315", "316")
+        Dim liste = SalesTests.ListeAc()
+        liste.ComboBox1.Text = "[02] SATIS FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmSatisFaturasi
+        SalesTests.Doldur(f, AddressOf f.Satirtoplamlarial, fiyat2:=True)
+        f.ComboBox6.Text = "SATIS"
+        f.DataGridKalemler.Item("Birim", 0).Value = ""
+        f.DataGridKalemler.Item("Kdv", 1).Value = "0"
+        f.Satirtoplamlarial()
+        f.SfBtnKaydet.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Bos Birim"))
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kdv Muafiyet Kod"))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
+        ' with the exemption code the same invoice is saved
+        f.TextBox8.Text = "351"
+        f.SfBtnKaydet.PerformClick()
         Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA WHERE F=0")))
     End Sub
 End Class

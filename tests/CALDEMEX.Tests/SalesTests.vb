@@ -98,6 +98,22 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub Verilen_hizmet_faturasi_bakiyesiz_caride_hesap_limitinde_durur()
+        Hazirla("315", "316", "1700")
+        ' no open balance and a limit of 90: the invoice of 94,40 alone passes it
+        TestDb.Deger("UPDATE TBLCARI SET Hesap_Limiti=90")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[09] VERILEN HIZMET FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim f = CALDEMEX.My.MyProject.Forms.FrmVerilenHizmetFaturasi
+        Doldur(f, AddressOf f.Satirtoplamlarial)
+        f.BtnKaydet.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti Aşılmaktadır"))
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBL_SGFATURA")))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Verilen_fiyat_farki_faturasi_kaydedilir_ve_listeden_acilir()
         Hazirla("315", "316")
         Dim liste = ListeAc()
@@ -265,6 +281,65 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub Satis_irsaliyelerinde_birim_yeniden_secilince_puan_bir_kez_secilmis_gibi_kalir()
+        Hazirla("311", "312")
+        For Each b In {"ADET", "KOLI"}
+            TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES (@p0, @p0, '', @p1)", b, TestDb.SirketKodu)
+        Next
+        TestDb.Deger("UPDATE TBLSTOK SET Birim2_Miktar=12, Satis_Fiyati1=10")
+        Dim liste As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
+        liste.Show()
+        For Each tur In {"[16] SATIS IRSALIYESI", "[23] VERILEN IADE IRSALIYESI"}
+            liste.ComboBox1.Text = tur
+            liste.Ekle()
+        Next
+        With CALDEMEX.My.MyProject.Forms
+            For Each f As Form In {.FrmSatisIrsaliyesi, .FrmVerilenIadeIrsaliyesi}
+                ' a line with points ends with the points one pick of the box gives
+                Dim g = CType(Bul(f, "DataGridKalemler"), DataGridView)
+                Satirlar(g)
+                g.Item("Puan", 0).Value = 4
+                PurchaseTests.BirimSec(g, 0, "KOLI")
+                Dim birKez = CDbl(g.Item("Puan", 0).Value)
+                PurchaseTests.BirimSec(g, 0, "ADET")
+                PurchaseTests.BirimSec(g, 0, "KOLI")
+                Assert.Equal(birKez, CDbl(g.Item("Puan", 0).Value))
+            Next
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub Iade_belgelerinde_birim_katsayisi_sifir_olan_kalem_sonraki_kalemlerin_stok_hareketini_kesmez()
+        Hazirla("311", "312", "315", "316")
+        TestDb.Deger("UPDATE TBLSRKT SET FatKalemleriDahil=1, IrsKalemleriDahil=1")
+        ' ST1's box has no size entered on its card; each return takes ST1 in boxes, then ST2
+        TestDb.Deger("UPDATE TBLSTOK SET Birim2_Miktar=0 WHERE Stok_Kodu='ST1'")
+        Dim liste = ListeAc()
+        liste.ComboBox1.Text = "[06] VERILEN IADE FATURASI"
+        liste.EkleToolStripMenuItem1.PerformClick()
+        Dim irsaliyeler As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
+        irsaliyeler.Show()
+        irsaliyeler.ComboBox1.Text = "[23] VERILEN IADE IRSALIYESI"
+        irsaliyeler.Ekle()
+        With CALDEMEX.My.MyProject.Forms
+            For Each b In {Tuple.Create(Of Form, Action, String)(.FrmVerilenIadeFaturasi, AddressOf .FrmVerilenIadeFaturasi.Satirtoplamlarial, "SfBtnKaydet"),
+                           Tuple.Create(Of Form, Action, String)(.FrmVerilenIadeIrsaliyesi, AddressOf .FrmVerilenIadeIrsaliyesi.Satirtoplamlarial, "BtnKaydet")}
+                Dim islemNo = Bul(b.Item1, "TxtIslemNo").Text
+                Doldur(b.Item1, b.Item2, fiyat2:=True)
+                CType(Bul(b.Item1, "DataGridKalemler"), DataGridView).Item("Birim", 0).Value = "KOLI"
+                b.Item2.Invoke()
+                TestOrtam.Mesajlar.Clear()
+                CType(Bul(b.Item1, b.Item3), Button).PerformClick()
+                TestOrtam.Bekle(100)
+                ' the boxed line is refused with a message; the line after it still leaves the stock
+                Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Birim Bilgilerini Guncelleyiniz"))
+                Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE IslemNo=@p0 AND Stok_Kodu='ST1' AND F=0", islemNo)))
+                Assert.Equal(3.0, CDbl(TestDb.Deger("SELECT SUM(Cikis_Miktari) FROM TBLSTHARK WHERE IslemNo=@p0 AND Stok_Kodu='ST2' AND F=0", islemNo)), 2)
+            Next
+        End With
+    End Sub
+
+    <Fact>
     Public Sub Barkod_okutulan_urun_satis_belgelerine_kalem_olarak_eklenir()
         Hazirla("311", "312", "315", "316")
         TestDb.Deger("UPDATE TBLSTOK SET Barkod='8690001', Stok_Turu='Ticari Mal', Kdv_Oran1=18, Satis_Fiyati1=10 WHERE Stok_Kodu='ST1'")
@@ -288,6 +363,54 @@ Public Class SalesTests
                 kutu.Text = "8690001"
                 f.GetType().GetMethod("TextBox62_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {kutu, New KeyEventArgs(Keys.Enter)})
                 Assert.Equal("ST1", CType(Bul(f, "DataGridKalemler"), DataGridView).Item("Stok_Kodu", 0).Value)
+            Next
+        End With
+    End Sub
+
+    ''' <summary>ST1 is priced per KOLI (60) and holds 12 ADET; line 0 of the grid gets it at 2 KOLI
+    ''' with 12 points a unit, then its unit is changed to ADET and back to KOLI, each change
+    ''' repriced by the form's birimHesapla as the Birim cell's end of edit does (PurchaseTests too).</summary>
+    Friend Shared Sub Birim_gidip_doner(g As DataGridView, birimHesapla As Action)
+        TestDb.Deger("UPDATE TBLSTOK SET Fiyat_Birimi='KOLI', Birim1='ADET', Birim2='KOLI', Birim2_Miktar=12, Satis_Fiyati1=60, Alis_Fiyati1=60 WHERE Stok_Kodu='ST1'")
+        If g.Rows.Count = 0 OrElse g.Rows(0).IsNewRow Then g.Rows.Insert(0, 1)
+        For Each h In {"Tur|Malzeme", "Stok_Kodu|ST1", "Stok_Adi|URUN ST1", "Miktar|2", "Birim|KOLI", "Birim_Fiyat|60", "Birim_Puan|12"}
+            g.Item(h.Split("|"c)(0), 0).Value = h.Split("|"c)(1)
+        Next
+        g.CurrentCell = g.Item("Birim", 0)
+        g.Item("Birim", 0).Value = "ADET"
+        birimHesapla()
+        Assert.Equal(5.0, CDbl(g.Item("Birim_Fiyat", 0).Value), 2) ' 60 / 12
+        g.Item("Birim", 0).Value = "KOLI"
+        birimHesapla()
+    End Sub
+
+    <Fact>
+    Public Sub Birimi_degisip_fiyat_birimine_donen_satir_kartin_fiyatini_alir()
+        Hazirla("311", "312", "315", "316")
+        Dim liste = ListeAc()
+        For Each tur In {"[06] VERILEN IADE FATURASI", "[10] VERILEN PROFORMA FATURA", "[14] VERILEN FIYAT FARKI FATURASI"}
+            liste.ComboBox1.Text = tur
+            liste.EkleToolStripMenuItem1.PerformClick()
+        Next
+        Dim irsaliyeler As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
+        irsaliyeler.Show()
+        For Each tur In {"[16] SATIS IRSALIYESI", "[23] VERILEN IADE IRSALIYESI"}
+            irsaliyeler.ComboBox1.Text = tur
+            irsaliyeler.Ekle()
+        Next
+        With CALDEMEX.My.MyProject.Forms
+            Dim belgeler = {Tuple.Create(Of DataGridView, Action)(.FrmVerilenIadeFaturasi.DataGridKalemler, AddressOf .FrmVerilenIadeFaturasi.BirimHesapla),
+                Tuple.Create(Of DataGridView, Action)(.FrmVerilenProformaFatura.DataGridKalemler, AddressOf .FrmVerilenProformaFatura.BirimHesapla),
+                Tuple.Create(Of DataGridView, Action)(.FrmVerilenFiyatFarkiFaturasi.DataGridKalemler, AddressOf .FrmVerilenFiyatFarkiFaturasi.BirimHesapla),
+                Tuple.Create(Of DataGridView, Action)(.FrmSatisIrsaliyesi.DataGridKalemler, AddressOf .FrmSatisIrsaliyesi.BirimHesapla),
+                Tuple.Create(Of DataGridView, Action)(.FrmVerilenIadeIrsaliyesi.DataGridKalemler, AddressOf .FrmVerilenIadeIrsaliyesi.BirimHesapla)}
+            For Each b In belgeler
+                Birim_gidip_doner(b.Item1, b.Item2)
+                Assert.Equal(60.0, CDbl(b.Item1.Item("Birim_Fiyat", 0).Value), 2)
+            Next
+            ' the invoices count the points per KOLI again: 12 x 2
+            For i = 0 To 2
+                Assert.Equal(24.0, CDbl(belgeler(i).Item1.Item("Puan", 0).Value), 2)
             Next
         End With
     End Sub

@@ -182,6 +182,24 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Stok_karti_resmi_okunamayan_urunu_resimsiz_getirir()
+        Baslat()
+        Urun("A1", "SUT", 10)
+        TestDb.Deger("INSERT INTO TBLSTMULT (Stok_Kodu, Stok_Adi, Resim) VALUES ('A1', 'SUT', NULL)")
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        kart.DataGridStoklar.CurrentCell = kart.DataGridStoklar.Item("Stok_Adi", 0)
+        kart.BilgileriGetir()
+        Assert.Equal("SUT", kart.TxtStokAdi.Text)
+        Assert.Null(kart.PicBoxResim.Image)
+        ' the picture's reader is closed, so the next command on the connection runs
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTMULT")))
+        kart.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Yazarkasa_kismi_secilen_stok_karti_kismin_numarasiyla_kaydedilir()
         Baslat()
         ' the till's sections, entered with SQL (README "Database"); a user with right 2700 picks one on the card
@@ -783,6 +801,36 @@ Public Class StockTests
         sec("G1")
         liste.Gonder()
         Assert.Equal("G1", F.FrmStokListesi.TextBox8.Text)
+        ' a search with no hits leaves no current row: the delete ends with its notice
+        liste.TextBox2.Text = "YOK"
+        liste.Sil()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kayıtlı Olmayan Bir Veriyi Silemezsiniz"))
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTGRUP")))
+        ' and Enter there sends nothing to the product list that opened it
+        liste.Label1.Text = "Stok Listesi"
+        liste.Gonder()
+        Assert.Equal("G1", F.FrmStokListesi.TextBox8.Text)
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Depo_listesi_bos_aramada_silmeyi_uyariyla_bitirir_secileni_siler()
+        Baslat()
+        Dim liste = F.FrmDepoListesi
+        liste.Show()
+        ' a search with no hits leaves no current row: the delete ends with its notice
+        liste.TextBox2.Text = "YOK"
+        liste.ToolStripButton8.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kayıtlı Olmayan Bir Veriyi Silemezsiniz"))
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLDPSABIT")))
+        liste.TextBox2.Text = ""
+        liste.DataGridView1.CurrentCell = liste.DataGridView1.Item(1, 0)
+        liste.ToolStripButton8.PerformClick()
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLDPSABIT")))
+        ' with nothing listed, the list opened from the count screen closes without sending a row
+        liste.Label1.Text = "Stok Sayım Islemi"
+        liste.Close()
+        Assert.False(liste.Visible)
         HataYok()
     End Sub
 
