@@ -435,13 +435,7 @@ Partial Public Class FrmSatisEkrani
         DataGridView7.Refresh()
         ' Tiles from the previous page are removed before the new page is added, and disposed
         ' with their pictures and the labels' fonts, so their handles do not pile up.
-        For Each eski As Control In FLayoutTeraziUrunleri.Controls.Cast(Of Control)().ToArray()
-            Dim resmi As Image = If(TypeOf eski Is PictureBox, DirectCast(eski, PictureBox).Image, Nothing)
-            Dim yazitipi As Font = If(TypeOf eski Is Label, eski.Font, Nothing)
-            eski.Dispose()
-            resmi?.Dispose()
-            yazitipi?.Dispose()
-        Next
+        KutucuklariBirak(FLayoutTeraziUrunleri)
         FLayoutTeraziUrunleri.Controls.Clear()
 
         For i As Integer = 0 To DataGridView7.RowCount - 1

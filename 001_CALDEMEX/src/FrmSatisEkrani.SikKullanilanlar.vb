@@ -98,13 +98,7 @@ Partial Public Class FrmSatisEkrani
         ' Tiles are rebuilt on every click of the first tab, so old ones are removed first.
         ' Otherwise each click would add another copy. The removed tiles are disposed with their
         ' pictures and the labels' fonts, so their handles do not pile up.
-        For Each eski As Control In FLayoutSikKullanilanlar.Controls.Cast(Of Control)().ToArray()
-            Dim resmi As Image = If(TypeOf eski Is PictureBox, DirectCast(eski, PictureBox).Image, Nothing)
-            Dim yazitipi As Font = If(TypeOf eski Is Label, eski.Font, Nothing)
-            eski.Dispose()
-            resmi?.Dispose()
-            yazitipi?.Dispose()
-        Next
+        KutucuklariBirak(FLayoutSikKullanilanlar)
         FLayoutSikKullanilanlar.Controls.Clear()
 
         Dim i As Integer
@@ -303,6 +297,17 @@ Partial Public Class FrmSatisEkrani
             TxtBarkod.Focus()
         End If
 
+    End Sub
+
+    ''' <summary>Disposes the tiles of a panel with their pictures and the labels' fonts, before the panel is cleared.</summary>
+    Private Sub KutucuklariBirak(panel As FlowLayoutPanel)
+        For Each eski As Control In panel.Controls.Cast(Of Control)().ToArray()
+            Dim resmi As Image = If(TypeOf eski Is PictureBox, DirectCast(eski, PictureBox).Image, Nothing)
+            Dim yazitipi As Font = If(TypeOf eski Is Label, eski.Font, Nothing)
+            eski.Dispose()
+            resmi?.Dispose()
+            yazitipi?.Dispose()
+        Next
     End Sub
 
 End Class
