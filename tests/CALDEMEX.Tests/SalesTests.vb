@@ -339,12 +339,9 @@ Public Class SalesTests
         End With
     End Sub
 
-    <Fact>
-    Public Sub Barkod_okutulan_urun_satis_belgelerine_kalem_olarak_eklenir()
-        Hazirla("311", "312", "315", "316")
-        TestDb.Deger("UPDATE TBLSTOK SET Barkod='8690001', Stok_Turu='Ticari Mal', Kdv_Oran1=18, Satis_Fiyati1=10 WHERE Stok_Kodu='ST1'")
-        ' the line columns the user shows (saved by the documents' column panel)
-        TestDb.Deger("UPDATE TBLKLLNC SET FaturaAlanlari=@p0, IrsaliyeAlanlari=@p0", "Tur,Stok_Kodu,Stok_Adi,Miktar,Birim,Birim_Fiyat2,Kdv,Tutar")
+    ''' <summary>Opens a new issued return, proforma and price difference invoice from the invoice list and
+    ''' a new sales and issued return waybill from the waybill list.</summary>
+    Private Shared Sub Belgeleri_ac()
         Dim liste = ListeAc()
         For Each tur In {"[06] VERILEN IADE FATURASI", "[10] VERILEN PROFORMA FATURA", "[14] VERILEN FIYAT FARKI FATURASI"}
             liste.ComboBox1.Text = tur
@@ -356,6 +353,15 @@ Public Class SalesTests
             irsaliyeler.ComboBox1.Text = tur
             irsaliyeler.Ekle()
         Next
+    End Sub
+
+    <Fact>
+    Public Sub Barkod_okutulan_urun_satis_belgelerine_kalem_olarak_eklenir()
+        Hazirla("311", "312", "315", "316")
+        TestDb.Deger("UPDATE TBLSTOK SET Barkod='8690001', Stok_Turu='Ticari Mal', Kdv_Oran1=18, Satis_Fiyati1=10 WHERE Stok_Kodu='ST1'")
+        ' the line columns the user shows (saved by the documents' column panel)
+        TestDb.Deger("UPDATE TBLKLLNC SET FaturaAlanlari=@p0, IrsaliyeAlanlari=@p0", "Tur,Stok_Kodu,Stok_Adi,Miktar,Birim,Birim_Fiyat2,Kdv,Tutar")
+        Belgeleri_ac()
         With CALDEMEX.My.MyProject.Forms
             For Each f As Form In {.FrmVerilenIadeFaturasi, .FrmVerilenProformaFatura, .FrmVerilenFiyatFarkiFaturasi, .FrmSatisIrsaliyesi, .FrmVerilenIadeIrsaliyesi}
                 ' the barcode box takes the scanned code; the scanner ends it with Enter
@@ -387,17 +393,7 @@ Public Class SalesTests
     <Fact>
     Public Sub Birimi_degisip_fiyat_birimine_donen_satir_kartin_fiyatini_alir()
         Hazirla("311", "312", "315", "316")
-        Dim liste = ListeAc()
-        For Each tur In {"[06] VERILEN IADE FATURASI", "[10] VERILEN PROFORMA FATURA", "[14] VERILEN FIYAT FARKI FATURASI"}
-            liste.ComboBox1.Text = tur
-            liste.EkleToolStripMenuItem1.PerformClick()
-        Next
-        Dim irsaliyeler As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
-        irsaliyeler.Show()
-        For Each tur In {"[16] SATIS IRSALIYESI", "[23] VERILEN IADE IRSALIYESI"}
-            irsaliyeler.ComboBox1.Text = tur
-            irsaliyeler.Ekle()
-        Next
+        Belgeleri_ac()
         With CALDEMEX.My.MyProject.Forms
             Dim belgeler = {Tuple.Create(Of DataGridView, Action)(.FrmVerilenIadeFaturasi.DataGridKalemler, AddressOf .FrmVerilenIadeFaturasi.BirimHesapla),
                 Tuple.Create(Of DataGridView, Action)(.FrmVerilenProformaFatura.DataGridKalemler, AddressOf .FrmVerilenProformaFatura.BirimHesapla),
