@@ -57,6 +57,7 @@ Public Class FrmIlilce
         Call Yetki_Sorgula("218", izin)
         If izin = True Then
             TxtILKodu.Clear()
+            TxtIlceKodu.Clear()
             TxtIlce.Clear()
             cboxil.Text = ""
             BtnSil.Enabled = False

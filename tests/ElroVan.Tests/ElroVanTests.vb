@@ -242,6 +242,11 @@ Public Class ElroVanTests
         f.BtnSil.PerformClick()
         Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Yetkiniz Yoktur"))
         Assert.Equal(1, CInt(Deger("SELECT COUNT(*) FROM TBLIL")))
+        ' Yeni empties the district code too, so the next district is not saved with the last one's code.
+        f.BtnYeni.PerformClick()
+        f.cboxil.Text = "ŞANLIURFA" : f.TxtILKodu.Text = "63" : f.TxtIlce.Text = "HALİLİYE"
+        f.BtnKaydet.PerformClick()
+        Assert.Equal("", Deger("SELECT Ilce_Kodu FROM TBLIL WHERE Il_Kodu='63'"))
         f.Close()
 
         ' Reopened, the form shows the first row's district in the district box.
