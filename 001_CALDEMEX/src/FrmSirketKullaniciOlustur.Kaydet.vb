@@ -146,7 +146,7 @@ Partial Public Class FrmSirketKullaniciOlustur
 
     ''' <summary>
     ''' Asks for confirmation, then inserts the first user of the company saved above into
-    ''' TBLKLLNC. The user code is the row count of TBLKLLNC plus one, as ElroVan numbers users.
+    ''' TBLKLLNC. The user code is the row count of TBLKLLNC plus one, 1 in the new database.
     ''' Answering No changes nothing.
     ''' </summary>
     Private Sub BtnKullaniciKaydet_Click(sender As Object, e As EventArgs) Handles BtnKullaniciKaydet.Click

@@ -181,9 +181,9 @@ Partial Public Class Form1
             ' written.
             Dim sorgu2 As String
 
-            ' The new user code is the row count of TBLKLLNC plus one, not the highest existing
-            ' code plus one. With 7 users the code is 8; with codes 1, 2 and 5 in the table the
-            ' count is 3, so the code is 4.
+            ' The new user code is the highest numeric code in TBLKLLNC plus one, so a code left
+            ' free by a deleted user is not given twice: with codes 1, 2 and 5 in the table the
+            ' code is 6.
             sorgu2 = "INSERT [dbo].[TBLNO] ([Modul], [Seri], [Kod1], [Ayrac], [Kod2], [Kod2_Basamak_Sayisi], [Sirket_Kodu]) VALUES ('STOK KODU', 'STK', '15', '.', '1', '6',@Sirket_Kodu) " & _
                      "INSERT [dbo].[TBLNO] ([Modul], [Seri], [Kod1], [Ayrac], [Kod2], [Kod2_Basamak_Sayisi], [Sirket_Kodu]) VALUES ( 'HIZLI SATIS', '', '0', '', '1', '6',@Sirket_Kodu) " & _
                      "INSERT [dbo].[TBLNO] ([Modul], [Seri], [Kod1], [Ayrac], [Kod2], [Kod2_Basamak_Sayisi], [Sirket_Kodu]) VALUES ('PORTFOY NO', 'PRF" & c & "', '100', '.', '6', '6',@Sirket_Kodu) " & _
@@ -548,7 +548,7 @@ Partial Public Class Form1
                       " INSERT [dbo].[TBLKODLAR] ( [KodAdi], [Degeri], [Sirket_Kodu]) VALUES ( N'URETICINO', N'20', @Sirket_Kodu) " & _
                       " INSERT INTO [dbo].[TBLKDVPRM] ([AL_Kdv_D_H],[ST_Kdv_D_H],[Sirket_Kodu]) VALUES ('Hariç','Hariç',@Sirket_Kodu) " & _
                        " INSERT INTO TBLYETKI " & _
-                      " SELECT CAST((SELECT COUNT(*) FROM TBLKLLNC) as int)+cast('1' as int) " & _
+                      " SELECT CAST((SELECT ISNULL(MAX(CASE WHEN Kullanici_kodu NOT LIKE '%[^0-9]%' THEN CAST(Kullanici_kodu as int) END),0) FROM TBLKLLNC) as int)+cast('1' as int) " & _
                       "      ,[Kullanici_Adi] " & _
                       "      ,[Kod] " & _
                       "      ,[Kod_C] " & _
@@ -566,7 +566,7 @@ Partial Public Class Form1
                       "           ,@Sirket_Kodu " & _
                       "           ,[Sol_Tema] " & _
                       "           ,[Ust_Tema] " & _
-                      "           ,CAST((SELECT COUNT(*) FROM TBLKLLNC) as int)+cast('1' as int) " & _
+                      "           ,CAST((SELECT ISNULL(MAX(CASE WHEN Kullanici_kodu NOT LIKE '%[^0-9]%' THEN CAST(Kullanici_kodu as int) END),0) FROM TBLKLLNC) as int)+cast('1' as int) " & _
                       "           ,[FaturaAlanlari] " & _
                       "           ,[StokKartiAlanlari] " & _
                       "           ,[StokListesiAlanlari] " & _

@@ -101,6 +101,22 @@ Public Class ElroVanTests
     End Sub
 
     <Fact>
+    Public Sub Sirket_karti_yeni_kullaniciya_kullanilmayan_kodu_verir()
+        TestOrtam.Basla()
+        Ac()
+        ' Users 1 and 3 are left (2 was deleted): the new company's user takes code 4, not 3 a second time.
+        Deger("INSERT INTO TBLKLLNC (Kullanici_kodu, Kullanici_Adi, Sirket_Kodu) VALUES ('3', 'KASIYER', @p0)", SirketKodu)
+        Dim f As New Form1
+        f.Show()
+        f.BtnYeni.PerformClick()
+        f.TxtSirket_Kodu.Text = "02"
+        f.TxtSirketAdi.Text = "IKINCI SIRKET"
+        f.BtnKaydet.PerformClick()
+        Assert.Equal("4", CStr(Deger("SELECT Kullanici_kodu FROM TBLKLLNC WHERE Sirket_Kodu='02'")))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Kullanicilar_kullaniciyi_ve_yetkilerini_kaydeder_ve_secince_gosterir()
         TestOrtam.Basla()
         Ac()
