@@ -26,7 +26,7 @@ Partial Public Class FrmSatisIrsaliyesi
         DataGridView4.DataSource = Ad_dtstara
         DataGridView4.Refresh()
         ' The lookup above runs outside this block, so database errors still surface; any error
-        ' from here on, such as a missing stock row, is swallowed and leaves the line as far as it
+        ' from here on, such as a missing stock row, is shown in a message and leaves the line as far as it
         ' got.
         Try
             Dim a As Double = 0
@@ -108,7 +108,7 @@ Partial Public Class FrmSatisIrsaliyesi
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
 

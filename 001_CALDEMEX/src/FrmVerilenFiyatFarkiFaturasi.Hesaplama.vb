@@ -23,7 +23,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         DT4.DataSource = DS4.Tables("Ad_dsstara")
         DataGridView4.DataSource = DT4
         DataGridView4.Refresh()
-        ' Any exception in here ends the conversion silently, and cells already written in this
+        ' Any exception in here ends the conversion with its message, and cells already written in this
         ' pass keep their new values. The query above is outside the Try, so its errors reach the
         ' caller.
         Try
@@ -105,6 +105,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>

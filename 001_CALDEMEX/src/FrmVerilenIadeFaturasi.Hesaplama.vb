@@ -29,7 +29,7 @@ Partial Public Class FrmVerilenIadeFaturasi
         DataGridView4.DataSource = BindSource
         DataGridView4.Refresh()
         ' Only the first row of DataGridView4 is read. If the stock query returned no row, the
-        ' first lookup throws and the catch below ends the conversion without a message, leaving
+        ' first lookup throws and the catch below ends the conversion with its message, leaving
         ' the line as it was.
         Try
             Dim birim_deger1 As Double = 0
@@ -123,6 +123,7 @@ Partial Public Class FrmVerilenIadeFaturasi
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub

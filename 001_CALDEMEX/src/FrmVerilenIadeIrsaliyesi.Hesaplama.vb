@@ -22,7 +22,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         DataGridView4.DataSource = bs
         DataGridView4.Refresh()
         ' The query runs before the Try, so database errors propagate. Any failure below, such as
-        ' an empty lookup with no row 0 or a DBNull in a numeric cell, is swallowed and can leave
+        ' an empty lookup with no row 0 or a DBNull in a numeric cell, is shown in a message and can leave
         ' the row partly updated.
         Try
             Dim indirimlubirim As Double = 0
@@ -116,7 +116,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>

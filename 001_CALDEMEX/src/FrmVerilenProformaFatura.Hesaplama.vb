@@ -25,7 +25,7 @@ Partial Public Class FrmVerilenProformaFatura
         bsdz.DataSource = dstra.Tables("Ad_dsstara")
         DataGridView4.DataSource = bsdz
         DataGridView4.Refresh()
-        ' Any error is swallowed and the line keeps its old price and points. One example is no
+        ' Any error is shown in a message and the line keeps its old price and points. One example is no
         ' stock card for this code and branch, so row 0 does not exist.
         Try
             '****BİRİM BİRİM1 den alınınca fiyatın hesabı
@@ -133,7 +133,7 @@ Partial Public Class FrmVerilenProformaFatura
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
 

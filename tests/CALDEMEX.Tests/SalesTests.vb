@@ -390,6 +390,16 @@ Public Class SalesTests
         birimHesapla()
     End Sub
 
+    ''' <summary>Line 0 of Birim_gidip_doner changed to ADET once the card has lost the size of its
+    ''' KOLI: the price can't be converted and the form says so (PurchaseTests too).</summary>
+    Friend Shared Sub Boyu_silinen_birime_gecer(g As DataGridView, birimHesapla As Action)
+        TestDb.Deger("UPDATE TBLSTOK SET Birim2_Miktar=NULL WHERE Stok_Kodu='ST1'")
+        TestOrtam.Mesajlar.Clear()
+        g.Item("Birim", 0).Value = "ADET"
+        birimHesapla()
+        Assert.NotEmpty(TestOrtam.Mesajlar)
+    End Sub
+
     <Fact>
     Public Sub Birimi_degisip_fiyat_birimine_donen_satir_kartin_fiyatini_alir()
         Hazirla("311", "312", "315", "316")
@@ -407,6 +417,9 @@ Public Class SalesTests
             ' the invoices count the points per KOLI again: 12 x 2
             For i = 0 To 2
                 Assert.Equal(24.0, CDbl(belgeler(i).Item1.Item("Puan", 0).Value), 2)
+            Next
+            For Each b In belgeler
+                Boyu_silinen_birime_gecer(b.Item1, b.Item2)
             Next
         End With
     End Sub
