@@ -34,7 +34,7 @@ Partial Public Class FrmAlimIrsaliyesi
         DataGridView4.DataSource = BindingSource5
         DataGridView4.Refresh()
 
-        ' Every exception below is swallowed, and the line keeps whatever cells were already
+        ' Every exception below is shown in a message, and the line keeps whatever cells were already
         ' written. This covers no matching stock row, DBNull cells and values that do not convert.
         Try
 
@@ -152,7 +152,7 @@ Partial Public Class FrmAlimIrsaliyesi
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub

@@ -275,6 +275,7 @@ bitti:
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

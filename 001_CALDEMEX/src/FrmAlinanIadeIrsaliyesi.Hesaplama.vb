@@ -34,7 +34,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                     Dim fiyatbirimi As Object = DataGridView4.Item("Fiyat_Birimi", 0).Value
                     ' VB And does not short-circuit, so every cell here is read even when the
                     ' first test fails. With no stock row in DataGridView4, the Item(…, 0) read
-                    ' throws and the empty Catch ends the method silently.
+                    ' throws and the Catch ends the method with its message.
                     If fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim2", 0).Value And fiyatbirimi = DataGridView4.Item("Birim1", 0).Value Then
                         ' Birim1 to Birim2: price times factor, so Satis_Fiyati1 5 with
                         ' Birim2_Miktar 12 gives 60.
@@ -79,7 +79,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                     End If
                     If fiyatbirimi <> DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value And DataGridKalemler.Item("Birim", DataGridKalemler.CurrentCell.RowIndex).Value = DataGridView4.Item("Birim1", 0).Value And fiyatbirimi = DataGridView4.Item("Birim3", 0).Value Then
                         ' Birim3 to Birim1 divides by both factors. A zero factor here can raise
-                        ' an exception that the Catch drops, with Birim_Fiyat possibly already
+                        ' an exception that the Catch shows, with Birim_Fiyat possibly already
                         ' written and Puan not.
                         Satir_Butun = DataGridView4.Item("Satis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value / DataGridView4.Item("Birim2_Miktar", 0).Value
                         Dim xyz As Double = Satir_Butun
@@ -110,6 +110,7 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

@@ -228,6 +228,9 @@ Public Class PurchaseTests
         Assert.Equal(60.0, CDbl(F.FrmAlimIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", 0).Value), 2)
         SalesTests.Birim_gidip_doner(F.FrmAlinanIadeIrsaliyesi.DataGridKalemler, AddressOf F.FrmAlinanIadeIrsaliyesi.BirimHesapla)
         Assert.Equal(60.0, CDbl(F.FrmAlinanIadeIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", 0).Value), 2)
+        SalesTests.Boyu_silinen_birime_gecer(F.FrmAlinanIadeFaturasi.DataGridKalemler, AddressOf F.FrmAlinanIadeFaturasi.BirimHesapla)
+        SalesTests.Boyu_silinen_birime_gecer(F.FrmAlimIrsaliyesi.DataGridKalemler, AddressOf F.FrmAlimIrsaliyesi.BirimHesapla)
+        SalesTests.Boyu_silinen_birime_gecer(F.FrmAlinanIadeIrsaliyesi.DataGridKalemler, AddressOf F.FrmAlinanIadeIrsaliyesi.BirimHesapla)
     End Sub
 
     ''' <summary>The waybill list in the main window (as FrmSatisFaturasi opens it), adding a waybill of this type.</summary>
