@@ -110,8 +110,9 @@ Partial Public Class FrmAlimIrsaliyesi
                                 brfiyat = (BirBirimFiyati / DataGridView4("Birim3_Miktar", 0).Value) / DataGridView4("Birim2_Miktar", 0).Value
                             End If
                             ' A zero factor divides to an endless price, not an exception.
+                            ' A missing (NULL) factor fails to convert instead.
                             If Double.IsInfinity(brfiyat) OrElse Double.IsNaN(brfiyat) Then Throw New System.DivideByZeroException()
-                        Catch f As System.DivideByZeroException
+                        Catch f As Exception When TypeOf f Is System.DivideByZeroException OrElse TypeOf f Is InvalidCastException
                             ' This row gets no movement; later rows are still written and the
                             ' note is reloaded after the loop.
                             MsgBox("Uyarı : " & vbCr & "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." & vbCr & "Dizin : " & vbCr & Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alım Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")

@@ -222,8 +222,9 @@ Partial Public Class FrmAlinanIadeFaturasi
                                     stritm = (DataGridView4.Item("Alis_Fiyati1", 0).Value / DataGridView4.Item("Birim3_Miktar", 0).Value) / DataGridView4.Item("Birim2_Miktar", 0).Value
                                 End If
                                 ' A zero factor (or quantity) divides to an endless price, not an exception.
+                                ' A missing (NULL) factor fails to convert instead.
                                 If Double.IsInfinity(brfiyat) OrElse Double.IsNaN(brfiyat) Then Throw New DivideByZeroException()
-                            Catch ex As DivideByZeroException
+                            Catch ex As Exception When TypeOf ex Is DivideByZeroException OrElse TypeOf ex Is InvalidCastException
                                 Dim kountr As Integer = MsgBox("Uyarı : " & Chr(13) & "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Fatura\Satış Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Nova Bilişim")
                                 birimHatasi = True
                                 ' This row gets no movement after the warning; later rows are

@@ -95,8 +95,9 @@ Partial Public Class FrmAlinanIadeIrsaliyesi
                                 brfiyat = BirimFiyat / DataGridView4("Birim3_Miktar", 0).Value / DataGridView4("Birim2_Miktar", 0).Value
                             End If
                             ' A zero factor (or quantity) divides to an endless price, not an exception.
+                            ' A missing (NULL) factor fails to convert instead.
                             If Double.IsInfinity(brfiyat) OrElse Double.IsNaN(brfiyat) Then Throw New DivideByZeroException()
-                        Catch err As DivideByZeroException
+                        Catch err As Exception When TypeOf err Is DivideByZeroException OrElse TypeOf err Is InvalidCastException
                             MsgBox("Uyarı : " & vbCr & "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." & vbCr & "Dizin : " & vbCr & System.Windows.Forms.Application.ExecutablePath & vbCr & "Gecerli Modul : Fatura\Alım Faturası", vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
                             ' This row gets no movement; later rows are still written and the
                             ' note is reloaded after the loop.

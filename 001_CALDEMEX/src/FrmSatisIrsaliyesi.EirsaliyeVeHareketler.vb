@@ -429,7 +429,7 @@ Partial Public Class FrmSatisIrsaliyesi
                                     Throw New DivideByZeroException()
                                 End If
 
-                            Catch ex As DivideByZeroException
+                            Catch ex As Exception When TypeOf ex Is DivideByZeroException OrElse TypeOf ex Is InvalidCastException
                                 Dim result As Integer = MsgBox("Uyarı : " & Chr(13) & "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." & Chr(13) & "Dizin : " & Chr(13) & "" & Application.ExecutablePath & "" & Chr(13) & "Gecerli Modul : Fatura\Satış Faturası", vbOKOnly + vbInformation + vbMsgBoxHelp, "© Cyletix Yazılım")
                                 ' This line gets no movement; later lines are still posted and the
                                 ' note is reloaded after the loop.

@@ -227,9 +227,10 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
                                     bfiyati = (DataGridView4("Alis_Fiyati1", 0).Value / DataGridView4("Birim3_Miktar", 0).Value) / DataGridView4("Birim2_Miktar", 0).Value
                                 End If
                                 ' A zero factor (or quantity) divides to an endless price, not an exception.
+                                ' A missing (NULL) factor fails to convert instead.
                                 If Double.IsInfinity(brfiyat) OrElse Double.IsNaN(brfiyat) Then Throw New DivideByZeroException()
 
-                            Catch myexp As DivideByZeroException
+                            Catch myexp As Exception When TypeOf myexp Is DivideByZeroException OrElse TypeOf myexp Is InvalidCastException
                                 MsgBox("Uyarı : " + vbCr + "Lutfen Urunun Birim Bilgilerini Guncelleyiniz." + vbCr + "Dizin : " + vbCr + System.Windows.Forms.Application.ExecutablePath + vbCr + "Gecerli Modul : Fatura\Satış Faturası", MsgBoxStyle.Information + MsgBoxStyle.MsgBoxHelp, "© Vega Soft")
                                 birimHatasi = True
                                 Continue For

@@ -500,14 +500,14 @@ Public Class PurchaseTests
         Assert.Equal(birKez, CDbl(g.Item("Puan", 0).Value))
     End Sub
 
-    <Fact>
-    Public Sub Birim_katsayisi_sifir_olan_kalem_sonraki_kalemlerin_stok_hareketini_kesmez()
+    <Theory, InlineData("0"), InlineData("NULL")>
+    Public Sub Birim_katsayisi_sifir_olan_kalem_sonraki_kalemlerin_stok_hareketini_kesmez(boy As String)
         Dim ana = AnaPencere("311", "312", "314", "315")
         For Each b In {"ADET", "KOLI"}
             TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES (@p0, @p0, '', @p1)", b, TestDb.SirketKodu)
         Next
-        ' ST1's box has no size entered on its card; each document takes ST1 in boxes, then ST2
-        TestDb.Deger("UPDATE TBLSTOK SET Birim2='KOLI', Birim2_Miktar=0 WHERE Stok_Kodu='ST1'")
+        ' ST1's box has no size entered on its card (0 or none at all); each document takes ST1 in boxes, then ST2
+        TestDb.Deger("UPDATE TBLSTOK SET Birim2='KOLI', Birim2_Miktar=" & boy & " WHERE Stok_Kodu='ST1'")
         IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
         IrsaliyeListesi(ana, "[22] ALINAN IADE IRSALIYESI")
         ana.FaturalarToolStripMenuItem1.PerformClick()

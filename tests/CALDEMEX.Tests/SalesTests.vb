@@ -308,21 +308,24 @@ Public Class SalesTests
         End With
     End Sub
 
-    <Fact>
-    Public Sub Iade_belgelerinde_birim_katsayisi_sifir_olan_kalem_sonraki_kalemlerin_stok_hareketini_kesmez()
+    <Theory, InlineData("0"), InlineData("NULL")>
+    Public Sub Iade_belgelerinde_birim_katsayisi_sifir_olan_kalem_sonraki_kalemlerin_stok_hareketini_kesmez(boy As String)
         Hazirla("311", "312", "315", "316")
         TestDb.Deger("UPDATE TBLSRKT SET FatKalemleriDahil=1, IrsKalemleriDahil=1")
-        ' ST1's box has no size entered on its card; each return takes ST1 in boxes, then ST2
-        TestDb.Deger("UPDATE TBLSTOK SET Birim2_Miktar=0 WHERE Stok_Kodu='ST1'")
+        ' ST1's box has no size entered on its card (0 or none at all); each return (and the sales waybill) takes ST1 in boxes, then ST2
+        TestDb.Deger("UPDATE TBLSTOK SET Birim2_Miktar=" & boy & " WHERE Stok_Kodu='ST1'")
         Dim liste = ListeAc()
         liste.ComboBox1.Text = "[06] VERILEN IADE FATURASI"
         liste.EkleToolStripMenuItem1.PerformClick()
         Dim irsaliyeler As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
         irsaliyeler.Show()
-        irsaliyeler.ComboBox1.Text = "[23] VERILEN IADE IRSALIYESI"
-        irsaliyeler.Ekle()
+        For Each tur In {"[16] SATIS IRSALIYESI", "[23] VERILEN IADE IRSALIYESI"}
+            irsaliyeler.ComboBox1.Text = tur
+            irsaliyeler.Ekle()
+        Next
         With CALDEMEX.My.MyProject.Forms
             For Each b In {Tuple.Create(Of Form, Action, String)(.FrmVerilenIadeFaturasi, AddressOf .FrmVerilenIadeFaturasi.Satirtoplamlarial, "SfBtnKaydet"),
+                           Tuple.Create(Of Form, Action, String)(.FrmSatisIrsaliyesi, AddressOf .FrmSatisIrsaliyesi.Satirtoplamlarial, "BtnKaydet"),
                            Tuple.Create(Of Form, Action, String)(.FrmVerilenIadeIrsaliyesi, AddressOf .FrmVerilenIadeIrsaliyesi.Satirtoplamlarial, "BtnKaydet")}
                 Dim islemNo = Bul(b.Item1, "TxtIslemNo").Text
                 Doldur(b.Item1, b.Item2, fiyat2:=True)
