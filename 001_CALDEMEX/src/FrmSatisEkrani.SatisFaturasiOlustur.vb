@@ -299,7 +299,8 @@ Partial Public Class FrmSatisEkrani
                 If DataGridSatis.Item("StokKodu", i).Value <> "" Then
                     ' These are reset for every row. If the grid unit differs from the card's
                     ' Fiyat_Birimi, the movement is written with 0 quantity and 0 price. For
-                    ' example, a row in "Koli" against a card priced in "Adet" goes out as 0.
+                    ' example, a row in "Koli" against a card priced in "Adet" goes out as 0,
+                    ' while "adet" is the card's unit and goes out.
                     hmiktar = 0
                     brfiyat = 0
                     Dim alisfiyat As Double = 0
@@ -328,9 +329,10 @@ Partial Public Class FrmSatisEkrani
 
                             Try
                                 ' Quantity and price move to the stock record only when the grid
-                                ' unit equals the card's price unit, so the movement is always in
-                                ' the card's own unit.
-                                If DataGridSatis.Item("Birim", i).Value = DataGridView7.Item("Fiyat_Birimi", 0).Value Then
+                                ' unit equals the card's price unit, case and spaces aside as the
+                                ' grid's unit check compares it, so the movement is always in the
+                                ' card's own unit.
+                                If StrComp(Trim(DataGridSatis.Item("Birim", i).Value), Trim(DataGridView7.Item("Fiyat_Birimi", 0).Value), CompareMethod.Text) = 0 Then
                                     hmiktar = DataGridSatis.Item("Miktar", i).Value    'miktarı listeden al
                                     brfiyat = DataGridSatis.Item("BirimFiyat", i).Value
                                     alisfiyat = DataGridView7.Item("Alis_Fiyati1", 0).Value

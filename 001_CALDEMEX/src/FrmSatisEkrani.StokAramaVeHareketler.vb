@@ -171,10 +171,11 @@ Partial Public Class FrmSatisEkrani
 
                             Try
                                 ' Quantity, price and purchase price are taken only when the
-                                ' line's unit equals the stock's Fiyat_Birimi. Otherwise hmiktar
+                                ' line's unit equals the stock's Fiyat_Birimi, case and spaces
+                                ' aside as the grid's unit check compares it. Otherwise hmiktar
                                 ' and brfiyat stay at 0, and the movement is written with zero
                                 ' quantity and price.
-                                If DataGridSatis.Item("Birim", i).Value = DataGridView7.Item("Fiyat_Birimi", 0).Value Then
+                                If StrComp(Trim(DataGridSatis.Item("Birim", i).Value), Trim(DataGridView7.Item("Fiyat_Birimi", 0).Value), CompareMethod.Text) = 0 Then
                                     hmiktar = CDbl(DataGridSatis.Item("Miktar", i).Value)
                                     brfiyat = CDbl(DataGridSatis.Item("BirimFiyat", i).Value)
                                     alisfiyati = DataGridView7.Item("Alis_Fiyati1", 0).Value

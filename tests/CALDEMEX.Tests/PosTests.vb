@@ -216,6 +216,11 @@ Public Class PosTests
         TestDb.Deger("UPDATE TBL_HSSABIT SET BekletmeListesiGoster=0") ' its tab leaves the screen; the stock lookups still work
         Dim se = SatisEkraniAc()
         IkiUrunSat(se)
+        ' the card's unit typed in lower case, which the screen's unit check takes: that line's stock leaves too
+        se.DataGridSatis.CurrentCell = se.DataGridSatis.Item("Birim", 0)
+        se.DataGridSatis.BeginEdit(True)
+        se.DataGridSatis.EditingControl.Text = "adet"
+        se.DataGridSatis.EndEdit()
         se.BtnOdemeAl.PerformClick()
         se.BtnOdemeAl_Nakit.PerformClick()
         se.DataGridOdemeler.Item("Alacak", 0).Value = "30"
@@ -292,6 +297,11 @@ Public Class PosTests
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         IkiUrunSat(se)
+        ' the card's unit typed in lower case, which the screen's unit check takes: that line's stock leaves too
+        se.DataGridSatis.CurrentCell = se.DataGridSatis.Item("Birim", 0)
+        se.DataGridSatis.BeginEdit(True)
+        se.DataGridSatis.EditingControl.Text = "adet"
+        se.DataGridSatis.EndEdit()
         se.BtnOdemeAl.PerformClick()
         se.BtnOdemeAl_Nakit.PerformClick()
         se.BtnFatura.PerformClick()
