@@ -189,11 +189,12 @@ Partial Public Class FrmSatisEkrani
         End If
         ' F12, * and Enter act only when a barcode has been typed.
         If Not TxtBarkod.Text = "" Then
-            ' F12 or * moves the typed text into TextBox2 and empties the box. The Enter check
-            ' below cannot match on the same key press.
+            ' F12 or * moves the typed quantity into TextBox2 and empties the box; text that is no
+            ' number leaves the quantity as it was. The Enter check below cannot match on the
+            ' same key press.
             If e.KeyCode = Keys.F12 Or e.KeyCode = Keys.Multiply Then
 
-                TextBox2.Text = TxtBarkod.Text
+                If IsNumeric(TxtBarkod.Text) Then TextBox2.Text = TxtBarkod.Text
                 TxtBarkod.Clear()
                 e.SuppressKeyPress = True
             End If

@@ -304,7 +304,8 @@ Partial Public Class FrmSatisEkrani
     Private Sub MetroTile31_Click(sender As Object, e As EventArgs) Handles BtnFiyatMiktarTamam.Click
         If Label6.Text = "Miktar Satıs Oncesi" Then
             ' Before the sale, the keypad value only goes to TextBox2, which TextBox2_TextChanged
-            ' mirrors onto Button2.
+            ' mirrors onto Button2. An empty or non-numeric value keeps the keypad open.
+            If Not IsNumeric(TextBox6.Text) Then Exit Sub
             TextBox2.Text = TextBox6.Text
         End If
         If Label6.Text = "Miktar Satıs Sonrası" Then

@@ -174,6 +174,11 @@ Public Class PosTests
         Dim se = SatisEkraniAc()
         Assert.True(se.Visible)
         Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLVARD WHERE Modul='HIZLI SATIS'")))
+        ' a quantity that is no number (typed before F12, or an empty keypad) is not taken: the scan sells one
+        se.TxtBarkod.Text = "ABC"
+        Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.F12))
+        Olay(se, "Button2_Click_1", se.Button2, EventArgs.Empty)
+        Olay(se, "MetroTile31_Click", se.BtnFiyatMiktarTamam, EventArgs.Empty)
         se.TxtBarkod.Text = "8690001"
         Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
         ' the name search's button carries the stock code
