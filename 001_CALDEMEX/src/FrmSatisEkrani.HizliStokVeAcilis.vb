@@ -472,6 +472,8 @@ Partial Public Class FrmSatisEkrani
     End Sub
     Private Sub DataGridUrunArama_DoubleClick(sender As Object, e As EventArgs) Handles DataGridUrunArama.DoubleClick
         Dim I, z As Integer
+        ' An empty list, such as a search that found nothing, has no current row to add.
+        If DataGridUrunArama.CurrentRow Is Nothing Then Exit Sub
 
 
         For I = 0 To DataGridSatis.Rows.Count - 1

@@ -210,6 +210,10 @@ Public Class PosTests
         Olay(se, "DataGridUrunArama_DoubleClick", se.DataGridUrunArama, EventArgs.Empty)
         Assert.Equal("ST2", se.DataGridSatis.Item("StokKodu", 0).Value)
         Assert.Equal("30,00", se.Label11.Text)
+        ' a search that finds nothing: a double-click on the empty list adds nothing
+        se.TxtUrunara.Text = "KIRAZ"
+        Olay(se, "DataGridUrunArama_DoubleClick", se.DataGridUrunArama, EventArgs.Empty)
+        Assert.Equal(1, se.DataGridSatis.Rows.Count)
     End Sub
 
     <Fact>
