@@ -178,7 +178,7 @@ Partial Public Class FrmSatisEkrani
                 If Trim(drumun.Cells.Item("StokKodu").Value) = Trim(secilen.Tag) And drumun.Cells("Tip").Value = "S" And TextBox13.Text = "S" Then
                     ' The amount added comes from TextBox2, so CDbl throws if it is not numeric.
                     drumun.Cells("Miktar").Value = drumun.Cells("Miktar").Value + CDbl(TextBox2.Text)
-                    drumun.Cells("kdvli_tutar").Value = drumun.Cells("Miktar").Value * drumun.Cells("kdvli_fiyat").Value
+                    drumun.Cells("kdvli_tutar").Value = drumun.Cells("Miktar").Value * Math.Round(CDbl(drumun.Cells("kdvli_fiyat").Value), 2, MidpointRounding.AwayFromZero)
                     celleave()
                     TextBox2.Text = 1
                     Satirtoplamlarial()
@@ -191,7 +191,7 @@ Partial Public Class FrmSatisEkrani
                 End If
                 If Trim(drumun.Cells.Item("StokKodu").Value) = Trim(secilen.Tag) And drumun.Cells("Tip").Value = "I" And TextBox13.Text = "I" Then
                     drumun.Cells("Miktar").Value = drumun.Cells("Miktar").Value + CDbl(TextBox2.Text)
-                    drumun.Cells("kdvli_tutar").Value = drumun.Cells("Miktar").Value * drumun.Cells("kdvli_fiyat").Value
+                    drumun.Cells("kdvli_tutar").Value = drumun.Cells("Miktar").Value * Math.Round(CDbl(drumun.Cells("kdvli_fiyat").Value), 2, MidpointRounding.AwayFromZero)
                     celleave()
                     TextBox2.Text = 1
                     Satirtoplamlarial()

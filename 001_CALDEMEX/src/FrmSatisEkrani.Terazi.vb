@@ -164,7 +164,7 @@ Partial Public Class FrmSatisEkrani
                     Dim scannedviapluanummiktar As Boolean = True
                     ROW1.Cells("Miktar").Value += CDbl(TextBox2.Text)
                 End If
-                ROW1.Cells("kdvli_tutar").Value = ROW1.Cells("Miktar").Value * ROW1.Cells("kdvli_fiyat").Value
+                ROW1.Cells("kdvli_tutar").Value = ROW1.Cells("Miktar").Value * Math.Round(CDbl(ROW1.Cells("kdvli_fiyat").Value), 2, MidpointRounding.AwayFromZero)
 
                 celleave()
                 ' Resets the typed quantity so the next product defaults to 1.
@@ -186,7 +186,7 @@ Partial Public Class FrmSatisEkrani
                     Dim scannedviapluanummiktar As Boolean = True
                     ROW1.Cells("Miktar").Value += CDbl(TextBox2.Text)
                 End If
-                ROW1.Cells("kdvli_tutar").Value = ROW1.Cells("Miktar").Value * ROW1.Cells("kdvli_fiyat").Value
+                ROW1.Cells("kdvli_tutar").Value = ROW1.Cells("Miktar").Value * Math.Round(CDbl(ROW1.Cells("kdvli_fiyat").Value), 2, MidpointRounding.AwayFromZero)
 
                 celleave()
                 TextBox2.Text = 1
@@ -255,7 +255,7 @@ Partial Public Class FrmSatisEkrani
                     Dim scannedviapluanummiktar As Boolean = True
                     ROW1.Cells("Miktar").Value += CDbl(TextBox2.Text)
                 End If
-                ROW1.Cells("kdvli_tutar").Value = ROW1.Cells("Miktar").Value * ROW1.Cells("kdvli_fiyat").Value
+                ROW1.Cells("kdvli_tutar").Value = ROW1.Cells("Miktar").Value * Math.Round(CDbl(ROW1.Cells("kdvli_fiyat").Value), 2, MidpointRounding.AwayFromZero)
 
                 celleave()
                 TextBox2.Text = 1
@@ -276,7 +276,7 @@ Partial Public Class FrmSatisEkrani
                     Dim scannedviapluanummiktar As Boolean = True
                     ROW1.Cells("Miktar").Value += CDbl(TextBox2.Text)
                 End If
-                ROW1.Cells("kdvli_tutar").Value = ROW1.Cells("Miktar").Value * ROW1.Cells("kdvli_fiyat").Value
+                ROW1.Cells("kdvli_tutar").Value = ROW1.Cells("Miktar").Value * Math.Round(CDbl(ROW1.Cells("kdvli_fiyat").Value), 2, MidpointRounding.AwayFromZero)
 
                 celleave()
                 TextBox2.Text = 1

@@ -496,6 +496,22 @@ Public Class PosTests
     End Sub
 
     <Fact>
+    Public Sub Sik_kullanilan_ve_terazi_resmine_yeniden_tiklaninca_satir_tutari_yuvarli_kdvli_fiyattan_gelir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "805")
+        SatisKayitlari()
+        ' 9,99 with 8% VAT is 10,7892: a line is reckoned at 10,79
+        TestDb.Deger("UPDATE TBLSTOK SET Satis_Fiyati1=9.99, Kdv_Oran1=8, PLU_Tipi=2")
+        Dim se = SatisEkraniAc()
+        For Each t In {({"urunresmi_Click", "ST1"}), ({"teraziurunresmi_Click", "ST2"})}
+            Olay(se, t(0), New PictureBox With {.Tag = t(1)}, EventArgs.Empty)
+            Olay(se, t(0), New PictureBox With {.Tag = t(1)}, EventArgs.Empty)
+        Next
+        Assert.Equal({21.58D, 21.58D}, {CDec(se.DataGridSatis.Item("kdvli_tutar", 0).Value), CDec(se.DataGridSatis.Item("kdvli_tutar", 1).Value)})
+    End Sub
+
+    <Fact>
     Public Sub Bulunamayan_barkoddan_acilan_stok_kaydi_gecersiz_kdvde_yarim_kalmaz()
         TestDb.Ac()
         TestOrtam.Basla()
