@@ -13,7 +13,8 @@ Partial Public Class FrmSatisEkrani
 
         ' One batch updates the account row by key, then rewrites code and name in each related
         ' table where they match @EskiCari_Kod within the user's branch, and commits at the end.
-        ' An error rolls the whole batch back.
+        ' An error rolls the whole batch back. Only what the invoice panel shows is written: phone,
+        ' e-mail, terms, limit, lock, group and e-invoice status stay as stored.
         SqlQrty = " SET XACT_ABORT ON BEGIN TRAN " &
             " SELECT @EskiCari_Kod = [Cari_Kod] FROM [TBLCARI] WHERE Primary_Key = @Primary_Key " &
             " UPDATE [TBLCARI]" &
@@ -33,31 +34,7 @@ Partial Public Class FrmSatisEkrani
              "   ,[Vergi_Dairesi] = @Vergi_Dairesi" &
              "   ,[TC_Kimlik_No] = @TC_Kimlik_No" &
              "  ,[Vergi_Kimlik_No] = @Vergi_Kimlik_No" &
-             "  ,[Telefon1] = @Telefon1" &
-             "   ,[Telefon1_Dahili] = @Telefon1_Dahili" &
-             "  ,[Telefon2] = @Telefon2" &
-             "   ,[Telefon2_Dahili] = @Telefon2_Dahili" &
-             "  ,[Cep_Telefonu] = @Cep_Telefonu" &
-             "  ,[Fax] = @Fax" &
-             "   ,[Fax_Dahili] = @Fax_Dahili" &
-             "   ,[Ilgili_Kisi] = @Ilgili_Kisi" &
-             "  ,[E_Posta] = @E_Posta" &
-             "   ,[Web_Sayfa] = @Web_Sayfa" &
-             "   ,[Plasiyer_Kodu] = @Plasiyer_Kodu" &
-             "   ,[Plasiyer_Adi] = @Plasiyer_Adi" &
-             "   ,[Mutabakat_Tarihi] = @Mutabakat_Tarihi" &
-             "  ,[Vade_Gunu] = @Vade_Gunu" &
-             "  ,[Iskonto_Orani] = @Iskonto_Orani" &
-             "  ,[Fiyat_Turu] = @Fiyat_Turu" &
-             "   ,[Hesap_Limiti] = @Hesap_Limiti" &
-             "  ,[Kilit] = @Kilit" &
-             "   ,[Resim] = @Resim" &
-             "   ,[Aciklama] = @Aciklama" &
              "   ,[Sirket_Kodu] = @SirketKodu" &
-             "   ,[Cari_Grup] = @Cari_Grup" &
-             "   ,[Senaryo] = @Senaryo" &
-             "   ,[E_Fatura] = @E_Fatura" &
-             "  ,[TIG_Kodu] = @TIG_Kodu" &
              "  ,[Kullanici] = @Kullanici" &
              "  ,[KayitTarihi] = @KayitTarihi" &
              "  WHERE Primary_Key = @Primary_Key " &
@@ -153,44 +130,9 @@ Partial Public Class FrmSatisEkrani
             SqlCmend.Parameters.Add("@Vergi_Kimlik_No", SqlDbType.VarChar, 10).Value = ""  'vergi no
         End If
 
-        ' Phone, fax, contact, e-mail, web and sales-rep fields are written as blanks on every
-        ' save. Any values already stored for this account are replaced.
-        SqlCmend.Parameters.Add("@Telefon1", SqlDbType.VarChar, 50).Value = " "
-
-        SqlCmend.Parameters.Add("@Telefon1_Dahili", SqlDbType.VarChar, 50).Value = ""
-        SqlCmend.Parameters.Add("@Telefon2", SqlDbType.VarChar, 50).Value = ""
-        SqlCmend.Parameters.Add("@Telefon2_Dahili", SqlDbType.VarChar, 50).Value = ""
-        SqlCmend.Parameters.Add("@Cep_Telefonu", SqlDbType.VarChar, 50).Value = ""  'telefon
-        SqlCmend.Parameters.Add("@Fax", SqlDbType.VarChar, 50).Value = "" 'Fax
-        SqlCmend.Parameters.Add("@Fax_Dahili", SqlDbType.VarChar, 50).Value = ""
-        SqlCmend.Parameters.Add("@Ilgili_Kisi", SqlDbType.VarChar, 50).Value = ""
-        SqlCmend.Parameters.Add("@E_Posta", SqlDbType.VarChar, 50).Value = ""  'eposta 
-        SqlCmend.Parameters.Add("@Web_Sayfa", SqlDbType.VarChar, 50).Value = ""
-        SqlCmend.Parameters.Add("@Plasiyer_Kodu", SqlDbType.VarChar, 50).Value = ""
-        SqlCmend.Parameters.Add("@Plasiyer_Adi", SqlDbType.VarChar, 50).Value = ""
-        ' The reconciliation time is set to the last second of today, 23:59:59 on the current
-        ' date. The formatted string is converted to DateTime when the command runs.
-        SqlCmend.Parameters.Add("@Mutabakat_Tarihi", SqlDbType.DateTime).Value = Format(Now, "yyyy-MM-dd 23:59:59") ' Tarih
-        ' Payment term, discount, account limit and price type are reset to these defaults on each
-        ' save.
-        SqlCmend.Parameters.Add("@Vade_Gunu", SqlDbType.Int).Value = 0
-        SqlCmend.Parameters.Add("@Iskonto_Orani", SqlDbType.Int).Value = 0
-        SqlCmend.Parameters.Add("@Fiyat_Turu", SqlDbType.VarChar, 50).Value = "1-1.Fiyat"
-        SqlCmend.Parameters.Add("@Hesap_Limiti", SqlDbType.Money).Value = 0
-        SqlCmend.Parameters.Add("@Kilit", SqlDbType.VarChar, 20).Value = "Etkin Degil"
-        SqlCmend.Parameters.Add("@Resim", SqlDbType.VarChar, 500).Value = ""
-        SqlCmend.Parameters.Add("@Aciklama", SqlDbType.VarChar, 500).Value = ""
-
         ' The branch code from the login form fills Sirket_Kodu on the account and limits every
         ' related-table update to that branch.
         SqlCmend.Parameters.Add("@Sirketkodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text 'Kullanicinin Sube kodu Giriyor
-        SqlCmend.Parameters.Add("@Cari_Grup", SqlDbType.VarChar, 50).Value = ""
-        SqlCmend.Parameters.Add("@Senaryo", SqlDbType.VarChar, 50).Value = ""
-        ' Every save from this screen writes 0 here, whatever e-invoice status the account had
-        ' before.
-        SqlCmend.Parameters.Add("@E_Fatura", SqlDbType.Bit).Value = 0  '  e fatura mükullef firmalar için   1 e fatura olmayanlar için ise 0  kullanılıyor
-        SqlCmend.Parameters.Add("@TIG_Kodu", SqlDbType.VarChar, 50).Value = ""
-
 
         SqlCmend.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text 'Kullanici Adı
         SqlCmend.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now

@@ -355,10 +355,13 @@ Public Class PosTests
     Public Sub Kayitli_musterinin_kodu_faturada_degisince_hareketleri_yeni_koda_gecer()
         Dim se = KayitliMusteriyeFatura("Alıcı")
         Assert.Equal("C1", se.Fat_Txt_CariKod.Text)
+        TestDb.Deger("UPDATE TBLCARI SET Telefon1='03121234567', E_Posta='eski@ltd.com', Hesap_Limiti=500, Cari_Grup='TOPTAN', E_Fatura=1 WHERE Cari_Kod='C1'")
         se.Fat_Txt_CariKod.Text = "C2" : se.Fat_Txt_CariAdi.Text = "YENI LTD."
         se.BtnHizliCariKaydet.PerformClick()
         Assert.Equal("YENI LTD.", TestDb.Deger("SELECT Cari_Adi FROM TBLCARI WHERE Cari_Kod='C2'"))
         Assert.Equal("C2", TestDb.Deger("SELECT Cari_Kod FROM TBLCARIHAR WHERE Borc_Bakiye=10"))
+        ' what the invoice panel does not show stays as stored
+        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLCARI WHERE Cari_Kod='C2' AND Telefon1='03121234567' AND E_Posta='eski@ltd.com' AND Hesap_Limiti=500 AND Cari_Grup='TOPTAN' AND E_Fatura=1")))
     End Sub
 
     <Fact>
