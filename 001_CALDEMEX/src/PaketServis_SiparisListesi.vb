@@ -195,92 +195,26 @@ Public Class PaketServis_SiparisListesi
                 siralama.ExecuteNonQuery()
             Else
                 Dim sqlkomut As String
-                ' Every column listed is overwritten, including ones this form does not show, with
-                ' the blanks and defaults below. Cari_Kod and Cari_Tipi are not in the SET, so the
-                ' card keeps its code and type.
+                ' Only the name, address and phone columns this form shows are written; the rest of
+                ' the card stays as stored. Cari_Kod and Cari_Tipi are not in the SET, so the card
+                ' keeps its code and type.
                 sqlkomut = " UPDATE [TBLCARI]  " &
                  " SET [Cari_Adi] = @Cari_Adi   " &
                  ",[Adres] = @Adres   " &
-                 ",[Ulke_Kodu] = @Ulke_Kodu  " &
-                 ",[Ulke] = @Ulke   " &
-                 ",[Il_Kodu] = @Il_Kodu  " &
-                 ",[Il] = @Il   " &
-                 ",[Ilce_Kodu] = @Ilce_Kodu  " &
-                 ",[Ilce] = @Ilce   " &
-                 ",[Posta_Kodu] = @Posta_Kodu   " &
-                 ",[Sahis_Sirketi] = @Sahis_Sirketi  " &
-                 ",[Ad] = @Ad   " &
-                 ",[Soyad] = @Soyad   " &
-                 ",[Vergi_Dairesi] = @Vergi_Dairesi   " &
-                 ",[TC_Kimlik_No] = @TC_Kimlik_No  " &
-                 ",[Vergi_Kimlik_No] = @Vergi_Kimlik_No  " &
                  ",[Telefon1] = @Telefon1   " &
-                 ",[Telefon1_Dahili] = @Telefon1_Dahili  " &
                  ",[Telefon2] = @Telefon2   " &
-                 ",[Telefon2_Dahili] = @Telefon2_Dahili  " &
                  ",[Cep_Telefonu] = @Cep_Telefonu  " &
                  ",[Fax] = @Fax   " &
-                 ",[Fax_Dahili] = @Fax_Dahili   " &
-                 ",[Ilgili_Kisi] = @Ilgili_Kisi  " &
-                 ",[E_Posta] = @E_Posta   " &
-                 ",[Web_Sayfa] = @Web_Sayfa   " &
-                 ",[Plasiyer_Kodu] = @Plasiyer_Kodu   " &
-                 ",[Plasiyer_Adi] = @Plasiyer_Adi   " &
-                 ",[Mutabakat_Tarihi] = @Mutabakat_Tarihi  " &
-                 ",[Vade_Gunu] = @Vade_Gunu  " &
-                 ",[Iskonto_Orani] = @Iskonto_Orani  " &
-                 ",[Fiyat_Turu] = @Fiyat_Turu   " &
-                 ",[Hesap_Limiti] = @Hesap_Limiti  " &
-                 ",[Kilit] = @Kilit   " &
-                 ",[Resim] = @Resim   " &
-                 ",[Aciklama] = @Aciklama   " &
                  ",[Sirket_Kodu] = @Sirket_Kodu   " &
-                 ",[Cari_Grup] = @Cari_Grup   " &
-                 ",[Senaryo] = @Senaryo   " &
-                 ",[E_Fatura] = @E_Fatura  " &
-                 ",[TIG_Kodu] = @TIG_Kodu  " &
                  "WHERE Primary_Key = @Primary_Key "
                 Dim KAYITCARI As New SqlCommand(sqlkomut, baglanti)
                 KAYITCARI.Parameters.Add("@Cari_Adi", SqlDbType.VarChar, 500).Value = TextBox6.Text
                 KAYITCARI.Parameters.Add("@Adres", SqlDbType.VarChar, 500).Value = TextBox11.Text
-                KAYITCARI.Parameters.Add("@Ulke_Kodu", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Ulke", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Il_Kodu", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Il", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Ilce_Kodu", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Ilce", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Posta_Kodu", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Sahis_Sirketi", SqlDbType.Bit).Value = "False"
-                KAYITCARI.Parameters.Add("@Ad", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Soyad", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Vergi_Dairesi", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Vergi_Kimlik_No", SqlDbType.VarChar, 10).Value = ""
-                KAYITCARI.Parameters.Add("@TC_Kimlik_No", SqlDbType.VarChar, 11).Value = ""
                 KAYITCARI.Parameters.Add("@Telefon1", SqlDbType.VarChar, 50).Value = TextBox7.Text
-                KAYITCARI.Parameters.Add("@Telefon1_Dahili", SqlDbType.VarChar, 50).Value = ""
                 KAYITCARI.Parameters.Add("@Telefon2", SqlDbType.VarChar, 50).Value = TextBox10.Text
-                KAYITCARI.Parameters.Add("@Telefon2_Dahili", SqlDbType.VarChar, 50).Value = ""
                 KAYITCARI.Parameters.Add("@Cep_Telefonu", SqlDbType.VarChar, 50).Value = TextBox8.Text
                 KAYITCARI.Parameters.Add("@Fax", SqlDbType.VarChar, 50).Value = TextBox9.Text
-                KAYITCARI.Parameters.Add("@Fax_Dahili", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Ilgili_Kisi", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@E_Posta", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Web_Sayfa", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Plasiyer_Kodu", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Plasiyer_Adi", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Mutabakat_Tarihi", SqlDbType.DateTime).Value = Format(Now.Date, "yyyy-MM-dd")
-                KAYITCARI.Parameters.Add("@Vade_Gunu", SqlDbType.Int).Value = 0
-                KAYITCARI.Parameters.Add("@Iskonto_Orani", SqlDbType.Int).Value = 0
-                KAYITCARI.Parameters.Add("@Fiyat_Turu", SqlDbType.VarChar, 50).Value = "1-1.Fiyat"
-                KAYITCARI.Parameters.Add("@Hesap_Limiti", SqlDbType.Money).Value = 0
-                KAYITCARI.Parameters.Add("@Kilit", SqlDbType.VarChar, 50).Value = "Etkin Degil"
-                KAYITCARI.Parameters.Add("@Resim", SqlDbType.VarChar, 500).Value = ""
-                KAYITCARI.Parameters.Add("@Aciklama", SqlDbType.VarChar, 250).Value = ""
                 KAYITCARI.Parameters.Add("@Sirket_kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
-                KAYITCARI.Parameters.Add("@Cari_Grup", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@Senaryo", SqlDbType.VarChar, 50).Value = ""
-                KAYITCARI.Parameters.Add("@E_Fatura", SqlDbType.Bit).Value = "False"
-                KAYITCARI.Parameters.Add("@TIG_Kodu", SqlDbType.VarChar, 50).Value = ""
                 ' The key comes from the lookup before the branch. When the count is above zero,
                 ' it is whatever that lookup returned.
                 KAYITCARI.Parameters.Add("@Primary_Key", SqlDbType.Int).Value = cariPrimaryKey

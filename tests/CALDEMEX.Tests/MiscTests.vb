@@ -568,11 +568,13 @@ Public Class MiscTests
             p.Button1.PerformClick()
             Dim kod = CStr(TestDb.Deger("SELECT Cari_Kod FROM TBLCARI WHERE Telefon1='2125550000' AND Sirket_Kodu=@p0", TestDb.SirketKodu))
             Assert.Equal("CK1.00001", kod)
-            ' the same number again updates that customer instead of adding one
+            ' the same number again updates that customer instead of adding one, and what this form does not show stays
+            TestDb.Deger("UPDATE TBLCARI SET Vergi_Kimlik_No='1234567890', Hesap_Limiti=500, E_Fatura=1 WHERE Cari_Kod=@p0", kod)
             p.TextBox11.Text = "GUL SK. 7"
             p.Button1.PerformClick()
             Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLCARI WHERE Telefon1='2125550000'"))
             Assert.Equal("GUL SK. 7", TestDb.Deger("SELECT Adres FROM TBLCARI WHERE Cari_Kod=@p0", kod))
+            Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLCARI WHERE Cari_Kod=@p0 AND Vergi_Kimlik_No='1234567890' AND Hesap_Limiti=500 AND E_Fatura=1", kod))
             p.Close()
 
             ' a parked order of this customer
