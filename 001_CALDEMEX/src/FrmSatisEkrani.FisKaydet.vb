@@ -481,8 +481,8 @@ Partial Public Class FrmSatisEkrani
     End Sub
 
     ''' <summary>
-    ''' Parks the current receipt in TBLHSBLIST, saves the stock movements and the sale, then resets
-    ''' the screen for the next customer.
+    ''' Parks the current receipt in TBLHSBLIST, saves the stock movements and the sale, then, once
+    ''' the sale is saved, resets the screen for the next customer.
     ''' </summary>
     Sub Fisi_Beklet()
         Dim sorgufaturamast As String = " INSERT INTO [TBLHSBLIST]
@@ -510,11 +510,15 @@ Partial Public Class FrmSatisEkrani
         yenikomutfatura1.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = FrmGiris.txtsubekodu.Text
         yenikomutfatura1.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
         yenikomutfatura1.CommandType = CommandType.Text
-        ' The parked row is written before the lock and limit checks in SATISLARI_KAYDET_1. The
-        ' grid is cleared below even when that save returns early.
+        ' The parked row is written before the lock and limit checks in SATISLARI_KAYDET_1, which
+        ' takes a new transaction number only once the sale is written. When it refuses the
+        ' customer, the parked row and stock movements of this number are voided and the items
+        ' stay on the screen.
+        Dim beklenenislemno As String = toollblislemno.Text
         yenikomutfatura1.ExecuteNonQuery()
         STOK_HAREKETLERINE_ISLE(TextBox4.Text, TextBox3.Text)
         SATISLARI_KAYDET_1(TextBox4.Text, TextBox3.Text)
+        If toollblislemno.Text = beklenenislemno Then Kaldir(beklenenislemno) : Exit Sub
         DataGridSatis.Rows.Clear()
         Satirtoplamal_Satis1()
         TextBox16.Text = FormatNumber(0, 2)

@@ -299,6 +299,22 @@ Public Class PosTests
     End Sub
 
     <Fact>
+    Public Sub Kilitli_musteriye_fis_bekletilemez_satirlar_ekranda_kalir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "813")
+        SatisKayitlari()
+        TestDb.Deger("UPDATE TBLCARI SET Kilit='Etkin' WHERE Cari_Kod='P001'")
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnBeklet.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kilitlenmiştir"))
+        Assert.Equal(2, se.DataGridSatis.Rows.Count)
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLHSBLIST WHERE F=0")))
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE F=0")))
+    End Sub
+
+    <Fact>
     Public Sub Musteriye_fatura_kesilir()
         TestDb.Ac()
         TestOrtam.Basla()
