@@ -162,9 +162,9 @@ Public Class FrmCariHesapFisi
                 DataGridView3.Item("Batch_No", 0).Value = DataGridView1.Item("Batch_No", d).Value
             Next
             Dim deg As String
-            ' Matched on TxtFisNo.Text against Islem_No, for the active row only; "" is returned
-            ' when no row is found.
-            deg = Deger_Getir("SELECT Hesap_Kodu FROM TBLKASAISL WHERE Islem_No=@Islem_No AND F=0 AND Sirket_Kodu=@Sirket_Kodu", "Hesap_Kodu", "", Metin("@Islem_No", TxtFisNo.Text), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
+            ' Matched on txtIslemNo.Text, which Fisi_Kasaya_Isle writes into Islem_No, for the
+            ' active row only; "" is returned when no row is found.
+            deg = Deger_Getir("SELECT Hesap_Kodu FROM TBLKASAISL WHERE Islem_No=@Islem_No AND F=0 AND Sirket_Kodu=@Sirket_Kodu", "Hesap_Kodu", "", Metin("@Islem_No", txtIslemNo.Text), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
             ComboBox1.SelectedValue = deg
             toplam_Al()
         End If

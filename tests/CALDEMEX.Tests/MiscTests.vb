@@ -85,6 +85,7 @@ Public Class MiscTests
     <Fact>
     Public Sub Cari_fis_listesinden_nakit_tahsilat_kasaya_islenir_ve_listeden_silinir()
         Baslat("213", "214", "215")
+        TestDb.Deger("INSERT INTO TBLKSHESAP (HesapKodu, HesapAdi, AnaHesap, SirketKodu) VALUES ('100.01', 'MERKEZ HESAP', '0', @p0)", TestDb.SirketKodu)
         Dim liste = F.FrmCariHesapFisleri
         liste.Show()
         liste.ComboBox1.Text = "NAKIT TAHSILAT"
@@ -99,6 +100,7 @@ Public Class MiscTests
             g.Item(k, r).Value = 0
         Next
         g.Item("Alacak", r).Value = 300
+        fis.ComboBox1.SelectedValue = "100.01"
         Dim fisNo = fis.TxtFisNo.Text
         Dim no = fis.txtIslemNo.Text
         fis.Button1.PerformClick()
@@ -118,6 +120,8 @@ Public Class MiscTests
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.FrmCariHesapFisi.TxtFisNo, {New KeyEventArgs(Keys.Enter)})
         Assert.True(birKez > 0)
         Assert.Equal(birKez, eklenen)
+        ' the account the cash row was booked to comes back with it
+        Assert.Equal("100.01", F.FrmCariHesapFisi.ComboBox1.SelectedValue)
         TestOrtam.Cevaplar.Enqueue(DialogResult.No)
         F.FrmCariHesapFisi.Button1.PerformClick()
         Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
