@@ -384,7 +384,12 @@ Partial Public Class FrmHizliStokKarti
             ' Only the picture steps are caught. A failure here is shown in a message box, while
             ' the product, document and count changes above stay in place.
             Try
-                Sorgu_Calistir("DELETE FROM TBLSTMULT WHERE Stok_Kodu='" & Replace(eski_stok_Kodu, "'", "''") & "'  ")
+                ' Only this company's picture rows go, and rows saved without a company code, under
+                ' the code they carry after the update above; other companies keep theirs.
+                Dim resimSil As New SqlClient.SqlCommand("DELETE FROM TBLSTMULT WHERE Stok_Kodu=@Stok_Kodu AND (Sirket_Kodu=@Sirket_Kodu OR Sirket_Kodu IS NULL)", baglanti)
+                resimSil.Parameters.Add("@Stok_Kodu", SqlDbType.VarChar, 50).Value = TxtStokKodu.Text
+                resimSil.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = sirketkodu
+                resimSil.ExecuteNonQuery()
 
                 If PicBoxResim.Image IsNot Nothing Then
                     Dim ms As New MemoryStream()
@@ -397,16 +402,19 @@ Partial Public Class FrmHizliStokKarti
                     sorgu = " INSERT INTO [TBLSTMULT] " &
                             "          ([Stok_Kodu] " &
                             "           ,[Stok_Adi] " &
-                            "           ,[Resim] ) " &
+                            "           ,[Resim] " &
+                            "           ,[Sirket_Kodu] ) " &
                             "     VALUES " &
                             "           (@Stok_Kodu " &
                             "           ,@Stok_Adi " &
-                            "           ,@Resim ) "
+                            "           ,@Resim " &
+                            "           ,@Sirket_Kodu ) "
                     Dim Komut2 As New SqlClient.SqlCommand(sorgu, baglanti)
                     With Komut2
                         .Parameters.Add("@Stok_Kodu", SqlDbType.VarChar, 50).Value = TxtStokKodu.Text
                         .Parameters.Add("@Stok_Adi", SqlDbType.VarChar, 250).Value = TxtStokAdi.Text
                         .Parameters.Add("@Resim", SqlDbType.VarBinary).Value = Resim
+                        .Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = sirketkodu
                         .CommandType = CommandType.Text
                         .ExecuteNonQuery()
                     End With

@@ -33,18 +33,21 @@ Partial Public Class FrmHizliStokKarti
                         "          ([Stok_Kodu] " &
                         "           ,[Stok_Adi] " &
                         "           ,[Resim] " &
+                        "           ,[Sirket_Kodu] " &
                         ") " &
                         "     VALUES " &
                         "           (@Stok_Kodu " &
                         "           ,@Stok_Adi " &
                         "           ,@Resim " &
+                        "           ,@Sirket_Kodu " &
                         ") "
                     Dim sqlcommand As New SqlCommand(strSQL, baglanti)
-                    ' The picture row is keyed by stock code and name. It is written before the
-                    ' TBLSTOK row exists.
+                    ' The picture row is keyed by stock code, name and company. It is written before
+                    ' the TBLSTOK row exists.
                     sqlcommand.Parameters.Add("@Stok_Kodu", SqlDbType.VarChar, 50).Value = TxtStokKodu.Text
                     sqlcommand.Parameters.Add("@Stok_Adi", SqlDbType.VarChar, 250).Value = TxtStokAdi.Text
                     sqlcommand.Parameters.Add("@Resim", SqlDbType.VarBinary).Value = bytearrImage
+                    sqlcommand.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = sirketkodu
                     sqlcommand.CommandType = CommandType.Text
                     sqlcommand.ExecuteNonQuery()
                 End If

@@ -115,9 +115,9 @@ Partial Public Class FrmHizliStokKarti
             Dim sorgu As String
             ' Runs as one batch inside a transaction. Warehouse and image rows are deleted, but
             ' movement rows in TBLSTHARK are kept and only flagged with F = 1, the user and the
-            ' time. The TBLSTMULT delete also matches on Stok_Adi, so an image row under a
-            ' different name stays.
-            sorgu = "SET XACT_ABORT ON BEGIN TRAN DELETE FROM [TBLSTMULT] WHERE Stok_Kodu=@Stok_Kodu AND Stok_Adi=@Stok_Adi DELETE FROM [TBLSTOK] WHERE Stok_Kodu=@Stok_Kodu AND Sirket_Kodu=@Sirket_kodu UPDATE [TBLSTHARK]   SET [F] = @F ,Kullanici=@Kullanici,KayitTarihi=@KayitTarihi WHERE Stok_Kodu=@Stok_Kodu AND Sirket_Kodu =@Sirket_kodu  DELETE FROM [TBLSTDEPO] WHERE Stok_Kodu=@Stok_Kodu AND Sirket_Kodu=@Sirket_kodu  COMMIT TRAN "
+            ' time. The TBLSTMULT delete also matches on Stok_Adi and on this company (or none), so
+            ' an image row under a different name or of another company stays.
+            sorgu = "SET XACT_ABORT ON BEGIN TRAN DELETE FROM [TBLSTMULT] WHERE Stok_Kodu=@Stok_Kodu AND Stok_Adi=@Stok_Adi AND (Sirket_Kodu=@Sirket_kodu OR Sirket_Kodu IS NULL) DELETE FROM [TBLSTOK] WHERE Stok_Kodu=@Stok_Kodu AND Sirket_Kodu=@Sirket_kodu UPDATE [TBLSTHARK]   SET [F] = @F ,Kullanici=@Kullanici,KayitTarihi=@KayitTarihi WHERE Stok_Kodu=@Stok_Kodu AND Sirket_Kodu =@Sirket_kodu  DELETE FROM [TBLSTDEPO] WHERE Stok_Kodu=@Stok_Kodu AND Sirket_Kodu=@Sirket_kodu  COMMIT TRAN "
             Dim k As New SqlCommand(sorgu, baglanti)
             k.Parameters.Add("@F", SqlDbType.Int).Value = 1
             k.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = sirketkodu
@@ -197,10 +197,11 @@ Partial Public Class FrmHizliStokKarti
         eski_stok_Kodu = Me.DataGridStoklar.Item("Stok_Kodu", DataGridStoklar.CurrentCell.RowIndex).Value
         dduzeltprimary = Val(Me.DataGridStoklar.Item("Primary_Key", DataGridStoklar.CurrentCell.RowIndex).Value)
         Dim sql As String
-        sql = "SELECT * FROM TBLSTMULT WHERE Stok_Kodu=@Stok_Kodu"
+        sql = "SELECT * FROM TBLSTMULT WHERE Stok_Kodu=@Stok_Kodu AND (Sirket_Kodu=@Sirket_Kodu OR Sirket_Kodu IS NULL)"
         Dim komut As New SqlCommand(sql, baglanti)
         komut.Parameters.Add("@Stok_Kodu", SqlDbType.VarChar, 50).Value = Me.DataGridStoklar.Item("Stok_Kodu", Me.DataGridStoklar.CurrentCell.RowIndex).Value
-        ' Only the first TBLSTMULT row is read. It is filtered by Stok_Kodu alone, not by company.
+        komut.Parameters.Add("@Sirket_Kodu", SqlDbType.VarChar, 50).Value = sirketkodu
+        ' Only the first TBLSTMULT row is read: this company's, or one saved without a company code.
         Dim dataadaptor As SqlDataReader = komut.ExecuteReader()
         Try
         If dataadaptor.Read Then

@@ -312,15 +312,39 @@ Public Class StockTests
         Assert.Equal(8, kart.PicBoxResim.Image.Width)
         kart.BtnKaydet.PerformClick()
         Yuklenir(kart)
-        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTMULT WHERE Stok_Kodu='S1-001'")))
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTMULT WHERE Stok_Kodu='S1-001' AND Sirket_Kodu=@p0", TestDb.SirketKodu)))
         kart.PicBoxResim.Image = Nothing
         kart.DataGridStoklar.CurrentCell = kart.DataGridStoklar.Item("Stok_Adi", 0)
         kart.BilgileriGetir()
         Assert.Equal(6, kart.PicBoxResim.Image.Height)
-        ' the picture goes with the deleted product (it is saved without a company code)
+        ' the picture goes with the deleted product
         kart.BtnSil.PerformClick()
         Yuklenir(kart)
         Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTMULT WHERE Stok_Kodu='S1-001'")))
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Stok_karti_baska_sirketin_ayni_koddaki_resmini_gostermez_silmez()
+        Baslat()
+        Urun("A1", "SUT", 10)
+        Dim ms As New IO.MemoryStream
+        Using bmp As New Drawing.Bitmap(4, 4)
+            bmp.Save(ms, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        TestDb.Deger("INSERT INTO TBLSTMULT (Stok_Kodu, Stok_Adi, Resim, Sirket_Kodu) VALUES ('A1', 'SUT', @p0, '02')", ms.ToArray())
+        Dim kart = F.FrmHizliStokKarti
+        kart.Show()
+        Yuklenir(kart)
+        kart.DataGridStoklar.CurrentCell = kart.DataGridStoklar.Item("Stok_Adi", 0)
+        kart.BilgileriGetir()
+        Assert.Null(kart.PicBoxResim.Image)
+        kart.BtnDuzelt.PerformClick()
+        Yuklenir(kart)
+        kart.BtnSil.PerformClick()
+        Yuklenir(kart)
+        Assert.Equal(0, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTOK")))
+        Assert.Equal(1, CInt(TestDb.Deger("SELECT COUNT(*) FROM TBLSTMULT")))
         HataYok()
     End Sub
 
