@@ -16,6 +16,10 @@ Partial Public Class MDIAna
     Sub Yedekle()
         Dim yedekyer1 As String
         Dim yedekyer2 As String
+        ' The time is taken once, so the .bak, the .zip and the FTP name are the same file's names
+        ' however long the backup and its message take. The ':' of HH:mm becomes '.', because ':'
+        ' is not allowed in Windows file names; 14:07 gives 14.07.
+        Dim yedekzamani As String = Now.ToString("dd.MM.yyyy HH:mm").Replace(":", ".")
         Try
             If Directory.Exists(Application.StartupPath & "\Backup") = False Then
                 Directory.CreateDirectory(Application.StartupPath & "\Backup")
@@ -33,11 +37,11 @@ Partial Public Class MDIAna
                 ' machine, while the zipping below reads the same path on this machine; both must
                 ' point at the same folder. FORMAT starts a new media set, so an existing file of
                 ' that name is overwritten.
-                Sorgu_Calistir("BACKUP DATABASE " & FrmGiris.initialcatalog & " TO DISK ='" & yedekyer1 & FrmGiris.initialcatalog & "-" & Now.ToString("dd.MM.yyyy HH:mm").Replace(":", ".") & ".bak' WITH FORMAT , NAME='" & FrmGiris.initialcatalog & " Yedegi' ")
+                Sorgu_Calistir("BACKUP DATABASE " & FrmGiris.initialcatalog & " TO DISK ='" & yedekyer1 & FrmGiris.initialcatalog & "-" & yedekzamani & ".bak' WITH FORMAT , NAME='" & FrmGiris.initialcatalog & " Yedegi' ")
             End If
             If yedekyer2 = "" Then
             Else
-                Sorgu_Calistir("BACKUP DATABASE " & FrmGiris.initialcatalog & " TO DISK ='" & yedekyer2 & FrmGiris.initialcatalog & "-" & Now.ToString("dd.MM.yyyy HH:mm").Replace(":", ".") & ".bak' WITH FORMAT , NAME='" & FrmGiris.initialcatalog & " Yedegi' ")
+                Sorgu_Calistir("BACKUP DATABASE " & FrmGiris.initialcatalog & " TO DISK ='" & yedekyer2 & FrmGiris.initialcatalog & "-" & yedekzamani & ".bak' WITH FORMAT , NAME='" & FrmGiris.initialcatalog & " Yedegi' ")
             End If
 
             MsgBox("Yedekleme işlemi başarıyla tamamlanmıştır.", MsgBoxStyle.Information, "Cyletix Yazılım")
@@ -49,14 +53,11 @@ Partial Public Class MDIAna
         ' caller instead of a message box.
         If yedekyer1 = "" Then
         Else
-            ' Every file name here is rebuilt from Now, so the .bak, the .zip and the FTP name
-            ' match only while the clock stays in the same minute. The ':' of HH:mm becomes '.',
-            ' because ':' is not allowed in Windows file names; 14:07 gives 14.07.
-            Ziple(yedekyer1 & FrmGiris.initialcatalog & "-" & Now.ToString("dd.MM.yyyy HH:mm").Replace(":", ".") & ".bak", yedekyer1 & FrmGiris.initialcatalog & "-" & Now.ToString("dd.MM.yyyy HH:mm").Replace(":", ".") & ".zip")
+            Ziple(yedekyer1 & FrmGiris.initialcatalog & "-" & yedekzamani & ".bak", yedekyer1 & FrmGiris.initialcatalog & "-" & yedekzamani & ".zip")
         End If
         If yedekyer2 = "" Then
         Else
-            Ziple(yedekyer2 & FrmGiris.initialcatalog & "-" & Now.ToString("dd.MM.yyyy HH:mm").Replace(":", ".") & ".bak", yedekyer2 & FrmGiris.initialcatalog & "-" & Now.ToString("dd.MM.yyyy HH:mm").Replace(":", ".") & ".zip")
+            Ziple(yedekyer2 & FrmGiris.initialcatalog & "-" & yedekzamani & ".bak", yedekyer2 & FrmGiris.initialcatalog & "-" & yedekzamani & ".zip")
         End If
         Dim ftpyer As String
         ' Upload happens only when an FTP address is stored for this branch; user name and
@@ -70,12 +71,12 @@ Partial Public Class MDIAna
             kullanici = CStr(SirketDegeriGetir("SELECT Kullanici_Adi FROM TBLBLTYDKAYR WHERE Sirket_Kodu=@SirketKodu", ""))
             Dim sifre As String
             sifre = CStr(SirketDegeriGetir("SELECT Sifre FROM TBLBLTYDKAYR WHERE Sirket_Kodu=@SirketKodu", ""))
-            Dim request As FtpWebRequest = CType(WebRequest.Create(ftpyer & "/" & FrmGiris.initialcatalog & "-" & Now.ToString("dd.MM.yyyy HH:mm").Replace(":", ".") & ".zip"), FtpWebRequest)
+            Dim request As FtpWebRequest = CType(WebRequest.Create(ftpyer & "/" & FrmGiris.initialcatalog & "-" & yedekzamani & ".zip"), FtpWebRequest)
             request.Credentials = New NetworkCredential(kullanici, sifre)
             request.Method = WebRequestMethods.Ftp.UploadFile
             If yedekyer1 = "" Then
             Else
-                Using sourceStream As Stream = File.OpenRead(yedekyer1 & FrmGiris.initialcatalog & "-" & Now.ToString("dd.MM.yyyy HH:mm").Replace(":", ".") & ".zip")
+                Using sourceStream As Stream = File.OpenRead(yedekyer1 & FrmGiris.initialcatalog & "-" & yedekzamani & ".zip")
                     Using destinationStream As Stream = request.GetRequestStream()
                         sourceStream.CopyTo(destinationStream)
                     End Using
@@ -87,10 +88,10 @@ Partial Public Class MDIAna
                 ' An FtpWebRequest serves one upload, so a new one is built for the second file.
                 ' Both uploads use the same remote name, so the second replaces the first on the
                 ' server.
-                request = CType(WebRequest.Create(ftpyer & "/" & FrmGiris.initialcatalog & "-" & Now.ToString("dd.MM.yyyy HH:mm").Replace(":", ".") & ".zip"), FtpWebRequest)
+                request = CType(WebRequest.Create(ftpyer & "/" & FrmGiris.initialcatalog & "-" & yedekzamani & ".zip"), FtpWebRequest)
                 request.Credentials = New NetworkCredential(kullanici, sifre)
                 request.Method = WebRequestMethods.Ftp.UploadFile
-                Using sourceStream As Stream = File.OpenRead(yedekyer2 & FrmGiris.initialcatalog & "-" & Now.ToString("dd.MM.yyyy HH:mm").Replace(":", ".") & ".zip")
+                Using sourceStream As Stream = File.OpenRead(yedekyer2 & FrmGiris.initialcatalog & "-" & yedekzamani & ".zip")
                     Using destinationStream As Stream = request.GetRequestStream()
                         sourceStream.CopyTo(destinationStream)
                     End Using

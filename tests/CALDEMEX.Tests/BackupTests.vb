@@ -23,8 +23,6 @@ Public Class BackupTests
         ana.Show()
         Try
             TestOrtam.Basla()
-            ' the job rebuilds each file name from the clock's minute: start clear of a minute's end
-            If Now.Second >= 50 Then Threading.Thread.Sleep((61 - Now.Second) * 1000)
             ana.YedeklemeIslemiToolStripMenuItem.PerformClick()
             Return TestOrtam.Mesajlar.ToArray()
         Finally
@@ -53,6 +51,33 @@ Public Class BackupTests
             ' the empty second address makes no backup (nor one beside the program's folder)
             Assert.Empty(Dosyalar(Path.GetDirectoryName(Application.StartupPath)))
         Finally
+            Array.ForEach(Dosyalar(Application.StartupPath), AddressOf File.Delete)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Yedek_mesaji_sonraki_dakikada_kapansa_da_zip_ftpye_yuklenir()
+        Sirket(TestDb.SirketKodu)
+        Dim ana = CALDEMEX.My.MyProject.Forms.MDIAna
+        ana.Show()
+        ' the success message is answered only once the clock has passed into the next minute
+        If Now.Second >= 58 Then Threading.Thread.Sleep(3000)
+        Dim dakika = Now.Minute
+        Dim saat = CType(GetType(TestOrtam).GetField("Saat", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Timer)
+        Dim bekci As New Timer With {.Interval = 50}
+        AddHandler bekci.Tick, Sub()
+                                   If Now.Minute <> dakika Then bekci.Stop() : saat.Start()
+                               End Sub
+        saat.Stop() : bekci.Start()
+        Try
+            ana.YedeklemeIslemiToolStripMenuItem.PerformClick()
+            Dim zip = Path.GetFileName(Path.ChangeExtension(Directory.GetFiles(Application.StartupPath, TestDb.Ad & "-*.bak").Single(), ".zip"))
+            Assert.Equal(File.ReadAllBytes(Path.Combine(Application.StartupPath, zip)), File.ReadAllBytes(Path.Combine(FtpKlasoru, zip)))
+        Finally
+            bekci.Stop() : TestOrtam.Basla()
+            TestOrtam.Cevaplar.Enqueue(DialogResult.Yes)
+            TestOrtam.Cevaplar.Enqueue(DialogResult.No)
+            ana.Close()
             Array.ForEach(Dosyalar(Application.StartupPath), AddressOf File.Delete)
         End Try
     End Sub
