@@ -9,6 +9,7 @@ Partial Public Class FrmSatisEkrani
     ''' </summary>
     Private Sub SatisiKaydet()
         Dim kronometre = Stopwatch.StartNew()
+        Dim satisislemno As String = toollblislemno.Text
 #Region "STOKLARI KAYDETME"
 
         ' When an invoice was made for this sale, no stock movements are written here. The flag is
@@ -142,7 +143,11 @@ Partial Public Class FrmSatisEkrani
         Debug.WriteLine("Kasaya kaydetme süresi : " & sure2)
 #End Region
         ' The current customer is passed before the boxes are reset to the default customer below.
+        ' SATISLARI_KAYDET_1 takes a new transaction number only once the sale is written. When it
+        ' refuses the customer, the stock and cash rows of this number are voided and the items stay
+        ' on the screen.
         SATISLARI_KAYDET_1(TextBox4.Text, TextBox3.Text)
+        If toollblislemno.Text = satisislemno Then Kaldir(satisislemno) : Exit Sub
         DataGridSatis.Rows.Clear()
         Satirtoplamal_Satis1()
         TextBox16.Text = FormatNumber(0, 2)

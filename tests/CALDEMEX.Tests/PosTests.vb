@@ -263,6 +263,11 @@ Public Class PosTests
         se.BtnFisSonlandir.PerformClick()
         Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti"))
         Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
+        ' the refused sale leaves no live stock or cash rows, and its items stay on the screen
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE F=0")))
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLKASAISL WHERE F=0")))
+        Assert.Equal(2, se.DataGridSatis.Rows.Count)
+        se.DataGridSatis.Rows.Clear()
         ' no open balance and a limit of 40: the receipt of 42 alone goes past it
         TestDb.Deger("DELETE FROM TBLCARIHAR")
         TestDb.Deger("UPDATE TBLCARI SET Hesap_Limiti=40")
