@@ -85,6 +85,7 @@ Public Class MiscTests
     <Fact>
     Public Sub Cari_fis_listesinden_nakit_tahsilat_kasaya_islenir_ve_listeden_silinir()
         Baslat("213", "214", "215")
+        TestDb.Deger("INSERT INTO TBLKSHESAP (HesapKodu, HesapAdi, AnaHesap, SirketKodu) VALUES ('100.01', 'MERKEZ HESAP', '0', @p0)", TestDb.SirketKodu)
         Dim liste = F.FrmCariHesapFisleri
         liste.Show()
         liste.ComboBox1.Text = "NAKIT TAHSILAT"
@@ -99,6 +100,7 @@ Public Class MiscTests
             g.Item(k, r).Value = 0
         Next
         g.Item("Alacak", r).Value = 300
+        fis.ComboBox1.SelectedValue = "100.01"
         Dim fisNo = fis.TxtFisNo.Text
         Dim no = fis.txtIslemNo.Text
         fis.Button1.PerformClick()
@@ -118,6 +120,8 @@ Public Class MiscTests
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.FrmCariHesapFisi.TxtFisNo, {New KeyEventArgs(Keys.Enter)})
         Assert.True(birKez > 0)
         Assert.Equal(birKez, eklenen)
+        ' the account the cash row was booked to comes back with it
+        Assert.Equal("100.01", F.FrmCariHesapFisi.ComboBox1.SelectedValue)
         TestOrtam.Cevaplar.Enqueue(DialogResult.No)
         F.FrmCariHesapFisi.Button1.PerformClick()
         Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
@@ -568,11 +572,13 @@ Public Class MiscTests
             p.Button1.PerformClick()
             Dim kod = CStr(TestDb.Deger("SELECT Cari_Kod FROM TBLCARI WHERE Telefon1='2125550000' AND Sirket_Kodu=@p0", TestDb.SirketKodu))
             Assert.Equal("CK1.00001", kod)
-            ' the same number again updates that customer instead of adding one
+            ' the same number again updates that customer instead of adding one, and what this form does not show stays
+            TestDb.Deger("UPDATE TBLCARI SET Vergi_Kimlik_No='1234567890', Hesap_Limiti=500, E_Fatura=1 WHERE Cari_Kod=@p0", kod)
             p.TextBox11.Text = "GUL SK. 7"
             p.Button1.PerformClick()
             Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLCARI WHERE Telefon1='2125550000'"))
             Assert.Equal("GUL SK. 7", TestDb.Deger("SELECT Adres FROM TBLCARI WHERE Cari_Kod=@p0", kod))
+            Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLCARI WHERE Cari_Kod=@p0 AND Vergi_Kimlik_No='1234567890' AND Hesap_Limiti=500 AND E_Fatura=1", kod))
             p.Close()
 
             ' a parked order of this customer

@@ -174,6 +174,11 @@ Public Class PosTests
         Dim se = SatisEkraniAc()
         Assert.True(se.Visible)
         Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLVARD WHERE Modul='HIZLI SATIS'")))
+        ' a quantity that is no number (typed before F12, or an empty keypad) is not taken: the scan sells one
+        se.TxtBarkod.Text = "ABC"
+        Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.F12))
+        Olay(se, "Button2_Click_1", se.Button2, EventArgs.Empty)
+        Olay(se, "MetroTile31_Click", se.BtnFiyatMiktarTamam, EventArgs.Empty)
         se.TxtBarkod.Text = "8690001"
         Olay(se, "TextBox1_KeyDown", se.TxtBarkod, New KeyEventArgs(Keys.Enter))
         ' the name search's button carries the stock code
@@ -205,6 +210,10 @@ Public Class PosTests
         Olay(se, "DataGridUrunArama_DoubleClick", se.DataGridUrunArama, EventArgs.Empty)
         Assert.Equal("ST2", se.DataGridSatis.Item("StokKodu", 0).Value)
         Assert.Equal("30,00", se.Label11.Text)
+        ' a search that finds nothing: a double-click on the empty list adds nothing
+        se.TxtUrunara.Text = "KIRAZ"
+        Olay(se, "DataGridUrunArama_DoubleClick", se.DataGridUrunArama, EventArgs.Empty)
+        Assert.Equal(1, se.DataGridSatis.Rows.Count)
     End Sub
 
     <Fact>
@@ -216,6 +225,11 @@ Public Class PosTests
         TestDb.Deger("UPDATE TBL_HSSABIT SET BekletmeListesiGoster=0") ' its tab leaves the screen; the stock lookups still work
         Dim se = SatisEkraniAc()
         IkiUrunSat(se)
+        ' the card's unit typed in lower case, which the screen's unit check takes: that line's stock leaves too
+        se.DataGridSatis.CurrentCell = se.DataGridSatis.Item("Birim", 0)
+        se.DataGridSatis.BeginEdit(True)
+        se.DataGridSatis.EditingControl.Text = "adet"
+        se.DataGridSatis.EndEdit()
         se.BtnOdemeAl.PerformClick()
         se.BtnOdemeAl_Nakit.PerformClick()
         se.DataGridOdemeler.Item("Alacak", 0).Value = "30"
@@ -249,6 +263,11 @@ Public Class PosTests
         se.BtnFisSonlandir.PerformClick()
         Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Hesap Limiti"))
         Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBL_HSGFIS")))
+        ' the refused sale leaves no live stock or cash rows, and its items stay on the screen
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE F=0")))
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLKASAISL WHERE F=0")))
+        Assert.Equal(2, se.DataGridSatis.Rows.Count)
+        se.DataGridSatis.Rows.Clear()
         ' no open balance and a limit of 40: the receipt of 42 alone goes past it
         TestDb.Deger("DELETE FROM TBLCARIHAR")
         TestDb.Deger("UPDATE TBLCARI SET Hesap_Limiti=40")
@@ -285,6 +304,22 @@ Public Class PosTests
     End Sub
 
     <Fact>
+    Public Sub Kilitli_musteriye_fis_bekletilemez_satirlar_ekranda_kalir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "813")
+        SatisKayitlari()
+        TestDb.Deger("UPDATE TBLCARI SET Kilit='Etkin' WHERE Cari_Kod='P001'")
+        Dim se = SatisEkraniAc()
+        IkiUrunSat(se)
+        se.BtnBeklet.PerformClick()
+        Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Kilitlenmiştir"))
+        Assert.Equal(2, se.DataGridSatis.Rows.Count)
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLHSBLIST WHERE F=0")))
+        Assert.Equal(0L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLSTHARK WHERE F=0")))
+    End Sub
+
+    <Fact>
     Public Sub Musteriye_fatura_kesilir()
         TestDb.Ac()
         TestOrtam.Basla()
@@ -292,6 +327,11 @@ Public Class PosTests
         SatisKayitlari()
         Dim se = SatisEkraniAc()
         IkiUrunSat(se)
+        ' the card's unit typed in lower case, which the screen's unit check takes: that line's stock leaves too
+        se.DataGridSatis.CurrentCell = se.DataGridSatis.Item("Birim", 0)
+        se.DataGridSatis.BeginEdit(True)
+        se.DataGridSatis.EditingControl.Text = "adet"
+        se.DataGridSatis.EndEdit()
         se.BtnOdemeAl.PerformClick()
         se.BtnOdemeAl_Nakit.PerformClick()
         se.BtnFatura.PerformClick()
@@ -336,10 +376,13 @@ Public Class PosTests
     Public Sub Kayitli_musterinin_kodu_faturada_degisince_hareketleri_yeni_koda_gecer()
         Dim se = KayitliMusteriyeFatura("Alıcı")
         Assert.Equal("C1", se.Fat_Txt_CariKod.Text)
+        TestDb.Deger("UPDATE TBLCARI SET Telefon1='03121234567', E_Posta='eski@ltd.com', Hesap_Limiti=500, Cari_Grup='TOPTAN', E_Fatura=1 WHERE Cari_Kod='C1'")
         se.Fat_Txt_CariKod.Text = "C2" : se.Fat_Txt_CariAdi.Text = "YENI LTD."
         se.BtnHizliCariKaydet.PerformClick()
         Assert.Equal("YENI LTD.", TestDb.Deger("SELECT Cari_Adi FROM TBLCARI WHERE Cari_Kod='C2'"))
         Assert.Equal("C2", TestDb.Deger("SELECT Cari_Kod FROM TBLCARIHAR WHERE Borc_Bakiye=10"))
+        ' what the invoice panel does not show stays as stored
+        Assert.Equal(1L, CLng(TestDb.Deger("SELECT COUNT(*) FROM TBLCARI WHERE Cari_Kod='C2' AND Telefon1='03121234567' AND E_Posta='eski@ltd.com' AND Hesap_Limiti=500 AND Cari_Grup='TOPTAN' AND E_Fatura=1")))
     End Sub
 
     <Fact>
@@ -474,6 +517,22 @@ Public Class PosTests
                      End Sub
         yenile(se.FLayoutSikKullanilanlar, Sub() Tikla(se.TabControl1))
         yenile(se.FLayoutTeraziUrunleri, Sub() se.TeraziUrunleriniGetir(1))
+    End Sub
+
+    <Fact>
+    Public Sub Sik_kullanilan_ve_terazi_resmine_yeniden_tiklaninca_satir_tutari_yuvarli_kdvli_fiyattan_gelir()
+        TestDb.Ac()
+        TestOrtam.Basla()
+        Yetkiler("801", "803", "805")
+        SatisKayitlari()
+        ' 9,99 with 8% VAT is 10,7892: a line is reckoned at 10,79
+        TestDb.Deger("UPDATE TBLSTOK SET Satis_Fiyati1=9.99, Kdv_Oran1=8, PLU_Tipi=2")
+        Dim se = SatisEkraniAc()
+        For Each t In {({"urunresmi_Click", "ST1"}), ({"teraziurunresmi_Click", "ST2"})}
+            Olay(se, t(0), New PictureBox With {.Tag = t(1)}, EventArgs.Empty)
+            Olay(se, t(0), New PictureBox With {.Tag = t(1)}, EventArgs.Empty)
+        Next
+        Assert.Equal({21.58D, 21.58D}, {CDec(se.DataGridSatis.Item("kdvli_tutar", 0).Value), CDec(se.DataGridSatis.Item("kdvli_tutar", 1).Value)})
     End Sub
 
     <Fact>

@@ -228,6 +228,9 @@ Public Class PurchaseTests
         Assert.Equal(60.0, CDbl(F.FrmAlimIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", 0).Value), 2)
         SalesTests.Birim_gidip_doner(F.FrmAlinanIadeIrsaliyesi.DataGridKalemler, AddressOf F.FrmAlinanIadeIrsaliyesi.BirimHesapla)
         Assert.Equal(60.0, CDbl(F.FrmAlinanIadeIrsaliyesi.DataGridKalemler.Item("Birim_Fiyat", 0).Value), 2)
+        SalesTests.Boyu_silinen_birime_gecer(F.FrmAlinanIadeFaturasi.DataGridKalemler, AddressOf F.FrmAlinanIadeFaturasi.BirimHesapla)
+        SalesTests.Boyu_silinen_birime_gecer(F.FrmAlimIrsaliyesi.DataGridKalemler, AddressOf F.FrmAlimIrsaliyesi.BirimHesapla)
+        SalesTests.Boyu_silinen_birime_gecer(F.FrmAlinanIadeIrsaliyesi.DataGridKalemler, AddressOf F.FrmAlinanIadeIrsaliyesi.BirimHesapla)
     End Sub
 
     ''' <summary>The waybill list in the main window (as FrmSatisFaturasi opens it), adding a waybill of this type.</summary>
@@ -497,14 +500,14 @@ Public Class PurchaseTests
         Assert.Equal(birKez, CDbl(g.Item("Puan", 0).Value))
     End Sub
 
-    <Fact>
-    Public Sub Birim_katsayisi_sifir_olan_kalem_sonraki_kalemlerin_stok_hareketini_kesmez()
+    <Theory, InlineData("0"), InlineData("NULL")>
+    Public Sub Birim_katsayisi_sifir_olan_kalem_sonraki_kalemlerin_stok_hareketini_kesmez(boy As String)
         Dim ana = AnaPencere("311", "312", "314", "315")
         For Each b In {"ADET", "KOLI"}
             TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES (@p0, @p0, '', @p1)", b, TestDb.SirketKodu)
         Next
-        ' ST1's box has no size entered on its card; each document takes ST1 in boxes, then ST2
-        TestDb.Deger("UPDATE TBLSTOK SET Birim2='KOLI', Birim2_Miktar=0 WHERE Stok_Kodu='ST1'")
+        ' ST1's box has no size entered on its card (0 or none at all); each document takes ST1 in boxes, then ST2
+        TestDb.Deger("UPDATE TBLSTOK SET Birim2='KOLI', Birim2_Miktar=" & boy & " WHERE Stok_Kodu='ST1'")
         IrsaliyeListesi(ana, "[17] ALIM IRSALIYESI")
         IrsaliyeListesi(ana, "[22] ALINAN IADE IRSALIYESI")
         ana.FaturalarToolStripMenuItem1.PerformClick()

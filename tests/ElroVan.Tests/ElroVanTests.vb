@@ -101,6 +101,22 @@ Public Class ElroVanTests
     End Sub
 
     <Fact>
+    Public Sub Sirket_karti_yeni_kullaniciya_kullanilmayan_kodu_verir()
+        TestOrtam.Basla()
+        Ac()
+        ' Users 1 and 3 are left (2 was deleted): the new company's user takes code 4, not 3 a second time.
+        Deger("INSERT INTO TBLKLLNC (Kullanici_kodu, Kullanici_Adi, Sirket_Kodu) VALUES ('3', 'KASIYER', @p0)", SirketKodu)
+        Dim f As New Form1
+        f.Show()
+        f.BtnYeni.PerformClick()
+        f.TxtSirket_Kodu.Text = "02"
+        f.TxtSirketAdi.Text = "IKINCI SIRKET"
+        f.BtnKaydet.PerformClick()
+        Assert.Equal("4", CStr(Deger("SELECT Kullanici_kodu FROM TBLKLLNC WHERE Sirket_Kodu='02'")))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Kullanicilar_kullaniciyi_ve_yetkilerini_kaydeder_ve_secince_gosterir()
         TestOrtam.Basla()
         Ac()
@@ -242,6 +258,11 @@ Public Class ElroVanTests
         f.BtnSil.PerformClick()
         Assert.Contains(TestOrtam.Mesajlar, Function(m) m.Contains("Yetkiniz Yoktur"))
         Assert.Equal(1, CInt(Deger("SELECT COUNT(*) FROM TBLIL")))
+        ' Yeni empties the district code too, so the next district is not saved with the last one's code.
+        f.BtnYeni.PerformClick()
+        f.cboxil.Text = "ŞANLIURFA" : f.TxtILKodu.Text = "63" : f.TxtIlce.Text = "HALİLİYE"
+        f.BtnKaydet.PerformClick()
+        Assert.Equal("", Deger("SELECT Ilce_Kodu FROM TBLIL WHERE Il_Kodu='63'"))
         f.Close()
 
         ' Reopened, the form shows the first row's district in the district box.
