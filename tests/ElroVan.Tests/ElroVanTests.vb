@@ -70,6 +70,8 @@ Public Class ElroVanTests
     Public Sub Sirket_karti_sirketi_ve_varsayilanlarini_kaydeder()
         TestOrtam.Basla()
         Ac()
+        ' Users 1 and 3 are left (2 was deleted): the new company's user takes code 4, not 3 a second time.
+        Deger("INSERT INTO TBLKLLNC (Kullanici_kodu, Kullanici_Adi, Sirket_Kodu) VALUES ('3', 'KASIYER', '09')")
         Dim f As New Form1
         f.Show()
         f.BtnYeni.PerformClick()
@@ -77,6 +79,7 @@ Public Class ElroVanTests
         f.TxtSirketAdi.Text = "IKINCI SIRKET"
         f.BtnKaydet.PerformClick()
         Assert.Equal("IKINCI SIRKET", Deger("SELECT Sirket_Adi FROM TBLSRKT WHERE Sirket_Kodu='02'"))
+        Assert.Equal("4", CStr(Deger("SELECT Kullanici_kodu FROM TBLKLLNC WHERE Sirket_Kodu='02'")))
         Assert.Equal(2, f.DataGridView1.RowCount)
         ' each design lists all its fields under the company's code, as the design form and the printouts read them
         Dim alanlar = Function(tur As String) CInt(Deger("SELECT COUNT(*) FROM TBLDZYNTXT WHERE Dizayn_Turu=@p0 AND Sirket_Kodu='02'", tur))
@@ -97,22 +100,6 @@ Public Class ElroVanTests
         f.TxtSirketAdi.Text = "UCUNCU SIRKET"
         Assert.Throws(Of SqlClient.SqlException)(Sub() f.BtnKaydet.PerformClick())
         Assert.Equal({0, 0, 0}, {CInt(Deger("SELECT COUNT(*) FROM TBLSRKT WHERE Sirket_Kodu='03'")), CInt(Deger("SELECT COUNT(*) FROM TBLDOV WHERE Sirket_Kodu='03'")), CInt(Deger("SELECT COUNT(*) FROM TBLNO WHERE Sirket_Kodu='03'"))})
-        f.Close()
-    End Sub
-
-    <Fact>
-    Public Sub Sirket_karti_yeni_kullaniciya_kullanilmayan_kodu_verir()
-        TestOrtam.Basla()
-        Ac()
-        ' Users 1 and 3 are left (2 was deleted): the new company's user takes code 4, not 3 a second time.
-        Deger("INSERT INTO TBLKLLNC (Kullanici_kodu, Kullanici_Adi, Sirket_Kodu) VALUES ('3', 'KASIYER', @p0)", SirketKodu)
-        Dim f As New Form1
-        f.Show()
-        f.BtnYeni.PerformClick()
-        f.TxtSirket_Kodu.Text = "02"
-        f.TxtSirketAdi.Text = "IKINCI SIRKET"
-        f.BtnKaydet.PerformClick()
-        Assert.Equal("4", CStr(Deger("SELECT Kullanici_kodu FROM TBLKLLNC WHERE Sirket_Kodu='02'")))
         f.Close()
     End Sub
 
