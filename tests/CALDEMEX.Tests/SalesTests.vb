@@ -287,12 +287,7 @@ Public Class SalesTests
             TestDb.Deger("INSERT INTO TBLSTBIRIM (Birim, Birim_Kodu, Aciklama, Sirket_Kodu) VALUES (@p0, @p0, '', @p1)", b, TestDb.SirketKodu)
         Next
         TestDb.Deger("UPDATE TBLSTOK SET Birim2_Miktar=12, Satis_Fiyati1=10")
-        Dim liste As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
-        liste.Show()
-        For Each tur In {"[16] SATIS IRSALIYESI", "[23] VERILEN IADE IRSALIYESI"}
-            liste.ComboBox1.Text = tur
-            liste.Ekle()
-        Next
+        Irsaliyeleri_ac()
         With CALDEMEX.My.MyProject.Forms
             For Each f As Form In {.FrmSatisIrsaliyesi, .FrmVerilenIadeIrsaliyesi}
                 ' a line with points ends with the points one pick of the box gives
@@ -317,12 +312,7 @@ Public Class SalesTests
         Dim liste = ListeAc()
         liste.ComboBox1.Text = "[06] VERILEN IADE FATURASI"
         liste.EkleToolStripMenuItem1.PerformClick()
-        Dim irsaliyeler As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
-        irsaliyeler.Show()
-        For Each tur In {"[16] SATIS IRSALIYESI", "[23] VERILEN IADE IRSALIYESI"}
-            irsaliyeler.ComboBox1.Text = tur
-            irsaliyeler.Ekle()
-        Next
+        Irsaliyeleri_ac()
         With CALDEMEX.My.MyProject.Forms
             For Each b In {Tuple.Create(Of Form, Action, String)(.FrmVerilenIadeFaturasi, AddressOf .FrmVerilenIadeFaturasi.Satirtoplamlarial, "SfBtnKaydet"),
                            Tuple.Create(Of Form, Action, String)(.FrmSatisIrsaliyesi, AddressOf .FrmSatisIrsaliyesi.Satirtoplamlarial, "BtnKaydet"),
@@ -350,6 +340,11 @@ Public Class SalesTests
             liste.ComboBox1.Text = tur
             liste.EkleToolStripMenuItem1.PerformClick()
         Next
+        Irsaliyeleri_ac()
+    End Sub
+
+    ''' <summary>Opens a new sales and issued return waybill from the waybill list.</summary>
+    Private Shared Sub Irsaliyeleri_ac()
         Dim irsaliyeler As FrmIrsaliyeler = CALDEMEX.My.MyProject.Forms.FrmIrsaliyeler
         irsaliyeler.Show()
         For Each tur In {"[16] SATIS IRSALIYESI", "[23] VERILEN IADE IRSALIYESI"}
