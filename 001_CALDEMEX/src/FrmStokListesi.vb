@@ -132,6 +132,7 @@ Public Class FrmStokListesi
         Barkod = Barkod.Replace("%", "[%]")
         Barkod = Barkod.Replace("_", "[_]")
         Barkod = Barkod.Replace("-", "[-]")
+        Barkod = Barkod.Replace("'", "''")
         ' Barcode is an exact match, unlike the LIKE searches for code, name and group. Each
         ' search replaces the whole RowFilter, so two searches never combine.
         MiktarliStokListesi.DefaultView.RowFilter = "Barkod ='" + Barkod + "'"
@@ -151,6 +152,7 @@ Public Class FrmStokListesi
         StokKodu = StokKodu.Replace("%", "[%]")
         StokKodu = StokKodu.Replace("_", "[_]")
         StokKodu = StokKodu.Replace("-", "[-]")
+        StokKodu = StokKodu.Replace("'", "''")
         ' The text is wrapped in % so the code can appear anywhere in Stok_Kodu.
         MiktarliStokListesi.DefaultView.RowFilter = "Stok_Kodu LIKE '%" + StokKodu + "%'"
         MiktarliStokListesi.DefaultView.Sort = " Stok_Adi ASC"
@@ -165,6 +167,7 @@ Public Class FrmStokListesi
         StokAdi = StokAdi.Replace("%", "[%]")
         StokAdi = StokAdi.Replace("_", "[_]")
         StokAdi = StokAdi.Replace("-", "[-]")
+        StokAdi = StokAdi.Replace("'", "''")
         MiktarliStokListesi.DefaultView.RowFilter = "Stok_Adi LIKE '%" + StokAdi + "%'"
         MiktarliStokListesi.DefaultView.Sort = " Stok_Adi ASC"
         bin.DataSource = MiktarliStokListesi
@@ -178,6 +181,7 @@ Public Class FrmStokListesi
         Uretici_Kodu = Uretici_Kodu.Replace("%", "[%]")
         Uretici_Kodu = Uretici_Kodu.Replace("_", "[_]")
         Uretici_Kodu = Uretici_Kodu.Replace("-", "[-]")
+        Uretici_Kodu = Uretici_Kodu.Replace("'", "''")
         ' Maker code is an exact match, and TextBox4 has no F10 pattern key.
         MiktarliStokListesi.DefaultView.RowFilter = "Uretici_Kodu= '" & Uretici_Kodu & "'"
         MiktarliStokListesi.DefaultView.Sort = " Stok_Adi ASC"
@@ -202,6 +206,7 @@ Public Class FrmStokListesi
         Grup = Grup.Replace("%", "[%]")
         Grup = Grup.Replace("_", "[_]")
         Grup = Grup.Replace("-", "[-]")
+        Grup = Grup.Replace("'", "''")
         MiktarliStokListesi.DefaultView.RowFilter = "Grup_Kodu LIKE '%" + Grup + "%'"
         MiktarliStokListesi.DefaultView.Sort = " Stok_Adi ASC"
         bin.DataSource = MiktarliStokListesi
@@ -215,6 +220,7 @@ Public Class FrmStokListesi
         Cariusta = Cariusta.Replace("%", "[%]")
         Cariusta = Cariusta.Replace("_", "[_]")
         Cariusta = Cariusta.Replace("-", "[-]")
+        Cariusta = Cariusta.Replace("'", "''")
         ' No sort is set here, so the rows keep the sort left by the previous search. The
         ' navigator is not rebound here either.
         MiktarliStokListesi.DefaultView.RowFilter = "Cari_Kod= '" & Cariusta & "'"

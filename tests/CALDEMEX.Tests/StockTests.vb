@@ -257,6 +257,32 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Stok_listesi_aramalari_kesme_ve_tire_iceren_kodlari_bulur()
+        Baslat()
+        Urun("A'1", "KIZ'IN SUTU", 10, "8691")
+        Urun("A-2", "SUT", 10, "869-2")
+        TestDb.Deger("UPDATE TBLSTOK SET Uretici_Kodu=@p0, Cari_Kod=@p1, Grup_Kodu=@p2 WHERE Stok_Kodu=@p3", "D'OR", "C'1", "G'1", "A'1")
+        TestDb.Deger("UPDATE TBLSTOK SET Uretici_Kodu=@p0, Cari_Kod=@p1 WHERE Stok_Kodu=@p2", "UR-2", "120-02", "A-2")
+        Dim liste = F.FrmStokListesi
+        liste.Show()
+        Dim kodlar = Function() liste.DataGridStoklar.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("Stok_Kodu").Value)).ToArray()
+        ' an apostrophe typed in any search box is searched for as typed
+        liste.TextBox1.Text = "A'"
+        Assert.Equal({"A'1"}, kodlar())
+        liste.TextBox2.Text = "KIZ'"
+        Assert.Equal({"A'1"}, kodlar())
+        liste.TextBox3.Text = "8691'"
+        Assert.Empty(kodlar())
+        liste.TextBox4.Text = "D'OR"
+        Assert.Equal({"A'1"}, kodlar())
+        liste.TextBox5.Text = "C'1"
+        Assert.Equal({"A'1"}, kodlar())
+        liste.TextBox8.Text = "G'"
+        Assert.Equal({"A'1"}, kodlar())
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Stok_karti_ad_aramasi_yazilan_adla_suzer()
         Baslat()
         Urun("A1", "SUT", 10)
