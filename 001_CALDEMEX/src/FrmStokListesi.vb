@@ -128,14 +128,16 @@ Public Class FrmStokListesi
     End Sub
     Public Sub BarkodKoduAra()
         Dim Barkod As String = TextBox3.Text
+        Barkod = Barkod.Replace("[", "[[]")
         Barkod = Barkod.Replace("*", "[*]")
         Barkod = Barkod.Replace("%", "[%]")
         Barkod = Barkod.Replace("_", "[_]")
         Barkod = Barkod.Replace("-", "[-]")
         Barkod = Barkod.Replace("'", "''")
-        ' Barcode is an exact match, unlike the LIKE searches for code, name and group. Each
-        ' search replaces the whole RowFilter, so two searches never combine.
-        MiktarliStokListesi.DefaultView.RowFilter = "Barkod ='" + Barkod + "'"
+        ' Barcode is an exact match (LIKE with no wildcard, which reads the bracketed characters
+        ' as themselves), unlike the %-wrapped searches for code, name and group. Each search
+        ' replaces the whole RowFilter, so two searches never combine.
+        MiktarliStokListesi.DefaultView.RowFilter = "Barkod LIKE '" + Barkod + "'"
         MiktarliStokListesi.DefaultView.Sort = " Stok_Adi ASC"
         ' Binding the table shows its DefaultView, so the filter and sort just set take effect in
         ' the grid.
@@ -177,13 +179,15 @@ Public Class FrmStokListesi
     End Sub
     Public Sub Uretici_Kodu()
         Dim Uretici_Kodu As String = TextBox4.Text
+        Uretici_Kodu = Uretici_Kodu.Replace("[", "[[]")
         Uretici_Kodu = Uretici_Kodu.Replace("*", "[*]")
         Uretici_Kodu = Uretici_Kodu.Replace("%", "[%]")
         Uretici_Kodu = Uretici_Kodu.Replace("_", "[_]")
         Uretici_Kodu = Uretici_Kodu.Replace("-", "[-]")
         Uretici_Kodu = Uretici_Kodu.Replace("'", "''")
-        ' Maker code is an exact match, and TextBox4 has no F10 pattern key.
-        MiktarliStokListesi.DefaultView.RowFilter = "Uretici_Kodu= '" & Uretici_Kodu & "'"
+        ' Maker code is an exact match, and TextBox4 has no F10 pattern key. LIKE with no
+        ' wildcard compares like =, and reads the bracketed characters as themselves.
+        MiktarliStokListesi.DefaultView.RowFilter = "Uretici_Kodu LIKE '" & Uretici_Kodu & "'"
         MiktarliStokListesi.DefaultView.Sort = " Stok_Adi ASC"
         bin.DataSource = MiktarliStokListesi
         BindingNavigator1.BindingSource = bin
