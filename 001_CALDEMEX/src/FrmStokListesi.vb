@@ -220,14 +220,16 @@ Public Class FrmStokListesi
     End Sub
     Public Sub CariKod()
         Dim Cariusta As String = TextBox5.Text
+        Cariusta = Cariusta.Replace("[", "[[]")
         Cariusta = Cariusta.Replace("*", "[*]")
         Cariusta = Cariusta.Replace("%", "[%]")
         Cariusta = Cariusta.Replace("_", "[_]")
         Cariusta = Cariusta.Replace("-", "[-]")
         Cariusta = Cariusta.Replace("'", "''")
         ' No sort is set here, so the rows keep the sort left by the previous search. The
-        ' navigator is not rebound here either.
-        MiktarliStokListesi.DefaultView.RowFilter = "Cari_Kod= '" & Cariusta & "'"
+        ' navigator is not rebound here either. LIKE with no wildcard is an exact match, as for
+        ' the maker code.
+        MiktarliStokListesi.DefaultView.RowFilter = "Cari_Kod LIKE '" & Cariusta & "'"
         bin.DataSource = MiktarliStokListesi
         DataGridStoklar.DataSource = bin
         DataGridStoklar.Refresh()

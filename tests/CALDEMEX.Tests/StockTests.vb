@@ -279,10 +279,12 @@ Public Class StockTests
         Assert.Equal({"A'1"}, kodlar())
         liste.TextBox8.Text = "G'"
         Assert.Equal({"A'1"}, kodlar())
-        ' a maker code or barcode with a hyphen is found by its exact text
+        ' a maker code, barcode or customer code with a hyphen is found by its exact text
         liste.TextBox4.Text = "UR-2"
         Assert.Equal({"A-2"}, kodlar())
         liste.TextBox3.Text = "869-2"
+        Assert.Equal({"A-2"}, kodlar())
+        liste.TextBox5.Text = "120-02"
         Assert.Equal({"A-2"}, kodlar())
         HataYok()
     End Sub
