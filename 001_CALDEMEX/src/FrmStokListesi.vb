@@ -148,8 +148,9 @@ Public Class FrmStokListesi
     End Sub
     Public Sub StokKoduAra()
         Dim StokKodu As String = TextBox1.Text
-        ' Bracketing makes * and % match themselves in the LIKE pattern below instead of acting as
-        ' wildcards.
+        ' Bracketing makes [, * and % match themselves in the LIKE pattern below instead of
+        ' opening a bracket or acting as wildcards.
+        StokKodu = StokKodu.Replace("[", "[[]")
         StokKodu = StokKodu.Replace("*", "[*]")
         StokKodu = StokKodu.Replace("%", "[%]")
         StokKodu = StokKodu.Replace("_", "[_]")
@@ -165,6 +166,7 @@ Public Class FrmStokListesi
     End Sub
     Public Sub StokAdiAra()
         Dim StokAdi As String = TextBox2.Text
+        StokAdi = StokAdi.Replace("[", "[[]")
         StokAdi = StokAdi.Replace("*", "[*]")
         StokAdi = StokAdi.Replace("%", "[%]")
         StokAdi = StokAdi.Replace("_", "[_]")
@@ -206,6 +208,7 @@ Public Class FrmStokListesi
     End Sub
     Public Sub Grup_KoduAra()
         Dim Grup As String = TextBox8.Text
+        Grup = Grup.Replace("[", "[[]")
         Grup = Grup.Replace("*", "[*]")
         Grup = Grup.Replace("%", "[%]")
         Grup = Grup.Replace("_", "[_]")

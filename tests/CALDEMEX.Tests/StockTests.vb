@@ -259,7 +259,7 @@ Public Class StockTests
     <Fact>
     Public Sub Stok_listesi_aramalari_kesme_ve_tire_iceren_kodlari_bulur()
         Baslat()
-        Urun("A'1", "KIZ'IN SUTU", 10, "8691")
+        Urun("A'1", "KIZ'IN SUTU [1L]", 10, "8691")
         Urun("A-2", "SUT", 10, "869-2")
         TestDb.Deger("UPDATE TBLSTOK SET Uretici_Kodu=@p0, Cari_Kod=@p1, Grup_Kodu=@p2 WHERE Stok_Kodu=@p3", "D'OR", "C'1", "G'1", "A'1")
         TestDb.Deger("UPDATE TBLSTOK SET Uretici_Kodu=@p0, Cari_Kod=@p1 WHERE Stok_Kodu=@p2", "UR-2", "120-02", "A-2")
@@ -278,6 +278,9 @@ Public Class StockTests
         liste.TextBox5.Text = "C'1"
         Assert.Equal({"A'1"}, kodlar())
         liste.TextBox8.Text = "G'"
+        Assert.Equal({"A'1"}, kodlar())
+        ' and so is a bracket
+        liste.TextBox2.Text = "[1L"
         Assert.Equal({"A'1"}, kodlar())
         ' a maker code, barcode or customer code with a hyphen is found by its exact text
         liste.TextBox4.Text = "UR-2"
