@@ -425,9 +425,11 @@ Public Class FrmStokListesi
     ''' <summary>
     ''' Dispatches on the hidden TextBox6, which the opening form sets to name itself. The text must
     ''' match one of the strings below exactly, Turkish letters included, or nothing is sent. Every
-    ''' branch reads the grid's current cell, so a row must be current.
+    ''' branch reads the grid's current cell, so with no current row (a search with no hits) nothing
+    ''' is sent.
     ''' </summary>
     Public Sub Gonder()
+        If DataGridStoklar.CurrentCell Is Nothing Then Exit Sub
         ' Inserts one empty row at the top of the label grid and fills it, so the latest pick is
         ' always row 0.
         If TextBox6.Text = "Coklu Raf Etiketi" Then

@@ -289,6 +289,11 @@ Public Class StockTests
         Assert.Equal({"A-2"}, kodlar())
         liste.TextBox5.Text = "120-02"
         Assert.Equal({"A-2"}, kodlar())
+        ' a search with no hits leaves no current row: Enter there sends nothing to the form that opened the list
+        liste.TextBox6.Text = "Kar Raporu"
+        liste.TextBox1.Text = "YOK"
+        liste.Gonder()
+        Assert.True(liste.Visible)
         HataYok()
     End Sub
 
