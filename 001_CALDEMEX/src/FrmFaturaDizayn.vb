@@ -196,6 +196,7 @@ Public Class FrmFaturaDizayn
         Dim DizaynTuru As String = Replace(ComboBox1.Text, "'", "''")
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", Ustfontadı)
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", Ustfontboyut)
+        If Ustfontboyut = 0 Then Ustfontboyut = 10
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", Ustfontstil)
         Select Case Ustfontstil
             Case "Kalın"
@@ -219,6 +220,7 @@ Public Class FrmFaturaDizayn
 
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", Altfontadı)
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", Altfontboyut)
+        If Altfontboyut = 0 Then Altfontboyut = 9
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='" & DizaynTuru & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", Altfontstil)
         Select Case Altfontstil
             Case "Kalın"

@@ -19,6 +19,7 @@ Partial Public Class FrmFaturalar
         Dim SirketKodu As String = Replace(FrmGiris.txtsubekodu.Text, "'", "''")
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "String_Deger", "", biczgel)
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Degeri", "0", Ana_Font_Boyut)
+        If Ana_Font_Boyut = 0 Then Ana_Font_Boyut = 10
         Dim sk As String
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "String_Deger", "", sk)
         Select Case sk
@@ -42,6 +43,7 @@ Partial Public Class FrmFaturalar
 
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "String_Deger", "", biczgel1)
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "Degeri", "0", Sabit_Font_Boyut)
+        If Sabit_Font_Boyut = 0 Then Sabit_Font_Boyut = 9
         Dim sk1 As String
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" + SirketKodu + "'", "String_Deger", "", sk1)
         Select Case sk1

@@ -99,6 +99,7 @@ Partial Public Class FrmSatisIrsaliyesi
         Dim SirketKodu As String = SqlMetni(FrmGiris.txtsubekodu.Text)
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", UstFontAdı)
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", UstFontBoyut)
+        If UstFontBoyut = 0 Then UstFontBoyut = 10
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", UstFontStil)
         ' A style text that matches no case leaves altStil at its default, FontStyle.Regular.
         ' altStil is the style passed to MainFont, and SartAltST the one passed to AltFont.
@@ -116,11 +117,12 @@ Partial Public Class FrmSatisIrsaliyesi
 
         End Select
 
-        ' Font requires a size above 0. The size comes from the 'Ust Font Boyut' row.
+        ' Font requires a size above 0. The size comes from the 'Ust Font Boyut' row, or is 10 when none is stored.
         Dim MainFont As New Drawing.Font(UstFontAdı, UstFontBoyut, altStil)
         '---------------------------------------------------------------------
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", AltFontAdı)
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", AltFontBoyut)
+        If AltFontBoyut = 0 Then AltFontBoyut = 9
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", AltFontStil)
         Select Case AltFontStil
             Case "Kalın"

@@ -80,6 +80,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
         Dim SirketKodu As String = Replace(FrmGiris.txtsubekodu.Text, "'", "''")
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", UFontAdı)
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", Udegisken63)
+        If Udegisken63 = 0 Then Udegisken63 = 10
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", Udegisken64)
 
         Select Case (Udegisken64)
@@ -110,6 +111,7 @@ Partial Public Class FrmVerilenFiyatFarkiFaturasi
 
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", Udegisken65)
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", Udegisken66)
+        If Udegisken66 = 0 Then Udegisken66 = 9
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", Udegisken67)
 
         Select Case (Udegisken67)

@@ -82,6 +82,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
         Dim SirketKodu As String = Replace(FrmGiris.txtsubekodu.Text, "'", "''")
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Ust Font Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", st1)
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Ust Font Boyut" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", Size1)
+        If Size1 = 0 Then Size1 = 10
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Ust Font Stil" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", strFont)
         If strFont = "Kalın" Then
             Style1 = System.Drawing.FontStyle.Bold
@@ -103,6 +104,7 @@ Partial Public Class FrmVerilenHizmetFaturasi
         Dim strFont1 As String
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Alt Font Adı" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", st)
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Alt Font Boyut" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", Size)
+        If Size = 0 Then Size = 9
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='" & "Alt Font Stil" & "' AND Dizayn_Turu='" & "FATURA" & "' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", strFont1)
         If strFont1 = "Kalın" Then
             Style = System.Drawing.FontStyle.Bold

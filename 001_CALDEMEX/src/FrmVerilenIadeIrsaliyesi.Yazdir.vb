@@ -91,6 +91,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", uf_font_adi)
         Dim uf_font_boyut As Integer
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", uf_font_boyut)
+        If uf_font_boyut = 0 Then uf_font_boyut = 10
         Dim uf_font_stil As String
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", uf_font_stil)
         Dim uf_stil As System.Drawing.FontStyle
@@ -113,6 +114,7 @@ Partial Public Class FrmVerilenIadeIrsaliyesi
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", af_font_adi)
         Dim af_font_boyut As Integer
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", af_font_boyut)
+        If af_font_boyut = 0 Then af_font_boyut = 9
         Dim af_font_stil As String
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='IRSALIYE' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", af_font_stil)
         Dim af_stil As System.Drawing.FontStyle

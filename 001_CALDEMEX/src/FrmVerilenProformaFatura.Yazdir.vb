@@ -97,6 +97,7 @@ Partial Public Class FrmVerilenProformaFatura
         Dim SirketKodu As String = Replace(FrmGiris.txtsubekodu.Text, "'", "''")
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", yazitip)
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", ayaryazi)
+        If ayaryazi = 0 Then ayaryazi = 10
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", styleyazi)
         If styleyazi = "Kalın" Then
             stil = FontStyle.Bold
@@ -119,6 +120,7 @@ Partial Public Class FrmVerilenProformaFatura
         Dim styleyazi1 As String
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", yazitip1)
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", "0", ayaryazi1)
+        If ayaryazi1 = 0 Then ayaryazi1 = 9
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", styleyazi1)
         If styleyazi1 = "Kalın" Then
             stil1 = FontStyle.Bold

@@ -75,6 +75,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", ustfontadi)
         Dim ustfontboyutu As Integer
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", 0, ustfontboyutu)
+        If ustfontboyutu = 0 Then ustfontboyutu = 10
         Dim ustfontstili As String
         Dim ustfontstil As FontStyle
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Ust Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", ustfontstili)
@@ -97,6 +98,7 @@ Partial Public Class FrmVerilenVadeFarkiFaturasi
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", altfontadi)
         Dim altfontboyutu As Integer
         anadeger_al("SELECT Degeri FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Boyut' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "Degeri", 0, altfontboyutu)
+        If altfontboyutu = 0 Then altfontboyutu = 9
         Dim altfontstili As String
         Dim altfontstil As FontStyle
         strdeger_al("SELECT String_Deger FROM TBLDZYNTXTSABIT WHERE Deger_Adi='Alt Font Stil' AND Dizayn_Turu='FATURA' AND Sirket_Kodu='" & SirketKodu & "'", "String_Deger", "", altfontstili)

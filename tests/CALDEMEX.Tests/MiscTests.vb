@@ -287,6 +287,14 @@ Public Class MiscTests
         d.DataGridView1.Item("X", 0).Value = 55
         d.Button1.PerformClick()
         Assert.Equal(55, CInt(TestDb.Deger("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu=@p0", TestDb.SirketKodu)))
+        ' the preview's page prints when a font size is not stored: FATURA has no 'Alt Font Boyut', IRSALIYE no sizes at all
+        For Each tur In {"FATURA", "IRSALIYE"}
+            d.ComboBox1.Text = tur
+            Using resim As New Drawing.Bitmap(850, 1100), g = Drawing.Graphics.FromImage(resim)
+                Dim alan As New Drawing.Rectangle(0, 0, 850, 1100)
+                Isle(d, "PrintDocument1_PrintPage", d.PrintDocument1, New Drawing.Printing.PrintPageEventArgs(g, alan, alan, Nothing))
+            End Using
+        Next
 
         Dim s = F.FrmFaturaDizaynSabit
         s.Show()
@@ -305,7 +313,7 @@ Public Class MiscTests
         Next
         Dim dizayn = F.FrmFaturaDizayn
         dizayn.Show()
-        ' the page as the preview prints it: an empty font size would stop it
+        ' the page as the preview prints it
         Using resim As New Drawing.Bitmap(850, 1100), g = Drawing.Graphics.FromImage(resim)
             Dim alan As New Drawing.Rectangle(0, 0, 850, 1100)
             Isle(dizayn, "PrintDocument1_PrintPage", dizayn.PrintDocument1, New Drawing.Printing.PrintPageEventArgs(g, alan, alan, Nothing))
