@@ -162,23 +162,24 @@ Public Class FrmCariHesapFisi
                 DataGridView3.Item("Batch_No", 0).Value = DataGridView1.Item("Batch_No", d).Value
             Next
             Dim deg As String
-            ' Matched on txtIslemNo.Text, which Fisi_Kasaya_Isle writes into Islem_No, for the
-            ' active row only; "" is returned when no row is found.
+            ' Matched on txtIslemNo.Text, which Fisi_Kasaya_Isle writes into Islem_No, for active
+            ' rows only; each line's row has the same account, and "" is returned when none is found.
             deg = Deger_Getir("SELECT Hesap_Kodu FROM TBLKASAISL WHERE Islem_No=@Islem_No AND F=0 AND Sirket_Kodu=@Sirket_Kodu", "Hesap_Kodu", "", Metin("@Islem_No", txtIslemNo.Text), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
             ComboBox1.SelectedValue = deg
             toplam_Al()
         End If
     End Sub
     ''' <summary>
-    ''' Writes a single TBLKASAISL row, built from grid row 0 only, for the cash types when a cash
-    ''' register is set. FrmKasaIslemleri is refreshed whenever a register is set, whatever the
+    ''' Writes a TBLKASAISL row for each grid line, for the cash types when a cash register is
+    ''' set. FrmKasaIslemleri is refreshed whenever a register is set, whatever the
     ''' type.
     ''' </summary>
     Public Sub Fisi_Kasaya_Isle()
         If TextBox12.Text <> "" Or TextBox11.Text <> "" Then
             If Trim(Me.Text) = "NAKIT TAHSILAT" Or Trim(Me.Text) = "NAKIT ODEME" Or Trim(Me.Text) = "TEDIYE MAKBUZU" Then
 
-
+                ' One register row per voucher line, as the lines are saved.
+                For i As Integer = 0 To DataGridView3.RowCount - 2
                 Dim SqlIslem As String = ("INSERT INTO [TBLKASAISL]            ([Tarih]          ,[Islem_No]         ,[Belge_No]        ,[Islem_Turu]       ,[Aciklama]      ,[K_Farki_D_Turu]     ,[Borc]    ,[Alacak]   ,[Tutar]  ,[Islem_Aciklamasi]  ,[Kasa_Kodu]  ,[Kasa_Adi]  ,[Hesap_Kodu]  ,[Sirket_Kodu]  ,[F]  ,[Kullanici]  ,[KayitTarihi])   VALUES         (@Tarih       ,@Islem_No      ,@Belge_No     ,@Islem_Turu    ,@Aciklama   ,@K_Farki_D_Turu  ,@Borc         ,@Alacak        ,@Tutar       ,@Islem_Aciklamasi      ,@Kasa_Kodu     ,@Kasa_Adi      ,@Hesap_Kodu    ,@Sirket_Kodu   ,@F   ,@Kullanici   ,@KayitTarihi)  ")
                 Dim IslemKaydet As New SqlCommand(SqlIslem, baglanti)
                 ' The formatted string keeps the time of day; the DateTime parameter converts it
@@ -187,17 +188,17 @@ Public Class FrmCariHesapFisi
                 IslemKaydet.Parameters.Add("@Islem_No", SqlDbType.VarChar, 50).Value = txtIslemNo.Text
                 IslemKaydet.Parameters.Add("@Belge_No", SqlDbType.VarChar, 50).Value = TxtFisNo.Text
                 IslemKaydet.Parameters.Add("@Islem_Turu", SqlDbType.VarChar, 50).Value = Me.Text
-                If DataGridView3.Item("Aciklama", 0).Value = Nothing Then
+                If DataGridView3.Item("Aciklama", i).Value = Nothing Then
                     IslemKaydet.Parameters.Add("@Aciklama", SqlDbType.VarChar, 250).Value = ""
                 Else
-                    IslemKaydet.Parameters.Add("@Aciklama", SqlDbType.VarChar, 250).Value = DataGridView3.Item("Aciklama", 0).Value
+                    IslemKaydet.Parameters.Add("@Aciklama", SqlDbType.VarChar, 250).Value = DataGridView3.Item("Aciklama", i).Value
                 End If
                 IslemKaydet.Parameters.Add("@K_Farki_D_Turu", SqlDbType.VarChar, 50).Value = ""
                 If Trim(Me.Text) = "NAKIT TAHSILAT" Then
                     ' The cash register mirrors the account line. A collection credited to the
                     ' account (grid Alacak) is a debit to the register. Example: Alacak 100
                     ' becomes register Borc 100, Alacak 0.
-                    IslemKaydet.Parameters.Add("@Borc", SqlDbType.Money).Value = DataGridView3.Item("Alacak", 0).Value
+                    IslemKaydet.Parameters.Add("@Borc", SqlDbType.Money).Value = DataGridView3.Item("Alacak", i).Value
                     IslemKaydet.Parameters.Add("@Alacak", SqlDbType.Money).Value = 0
                     IslemKaydet.Parameters.Add("@Tutar", SqlDbType.Money).Value = 0
                 End If
@@ -206,15 +207,15 @@ Public Class FrmCariHesapFisi
                 ' INSERT lacks those parameters.
                 If Trim(Me.Text) = "NAKIT ODEME" Then
                     IslemKaydet.Parameters.Add("@Borc", SqlDbType.Money).Value = 0
-                    IslemKaydet.Parameters.Add("@Alacak", SqlDbType.Money).Value = DataGridView3.Item("Borc", 0).Value
+                    IslemKaydet.Parameters.Add("@Alacak", SqlDbType.Money).Value = DataGridView3.Item("Borc", i).Value
                     IslemKaydet.Parameters.Add("@Tutar", SqlDbType.Money).Value = 0
                 End If
                 If Trim(Me.Text) = "TEDIYE MAKBUZU" Then
                     IslemKaydet.Parameters.Add("@Borc", SqlDbType.Money).Value = 0
-                    IslemKaydet.Parameters.Add("@Alacak", SqlDbType.Money).Value = DataGridView3.Item("Borc", 0).Value
+                    IslemKaydet.Parameters.Add("@Alacak", SqlDbType.Money).Value = DataGridView3.Item("Borc", i).Value
                     IslemKaydet.Parameters.Add("@Tutar", SqlDbType.Money).Value = 0
                 End If
-                IslemKaydet.Parameters.Add("@Islem_Aciklamasi", SqlDbType.VarChar, 250).Value = DataGridView3.Item("Cari_Adi", 0).Value
+                IslemKaydet.Parameters.Add("@Islem_Aciklamasi", SqlDbType.VarChar, 250).Value = DataGridView3.Item("Cari_Adi", i).Value
                 IslemKaydet.Parameters.Add("@Kasa_Kodu", SqlDbType.VarChar, 50).Value = TextBox12.Text
                 IslemKaydet.Parameters.Add("@Kasa_Adi", SqlDbType.VarChar, 50).Value = TextBox11.Text
                 If ComboBox1.SelectedValue <> Nothing Then
@@ -228,13 +229,14 @@ Public Class FrmCariHesapFisi
                 IslemKaydet.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
                 IslemKaydet.CommandType = CommandType.Text
                 IslemKaydet.ExecuteNonQuery()
+                Next i
             End If
             FrmKasaIslemleri.Yenile()
         End If
     End Sub
     ''' <summary>
     ''' Save order: permission 214, register check, voucher number, flagging of old rows, per-line
-    ''' inserts into TBLNAKIT and TBLCARIHAR, number record, register row, close. Each statement
+    ''' inserts into TBLNAKIT and TBLCARIHAR, number record, register rows, close. Each statement
     ''' commits on its own.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -490,7 +492,7 @@ Public Class FrmCariHesapFisi
                 ' wraps this save.
                 Numara_Kaydet(seri, kod1, ayrac, kod2, "CARI FIS NO", FrmGiris.txtsubekodu.Text)
             End If
-            ' Runs after the voucher lines so the register row is written last. Me.Close then
+            ' Runs after the voucher lines so the register rows are written last. Me.Close then
             ' triggers FormClosing, which refreshes FrmCariHesapFisleri.
             Fisi_Kasaya_Isle()
             Me.Close()

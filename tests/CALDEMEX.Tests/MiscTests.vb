@@ -93,20 +93,24 @@ Public Class MiscTests
         Dim fis = F.FrmCariHesapFisi
         Assert.Equal("K01", fis.TextBox12.Text)
         Dim g = fis.DataGridView3
-        Dim r = g.Rows.Add()
-        g.Item("Cari_Kodu", r).Value = "C001"
-        g.Item("Cari_Adi", r).Value = "ALICI TICARET"
-        For Each k In {"Borc", "Dovizli_Borc", "Dovizli_Alacak", "Tutar"}
-            g.Item(k, r).Value = 0
+        ' two lines: each reaches the cash register
+        For Each c In {"C001|ALICI TICARET|300", "C002|SATICI SANAYI|200"}
+            Dim p = c.Split("|"c)
+            Dim r = g.Rows.Add()
+            g.Item("Cari_Kodu", r).Value = p(0)
+            g.Item("Cari_Adi", r).Value = p(1)
+            For Each k In {"Borc", "Dovizli_Borc", "Dovizli_Alacak", "Tutar"}
+                g.Item(k, r).Value = 0
+            Next
+            g.Item("Alacak", r).Value = CDec(p(2))
         Next
-        g.Item("Alacak", r).Value = 300
         fis.ComboBox1.SelectedValue = "100.01"
         Dim fisNo = fis.TxtFisNo.Text
         Dim no = fis.txtIslemNo.Text
         fis.Button1.PerformClick()
-        Assert.Equal(300D, Sayi("SELECT Alacak FROM TBLNAKIT WHERE IslemNo=@p0 AND Fis_No=@p1 AND F=0", no, fisNo))
+        Assert.Equal(300D, Sayi("SELECT Alacak FROM TBLNAKIT WHERE IslemNo=@p0 AND Fis_No=@p1 AND Cari_Kodu='C001' AND F=0", no, fisNo))
         Assert.Equal(300D, Sayi("SELECT Alacak_Bakiye FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='C001' AND F=0", no))
-        Assert.Equal(300D, Sayi("SELECT Borc FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K01' AND F=0", no))
+        Assert.Equal(500D, Sayi("SELECT SUM(Borc) FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K01' AND F=0", no))
 
         ' the voucher opened again and saved with No to the continue question stays as it was
         liste.Yenile()
@@ -124,7 +128,7 @@ Public Class MiscTests
         Assert.Equal("100.01", F.FrmCariHesapFisi.ComboBox1.SelectedValue)
         TestOrtam.Cevaplar.Enqueue(DialogResult.No)
         F.FrmCariHesapFisi.Button1.PerformClick()
-        Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
+        Assert.Equal(2D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
 
         ' deleting the voucher from the list takes its cash row with it
         liste.Yenile()
