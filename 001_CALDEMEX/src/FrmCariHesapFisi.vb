@@ -235,8 +235,8 @@ Public Class FrmCariHesapFisi
         End If
     End Sub
     ''' <summary>
-    ''' Save order: permission 214, register check, voucher number, flagging of old rows, per-line
-    ''' inserts into TBLNAKIT and TBLCARIHAR, number record, register rows, close. Each statement
+    ''' Save order: permission 214, register check, transfer balance check, flagging of old rows,
+    ''' per-line inserts into TBLNAKIT and TBLCARIHAR, register rows, close. Each statement
     ''' commits on its own.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -268,13 +268,8 @@ Public Class FrmCariHesapFisi
                         End If
                     End If
                 End If
-                ' The number is fetched again at save for these non-cash types, even on a loaded
-                ' voucher, so an existing voucher of these types gets the newly fetched number.
-                ' Cash and card types keep the number set on load.
-                Numara_Getir("CARI FIS NO", FrmGiris.txtsubekodu.Text, seri, kod1, ayrac, kod2)
-                If TxtFisNo.Text <> seri & kod1 & ayrac & kod2 Then
-                    TxtFisNo.Text = seri & kod1 & ayrac & kod2
-                End If
+                ' As for the other types, a new voucher keeps the number Load reserved and a loaded
+                ' one keeps its own.
             End If
             If Label8.Text = "1" Then
                 Dim cev As Integer
@@ -486,12 +481,6 @@ Public Class FrmCariHesapFisi
                     CariHarKaydet2.ExecuteNonQuery()
                 End If
             Next i
-            If Trim(Me.Text) = "BORC DEKONTU" Or Trim(Me.Text) = "ALACAK DEKONTU" Or Trim(Me.Text) = "VIRMAN FISI" Or Trim(Me.Text) = "OZEL FIS" Or Trim(Me.Text) = "ACILIS FISI" Then
-                ' The number is recorded only after every row insert has run. An exception in the
-                ' loop leaves it unrecorded, but rows already inserted stay, since no transaction
-                ' wraps this save.
-                Numara_Kaydet(seri, kod1, ayrac, kod2, "CARI FIS NO", FrmGiris.txtsubekodu.Text)
-            End If
             ' Runs after the voucher lines so the register rows are written last. Me.Close then
             ' triggers FormClosing, which refreshes FrmCariHesapFisleri.
             Fisi_Kasaya_Isle()

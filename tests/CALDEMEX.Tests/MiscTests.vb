@@ -139,6 +139,36 @@ Public Class MiscTests
         Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLKASAISL WHERE Islem_No=@p0 AND F=0", no))
     End Sub
 
+    <Fact>
+    Public Sub Cari_fis_borc_dekontu_acildigi_numarayla_kaydedilir_ve_duzeltilince_numarasini_korur()
+        Baslat("213", "214", "215")
+        Dim liste = F.FrmCariHesapFisleri
+        liste.Show()
+        liste.ComboBox1.Text = "BORC DEKONTU"
+        liste.EkleToolStripMenuItem.PerformClick()
+        Dim fis = F.FrmCariHesapFisi
+        Dim g = fis.DataGridView3
+        Dim r = g.Rows.Add()
+        g.Item("Cari_Kodu", r).Value = "C002"
+        g.Item("Cari_Adi", r).Value = "SATICI SANAYI"
+        For Each k In {"Alacak", "Dovizli_Borc", "Dovizli_Alacak", "Tutar"}
+            g.Item(k, r).Value = 0
+        Next
+        g.Item("Borc", r).Value = 150
+        Dim fisNo = fis.TxtFisNo.Text
+        Dim no = fis.txtIslemNo.Text
+        fis.Button1.PerformClick()
+        Assert.Equal(fisNo, TestDb.Deger("SELECT Fis_No FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
+
+        ' opened again and saved, it keeps its number
+        liste.Yenile()
+        liste.DataGridView1.CurrentCell = liste.DataGridView1.Item("Fis_No", 0)
+        liste.InceleToolStripMenuItem.PerformClick()
+        F.FrmCariHesapFisi.Button1.PerformClick()
+        Assert.Equal(fisNo, TestDb.Deger("SELECT Fis_No FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
+        Assert.Equal(fisNo, TestDb.Deger("SELECT Fis_No FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", no))
+    End Sub
+
     ''' <summary>
     ''' The account list that comes up with a new voucher (its grid's CellEnter) writes the pick on the voucher's
     ''' first row, by Enter and, as Mono runs it, by a double-click, though Mono's grid has then no current cell.
