@@ -12,6 +12,8 @@ Public Class FrmCariHesapFisi
     Dim seri, kod1, ayrac, kod2 As String
     Dim yetki_sonuc As Boolean
     Dim islemno As String
+    ' The save's transaction, which Komut_Calistir and Deger_Getir also run their commands in.
+    Dim tran As SqlTransaction
     ''' <summary>
     ''' Shapes the layout for the voucher type, then loads the active rows for txtIslemNo into the
     ''' visible grid by way of the hidden DataGridView1.
@@ -236,8 +238,8 @@ Public Class FrmCariHesapFisi
     End Sub
     ''' <summary>
     ''' Save order: permission 214, register check, transfer balance check, flagging of old rows,
-    ''' per-line inserts into TBLNAKIT and TBLCARIHAR, register rows, close. Each statement
-    ''' commits on its own.
+    ''' per-line inserts into TBLNAKIT and TBLCARIHAR, register rows, close. The flagging and the
+    ''' inserts share one transaction, rolled back and rethrown on failure.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' This local hides the class field of the same name; only the local is set by
@@ -271,6 +273,7 @@ Public Class FrmCariHesapFisi
                 ' As for the other types, a new voucher keeps the number Load reserved and a loaded
                 ' one keeps its own.
             End If
+            Try
             If Label8.Text = "1" Then
                 Dim cev As Integer
                 cev = MsgBox("Uyarı : " & Chr(13) & "Kayıtlı Fis Uzerinde Islem Yapılacaktır. Devam Edilsin Mi?" & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Kasa\Hızlı Islem Fisi", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1 + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
@@ -278,13 +281,17 @@ Public Class FrmCariHesapFisi
                     ' Editing a loaded voucher flags its old rows F='1' in all three tables
                     ' instead of deleting them; loads read only F='0' rows. The flags key on
                     ' islemno from the loaded row, while the inserts below use txtIslemNo.Text.
-                    ' Answering No stops the save, so nothing is flagged or inserted.
+                    ' Answering No stops the save, so nothing is flagged or inserted. The flags and
+                    ' the inserts commit together, or not at all.
+                    tran = baglanti.BeginTransaction()
                     Komut_Calistir("UPDATE [TBLNAKIT]  SET [F] = '1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu", Metin("@IslemNo", islemno), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
                     Komut_Calistir("UPDATE [TBLCARIHAR]  SET [F] = '1' ,Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu", Metin("@Kullanici", FrmGiris.TxtKullaniciAdi.Text), Metin("@IslemNo", islemno), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
                     Komut_Calistir("UPDATE [TBLKASAISL]  SET [F] = '1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@Islem_No AND Sirket_Kodu=@Sirket_Kodu", Metin("@Kullanici", FrmGiris.TxtKullaniciAdi.Text), Metin("@Islem_No", islemno), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
                 Else
                     Exit Sub
                 End If
+            Else
+                tran = baglanti.BeginTransaction()
             End If
             Dim bind3 = New BindingSource
             Dim ds3 = New DataSet()
@@ -365,6 +372,7 @@ Public Class FrmCariHesapFisi
                 cariharkaydet1.Parameters.Add("@Kasa_Kodu", SqlDbType.VarChar, 50).Value = TextBox12.Text
                 cariharkaydet1.Parameters.Add("@Kasa_Adi", SqlDbType.VarChar, 50).Value = TextBox11.Text
                 cariharkaydet1.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
+                cariharkaydet1.Transaction = tran
                 cariharkaydet1.ExecuteNonQuery()
 
                 Dim binnakascariodemeic1 = New BindingSource
@@ -415,6 +423,7 @@ Public Class FrmCariHesapFisi
                         CariHarKaydet2.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
                         CariHarKaydet2.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
                         CariHarKaydet2.CommandType = CommandType.Text
+                        CariHarKaydet2.Transaction = tran
                         CariHarKaydet2.ExecuteNonQuery()
                     End If
                     If Trim(Me.Text) = "KREDI KARTI IADE FISI" Then
@@ -450,6 +459,7 @@ Public Class FrmCariHesapFisi
                         CariHarKaydet2.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
                         CariHarKaydet2.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
                         CariHarKaydet2.CommandType = CommandType.Text
+                        CariHarKaydet2.Transaction = tran
                         CariHarKaydet2.ExecuteNonQuery()
                     End If
 
@@ -478,11 +488,18 @@ Public Class FrmCariHesapFisi
                     CariHarKaydet2.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
                     CariHarKaydet2.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
                     CariHarKaydet2.CommandType = CommandType.Text
+                    CariHarKaydet2.Transaction = tran
                     CariHarKaydet2.ExecuteNonQuery()
                 End If
             Next i
-            ' Runs after the voucher lines so the register rows are written last. Me.Close then
-            ' triggers FormClosing, which refreshes FrmCariHesapFisleri.
+            tran.Commit()
+            Catch
+            If tran.Connection IsNot Nothing Then tran.Rollback()
+            Throw
+            End Try
+            ' Runs after the commit, so the register rows are written last and outside the
+            ' transaction, as the FrmKasaIslemleri refresh at its end reads on the same connection.
+            ' Me.Close then triggers FormClosing, which refreshes FrmCariHesapFisleri.
             Fisi_Kasaya_Isle()
             Me.Close()
         Else
@@ -1017,6 +1034,7 @@ Public Class FrmCariHesapFisi
     ''' </summary>
     Private Function Deger_Getir(sorgu As String, alan As String, varsayilan As String, ParamArray parametreler() As SqlParameter) As String
         Dim komut As New SqlCommand(sorgu, baglanti)
+        komut.Transaction = tran
         komut.Parameters.AddRange(parametreler)
         Dim tablo As New DataTable()
         Dim adaptor As New SqlDataAdapter(komut)
@@ -1027,11 +1045,12 @@ Public Class FrmCariHesapFisi
         Return varsayilan
     End Function
     ''' <summary>
-    ''' Runs outside any transaction. ExecuteNonQuery needs baglanti already open; Fill, used
+    ''' Runs in the save's transaction. ExecuteNonQuery needs baglanti already open; Fill, used
     ''' elsewhere, opens a closed connection itself.
     ''' </summary>
     Private Sub Komut_Calistir(sorgu As String, ParamArray parametreler() As SqlParameter)
         Dim komut As New SqlCommand(sorgu, baglanti)
+        komut.Transaction = tran
         komut.CommandType = CommandType.Text
         komut.Parameters.AddRange(parametreler)
         komut.ExecuteNonQuery()

@@ -169,6 +169,49 @@ Public Class MiscTests
         Assert.Equal(fisNo, TestDb.Deger("SELECT Fis_No FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", no))
     End Sub
 
+    <Fact>
+    Public Sub Cari_fis_duzeltilirken_bir_satir_kaydedilemezse_eski_fis_yerinde_kalir()
+        Baslat("213", "214", "215")
+        Dim liste = F.FrmCariHesapFisleri
+        liste.Show()
+        liste.ComboBox1.Text = "KUR FARKI FISI"
+        liste.EkleToolStripMenuItem.PerformClick()
+        Dim fis = F.FrmCariHesapFisi
+        Dim g = fis.DataGridView3
+        For Each c In {"C001|ALICI TICARET|100", "C002|SATICI SANAYI|40"}
+            Dim p = c.Split("|"c)
+            Dim r = g.Rows.Add()
+            g.Item("Cari_Kodu", r).Value = p(0)
+            g.Item("Cari_Adi", r).Value = p(1)
+            For Each k In {"Alacak", "Dovizli_Borc", "Dovizli_Alacak", "Tutar", "Kdv_Tutari"}
+                g.Item(k, r).Value = 0
+            Next
+            g.Item("Borc", r).Value = CDec(p(2))
+            g.Item("Kdv_Orani", r).Value = 18
+        Next
+        Dim no = fis.txtIslemNo.Text
+        fis.Button1.PerformClick()
+        Assert.Equal(2D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
+
+        ' opened again, a rate typed as "%20" on its second line stops the save: the voucher stays as it was
+        liste.Yenile()
+        liste.DataGridView1.CurrentCell = liste.DataGridView1.Item("Fis_No", 0)
+        liste.InceleToolStripMenuItem.PerformClick()
+        fis = F.FrmCariHesapFisi
+        fis.DataGridView3.Item("Kdv_Orani", 1).Value = "%20"
+        Assert.ThrowsAny(Of Exception)(Sub() fis.Button1.PerformClick())
+        Assert.Equal(140D, Sayi("SELECT SUM(Borc) FROM TBLNAKIT WHERE IslemNo=@p0 AND Kdv_Oranı=18 AND F=0", no))
+        Assert.Equal(140D, Sayi("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", no))
+        ' and, loaded again, saves once the rate is typed right
+        fis.Bul_Goster()
+        Assert.Equal("18", CStr(fis.DataGridView3.Item("Kdv_Orani", 1).Value))
+        fis.DataGridView3.Item("Kdv_Orani", 1).Value = "20"
+        fis.Button1.PerformClick()
+        Assert.Equal(2D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
+        Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND Kdv_Oranı=20 AND F=0", no))
+        Assert.Equal(140D, Sayi("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", no))
+    End Sub
+
     ''' <summary>
     ''' The account list that comes up with a new voucher (its grid's CellEnter) writes the pick on the voucher's
     ''' first row, by Enter and, as Mono runs it, by a double-click, though Mono's grid has then no current cell.
