@@ -237,8 +237,8 @@ Public Class FrmCariHesapFisi
         End If
     End Sub
     ''' <summary>
-    ''' Save order: permission 214, register check, transfer balance check, flagging of old rows,
-    ''' per-line inserts into TBLNAKIT and TBLCARIHAR, register rows, close. The flagging and the
+    ''' Save order: permission 214, register check, voucher number check, flagging of old rows,
+    ''' per-line inserts into TBLNAKIT and TBLCARIHAR, number record, register rows, close. The flagging and the
     ''' inserts share one transaction, rolled back and rethrown on failure.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -270,8 +270,9 @@ Public Class FrmCariHesapFisi
                         End If
                     End If
                 End If
-                ' As for the other types, a new voucher keeps the number Load reserved and a loaded
-                ' one keeps its own.
+                ' Load has reserved the number shown, and a loaded voucher keeps its own; the next
+                ' number is fetched only to see whether the one shown is still unreserved.
+                Numara_Getir("CARI FIS NO", FrmGiris.txtsubekodu.Text, seri, kod1, ayrac, kod2)
             End If
             Try
             If Label8.Text = "1" Then
@@ -497,6 +498,11 @@ Public Class FrmCariHesapFisi
             If tran.Connection IsNot Nothing Then tran.Rollback()
             Throw
             End Try
+            If Trim(Me.Text) = "BORC DEKONTU" Or Trim(Me.Text) = "ALACAK DEKONTU" Or Trim(Me.Text) = "VIRMAN FISI" Or Trim(Me.Text) = "OZEL FIS" Or Trim(Me.Text) = "ACILIS FISI" Then
+                ' The number is recorded after every row is saved, and only when the number shown
+                ' is still the next free one, so no number is taken twice.
+                If TxtFisNo.Text = seri & kod1 & ayrac & kod2 Then Numara_Kaydet(seri, kod1, ayrac, kod2, "CARI FIS NO", FrmGiris.txtsubekodu.Text)
+            End If
             ' Runs after the commit, so the register rows are written last and outside the
             ' transaction, as the FrmKasaIslemleri refresh at its end reads on the same connection.
             ' Me.Close then triggers FormClosing, which refreshes FrmCariHesapFisleri.
