@@ -486,7 +486,9 @@ Public Class FrmGrupStokListesi
         End If
     End Sub
     Sub UrunEtiketi_Hazırla(goruntu As String, kopyasayisi As Integer)
-        ' Product labels always use the current row. No fallback record is used here.
+        ' Product labels use the current row; with no current cell (an empty group) nothing is
+        ' printed, as in the stock card's product label.
+        If DataGridStoklar.CurrentCell Is Nothing Then Exit Sub
         Dim stokKodu As String = Convert.ToString(DataGridStoklar.Item("Stok_Kodu", DataGridStoklar.CurrentCell.RowIndex).Value)
         SQLQuery = "SELECT * FROM TBLSTOK  WHERE Stok_Kodu=@Stok_Kodu AND Sirket_Kodu=@Sirket_Kodu"
 

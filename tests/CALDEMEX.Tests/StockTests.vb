@@ -501,6 +501,35 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Grup_listesi_urun_etiketini_secili_urunle_yazdirir_bos_grupta_yazdirmaz()
+        Baslat()
+        Urun("A1", "SUT", 0, "8691111111111")
+        TestDb.Deger("INSERT INTO TBLSTGRUP (Grup_Kodu, Grup_Adi, Aciklama, Sirket_Kodu) VALUES ('G2', 'BOS', '', @p0)", TestDb.SirketKodu)
+        TestDb.Yetkiler("153")
+        Dim liste = F.FrmGrupStokListesi
+        liste.Show()
+        Dim dosya = IO.Path.Combine(Application.StartupPath, "raporlar", "UrunEtiketi.frx.print.txt")
+        liste.CboxGrupAdi.SelectedValue = "G1"
+        TestOrtam.Bekle(100)
+        IO.File.Delete(dosya)
+        TestOrtam.Girdiler.Enqueue("2")
+        liste.UrunEtiketiYazdırToolStripMenuItem1.PerformClick()
+        Dim metin = IO.File.ReadAllText(dosya)
+        Assert.Contains("Kopya: 2", metin)
+        Assert.Contains("8691111111111", metin)
+        ' an empty group has no current row: nothing is printed, and the menu doesn't crash
+        liste.CboxGrupAdi.SelectedValue = "G2"
+        TestOrtam.Bekle(100)
+        Assert.Null(liste.DataGridStoklar.CurrentCell)
+        IO.File.Delete(dosya)
+        TestOrtam.Girdiler.Enqueue("2")
+        liste.UrunEtiketiYazdırToolStripMenuItem1.PerformClick()
+        Assert.False(IO.File.Exists(dosya))
+        liste.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Excel_urun_aktarimi_ve_fiyat_guncellemesi()
         Baslat()
         Dim dosya = Xlsx(New Object() {"8691", "K1", "CAY", 7, "ADET", 20, 30, 45, "D1", "MERKEZ", "G2"},
