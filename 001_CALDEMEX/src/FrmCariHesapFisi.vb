@@ -12,6 +12,8 @@ Public Class FrmCariHesapFisi
     Dim seri, kod1, ayrac, kod2 As String
     Dim yetki_sonuc As Boolean
     Dim islemno As String
+    ' The save's transaction, which Komut_Calistir and Deger_Getir also run their commands in.
+    Dim tran As SqlTransaction
     ''' <summary>
     ''' Shapes the layout for the voucher type, then loads the active rows for txtIslemNo into the
     ''' visible grid by way of the hidden DataGridView1.
@@ -162,23 +164,24 @@ Public Class FrmCariHesapFisi
                 DataGridView3.Item("Batch_No", 0).Value = DataGridView1.Item("Batch_No", d).Value
             Next
             Dim deg As String
-            ' Matched on txtIslemNo.Text, which Fisi_Kasaya_Isle writes into Islem_No, for the
-            ' active row only; "" is returned when no row is found.
+            ' Matched on txtIslemNo.Text, which Fisi_Kasaya_Isle writes into Islem_No, for active
+            ' rows only; each line's row has the same account, and "" is returned when none is found.
             deg = Deger_Getir("SELECT Hesap_Kodu FROM TBLKASAISL WHERE Islem_No=@Islem_No AND F=0 AND Sirket_Kodu=@Sirket_Kodu", "Hesap_Kodu", "", Metin("@Islem_No", txtIslemNo.Text), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
             ComboBox1.SelectedValue = deg
             toplam_Al()
         End If
     End Sub
     ''' <summary>
-    ''' Writes a single TBLKASAISL row, built from grid row 0 only, for the cash types when a cash
-    ''' register is set. FrmKasaIslemleri is refreshed whenever a register is set, whatever the
+    ''' Writes a TBLKASAISL row for each grid line, for the cash types when a cash register is
+    ''' set. FrmKasaIslemleri is refreshed whenever a register is set, whatever the
     ''' type.
     ''' </summary>
     Public Sub Fisi_Kasaya_Isle()
         If TextBox12.Text <> "" Or TextBox11.Text <> "" Then
             If Trim(Me.Text) = "NAKIT TAHSILAT" Or Trim(Me.Text) = "NAKIT ODEME" Or Trim(Me.Text) = "TEDIYE MAKBUZU" Then
 
-
+                ' One register row per voucher line, as the lines are saved.
+                For i As Integer = 0 To DataGridView3.RowCount - 2
                 Dim SqlIslem As String = ("INSERT INTO [TBLKASAISL]            ([Tarih]          ,[Islem_No]         ,[Belge_No]        ,[Islem_Turu]       ,[Aciklama]      ,[K_Farki_D_Turu]     ,[Borc]    ,[Alacak]   ,[Tutar]  ,[Islem_Aciklamasi]  ,[Kasa_Kodu]  ,[Kasa_Adi]  ,[Hesap_Kodu]  ,[Sirket_Kodu]  ,[F]  ,[Kullanici]  ,[KayitTarihi])   VALUES         (@Tarih       ,@Islem_No      ,@Belge_No     ,@Islem_Turu    ,@Aciklama   ,@K_Farki_D_Turu  ,@Borc         ,@Alacak        ,@Tutar       ,@Islem_Aciklamasi      ,@Kasa_Kodu     ,@Kasa_Adi      ,@Hesap_Kodu    ,@Sirket_Kodu   ,@F   ,@Kullanici   ,@KayitTarihi)  ")
                 Dim IslemKaydet As New SqlCommand(SqlIslem, baglanti)
                 ' The formatted string keeps the time of day; the DateTime parameter converts it
@@ -187,17 +190,17 @@ Public Class FrmCariHesapFisi
                 IslemKaydet.Parameters.Add("@Islem_No", SqlDbType.VarChar, 50).Value = txtIslemNo.Text
                 IslemKaydet.Parameters.Add("@Belge_No", SqlDbType.VarChar, 50).Value = TxtFisNo.Text
                 IslemKaydet.Parameters.Add("@Islem_Turu", SqlDbType.VarChar, 50).Value = Me.Text
-                If DataGridView3.Item("Aciklama", 0).Value = Nothing Then
+                If DataGridView3.Item("Aciklama", i).Value = Nothing Then
                     IslemKaydet.Parameters.Add("@Aciklama", SqlDbType.VarChar, 250).Value = ""
                 Else
-                    IslemKaydet.Parameters.Add("@Aciklama", SqlDbType.VarChar, 250).Value = DataGridView3.Item("Aciklama", 0).Value
+                    IslemKaydet.Parameters.Add("@Aciklama", SqlDbType.VarChar, 250).Value = DataGridView3.Item("Aciklama", i).Value
                 End If
                 IslemKaydet.Parameters.Add("@K_Farki_D_Turu", SqlDbType.VarChar, 50).Value = ""
                 If Trim(Me.Text) = "NAKIT TAHSILAT" Then
                     ' The cash register mirrors the account line. A collection credited to the
                     ' account (grid Alacak) is a debit to the register. Example: Alacak 100
                     ' becomes register Borc 100, Alacak 0.
-                    IslemKaydet.Parameters.Add("@Borc", SqlDbType.Money).Value = DataGridView3.Item("Alacak", 0).Value
+                    IslemKaydet.Parameters.Add("@Borc", SqlDbType.Money).Value = DataGridView3.Item("Alacak", i).Value
                     IslemKaydet.Parameters.Add("@Alacak", SqlDbType.Money).Value = 0
                     IslemKaydet.Parameters.Add("@Tutar", SqlDbType.Money).Value = 0
                 End If
@@ -206,15 +209,15 @@ Public Class FrmCariHesapFisi
                 ' INSERT lacks those parameters.
                 If Trim(Me.Text) = "NAKIT ODEME" Then
                     IslemKaydet.Parameters.Add("@Borc", SqlDbType.Money).Value = 0
-                    IslemKaydet.Parameters.Add("@Alacak", SqlDbType.Money).Value = DataGridView3.Item("Borc", 0).Value
+                    IslemKaydet.Parameters.Add("@Alacak", SqlDbType.Money).Value = DataGridView3.Item("Borc", i).Value
                     IslemKaydet.Parameters.Add("@Tutar", SqlDbType.Money).Value = 0
                 End If
                 If Trim(Me.Text) = "TEDIYE MAKBUZU" Then
                     IslemKaydet.Parameters.Add("@Borc", SqlDbType.Money).Value = 0
-                    IslemKaydet.Parameters.Add("@Alacak", SqlDbType.Money).Value = DataGridView3.Item("Borc", 0).Value
+                    IslemKaydet.Parameters.Add("@Alacak", SqlDbType.Money).Value = DataGridView3.Item("Borc", i).Value
                     IslemKaydet.Parameters.Add("@Tutar", SqlDbType.Money).Value = 0
                 End If
-                IslemKaydet.Parameters.Add("@Islem_Aciklamasi", SqlDbType.VarChar, 250).Value = DataGridView3.Item("Cari_Adi", 0).Value
+                IslemKaydet.Parameters.Add("@Islem_Aciklamasi", SqlDbType.VarChar, 250).Value = DataGridView3.Item("Cari_Adi", i).Value
                 IslemKaydet.Parameters.Add("@Kasa_Kodu", SqlDbType.VarChar, 50).Value = TextBox12.Text
                 IslemKaydet.Parameters.Add("@Kasa_Adi", SqlDbType.VarChar, 50).Value = TextBox11.Text
                 If ComboBox1.SelectedValue <> Nothing Then
@@ -228,14 +231,15 @@ Public Class FrmCariHesapFisi
                 IslemKaydet.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
                 IslemKaydet.CommandType = CommandType.Text
                 IslemKaydet.ExecuteNonQuery()
+                Next i
             End If
             FrmKasaIslemleri.Yenile()
         End If
     End Sub
     ''' <summary>
-    ''' Save order: permission 214, register check, voucher number, flagging of old rows, per-line
-    ''' inserts into TBLNAKIT and TBLCARIHAR, number record, register row, close. Each statement
-    ''' commits on its own.
+    ''' Save order: permission 214, register check, voucher number check, flagging of old rows,
+    ''' per-line inserts into TBLNAKIT and TBLCARIHAR, number record, register rows, close. The flagging and the
+    ''' inserts share one transaction, rolled back and rethrown on failure.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' This local hides the class field of the same name; only the local is set by
@@ -266,14 +270,11 @@ Public Class FrmCariHesapFisi
                         End If
                     End If
                 End If
-                ' The number is fetched again at save for these non-cash types, even on a loaded
-                ' voucher, so an existing voucher of these types gets the newly fetched number.
-                ' Cash and card types keep the number set on load.
+                ' Load has reserved the number shown, and a loaded voucher keeps its own; the next
+                ' number is fetched only to see whether the one shown is still unreserved.
                 Numara_Getir("CARI FIS NO", FrmGiris.txtsubekodu.Text, seri, kod1, ayrac, kod2)
-                If TxtFisNo.Text <> seri & kod1 & ayrac & kod2 Then
-                    TxtFisNo.Text = seri & kod1 & ayrac & kod2
-                End If
             End If
+            Try
             If Label8.Text = "1" Then
                 Dim cev As Integer
                 cev = MsgBox("Uyarı : " & Chr(13) & "Kayıtlı Fis Uzerinde Islem Yapılacaktır. Devam Edilsin Mi?" & Chr(13) & "Dizin : " & Chr(13) & Application.ExecutablePath & Chr(13) & "Gecerli Modul : Kasa\Hızlı Islem Fisi", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton1 + MsgBoxStyle.MsgBoxHelp, "© Cyletix Yazılım")
@@ -281,13 +282,17 @@ Public Class FrmCariHesapFisi
                     ' Editing a loaded voucher flags its old rows F='1' in all three tables
                     ' instead of deleting them; loads read only F='0' rows. The flags key on
                     ' islemno from the loaded row, while the inserts below use txtIslemNo.Text.
-                    ' Answering No stops the save, so nothing is flagged or inserted.
+                    ' Answering No stops the save, so nothing is flagged or inserted. The flags and
+                    ' the inserts commit together, or not at all.
+                    tran = baglanti.BeginTransaction()
                     Komut_Calistir("UPDATE [TBLNAKIT]  SET [F] = '1' WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu", Metin("@IslemNo", islemno), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
                     Komut_Calistir("UPDATE [TBLCARIHAR]  SET [F] = '1' ,Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE IslemNo=@IslemNo AND Sirket_Kodu=@Sirket_Kodu", Metin("@Kullanici", FrmGiris.TxtKullaniciAdi.Text), Metin("@IslemNo", islemno), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
                     Komut_Calistir("UPDATE [TBLKASAISL]  SET [F] = '1',Kullanici=@Kullanici,KayitTarihi=GETDATE() WHERE Islem_No=@Islem_No AND Sirket_Kodu=@Sirket_Kodu", Metin("@Kullanici", FrmGiris.TxtKullaniciAdi.Text), Metin("@Islem_No", islemno), Metin("@Sirket_Kodu", FrmGiris.txtsubekodu.Text))
                 Else
                     Exit Sub
                 End If
+            Else
+                tran = baglanti.BeginTransaction()
             End If
             Dim bind3 = New BindingSource
             Dim ds3 = New DataSet()
@@ -368,6 +373,7 @@ Public Class FrmCariHesapFisi
                 cariharkaydet1.Parameters.Add("@Kasa_Kodu", SqlDbType.VarChar, 50).Value = TextBox12.Text
                 cariharkaydet1.Parameters.Add("@Kasa_Adi", SqlDbType.VarChar, 50).Value = TextBox11.Text
                 cariharkaydet1.Parameters.Add("@F", SqlDbType.TinyInt).Value = 0
+                cariharkaydet1.Transaction = tran
                 cariharkaydet1.ExecuteNonQuery()
 
                 Dim binnakascariodemeic1 = New BindingSource
@@ -418,6 +424,7 @@ Public Class FrmCariHesapFisi
                         CariHarKaydet2.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
                         CariHarKaydet2.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
                         CariHarKaydet2.CommandType = CommandType.Text
+                        CariHarKaydet2.Transaction = tran
                         CariHarKaydet2.ExecuteNonQuery()
                     End If
                     If Trim(Me.Text) = "KREDI KARTI IADE FISI" Then
@@ -453,6 +460,7 @@ Public Class FrmCariHesapFisi
                         CariHarKaydet2.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
                         CariHarKaydet2.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
                         CariHarKaydet2.CommandType = CommandType.Text
+                        CariHarKaydet2.Transaction = tran
                         CariHarKaydet2.ExecuteNonQuery()
                     End If
 
@@ -481,17 +489,23 @@ Public Class FrmCariHesapFisi
                     CariHarKaydet2.Parameters.Add("@Kullanici", SqlDbType.VarChar, 250).Value = FrmGiris.TxtKullaniciAdi.Text
                     CariHarKaydet2.Parameters.Add("@KayitTarihi", SqlDbType.DateTime).Value = Now
                     CariHarKaydet2.CommandType = CommandType.Text
+                    CariHarKaydet2.Transaction = tran
                     CariHarKaydet2.ExecuteNonQuery()
                 End If
             Next i
+            tran.Commit()
+            Catch
+            If tran.Connection IsNot Nothing Then tran.Rollback()
+            Throw
+            End Try
             If Trim(Me.Text) = "BORC DEKONTU" Or Trim(Me.Text) = "ALACAK DEKONTU" Or Trim(Me.Text) = "VIRMAN FISI" Or Trim(Me.Text) = "OZEL FIS" Or Trim(Me.Text) = "ACILIS FISI" Then
-                ' The number is recorded only after every row insert has run. An exception in the
-                ' loop leaves it unrecorded, but rows already inserted stay, since no transaction
-                ' wraps this save.
-                Numara_Kaydet(seri, kod1, ayrac, kod2, "CARI FIS NO", FrmGiris.txtsubekodu.Text)
+                ' The number is recorded after every row is saved, and only when the number shown
+                ' is still the next free one, so no number is taken twice.
+                If TxtFisNo.Text = seri & kod1 & ayrac & kod2 Then Numara_Kaydet(seri, kod1, ayrac, kod2, "CARI FIS NO", FrmGiris.txtsubekodu.Text)
             End If
-            ' Runs after the voucher lines so the register row is written last. Me.Close then
-            ' triggers FormClosing, which refreshes FrmCariHesapFisleri.
+            ' Runs after the commit, so the register rows are written last and outside the
+            ' transaction, as the FrmKasaIslemleri refresh at its end reads on the same connection.
+            ' Me.Close then triggers FormClosing, which refreshes FrmCariHesapFisleri.
             Fisi_Kasaya_Isle()
             Me.Close()
         Else
@@ -1026,6 +1040,7 @@ Public Class FrmCariHesapFisi
     ''' </summary>
     Private Function Deger_Getir(sorgu As String, alan As String, varsayilan As String, ParamArray parametreler() As SqlParameter) As String
         Dim komut As New SqlCommand(sorgu, baglanti)
+        komut.Transaction = tran
         komut.Parameters.AddRange(parametreler)
         Dim tablo As New DataTable()
         Dim adaptor As New SqlDataAdapter(komut)
@@ -1036,11 +1051,12 @@ Public Class FrmCariHesapFisi
         Return varsayilan
     End Function
     ''' <summary>
-    ''' Runs outside any transaction. ExecuteNonQuery needs baglanti already open; Fill, used
+    ''' Runs in the save's transaction. ExecuteNonQuery needs baglanti already open; Fill, used
     ''' elsewhere, opens a closed connection itself.
     ''' </summary>
     Private Sub Komut_Calistir(sorgu As String, ParamArray parametreler() As SqlParameter)
         Dim komut As New SqlCommand(sorgu, baglanti)
+        komut.Transaction = tran
         komut.CommandType = CommandType.Text
         komut.Parameters.AddRange(parametreler)
         komut.ExecuteNonQuery()

@@ -128,13 +128,16 @@ Public Class FrmStokListesi
     End Sub
     Public Sub BarkodKoduAra()
         Dim Barkod As String = TextBox3.Text
+        Barkod = Barkod.Replace("[", "[[]")
         Barkod = Barkod.Replace("*", "[*]")
         Barkod = Barkod.Replace("%", "[%]")
         Barkod = Barkod.Replace("_", "[_]")
         Barkod = Barkod.Replace("-", "[-]")
-        ' Barcode is an exact match, unlike the LIKE searches for code, name and group. Each
-        ' search replaces the whole RowFilter, so two searches never combine.
-        MiktarliStokListesi.DefaultView.RowFilter = "Barkod ='" + Barkod + "'"
+        Barkod = Barkod.Replace("'", "''")
+        ' Barcode is an exact match (LIKE with no wildcard, which reads the bracketed characters
+        ' as themselves), unlike the %-wrapped searches for code, name and group. Each search
+        ' replaces the whole RowFilter, so two searches never combine.
+        MiktarliStokListesi.DefaultView.RowFilter = "Barkod LIKE '" + Barkod + "'"
         MiktarliStokListesi.DefaultView.Sort = " Stok_Adi ASC"
         ' Binding the table shows its DefaultView, so the filter and sort just set take effect in
         ' the grid.
@@ -145,12 +148,14 @@ Public Class FrmStokListesi
     End Sub
     Public Sub StokKoduAra()
         Dim StokKodu As String = TextBox1.Text
-        ' Bracketing makes * and % match themselves in the LIKE pattern below instead of acting as
-        ' wildcards.
+        ' Bracketing makes [, * and % match themselves in the LIKE pattern below instead of
+        ' opening a bracket or acting as wildcards.
+        StokKodu = StokKodu.Replace("[", "[[]")
         StokKodu = StokKodu.Replace("*", "[*]")
         StokKodu = StokKodu.Replace("%", "[%]")
         StokKodu = StokKodu.Replace("_", "[_]")
         StokKodu = StokKodu.Replace("-", "[-]")
+        StokKodu = StokKodu.Replace("'", "''")
         ' The text is wrapped in % so the code can appear anywhere in Stok_Kodu.
         MiktarliStokListesi.DefaultView.RowFilter = "Stok_Kodu LIKE '%" + StokKodu + "%'"
         MiktarliStokListesi.DefaultView.Sort = " Stok_Adi ASC"
@@ -161,10 +166,12 @@ Public Class FrmStokListesi
     End Sub
     Public Sub StokAdiAra()
         Dim StokAdi As String = TextBox2.Text
+        StokAdi = StokAdi.Replace("[", "[[]")
         StokAdi = StokAdi.Replace("*", "[*]")
         StokAdi = StokAdi.Replace("%", "[%]")
         StokAdi = StokAdi.Replace("_", "[_]")
         StokAdi = StokAdi.Replace("-", "[-]")
+        StokAdi = StokAdi.Replace("'", "''")
         MiktarliStokListesi.DefaultView.RowFilter = "Stok_Adi LIKE '%" + StokAdi + "%'"
         MiktarliStokListesi.DefaultView.Sort = " Stok_Adi ASC"
         bin.DataSource = MiktarliStokListesi
@@ -174,12 +181,15 @@ Public Class FrmStokListesi
     End Sub
     Public Sub Uretici_Kodu()
         Dim Uretici_Kodu As String = TextBox4.Text
+        Uretici_Kodu = Uretici_Kodu.Replace("[", "[[]")
         Uretici_Kodu = Uretici_Kodu.Replace("*", "[*]")
         Uretici_Kodu = Uretici_Kodu.Replace("%", "[%]")
         Uretici_Kodu = Uretici_Kodu.Replace("_", "[_]")
         Uretici_Kodu = Uretici_Kodu.Replace("-", "[-]")
-        ' Maker code is an exact match, and TextBox4 has no F10 pattern key.
-        MiktarliStokListesi.DefaultView.RowFilter = "Uretici_Kodu= '" & Uretici_Kodu & "'"
+        Uretici_Kodu = Uretici_Kodu.Replace("'", "''")
+        ' Maker code is an exact match, and TextBox4 has no F10 pattern key. LIKE with no
+        ' wildcard compares like =, and reads the bracketed characters as themselves.
+        MiktarliStokListesi.DefaultView.RowFilter = "Uretici_Kodu LIKE '" & Uretici_Kodu & "'"
         MiktarliStokListesi.DefaultView.Sort = " Stok_Adi ASC"
         bin.DataSource = MiktarliStokListesi
         BindingNavigator1.BindingSource = bin
@@ -198,10 +208,12 @@ Public Class FrmStokListesi
     End Sub
     Public Sub Grup_KoduAra()
         Dim Grup As String = TextBox8.Text
+        Grup = Grup.Replace("[", "[[]")
         Grup = Grup.Replace("*", "[*]")
         Grup = Grup.Replace("%", "[%]")
         Grup = Grup.Replace("_", "[_]")
         Grup = Grup.Replace("-", "[-]")
+        Grup = Grup.Replace("'", "''")
         MiktarliStokListesi.DefaultView.RowFilter = "Grup_Kodu LIKE '%" + Grup + "%'"
         MiktarliStokListesi.DefaultView.Sort = " Stok_Adi ASC"
         bin.DataSource = MiktarliStokListesi
@@ -211,13 +223,16 @@ Public Class FrmStokListesi
     End Sub
     Public Sub CariKod()
         Dim Cariusta As String = TextBox5.Text
+        Cariusta = Cariusta.Replace("[", "[[]")
         Cariusta = Cariusta.Replace("*", "[*]")
         Cariusta = Cariusta.Replace("%", "[%]")
         Cariusta = Cariusta.Replace("_", "[_]")
         Cariusta = Cariusta.Replace("-", "[-]")
+        Cariusta = Cariusta.Replace("'", "''")
         ' No sort is set here, so the rows keep the sort left by the previous search. The
-        ' navigator is not rebound here either.
-        MiktarliStokListesi.DefaultView.RowFilter = "Cari_Kod= '" & Cariusta & "'"
+        ' navigator is not rebound here either. LIKE with no wildcard is an exact match, as for
+        ' the maker code.
+        MiktarliStokListesi.DefaultView.RowFilter = "Cari_Kod LIKE '" & Cariusta & "'"
         bin.DataSource = MiktarliStokListesi
         DataGridStoklar.DataSource = bin
         DataGridStoklar.Refresh()
@@ -410,9 +425,11 @@ Public Class FrmStokListesi
     ''' <summary>
     ''' Dispatches on the hidden TextBox6, which the opening form sets to name itself. The text must
     ''' match one of the strings below exactly, Turkish letters included, or nothing is sent. Every
-    ''' branch reads the grid's current cell, so a row must be current.
+    ''' branch reads the grid's current cell, so with no current row (a search with no hits) nothing
+    ''' is sent.
     ''' </summary>
     Public Sub Gonder()
+        If DataGridStoklar.CurrentCell Is Nothing Then Exit Sub
         ' Inserts one empty row at the top of the label grid and fills it, so the latest pick is
         ' always row 0.
         If TextBox6.Text = "Coklu Raf Etiketi" Then

@@ -93,20 +93,24 @@ Public Class MiscTests
         Dim fis = F.FrmCariHesapFisi
         Assert.Equal("K01", fis.TextBox12.Text)
         Dim g = fis.DataGridView3
-        Dim r = g.Rows.Add()
-        g.Item("Cari_Kodu", r).Value = "C001"
-        g.Item("Cari_Adi", r).Value = "ALICI TICARET"
-        For Each k In {"Borc", "Dovizli_Borc", "Dovizli_Alacak", "Tutar"}
-            g.Item(k, r).Value = 0
+        ' two lines: each reaches the cash register
+        For Each c In {"C001|ALICI TICARET|300", "C002|SATICI SANAYI|200"}
+            Dim p = c.Split("|"c)
+            Dim r = g.Rows.Add()
+            g.Item("Cari_Kodu", r).Value = p(0)
+            g.Item("Cari_Adi", r).Value = p(1)
+            For Each k In {"Borc", "Dovizli_Borc", "Dovizli_Alacak", "Tutar"}
+                g.Item(k, r).Value = 0
+            Next
+            g.Item("Alacak", r).Value = CDec(p(2))
         Next
-        g.Item("Alacak", r).Value = 300
         fis.ComboBox1.SelectedValue = "100.01"
         Dim fisNo = fis.TxtFisNo.Text
         Dim no = fis.txtIslemNo.Text
         fis.Button1.PerformClick()
-        Assert.Equal(300D, Sayi("SELECT Alacak FROM TBLNAKIT WHERE IslemNo=@p0 AND Fis_No=@p1 AND F=0", no, fisNo))
+        Assert.Equal(300D, Sayi("SELECT Alacak FROM TBLNAKIT WHERE IslemNo=@p0 AND Fis_No=@p1 AND Cari_Kodu='C001' AND F=0", no, fisNo))
         Assert.Equal(300D, Sayi("SELECT Alacak_Bakiye FROM TBLCARIHAR WHERE IslemNo=@p0 AND Cari_Kod='C001' AND F=0", no))
-        Assert.Equal(300D, Sayi("SELECT Borc FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K01' AND F=0", no))
+        Assert.Equal(500D, Sayi("SELECT SUM(Borc) FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K01' AND F=0", no))
 
         ' the voucher opened again and saved with No to the continue question stays as it was
         liste.Yenile()
@@ -124,7 +128,7 @@ Public Class MiscTests
         Assert.Equal("100.01", F.FrmCariHesapFisi.ComboBox1.SelectedValue)
         TestOrtam.Cevaplar.Enqueue(DialogResult.No)
         F.FrmCariHesapFisi.Button1.PerformClick()
-        Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
+        Assert.Equal(2D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
 
         ' deleting the voucher from the list takes its cash row with it
         liste.Yenile()
@@ -133,6 +137,79 @@ Public Class MiscTests
         Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
         Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", no))
         Assert.Equal(0D, Sayi("SELECT COUNT(*) FROM TBLKASAISL WHERE Islem_No=@p0 AND F=0", no))
+    End Sub
+
+    <Fact>
+    Public Sub Cari_fis_borc_dekontu_acildigi_numarayla_kaydedilir_ve_duzeltilince_numarasini_korur()
+        Baslat("213", "214", "215")
+        Dim liste = F.FrmCariHesapFisleri
+        liste.Show()
+        liste.ComboBox1.Text = "BORC DEKONTU"
+        liste.EkleToolStripMenuItem.PerformClick()
+        Dim fis = F.FrmCariHesapFisi
+        Dim g = fis.DataGridView3
+        Dim r = g.Rows.Add()
+        g.Item("Cari_Kodu", r).Value = "C002"
+        g.Item("Cari_Adi", r).Value = "SATICI SANAYI"
+        For Each k In {"Alacak", "Dovizli_Borc", "Dovizli_Alacak", "Tutar"}
+            g.Item(k, r).Value = 0
+        Next
+        g.Item("Borc", r).Value = 150
+        Dim fisNo = fis.TxtFisNo.Text
+        Dim no = fis.txtIslemNo.Text
+        fis.Button1.PerformClick()
+        Assert.Equal(fisNo, TestDb.Deger("SELECT Fis_No FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
+
+        ' opened again and saved, it keeps its number
+        liste.Yenile()
+        liste.DataGridView1.CurrentCell = liste.DataGridView1.Item("Fis_No", 0)
+        liste.InceleToolStripMenuItem.PerformClick()
+        F.FrmCariHesapFisi.Button1.PerformClick()
+        Assert.Equal(fisNo, TestDb.Deger("SELECT Fis_No FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
+        Assert.Equal(fisNo, TestDb.Deger("SELECT Fis_No FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", no))
+    End Sub
+
+    <Fact>
+    Public Sub Cari_fis_duzeltilirken_bir_satir_kaydedilemezse_eski_fis_yerinde_kalir()
+        Baslat("213", "214", "215")
+        Dim liste = F.FrmCariHesapFisleri
+        liste.Show()
+        liste.ComboBox1.Text = "KUR FARKI FISI"
+        liste.EkleToolStripMenuItem.PerformClick()
+        Dim fis = F.FrmCariHesapFisi
+        Dim g = fis.DataGridView3
+        For Each c In {"C001|ALICI TICARET|100", "C002|SATICI SANAYI|40"}
+            Dim p = c.Split("|"c)
+            Dim r = g.Rows.Add()
+            g.Item("Cari_Kodu", r).Value = p(0)
+            g.Item("Cari_Adi", r).Value = p(1)
+            For Each k In {"Alacak", "Dovizli_Borc", "Dovizli_Alacak", "Tutar", "Kdv_Tutari"}
+                g.Item(k, r).Value = 0
+            Next
+            g.Item("Borc", r).Value = CDec(p(2))
+            g.Item("Kdv_Orani", r).Value = 18
+        Next
+        Dim no = fis.txtIslemNo.Text
+        fis.Button1.PerformClick()
+        Assert.Equal(2D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
+
+        ' opened again, a rate typed as "%20" on its second line stops the save: the voucher stays as it was
+        liste.Yenile()
+        liste.DataGridView1.CurrentCell = liste.DataGridView1.Item("Fis_No", 0)
+        liste.InceleToolStripMenuItem.PerformClick()
+        fis = F.FrmCariHesapFisi
+        fis.DataGridView3.Item("Kdv_Orani", 1).Value = "%20"
+        Assert.ThrowsAny(Of Exception)(Sub() fis.Button1.PerformClick())
+        Assert.Equal(140D, Sayi("SELECT SUM(Borc) FROM TBLNAKIT WHERE IslemNo=@p0 AND Kdv_Oranı=18 AND F=0", no))
+        Assert.Equal(140D, Sayi("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", no))
+        ' and, loaded again, saves once the rate is typed right
+        fis.Bul_Goster()
+        Assert.Equal("18", CStr(fis.DataGridView3.Item("Kdv_Orani", 1).Value))
+        fis.DataGridView3.Item("Kdv_Orani", 1).Value = "20"
+        fis.Button1.PerformClick()
+        Assert.Equal(2D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
+        Assert.Equal(1D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND Kdv_Oranı=20 AND F=0", no))
+        Assert.Equal(140D, Sayi("SELECT SUM(Borc_Bakiye) FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", no))
     End Sub
 
     ''' <summary>
@@ -287,6 +364,14 @@ Public Class MiscTests
         d.DataGridView1.Item("X", 0).Value = 55
         d.Button1.PerformClick()
         Assert.Equal(55, CInt(TestDb.Deger("SELECT X FROM TBLDZYNTXT WHERE Alan_Adi='Cari Adı' AND Dizayn_Turu='FATURA' AND Sirket_Kodu=@p0", TestDb.SirketKodu)))
+        ' the preview's page prints when a font size is not stored: FATURA has no 'Alt Font Boyut', IRSALIYE no sizes at all
+        For Each tur In {"FATURA", "IRSALIYE"}
+            d.ComboBox1.Text = tur
+            Using resim As New Drawing.Bitmap(850, 1100), g = Drawing.Graphics.FromImage(resim)
+                Dim alan As New Drawing.Rectangle(0, 0, 850, 1100)
+                Isle(d, "PrintDocument1_PrintPage", d.PrintDocument1, New Drawing.Printing.PrintPageEventArgs(g, alan, alan, Nothing))
+            End Using
+        Next
 
         Dim s = F.FrmFaturaDizaynSabit
         s.Show()
@@ -305,7 +390,7 @@ Public Class MiscTests
         Next
         Dim dizayn = F.FrmFaturaDizayn
         dizayn.Show()
-        ' the page as the preview prints it: an empty font size would stop it
+        ' the page as the preview prints it
         Using resim As New Drawing.Bitmap(850, 1100), g = Drawing.Graphics.FromImage(resim)
             Dim alan As New Drawing.Rectangle(0, 0, 850, 1100)
             Isle(dizayn, "PrintDocument1_PrintPage", dizayn.PrintDocument1, New Drawing.Printing.PrintPageEventArgs(g, alan, alan, Nothing))

@@ -257,6 +257,47 @@ Public Class StockTests
     End Sub
 
     <Fact>
+    Public Sub Stok_listesi_aramalari_kesme_ve_tire_iceren_kodlari_bulur()
+        Baslat()
+        Urun("A'1", "KIZ'IN SUTU [1L]", 10, "8691")
+        Urun("A-2", "SUT", 10, "869-2")
+        TestDb.Deger("UPDATE TBLSTOK SET Uretici_Kodu=@p0, Cari_Kod=@p1, Grup_Kodu=@p2 WHERE Stok_Kodu=@p3", "D'OR", "C'1", "G'1", "A'1")
+        TestDb.Deger("UPDATE TBLSTOK SET Uretici_Kodu=@p0, Cari_Kod=@p1 WHERE Stok_Kodu=@p2", "UR-2", "120-02", "A-2")
+        Dim liste = F.FrmStokListesi
+        liste.Show()
+        Dim kodlar = Function() liste.DataGridStoklar.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("Stok_Kodu").Value)).ToArray()
+        ' an apostrophe typed in any search box is searched for as typed
+        liste.TextBox1.Text = "A'"
+        Assert.Equal({"A'1"}, kodlar())
+        liste.TextBox2.Text = "KIZ'"
+        Assert.Equal({"A'1"}, kodlar())
+        liste.TextBox3.Text = "8691'"
+        Assert.Empty(kodlar())
+        liste.TextBox4.Text = "D'OR"
+        Assert.Equal({"A'1"}, kodlar())
+        liste.TextBox5.Text = "C'1"
+        Assert.Equal({"A'1"}, kodlar())
+        liste.TextBox8.Text = "G'"
+        Assert.Equal({"A'1"}, kodlar())
+        ' and so is a bracket
+        liste.TextBox2.Text = "[1L"
+        Assert.Equal({"A'1"}, kodlar())
+        ' a maker code, barcode or customer code with a hyphen is found by its exact text
+        liste.TextBox4.Text = "UR-2"
+        Assert.Equal({"A-2"}, kodlar())
+        liste.TextBox3.Text = "869-2"
+        Assert.Equal({"A-2"}, kodlar())
+        liste.TextBox5.Text = "120-02"
+        Assert.Equal({"A-2"}, kodlar())
+        ' a search with no hits leaves no current row: Enter there sends nothing to the form that opened the list
+        liste.TextBox6.Text = "Kar Raporu"
+        liste.TextBox1.Text = "YOK"
+        liste.Gonder()
+        Assert.True(liste.Visible)
+        HataYok()
+    End Sub
+
+    <Fact>
     Public Sub Stok_karti_ad_aramasi_yazilan_adla_suzer()
         Baslat()
         Urun("A1", "SUT", 10)
@@ -455,6 +496,35 @@ Public Class StockTests
         liste.Button2.PerformClick()
         Assert.Equal(20D, CDec(TestDb.Deger("SELECT Satis_Fiyati1 FROM TBLSTOK WHERE Stok_Kodu='S1-001'")))
         Assert.Equal(0D, CDec(TestDb.Deger("SELECT Alis_Fiyati2 FROM TBLSTOK WHERE Stok_Kodu='S1-001'")))
+        liste.Close()
+        HataYok()
+    End Sub
+
+    <Fact>
+    Public Sub Grup_listesi_urun_etiketini_secili_urunle_yazdirir_bos_grupta_yazdirmaz()
+        Baslat()
+        Urun("A1", "SUT", 0, "8691111111111")
+        TestDb.Deger("INSERT INTO TBLSTGRUP (Grup_Kodu, Grup_Adi, Aciklama, Sirket_Kodu) VALUES ('G2', 'BOS', '', @p0)", TestDb.SirketKodu)
+        TestDb.Yetkiler("153")
+        Dim liste = F.FrmGrupStokListesi
+        liste.Show()
+        Dim dosya = IO.Path.Combine(Application.StartupPath, "raporlar", "UrunEtiketi.frx.print.txt")
+        liste.CboxGrupAdi.SelectedValue = "G1"
+        TestOrtam.Bekle(100)
+        IO.File.Delete(dosya)
+        TestOrtam.Girdiler.Enqueue("2")
+        liste.UrunEtiketiYazdırToolStripMenuItem1.PerformClick()
+        Dim metin = IO.File.ReadAllText(dosya)
+        Assert.Contains("Kopya: 2", metin)
+        Assert.Contains("8691111111111", metin)
+        ' an empty group has no current row: nothing is printed, and the menu doesn't crash
+        liste.CboxGrupAdi.SelectedValue = "G2"
+        TestOrtam.Bekle(100)
+        Assert.Null(liste.DataGridStoklar.CurrentCell)
+        IO.File.Delete(dosya)
+        TestOrtam.Girdiler.Enqueue("2")
+        liste.UrunEtiketiYazdırToolStripMenuItem1.PerformClick()
+        Assert.False(IO.File.Exists(dosya))
         liste.Close()
         HataYok()
     End Sub
