@@ -35,6 +35,37 @@ Public Class MiscTests
         Return CDec(If(TestDb.Deger(sql, degerler), 0))
     End Function
 
+    ''' <summary>
+    ''' Opens a new voucher of the type from the voucher list and adds a line for each "code|name|amount", the amount
+    ''' in the named column and 0 in the other amount columns.
+    ''' </summary>
+    Private Shared Function Cari_fisi_ekle(tur As String, alan As String, ParamArray satirlar() As String) As CALDEMEX.FrmCariHesapFisi
+        Dim liste = F.FrmCariHesapFisleri
+        liste.Show()
+        liste.ComboBox1.Text = tur
+        liste.EkleToolStripMenuItem.PerformClick()
+        Dim g = F.FrmCariHesapFisi.DataGridView3
+        For Each c In satirlar
+            Dim p = c.Split("|"c)
+            Dim r = g.Rows.Add()
+            g.Item("Cari_Kodu", r).Value = p(0)
+            g.Item("Cari_Adi", r).Value = p(1)
+            For Each k In {"Borc", "Alacak", "Dovizli_Borc", "Dovizli_Alacak", "Tutar", "Kdv_Tutari"}
+                g.Item(k, r).Value = 0
+            Next
+            g.Item(alan, r).Value = CDec(p(2))
+        Next
+        Return F.FrmCariHesapFisi
+    End Function
+
+    ''' <summary>Opens the voucher list's first voucher again, as Incele does.</summary>
+    Private Shared Sub Ilk_fisi_ac()
+        Dim liste = F.FrmCariHesapFisleri
+        liste.Yenile()
+        liste.DataGridView1.CurrentCell = liste.DataGridView1.Item("Fis_No", 0)
+        liste.InceleToolStripMenuItem.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub Kasa_islemlerinden_gelir_fisi_kaydedilir_ve_silinir()
         Baslat("529")
@@ -86,24 +117,10 @@ Public Class MiscTests
     Public Sub Cari_fis_listesinden_nakit_tahsilat_kasaya_islenir_ve_listeden_silinir()
         Baslat("213", "214", "215")
         TestDb.Deger("INSERT INTO TBLKSHESAP (HesapKodu, HesapAdi, AnaHesap, SirketKodu) VALUES ('100.01', 'MERKEZ HESAP', '0', @p0)", TestDb.SirketKodu)
-        Dim liste = F.FrmCariHesapFisleri
-        liste.Show()
-        liste.ComboBox1.Text = "NAKIT TAHSILAT"
-        liste.EkleToolStripMenuItem.PerformClick()
-        Dim fis = F.FrmCariHesapFisi
-        Assert.Equal("K01", fis.TextBox12.Text)
-        Dim g = fis.DataGridView3
         ' two lines: each reaches the cash register
-        For Each c In {"C001|ALICI TICARET|300", "C002|SATICI SANAYI|200"}
-            Dim p = c.Split("|"c)
-            Dim r = g.Rows.Add()
-            g.Item("Cari_Kodu", r).Value = p(0)
-            g.Item("Cari_Adi", r).Value = p(1)
-            For Each k In {"Borc", "Dovizli_Borc", "Dovizli_Alacak", "Tutar"}
-                g.Item(k, r).Value = 0
-            Next
-            g.Item("Alacak", r).Value = CDec(p(2))
-        Next
+        Dim fis = Cari_fisi_ekle("NAKIT TAHSILAT", "Alacak", "C001|ALICI TICARET|300", "C002|SATICI SANAYI|200")
+        Dim liste = F.FrmCariHesapFisleri
+        Assert.Equal("K01", fis.TextBox12.Text)
         fis.ComboBox1.SelectedValue = "100.01"
         Dim fisNo = fis.TxtFisNo.Text
         Dim no = fis.txtIslemNo.Text
@@ -113,9 +130,7 @@ Public Class MiscTests
         Assert.Equal(500D, Sayi("SELECT SUM(Borc) FROM TBLKASAISL WHERE Islem_No=@p0 AND Kasa_Kodu='K01' AND F=0", no))
 
         ' the voucher opened again and saved with No to the continue question stays as it was
-        liste.Yenile()
-        liste.DataGridView1.CurrentCell = liste.DataGridView1.Item("Fis_No", 0)
-        liste.InceleToolStripMenuItem.PerformClick()
+        Ilk_fisi_ac()
         ' Enter in its voucher number box loads it once, as the list does
         Dim eklenen = 0
         AddHandler F.FrmCariHesapFisi.DataGridView3.RowsAdded, Sub() eklenen += 1
@@ -142,28 +157,14 @@ Public Class MiscTests
     <Fact>
     Public Sub Cari_fis_borc_dekontu_acildigi_numarayla_kaydedilir_ve_duzeltilince_numarasini_korur()
         Baslat("213", "214", "215")
-        Dim liste = F.FrmCariHesapFisleri
-        liste.Show()
-        liste.ComboBox1.Text = "BORC DEKONTU"
-        liste.EkleToolStripMenuItem.PerformClick()
-        Dim fis = F.FrmCariHesapFisi
-        Dim g = fis.DataGridView3
-        Dim r = g.Rows.Add()
-        g.Item("Cari_Kodu", r).Value = "C002"
-        g.Item("Cari_Adi", r).Value = "SATICI SANAYI"
-        For Each k In {"Alacak", "Dovizli_Borc", "Dovizli_Alacak", "Tutar"}
-            g.Item(k, r).Value = 0
-        Next
-        g.Item("Borc", r).Value = 150
+        Dim fis = Cari_fisi_ekle("BORC DEKONTU", "Borc", "C002|SATICI SANAYI|150")
         Dim fisNo = fis.TxtFisNo.Text
         Dim no = fis.txtIslemNo.Text
         fis.Button1.PerformClick()
         Assert.Equal(fisNo, TestDb.Deger("SELECT Fis_No FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
 
         ' opened again and saved, it keeps its number
-        liste.Yenile()
-        liste.DataGridView1.CurrentCell = liste.DataGridView1.Item("Fis_No", 0)
-        liste.InceleToolStripMenuItem.PerformClick()
+        Ilk_fisi_ac()
         F.FrmCariHesapFisi.Button1.PerformClick()
         Assert.Equal(fisNo, TestDb.Deger("SELECT Fis_No FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
         Assert.Equal(fisNo, TestDb.Deger("SELECT Fis_No FROM TBLCARIHAR WHERE IslemNo=@p0 AND F=0", no))
@@ -172,31 +173,16 @@ Public Class MiscTests
     <Fact>
     Public Sub Cari_fis_duzeltilirken_bir_satir_kaydedilemezse_eski_fis_yerinde_kalir()
         Baslat("213", "214", "215")
-        Dim liste = F.FrmCariHesapFisleri
-        liste.Show()
-        liste.ComboBox1.Text = "KUR FARKI FISI"
-        liste.EkleToolStripMenuItem.PerformClick()
-        Dim fis = F.FrmCariHesapFisi
-        Dim g = fis.DataGridView3
-        For Each c In {"C001|ALICI TICARET|100", "C002|SATICI SANAYI|40"}
-            Dim p = c.Split("|"c)
-            Dim r = g.Rows.Add()
-            g.Item("Cari_Kodu", r).Value = p(0)
-            g.Item("Cari_Adi", r).Value = p(1)
-            For Each k In {"Alacak", "Dovizli_Borc", "Dovizli_Alacak", "Tutar", "Kdv_Tutari"}
-                g.Item(k, r).Value = 0
-            Next
-            g.Item("Borc", r).Value = CDec(p(2))
-            g.Item("Kdv_Orani", r).Value = 18
+        Dim fis = Cari_fisi_ekle("KUR FARKI FISI", "Borc", "C001|ALICI TICARET|100", "C002|SATICI SANAYI|40")
+        For r = 0 To 1
+            fis.DataGridView3.Item("Kdv_Orani", r).Value = 18
         Next
         Dim no = fis.txtIslemNo.Text
         fis.Button1.PerformClick()
         Assert.Equal(2D, Sayi("SELECT COUNT(*) FROM TBLNAKIT WHERE IslemNo=@p0 AND F=0", no))
 
         ' opened again, a rate typed as "%20" on its second line stops the save: the voucher stays as it was
-        liste.Yenile()
-        liste.DataGridView1.CurrentCell = liste.DataGridView1.Item("Fis_No", 0)
-        liste.InceleToolStripMenuItem.PerformClick()
+        Ilk_fisi_ac()
         fis = F.FrmCariHesapFisi
         fis.DataGridView3.Item("Kdv_Orani", 1).Value = "%20"
         Assert.ThrowsAny(Of Exception)(Sub() fis.Button1.PerformClick())
